@@ -1,0 +1,400 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class LogoBlockPreviewParameters
+    Inherits BlocksUC5G.GenericBlockPreviewParamaters
+
+    'Form remplace la méthode Dispose pour nettoyer la liste des composants.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requise par le Concepteur Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'REMARQUE : la procédure suivante est requise par le Concepteur Windows Form
+    'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.txtLabel = New System.Windows.Forms.TextBox()
+        Me.cmEffects = New BlocksUC5G.BlockContextMenu()
+        Me.mnuNormal = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuMirrored = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuInverted = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuReflected = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmJusfification = New BlocksUC5G.BlockContextMenu()
+        Me.mnuLeft = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuCentered = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuRight = New System.Windows.Forms.ToolStripMenuItem()
+        Me.nudCompression = New TorroZa.GVTNumericUpDown()
+        Me.cmbLogo = New System.Windows.Forms.ComboBox()
+        Me.nudAngle = New TorroZa.GVTNumericUpDown()
+        Me.nudHeight = New TorroZa.GVTNumericUpDown()
+        Me.nudY = New TorroZa.GVTNumericUpDown()
+        Me.nudX = New TorroZa.GVTNumericUpDown()
+        Me.PictureBox8 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox5 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox6 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox4 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox3 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox()
+        Me.cmbEffect = New BlocksUC5G.ComboBoxWithImage()
+        Me.cmbAlignment = New BlocksUC5G.ComboBoxWithImage()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.cmEffects.SuspendLayout()
+        Me.cmJusfification.SuspendLayout()
+        CType(Me.nudCompression, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudAngle, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudHeight, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudY, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudX, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'txtLabel
+        '
+        Me.txtLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtLabel.Location = New System.Drawing.Point(45, 7)
+        Me.txtLabel.MaxLength = 32
+        Me.txtLabel.Name = "txtLabel"
+        Me.txtLabel.Size = New System.Drawing.Size(200, 22)
+        Me.txtLabel.TabIndex = 0
+        '
+        'cmEffects
+        '
+        Me.cmEffects.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNormal, Me.mnuMirrored, Me.mnuInverted, Me.mnuReflected})
+        Me.cmEffects.Name = "cmEffects"
+        Me.cmEffects.Size = New System.Drawing.Size(147, 156)
+        '
+        'mnuNormal
+        '
+        Me.mnuNormal.AccessibleName = "Normal"
+        Me.mnuNormal.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuNormal.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuNormal.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuNormal.Image = Images.normal
+        Me.mnuNormal.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuNormal.Name = "mnuNormal"
+        Me.mnuNormal.Size = New System.Drawing.Size(146, 38)
+        Me.mnuNormal.Text = "Normal"
+        '
+        'mnuMirrored
+        '
+        Me.mnuMirrored.AccessibleName = "Mirrored"
+        Me.mnuMirrored.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuMirrored.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuMirrored.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuMirrored.Image = Images.mirrored
+        Me.mnuMirrored.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuMirrored.Name = "mnuMirrored"
+        Me.mnuMirrored.Size = New System.Drawing.Size(146, 38)
+        Me.mnuMirrored.Text = "Miroir"
+        '
+        'mnuInverted
+        '
+        Me.mnuInverted.AccessibleName = "Inverted"
+        Me.mnuInverted.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuInverted.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuInverted.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuInverted.Image = Images.inverted
+        Me.mnuInverted.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuInverted.Name = "mnuInverted"
+        Me.mnuInverted.Size = New System.Drawing.Size(146, 38)
+        Me.mnuInverted.Text = "Inversé"
+        '
+        'mnuReflected
+        '
+        Me.mnuReflected.AccessibleName = "Reflected"
+        Me.mnuReflected.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuReflected.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuReflected.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuReflected.Image = Images.reflected
+        Me.mnuReflected.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuReflected.Name = "mnuReflected"
+        Me.mnuReflected.Size = New System.Drawing.Size(146, 38)
+        Me.mnuReflected.Text = "Reflet"
+        '
+        'cmJusfification
+        '
+        Me.cmJusfification.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLeft, Me.mnuCentered, Me.mnuRight})
+        Me.cmJusfification.Name = "cmEffects"
+        Me.cmJusfification.Size = New System.Drawing.Size(146, 118)
+        '
+        'mnuLeft
+        '
+        Me.mnuLeft.AccessibleName = "Left"
+        Me.mnuLeft.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuLeft.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuLeft.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuLeft.Image = Images.left
+        Me.mnuLeft.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuLeft.Name = "mnuLeft"
+        Me.mnuLeft.Size = New System.Drawing.Size(145, 38)
+        Me.mnuLeft.Text = "Gauche"
+        '
+        'mnuCentered
+        '
+        Me.mnuCentered.AccessibleName = "Center"
+        Me.mnuCentered.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuCentered.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuCentered.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuCentered.Image = Images.center
+        Me.mnuCentered.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuCentered.Name = "mnuCentered"
+        Me.mnuCentered.Size = New System.Drawing.Size(145, 38)
+        Me.mnuCentered.Text = "Centrer"
+        '
+        'mnuRight
+        '
+        Me.mnuRight.AccessibleName = "Right"
+        Me.mnuRight.BackColor = System.Drawing.SystemColors.Control
+        Me.mnuRight.Font = New System.Drawing.Font("Segoe UI", 12.0!)
+        Me.mnuRight.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.mnuRight.Image = Images.right
+        Me.mnuRight.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuRight.Name = "mnuRight"
+        Me.mnuRight.Size = New System.Drawing.Size(145, 38)
+        Me.mnuRight.Text = "Droite"
+        '
+        'nudCompression
+        '
+        Me.nudCompression.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudCompression.Location = New System.Drawing.Point(45, 151)
+        Me.nudCompression.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.nudCompression.Maximum = New Decimal(New Integer() {300, 0, 0, 0})
+        Me.nudCompression.Minimum = New Decimal(New Integer() {25, 0, 0, 0})
+        Me.nudCompression.Name = "nudCompression"
+        Me.nudCompression.Size = New System.Drawing.Size(50, 22)
+        Me.nudCompression.TabIndex = 6
+        Me.nudCompression.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.nudCompression.Value = New Decimal(New Integer() {100, 0, 0, 0})
+        '
+        'cmbLogo
+        '
+        Me.cmbLogo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbLogo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbLogo.FormattingEnabled = True
+        Me.cmbLogo.Location = New System.Drawing.Point(45, 42)
+        Me.cmbLogo.Name = "cmbLogo"
+        Me.cmbLogo.Size = New System.Drawing.Size(200, 24)
+        Me.cmbLogo.TabIndex = 1
+        '
+        'nudAngle
+        '
+        Me.nudAngle.DecimalPlaces = 1
+        Me.nudAngle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudAngle.Location = New System.Drawing.Point(180, 115)
+        Me.nudAngle.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.nudAngle.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.nudAngle.Name = "nudAngle"
+        Me.nudAngle.Size = New System.Drawing.Size(65, 22)
+        Me.nudAngle.TabIndex = 5
+        Me.nudAngle.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'nudHeight
+        '
+        Me.nudHeight.DecimalPlaces = 2
+        Me.nudHeight.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudHeight.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nudHeight.Location = New System.Drawing.Point(45, 115)
+        Me.nudHeight.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.nudHeight.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
+        Me.nudHeight.Name = "nudHeight"
+        Me.nudHeight.Size = New System.Drawing.Size(65, 22)
+        Me.nudHeight.TabIndex = 4
+        Me.nudHeight.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'nudY
+        '
+        Me.nudY.DecimalPlaces = 2
+        Me.nudY.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudY.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nudY.Location = New System.Drawing.Point(180, 79)
+        Me.nudY.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.nudY.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
+        Me.nudY.Name = "nudY"
+        Me.nudY.Size = New System.Drawing.Size(65, 22)
+        Me.nudY.TabIndex = 3
+        Me.nudY.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'nudX
+        '
+        Me.nudX.DecimalPlaces = 2
+        Me.nudX.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudX.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nudX.Location = New System.Drawing.Point(45, 79)
+        Me.nudX.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.nudX.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
+        Me.nudX.Name = "nudX"
+        Me.nudX.Size = New System.Drawing.Size(65, 22)
+        Me.nudX.TabIndex = 2
+        Me.nudX.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'PictureBox8
+        '
+        Me.PictureBox8.Image = Images.compression
+        Me.PictureBox8.Location = New System.Drawing.Point(3, 147)
+        Me.PictureBox8.Name = "PictureBox8"
+        Me.PictureBox8.Size = New System.Drawing.Size(36, 30)
+        Me.PictureBox8.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox8.TabIndex = 35
+        Me.PictureBox8.TabStop = False
+        '
+        'PictureBox5
+        '
+        Me.PictureBox5.Image = Images.angle
+        Me.PictureBox5.Location = New System.Drawing.Point(138, 111)
+        Me.PictureBox5.Name = "PictureBox5"
+        Me.PictureBox5.Size = New System.Drawing.Size(35, 30)
+        Me.PictureBox5.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox5.TabIndex = 31
+        Me.PictureBox5.TabStop = False
+        '
+        'PictureBox6
+        '
+        Me.PictureBox6.Image = Images.height
+        Me.PictureBox6.Location = New System.Drawing.Point(3, 111)
+        Me.PictureBox6.Name = "PictureBox6"
+        Me.PictureBox6.Size = New System.Drawing.Size(36, 30)
+        Me.PictureBox6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox6.TabIndex = 29
+        Me.PictureBox6.TabStop = False
+        '
+        'PictureBox4
+        '
+        Me.PictureBox4.Image = Images.y
+        Me.PictureBox4.Location = New System.Drawing.Point(138, 75)
+        Me.PictureBox4.Name = "PictureBox4"
+        Me.PictureBox4.Size = New System.Drawing.Size(35, 30)
+        Me.PictureBox4.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox4.TabIndex = 27
+        Me.PictureBox4.TabStop = False
+        '
+        'PictureBox3
+        '
+        Me.PictureBox3.Image = Images.x
+        Me.PictureBox3.Location = New System.Drawing.Point(3, 75)
+        Me.PictureBox3.Name = "PictureBox3"
+        Me.PictureBox3.Size = New System.Drawing.Size(36, 30)
+        Me.PictureBox3.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox3.TabIndex = 25
+        Me.PictureBox3.TabStop = False
+        '
+        'PictureBox2
+        '
+        Me.PictureBox2.Image = Images.label
+        Me.PictureBox2.Location = New System.Drawing.Point(3, 3)
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Size = New System.Drawing.Size(36, 30)
+        Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PictureBox2.TabIndex = 3
+        Me.PictureBox2.TabStop = False
+        '
+        'cmbEffect
+        '
+        Me.cmbEffect.AccessibleName = "SymetryEffect"
+        Me.cmbEffect.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.cmbEffect.ContextMenuStrip = Me.cmEffects
+        Me.cmbEffect.Location = New System.Drawing.Point(185, 147)
+        Me.cmbEffect.Name = "cmbEffect"
+        Me.cmbEffect.Size = New System.Drawing.Size(60, 40)
+        Me.cmbEffect.TabIndex = 7
+        '
+        'cmbAlignment
+        '
+        Me.cmbAlignment.AccessibleName = "Alignment"
+        Me.cmbAlignment.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.cmbAlignment.ContextMenuStrip = Me.cmJusfification
+        Me.cmbAlignment.Location = New System.Drawing.Point(185, 193)
+        Me.cmbAlignment.Name = "cmbAlignment"
+        Me.cmbAlignment.Size = New System.Drawing.Size(60, 40)
+        Me.cmbAlignment.TabIndex = 8
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = Images.shape
+        Me.PictureBox1.Location = New System.Drawing.Point(3, 39)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(36, 30)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox1.TabIndex = 36
+        Me.PictureBox1.TabStop = False
+        '
+        'LogoBlockPreviewParameters
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.cmbAlignment)
+        Me.Controls.Add(Me.cmbEffect)
+        Me.Controls.Add(Me.nudCompression)
+        Me.Controls.Add(Me.PictureBox8)
+        Me.Controls.Add(Me.cmbLogo)
+        Me.Controls.Add(Me.nudAngle)
+        Me.Controls.Add(Me.PictureBox5)
+        Me.Controls.Add(Me.nudHeight)
+        Me.Controls.Add(Me.PictureBox6)
+        Me.Controls.Add(Me.nudY)
+        Me.Controls.Add(Me.PictureBox4)
+        Me.Controls.Add(Me.nudX)
+        Me.Controls.Add(Me.PictureBox3)
+        Me.Controls.Add(Me.txtLabel)
+        Me.Controls.Add(Me.PictureBox2)
+        Me.Name = "LogoBlockPreviewParameters"
+        Me.cmEffects.ResumeLayout(False)
+        Me.cmJusfification.ResumeLayout(False)
+        CType(Me.nudCompression, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudAngle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudHeight, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudY, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudX, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents txtLabel As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents nudCompression As TorroZa.GVTNumericUpDown
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents cmbLogo As System.Windows.Forms.ComboBox
+    Friend WithEvents nudAngle As TorroZa.GVTNumericUpDown
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents nudHeight As TorroZa.GVTNumericUpDown
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents nudY As TorroZa.GVTNumericUpDown
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents nudX As TorroZa.GVTNumericUpDown
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents cmJusfification As BlocksUC5G.BlockContextMenu
+    Friend WithEvents mnuLeft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCentered As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRight As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmEffects As BlocksUC5G.BlockContextMenu
+    Friend WithEvents mnuNormal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMirrored As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInverted As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReflected As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmbEffect As BlocksUC5G.ComboBoxWithImage
+    Friend WithEvents cmbAlignment As BlocksUC5G.ComboBoxWithImage
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+End Class

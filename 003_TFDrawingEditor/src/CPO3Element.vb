@@ -1,0 +1,84 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Drawing
+
+Public Class CPO3Element
+    Inherits CBaseElement
+
+    ''' <summary>
+    ''' Pen down draws dots or a polyline, with larger markers on selected points; pen up draws
+    ''' small crosses.
+    ''' </summary>
+    Public Overrides Sub Draw(ByVal Destination As Graphics, ByVal Origin As Point, ByVal InversY As Boolean, ByVal VisibleRegion As Rectangle, ByVal ZoomFactor As Single, ByVal bShowPenUp As Boolean, ByVal PenUpsPen As Pen)
+        Dim tempLoopVar_lIndex As Integer
+        Dim oControlPts() As Point
+        Dim oCurPoint As Point
+        Dim lIndex As Integer
+        Dim oPen As Pen
+        Dim oBrush As Brush
+        ' An empty path, or one with layout suspended, draws nothing.
+        If m_oPath.PointCount <> 0 And Not m_bLayoutSuspended Then
+            oControlPts = Me.ControlPoints(VisibleRegion, ZoomFactor, Origin, InversY)
+
+            If m_bPenDown Then
+                If Selected Then
+                    oBrush = PointParPointSelectedBrush
+                Else
+                    oBrush = PointParPointUnSelectedBrush
+                End If
+                If (m_bPPP) Then
+                    ' PPP!
+                    oCurPoint = oControlPts(0)
+                    ' The loop below starts at 1, so this dot covers the first point and each
+                    ' segment links a point to the one before it. A one-point path shows only this
+                    ' dot.
+                    Destination.FillEllipse(oBrush, oControlPts(0).X - 2, oControlPts(0).Y - 2, 4, 4)
+                    For tempLoopVar_lIndex = 1 To UBound(oControlPts)
+                        lIndex = tempLoopVar_lIndex
+                        Destination.FillEllipse(oBrush, oControlPts(lIndex).X - 2, oControlPts(lIndex).Y - 2, 4, 4)
+                        Destination.DrawLine(PenUpsPen, oCurPoint, oControlPts(lIndex))
+                        oCurPoint = oControlPts(lIndex)
+                    Next tempLoopVar_lIndex
+                Else
+                    Destination.DrawLines(SelectedContourPen, oControlPts)
+
+                    If Me.Selected Then
+
+                        For tempLoopVar_lIndex = 0 To UBound(oControlPts)
+
+                            Destination.DrawRectangle(UnSelectedTrackerPen, New Rectangle(oControlPts(tempLoopVar_lIndex).X - 2, oControlPts(tempLoopVar_lIndex).Y - 2, 4, 4))
+
+                        Next tempLoopVar_lIndex
+
+                    End If
+                End If
+                If Not (m_oSelectedIndex Is Nothing) Then
+                    For tempLoopVar_lIndex = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
+                        lIndex = tempLoopVar_lIndex
+                        ' Entries of m_oSelectedIndex are indexes into oControlPts and must stay
+                        ' within 0 to UBound(oControlPts). Drawing them last puts the markers on
+                        ' top of the path.
+                        Destination.FillEllipse(SelectedTrackerBrush, oControlPts(m_oSelectedIndex(lIndex)).X - 4, oControlPts(m_oSelectedIndex(lIndex)).Y - 4, 8, 8)
+                        ' VisibleRegion.Y = 50 with Height = 300 gives the vertical line y = -50
+                        ' to 250.
+                        Destination.DrawLine(SelectedTrackerCrossPen, -VisibleRegion.X, oControlPts(m_oSelectedIndex(lIndex)).Y, -VisibleRegion.X + VisibleRegion.Width, oControlPts(m_oSelectedIndex(lIndex)).Y)
+                        Destination.DrawLine(SelectedTrackerCrossPen, oControlPts(m_oSelectedIndex(lIndex)).X, -VisibleRegion.Y, oControlPts(m_oSelectedIndex(lIndex)).X, -VisibleRegion.Y + VisibleRegion.Height)
+                    Next tempLoopVar_lIndex
+                End If
+            Else
+                If Selected Then
+                    oPen = SelectedContourPen
+                Else
+                    oPen = UnSelectedContourPen
+                End If
+                For tempLoopVar_lIndex = 0 To UBound(oControlPts)
+                    lIndex = tempLoopVar_lIndex
+                    ' Arms of 4 each way: (10, 20) yields (6, 16)-(14, 24) and (6, 24)-(14, 16).
+                    Destination.DrawLine(oPen, oControlPts(lIndex).X - 4, oControlPts(lIndex).Y - 4, oControlPts(lIndex).X + 4, oControlPts(lIndex).Y + 4)
+                    Destination.DrawLine(oPen, oControlPts(lIndex).X - 4, oControlPts(lIndex).Y + 4, oControlPts(lIndex).X + 4, oControlPts(lIndex).Y - 4)
+                Next tempLoopVar_lIndex
+            End If
+        End If
+    End Sub
+End Class

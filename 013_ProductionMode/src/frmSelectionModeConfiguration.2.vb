@@ -1,0 +1,4 @@
+Partial Public Class frmSelectionModeConfiguration
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,16 @@
+''' <summary>
+''' Shows a picture beside pnlValid, a panel that starts red.
+''' </summary>
+Public Class frmSupervisorID
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class

@@ -1,0 +1,16 @@
+''' <summary>
+''' Supervisors are edited as free text in a RichTextBox.
+''' </summary>
+Public Class frmSupervisorsList
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class

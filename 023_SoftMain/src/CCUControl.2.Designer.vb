@@ -1,0 +1,49 @@
+Partial Class CCUControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents mnuStopProductionMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tssProductionHisto As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuODBCHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionIntegratedBatchField As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionBatchCharacters As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionPO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionPOEnteredBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionPOIntegratedBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionPODuplicates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionPO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionPOIntegratedBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionPODuplicate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeparatorPOProduction As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuProductionFreeSelection As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionFreeSelectionEnteredBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionFreeSelectionIntegratedBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionFreeSelectionDuplicates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionRecords As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionFreeSelectionIntegratedBatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionFreeSelectionDuplicate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReinitSelection As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeparatorFreeSelectionProduction As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuProductionMarkingFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSelectionMarkingFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAutomaticallyReinitSelection As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeparatorProductionByMarkingFiles As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSelectionOfTable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionConfiguration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProductionModeLogFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuConfigurationLogFileTypes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCycleZodiac As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelioMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelioStandardT500W As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelioManualMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelioODBCMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSeldelioLaunchODBCMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBrarovia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBraroviaLancerCycle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBraroviaConfiguration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFenteRio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCognexEvnerelMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCognex As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEvnerel As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class CCUControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents mnuStopCycleRalnoTiaBrazil As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblSYMERIO As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator45 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator46 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuBresilien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnRalnoTiaBrazilStartCycle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnRalnoTiaBrazilStopCycle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SYMERIOSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tssCurrentRecordStartTable As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCurrentRecordStartTable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimplifiedSimulation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimplifiedSimulateBlock As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimplifiedSimulateFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator49 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuBulkModifications As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimulationWithDelay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimulationWithDelayBlock As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimulationWithDelayFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator47 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnStartExchangeFolderScan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnStopExchangeFolderScan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tssObtanix1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnObtanixGlobalSimul As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuObtanixBlockGS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObtanixFileGS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnZalrinoSimplifiedSimul As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents mnuObtanixBlockSS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObtanixFileSS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tssObtanix2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuObtanix As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObtanixExchangeFolderPath As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuObtanixScanPassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWELVEDEX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWELVEDEXCheminDossierTravail As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRENRENIA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsslZ As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnuObtanixClearMarkingFiles As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTurc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPriderioCycle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPriderioStartCycle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPriderioSetJobsFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPriderioInitialize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator48 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuPriderioParameters As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMivazaSQY As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMivazaDemarrerCycle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMivazaStopperCycle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator50 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,22 @@
+Partial Class DataTextBox
+    Inherits RichTextBox
+
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        '
+        'DataTextBox
+        '
+        Me.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+
+    End Sub
+
+End Class
