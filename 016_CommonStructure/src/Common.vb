@@ -23,7 +23,7 @@ End Enum
 ''' <summary>
 ''' A new instance has every flag False, because Boolean fields default to False.
 ''' </summary>
-Structure OperatorAccessStruct
+Public Structure OperatorAccessStruct
     Dim ApplyOnFirstBlockOnly As Boolean
     Dim Text As Boolean
     Dim X As Boolean
@@ -58,7 +58,7 @@ End Structure
 #End Region
 
 #Region "Operator Structure"
-Structure OperatorStuct
+Public Structure OperatorStuct
     Dim Name As String
     Dim Password As String
 End Structure
