@@ -82,6 +82,9 @@ End Enum
 Public Enum RENRENIAWritingMode
     Compact
     HumanReadable
+    Classic = HumanReadable
+    newModel = HumanReadable
+    oldModel = Compact
 End Enum
 #End Region
 #End Region

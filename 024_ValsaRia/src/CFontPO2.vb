@@ -1504,18 +1504,18 @@ Public Class CFontPO2
 
         bInLimits = True
         ' Setting limits
-        If (CommonStructure.AxisConfiguration.bInvertedAxis) Then
-            BeginPoint.X = BeginPoint.X + CommonStructure.AxisConfiguration.iXPixelOffset
-            BeginPoint.Y = CommonStructure.AxisConfiguration.iYPixelOffset + CommonStructure.AxisConfiguration.sngYCourse - BeginPoint.Y
+        If (AxisConfiguration.bInvertedAxis) Then
+            BeginPoint.X = BeginPoint.X + AxisConfiguration.iXPixelOffset
+            BeginPoint.Y = AxisConfiguration.iYPixelOffset + AxisConfiguration.sngYCourse - BeginPoint.Y
         Else
-            BeginPoint.X = BeginPoint.X + CommonStructure.AxisConfiguration.iXPixelOffset
-            BeginPoint.Y = BeginPoint.Y + CommonStructure.AxisConfiguration.iYPixelOffset
+            BeginPoint.X = BeginPoint.X + AxisConfiguration.iXPixelOffset
+            BeginPoint.Y = BeginPoint.Y + AxisConfiguration.iYPixelOffset
         End If
         ' These bounds of the working area use the same pixel-offset coordinates as BeginPoint.
-        BeginXBound = CommonStructure.AxisConfiguration.iXPixelOffset
-        EndXBound = CommonStructure.AxisConfiguration.iXPixelOffset + CommonStructure.AxisConfiguration.sngXCourse
-        BeginYBound = CommonStructure.AxisConfiguration.iYPixelOffset
-        EndYBound = CommonStructure.AxisConfiguration.iYPixelOffset + CommonStructure.AxisConfiguration.sngYCourse
+        BeginXBound = AxisConfiguration.iXPixelOffset
+        EndXBound = AxisConfiguration.iXPixelOffset + AxisConfiguration.sngXCourse
+        BeginYBound = AxisConfiguration.iYPixelOffset
+        EndYBound = AxisConfiguration.iYPixelOffset + AxisConfiguration.sngYCourse
 
 
         ' Centered text starts half the estimated length back along the rotated baseline. The
@@ -1707,11 +1707,11 @@ Public Class CFontPO2
         BeginPoint.X = Convert.ToSingle(dtrBlock("X")) * AxisConfiguration.sngPixelConversion
         BeginPoint.Y = Convert.ToSingle(dtrBlock("Y")) * AxisConfiguration.sngPixelConversion
 
-        BeginPoint.X = BeginPoint.X + CommonStructure.AxisConfiguration.iXPixelOffset
-        If CommonStructure.AxisConfiguration.bInvertedAxis Then
-            BeginPoint.Y = CommonStructure.AxisConfiguration.iYPixelOffset + CommonStructure.AxisConfiguration.sngYCourse - BeginPoint.Y
+        BeginPoint.X = BeginPoint.X + AxisConfiguration.iXPixelOffset
+        If AxisConfiguration.bInvertedAxis Then
+            BeginPoint.Y = AxisConfiguration.iYPixelOffset + AxisConfiguration.sngYCourse - BeginPoint.Y
         Else
-            BeginPoint.Y = BeginPoint.Y + CommonStructure.AxisConfiguration.iYPixelOffset
+            BeginPoint.Y = BeginPoint.Y + AxisConfiguration.iYPixelOffset
         End If
 
         Dim sngRadius As Single = Convert.ToSingle(dtrBlock("RADIUS")) * AxisConfiguration.sngPixelConversion
@@ -1769,10 +1769,10 @@ Public Class CFontPO2
 
             bInLimits = True
             ' Setting limits
-            BeginXBound = CommonStructure.AxisConfiguration.iXPixelOffset
-            EndXBound = CommonStructure.AxisConfiguration.iXPixelOffset + CommonStructure.AxisConfiguration.sngXCourse
-            BeginYBound = CommonStructure.AxisConfiguration.iYPixelOffset
-            EndYBound = CommonStructure.AxisConfiguration.iYPixelOffset + CommonStructure.AxisConfiguration.sngYCourse
+            BeginXBound = AxisConfiguration.iXPixelOffset
+            EndXBound = AxisConfiguration.iXPixelOffset + AxisConfiguration.sngXCourse
+            BeginYBound = AxisConfiguration.iYPixelOffset
+            EndYBound = AxisConfiguration.iYPixelOffset + AxisConfiguration.sngYCourse
 
             ' Traçage
             iCharCount = -1
