@@ -1306,11 +1306,13 @@ Public Class CFontPO2
                                     ExitFigure = New Collection
                                     ExitFigure.Add(New Point(CInt(Characters(i).Largeur), 0))
                                     Characters(i).Contours.add(ExitFigure)
+                                    Characters(i).PenDown.add(False)
                             End Select
                         Else
                             ExitFigure = New Collection
                             ExitFigure.Add(New Point(CInt(Characters(i).Largeur), 0))
                             Characters(i).Contours.add(ExitFigure)
+                            Characters(i).PenDown.add(False)
                         End If
                     End If
                 End If

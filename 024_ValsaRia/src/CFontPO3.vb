@@ -774,9 +774,9 @@ Public Class CFontPO3
 
 
         '** make sure there is a character to display
-        If CType(Me.Characters(iASCIICODE_OR_UNICODE), CCharacterPO3).Contours.Count > 0 Then
+        If CType(Me.Characters(iASCIICODE_OR_UNICODE.ToString), CCharacterPO3).Contours.Count > 0 Then
 
-            Dim oCharacter As CCharacter = Me.Characters(iASCIICODE_OR_UNICODE)
+            Dim oCharacter As CCharacter = Me.Characters(iASCIICODE_OR_UNICODE.ToString)
 
             '** display a single character
             For bVectorIndex = 1 To oCharacter.Contours.Count

@@ -49,16 +49,16 @@ Public Class CtrlFontPO3Parameters
         End If
     End Sub
 
-    Private Sub txtType_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtType_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbType.SelectedIndexChanged
         If mLinkedFont IsNot Nothing Then
-            [Enum].Parse(GetType(CFontPO3.FontTypes), Me.cbType.Text)
+            CType(mLinkedFont, CFontPO3).Type = [Enum].Parse(GetType(CFontPO3.FontTypes), Me.cbType.Text)
         End If
         Me.RaiseEventFontHasChanged()
     End Sub
 
-    Private Sub txtEncoding_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtEncoding_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbEncoding.SelectedIndexChanged
         If mLinkedFont IsNot Nothing Then
-            [Enum].Parse(GetType(CFontPO3.EncodingFormats), Me.cbEncoding.Text)
+            CType(mLinkedFont, CFontPO3).EncodingFormat = [Enum].Parse(GetType(CFontPO3.EncodingFormats), Me.cbEncoding.Text)
         End If
     End Sub
 
