@@ -20,7 +20,7 @@ Public Class frmWELVEDEXWorkFolder
         End Set
     End Property
 
-    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
+    Protected Overridable Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
 
         Dim brsFolder As New FolderBrowserDialog
 
