@@ -72,14 +72,19 @@ Namespace Global.Database
         End Sub
 
         Private Shared Function OpenConnection(ByVal strPath As String) As SqliteConnection
+            Dim conn As SqliteConnection = NewConnection(strPath)
+            conn.Open()
+            Return conn
+        End Function
+
+        ' A connection to the SQLite file strPath; its folder is made if missing.
+        Private Shared Function NewConnection(ByVal strPath As String) As SqliteConnection
             Dim strFolder As String = Path.GetDirectoryName(strPath)
             If strFolder <> "" AndAlso Not Directory.Exists(strFolder) Then Directory.CreateDirectory(strFolder)
             Dim builder As New SqliteConnectionStringBuilder
             builder.DataSource = strPath
             builder.Version = 3
-            Dim conn As New SqliteConnection(builder.ConnectionString)
-            conn.Open()
-            Return conn
+            Return New SqliteConnection(builder.ConnectionString)
         End Function
 
 #End Region
@@ -203,7 +208,7 @@ Namespace Global.Database
         End Sub
 
         Private Function SelectCommand(ByVal strTable As String, ByVal strKeyField As String, ByVal oKeyValue As Object) As SqliteCommand
-            Dim cmd As New SqliteCommand("SELECT * FROM " & QuoteName(strTable), NewConnection())
+            Dim cmd As New SqliteCommand("SELECT * FROM " & QuoteName(strTable), NewConnection(m_strDatabasePath))
             If Not String.IsNullOrEmpty(strKeyField) Then
                 cmd.CommandText &= " WHERE " & QuoteName(strKeyField) & " = @KeyValue"
                 cmd.Parameters.AddWithValue("@KeyValue", oKeyValue)
@@ -251,15 +256,6 @@ Namespace Global.Database
                 Return m_Schema
             End Get
         End Property
-
-        Private Function NewConnection() As SqliteConnection
-            Dim strFolder As String = Path.GetDirectoryName(m_strDatabasePath)
-            If strFolder <> "" AndAlso Not Directory.Exists(strFolder) Then Directory.CreateDirectory(strFolder)
-            Dim builder As New SqliteConnectionStringBuilder
-            builder.DataSource = m_strDatabasePath
-            builder.Version = 3
-            Return New SqliteConnection(builder.ConnectionString)
-        End Function
 
 #End Region
 
