@@ -579,7 +579,7 @@ Public Class CTCPIP
     Public Overrides Sub Write(ByVal bBArray() As Byte, ByVal bEndArray() As Byte, ByVal Buffer As String, Optional ByVal bPurge As Boolean = True, Optional ByVal bAscii As Boolean = True, Optional ByVal strInitialText As String = "")
     End Sub
     Public Sub New()
-        CommunicationType = CommType.CommTCPIP
+        CommunicationType = CommType.TcpIp
     End Sub
     Public Overrides Function ConfigureDebugFile() As Boolean
         Dim form As New frmDebugFile(m_DebugFile)
