@@ -32,14 +32,14 @@ Public Class frmConfiguration
         Me.nudCOMPort.Value = IIf(m_ZodiacConfig.iCOMPort <> -1, m_ZodiacConfig.iCOMPort, 1)
         ' -1 means unset and falls back to index 2, which is "9600" in the designer's list.
         Me.cmbBauds.SelectedIndex = IIf(m_ZodiacConfig.iBauds <> -1, Me.cmbBauds.Items.IndexOf(m_ZodiacConfig.iBauds.ToString), 2)
-        ' -1 (unset) and 0 both show None, 1 shows Even, and any other value shows Odd. These
-        ' match the codes written back on save.
+        ' -1 (unset) and 0 both show None, 1 shows Odd, and any other value shows Even. These
+        ' match the codes written back on save and read by the serial link.
         If m_ZodiacConfig.iParity = -1 OrElse m_ZodiacConfig.iParity = 0 Then
             Me.rdbNone.Checked = True
         ElseIf m_ZodiacConfig.iParity = 1 Then
-            Me.rdbEven.Checked = True
-        Else
             Me.rdbOdd.Checked = True
+        Else
+            Me.rdbEven.Checked = True
         End If
         ' Only 7 selects seven data bits. Any other value, -1 included, shows 8.
         If m_ZodiacConfig.iDataBits = 7 Then Me.rdb7.Checked = True Else Me.rdb8.Checked = True
@@ -52,9 +52,9 @@ Public Class frmConfiguration
         If m_ZodiacConfig.iParity2 = -1 OrElse m_ZodiacConfig.iParity2 = 0 Then
             Me.rdbNone2.Checked = True
         ElseIf m_ZodiacConfig.iParity2 = 1 Then
-            Me.rdbEven2.Checked = True
-        Else
             Me.rdbOdd2.Checked = True
+        Else
+            Me.rdbEven2.Checked = True
         End If
         If m_ZodiacConfig.iDataBits2 = 7 Then Me.rdb72.Checked = True Else Me.rdb82.Checked = True
         If m_ZodiacConfig.iStopBits2 = -1 OrElse m_ZodiacConfig.iStopBits2 = 1 Then Me.rdb12.Checked = True Else Me.rdb22.Checked = True
@@ -93,14 +93,14 @@ Public Class frmConfiguration
             ' sauvegarde des paramètre de configuration de zodiac
             m_ZodiacConfig.iCOMPort = System.Convert.ToInt32(Me.nudCOMPort.Value)
             m_ZodiacConfig.iBauds = CInt(Me.cmbBauds.SelectedItem)
-            ' Parity codes are 0 none, 1 even, 2 odd, the same ones Load reads back.
-            m_ZodiacConfig.iParity = CInt(IIf(Me.rdbNone.Checked, 0, IIf(Me.rdbEven.Checked, 1, 2)))
+            ' Parity codes are 0 none, 1 odd, 2 even, the same ones Load reads back.
+            m_ZodiacConfig.iParity = CInt(IIf(Me.rdbNone.Checked, 0, IIf(Me.rdbOdd.Checked, 1, 2)))
             m_ZodiacConfig.iDataBits = CInt(IIf(Me.rdb7.Checked, 7, 8))
             m_ZodiacConfig.iStopBits = CInt(IIf(Me.rdb1.Checked, 1, 2))
 
             m_ZodiacConfig.iCOMPort2 = System.Convert.ToInt32(Me.nudCOMPort2.Value)
             m_ZodiacConfig.iBauds2 = CInt(Me.cmbBauds2.SelectedItem)
-            m_ZodiacConfig.iParity2 = CInt(IIf(Me.rdbNone2.Checked, 0, IIf(Me.rdbEven2.Checked, 1, 2)))
+            m_ZodiacConfig.iParity2 = CInt(IIf(Me.rdbNone2.Checked, 0, IIf(Me.rdbOdd2.Checked, 1, 2)))
             m_ZodiacConfig.iDataBits2 = CInt(IIf(Me.rdb72.Checked, 7, 8))
             m_ZodiacConfig.iStopBits2 = CInt(IIf(Me.rdb12.Checked, 1, 2))
 

@@ -1,4 +1,4 @@
-Partial Public Class frmCycleZalvivo
+Partial Public Class frmCycleZodiac
     Inherits System.Windows.Forms.Form
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.

@@ -8,12 +8,12 @@ Imports NorteDor
 
 Imports System.IO
 
-Partial Public Class frmCycleZalvivo
+Partial Public Class frmCycleZodiac
     Inherits System.Windows.Forms.Form
 
     Private Configuration As frmConfiguration
 
-    Private m_ZalvivoConf As ZalvivoConfiguration
+    Private m_ZalvivoConf As ZodiacConfiguration
     Private m_ApplicationParameters As ApplicationParameters
     Private Pwd As frmPassword
 
@@ -30,7 +30,7 @@ Partial Public Class frmCycleZalvivo
     ''' </summary>
     Private bCodeLancementOK As Boolean = False
 
-    Public Sub New(ByVal pApplicationParams As ApplicationParameters, ByRef pZalvivoConfiguration As ZalvivoConfiguration)
+    Public Sub New(ByVal pApplicationParams As ApplicationParameters, ByRef pZalvivoConfiguration As ZodiacConfiguration)
         MyBase.New()
 
         '¡Llamada necesaria para Diseñador de Windows Forms!
@@ -45,7 +45,7 @@ Partial Public Class frmCycleZalvivo
 
     Private Sub frmCycleZalvivo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' The ports are opened here only when zalvivo.cfg was read; otherwise the print methods
+        ' The ports are opened here only when zodiac.cfg was read; otherwise the print methods
         ' try again on demand.
         If ReadZalvivoConfigurationFile() Then
             InitializePrinterCommunication()
@@ -75,7 +75,7 @@ Partial Public Class frmCycleZalvivo
 
         ' The Spanish spec hides the Accessoires tab and relabels the screen. The same spec-name
         ' test selects Spanish messages throughout.
-        If m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710" Then
+        If m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710" Then
             Me.MainTabControl.TabPages.Remove(Me.tabAccessoires)
             Me.Text = "Ciclo Zalvivo"
             Me.mnuConfig.Text = "Configurar"
@@ -125,10 +125,10 @@ Partial Public Class frmCycleZalvivo
             Next
         End If
 
-        If m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710" Then
+        If m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710" Then
             ' Columns passed: 75 logo/brand, 2 boat name, 0 article code, 74 country, and 75 and
             ' 76 joined by a space for the name and address line.
-            PrintLabelsZalvivoEspagne(m_ZalvivoConf.iNbLabels, _
+            PrintLabelsZodiacEspagne(m_ZalvivoConf.iNbLabels, _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 2), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 0), _
@@ -174,14 +174,14 @@ Partial Public Class frmCycleZalvivo
             Next
 
             Select Case m_ApplicationParameters.SpecName
-                Case "ZALVIVO ESPAGNE YT479710"
+                Case "ZODIAC ESPAGNE YT479710"
                     PrintDeclarationZBA(True)
-                Case "ZALVIVO"
-                    ' Under ZALVIVO the template follows the brand in column 75, and any other
+                Case "ZODIAC"
+                    ' Under ZODIAC the template follows the brand in column 75, and any other
                     ' brand prints no declaration. The Spanish spec always uses the MILPRO
                     ' template, and any other spec name prints nothing.
                     Select Case m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75)
-                        Case "ZALVIVO", "BOMBARD", "AVON"
+                        Case "ZODIAC", "BOMBARD", "AVON"
                             PrintDeclarationZBA()
                         Case "WEST MARINE"
                             PrintDeclarationWM()
@@ -203,7 +203,7 @@ Partial Public Class frmCycleZalvivo
 
         SaveValues()
 
-        Pwd = New frmPassword(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", False)
+        Pwd = New frmPassword(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", False)
         If Pwd.ShowDialog(Me) = DialogResult.OK AndAlso _
             Pwd.Password = m_ApplicationParameters.AdminPass Then
             ' Cancel ends the cycle after the admin password. btnQuitter returns Abort and
@@ -217,7 +217,7 @@ Partial Public Class frmCycleZalvivo
 
     Private Sub btnQuitter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnQuitter.Click
 
-        If MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "¿Está seguro de que quiere cerrar el T500W ZALVIVO?", "Etes vous sûr de vouloir fermer le T500W ZALVIVO ?"), vbYesNo, Me.btnFermer.Text) = MsgBoxResult.Yes Then
+        If MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "¿Está seguro de que quiere cerrar el T500W ZALVIVO?", "Etes vous sûr de vouloir fermer le T500W ZALVIVO ?"), vbYesNo, Me.btnFermer.Text) = MsgBoxResult.Yes Then
             ClosePrinterCommunication()
             Me.DialogResult = DialogResult.Abort
             Me.Close()
@@ -263,12 +263,12 @@ Partial Public Class frmCycleZalvivo
 
     Private Sub mnuConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConfig.Click
 
-        Pwd = New frmPassword(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", False)
+        Pwd = New frmPassword(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", False)
         If Pwd.ShowDialog(Me) = DialogResult.OK AndAlso _
             Pwd.Password = m_ApplicationParameters.AdminPass Then
             ' When the configuration dialog returns OK the input groups are enabled, even if
-            ' zalvivo.cfg was missing at load.
-            Configuration = New frmConfiguration(m_ZalvivoConf, m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710")
+            ' zodiac.cfg was missing at load.
+            Configuration = New frmConfiguration(m_ZalvivoConf, m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710")
             If Configuration.ShowDialog(Me) = DialogResult.OK Then
                 SetInterfaceAccess(True)
             End If
@@ -295,7 +295,7 @@ Partial Public Class frmCycleZalvivo
         End If
 
         If Not Me.m_PrinterCommunication.IsOpen Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
             Exit Sub
         End If
 
@@ -358,7 +358,7 @@ Partial Public Class frmCycleZalvivo
 
     End Sub
 
-    Public Sub PrintLabelsZalvivoEspagne(ByVal NumberOfLabels As Integer, ByVal LogoName As String, ByVal NomBateau As String, ByVal CodeArticle As String, ByVal Pays As String, ByVal NomAdresse As String)
+    Public Sub PrintLabelsZodiacEspagne(ByVal NumberOfLabels As Integer, ByVal LogoName As String, ByVal NomBateau As String, ByVal CodeArticle As String, ByVal Pays As String, ByVal NomAdresse As String)
 
         Dim strPrintableContent As String = ""
         Dim iCAR As Integer
@@ -369,7 +369,7 @@ Partial Public Class frmCycleZalvivo
         End If
 
         If Not Me.m_PrinterCommunication.IsOpen Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
             Exit Sub
         End If
 
@@ -429,7 +429,7 @@ Partial Public Class frmCycleZalvivo
         End If
 
         If Not Me.m_SecondPrinterCommunication.IsOpen Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
             Exit Sub
         End If
 
@@ -481,7 +481,7 @@ Partial Public Class frmCycleZalvivo
         End If
 
         If Not Me.m_SecondPrinterCommunication.IsOpen Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Por favor, los parámetros de comunicación del software deben ser idénticos a los de la impresora térmica", "Veuillez vérifier que les paramètres de communication du logiciel soient identiques à ceux de l'imprimante thermique"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Problema de comunicación", "Problème de communication"))
             Exit Sub
         End If
 
@@ -524,7 +524,7 @@ Partial Public Class frmCycleZalvivo
         Dim strFilename As String = CStr(IIf(bMILPRO, Application.StartupPath & "\DEC_MILPRO.xls", Application.StartupPath & "\DEC_ZBA.xls"))
 
         If Not File.Exists(strFilename) Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "No existe el archivo Excel necesario para imprimir declaraciones ZBA", "Le fichier Excel nécessaire à l'impression de la déclaration ZBA n'existe pas"), MsgBoxStyle.Critical, strFilename)
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "No existe el archivo Excel necesario para imprimir declaraciones ZBA", "Le fichier Excel nécessaire à l'impression de la déclaration ZBA n'existe pas"), MsgBoxStyle.Critical, strFilename)
             Exit Sub
         End If
 
@@ -614,7 +614,7 @@ Partial Public Class frmCycleZalvivo
                 objWB.PrintOut(1)
 
             Catch ex As Exception
-                MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Error al imprimir la declaración ZBA", "Erreur durant l'impression de la déclaration ZBA : " & Chr(13) & Chr(10) & ex.Message), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Imprimir declaración", "Impression déclaration"))
+                MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Error al imprimir la declaración ZBA", "Erreur durant l'impression de la déclaration ZBA : " & Chr(13) & Chr(10) & ex.Message), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Imprimir declaración", "Impression déclaration"))
 
             Finally
                 ' Step 7 : Close the workbook
@@ -636,7 +636,7 @@ Partial Public Class frmCycleZalvivo
         Dim iEtiquette As Integer
         Dim strFilename As String = Application.StartupPath & "\DEC_WM.xls"
 
-        ' btnDEC_Click calls this only under the ZALVIVO spec, so the messages here are French
+        ' btnDEC_Click calls this only under the ZODIAC spec, so the messages here are French
         ' only.
         If Not File.Exists(strFilename) Then
             MsgBox("Le fichier Excel nécessaire à l'impression de la déclaration WM n'existe pas", MsgBoxStyle.Critical, strFilename)
@@ -786,11 +786,11 @@ Partial Public Class frmCycleZalvivo
 
     Private Function ReadZalvivoConfigurationFile() As Boolean
 
-        If File.Exists(Application.StartupPath & "\zalvivo.cfg") Then
+        If File.Exists(Application.StartupPath & "\zodiac.cfg") Then
             ' Set before parsing. When the file is missing the groups stay disabled until the
             ' configuration dialog returns OK.
             SetInterfaceAccess(True)
-            Dim rdFichier As New System.IO.StreamReader(Application.StartupPath & "\zalvivo.cfg")
+            Dim rdFichier As New System.IO.StreamReader(Application.StartupPath & "\zodiac.cfg")
             Dim iLIG As Integer = -1
             Dim strENRG As String
             Dim aryLIGNES() As String
@@ -958,12 +958,12 @@ Partial Public Class frmCycleZalvivo
         If (XDCPart.ToUpper().IndexOf("Q") <> -1) OrElse _
             (XDCPart.ToUpper().IndexOf("I") <> -1) OrElse _
             (XDCPart.ToUpper().IndexOf("O") <> -1) Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Se prohíben las letras 'I', 'O' y 'Q' en el número XDC", "Les lettres 'I', 'O' et 'Q' sont interdites dans le numéro XDC"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Letras prohibidas", "Lettre interdite"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Se prohíben las letras 'I', 'O' y 'Q' en el número XDC", "Les lettres 'I', 'O' et 'Q' sont interdites dans le numéro XDC"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Letras prohibidas", "Lettre interdite"))
             XDCPart = XDCPart.Trim(ForbiddenCharacters)
         End If
 
         ' "V" is allowed if the operator confirms; answering No trims it.
-        If (XDCPart.ToUpper().IndexOf("V") <> -1) AndAlso (MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "No se aconseja utilizar la letra 'V' en el número XDC. ¿Está seguro de que quiere añadirla ?", "La lettre 'V' est déconseillée dans le numéro XDC. Voulez vous quand même l'ajouter ?"), MsgBoxStyle.YesNo, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Letra desaconsejada", "Lettre déconseillée")) = MsgBoxResult.No) Then
+        If (XDCPart.ToUpper().IndexOf("V") <> -1) AndAlso (MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "No se aconseja utilizar la letra 'V' en el número XDC. ¿Está seguro de que quiere añadirla ?", "La lettre 'V' est déconseillée dans le numéro XDC. Voulez vous quand même l'ajouter ?"), MsgBoxStyle.YesNo, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Letra desaconsejada", "Lettre déconseillée")) = MsgBoxResult.No) Then
             XDCPart = XDCPart.Trim(UnadvisedCharacters)
         End If
 
@@ -977,7 +977,7 @@ Partial Public Class frmCycleZalvivo
     ''' </summary>
     Private Function CheckCodeLancement(ByVal TextBoxToCheck As System.Windows.Forms.TextBox) As Boolean
         If TextBoxToCheck.Text.Trim() = "" Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Es necesario introducir un valor de búsqueda", "Le code lancement doit obligatoirement être renseigné"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Valor de búsqueda", "Code lancement"))
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Es necesario introducir un valor de búsqueda", "Le code lancement doit obligatoirement être renseigné"), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Valor de búsqueda", "Code lancement"))
             Return False
         End If
         Return True
@@ -986,13 +986,13 @@ Partial Public Class frmCycleZalvivo
     Private Function CheckSecondPartXDC() As Boolean
 
         If txtXDC2.Text.Trim = "" Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "Especificar la segunda parte del número XDC", "La seconde partie du numéro XDC doit obligatoirement être renseignée"), MsgBoxStyle.Critical, "XDC")
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Especificar la segunda parte del número XDC", "La seconde partie du numéro XDC doit obligatoirement être renseignée"), MsgBoxStyle.Critical, "XDC")
             Return False
         End If
 
         ' With txtXDC2.MaxLength at 5, this requires exactly five characters.
         If txtXDC2.Text.Length < 5 Then
-            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710", "La segunda parte del número XDC debe incluir 5 caracteres", "La seconde partie du numéro XDC doit comporter 5 caractères"), MsgBoxStyle.Critical, "XDC")
+            MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "La segunda parte del número XDC debe incluir 5 caracteres", "La seconde partie du numéro XDC doit comporter 5 caractères"), MsgBoxStyle.Critical, "XDC")
             Return False
         End If
 
@@ -1045,7 +1045,7 @@ Partial Public Class frmCycleZalvivo
 
         If txtCodeLancement.Text <> "" AndAlso _
             m_ZalvivoConf.CollectInformationsFromDatabase(Me.txtCodeLancement.Text, _
-                m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710") Then
+                m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710") Then
             bCodeLancementOK = True
             ' The first XDC part is rebuilt from columns 72 and 73 of the current record,
             ' replacing the configured default.
