@@ -180,7 +180,7 @@ Public Class CDxfConverter
     ''' set, TEXT entities are drawn with the font file strPolice, which is looked up in the
     ''' application startup folder.
     ''' </summary>
-    Public Sub Convert(ByVal DXFFilename As String, ByRef HPGLResult As PltLogo, Optional ByVal delta As Integer = 64, _
+    Public Sub Convert(ByVal DXFFilename As String, ByRef HPGLResult As CPlt, Optional ByVal delta As Integer = 64, _
                         Optional ByVal bTexte As Boolean = False, Optional ByVal strPolice As String = "", Optional ByVal CoefTextWidth As Single = 1, Optional ByVal CoefTextHeight As Single = 1)
         Dim j As Integer
         Dim i As Integer

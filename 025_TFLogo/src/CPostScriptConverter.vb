@@ -4,7 +4,7 @@ Imports CommonStructure
 Imports System.Math
 Public Class CPostScriptConverter
 
-    Public Function Convert(ByVal PSFilename As String, ByRef HPGLResult As PltLogo)
+    Public Function Convert(ByVal PSFilename As String, ByRef HPGLResult As CPlt)
         Dim MyProcess As New Process
 
         If System.IO.File.Exists(StartupPath & "\pstoedit.exe") = False Then Throw New System.Exception("pstoedit is missing")

@@ -5,7 +5,7 @@ Imports System.IO
 ''' LO3 class
 ''' </summary>
 ''' <remarks></remarks>
-Public Class LogoFile
+Public Class CLO3
 
     ''' <summary>
     ''' Stored as one byte at offset 37.
@@ -14,6 +14,9 @@ Public Class LogoFile
         Reserved = 0 '0x00 Reserved
         Continuous = 1 '0x01 Continuous line (The LO3 format initially proposed just this format)
         DotPerDot = 2 '0x02 Dot per dot or Manga (every point is considere isolated from the others, so the origin and the destination of a vector are together)
+        LO3Dot = DotPerDot ' name the logo editor (008) uses for a dot per dot LO3
+        logoTypeMacroMarking = Continuous ' continuous lines: the marking file (021) shows the dot spacing for them, as for fonts that are not dot per dot
+        TTF_Font = 3 ' filled outline (021 fills the path); no LO3 that SaveAs writes holds it
     End Enum
 
     ''' <summary>

@@ -7,7 +7,7 @@ Imports ValsaRia
 ''' A logo is a Collection of contours, each a 1-based Collection of Points. XMax and YMax hold the
 ''' largest coordinates.
 ''' </summary>
-Public Class PltLogo
+Public Class CPlt
     Public Contours As New Collection
     Public XMax As Integer
     Public YMax As Integer
