@@ -405,8 +405,15 @@ Public Class CDxfConverter
                                 End If
                                 delta_teta = delta_teta - a1
                             Next k
-                            If bHatchTypes = False Then
-                                ContoursPolyline.Add(ContoursHatch)
+                            ' The steps stop one step short of the vertex; the last step goes to
+                            ' the vertex itself, and the contour is added once, after its last
+                            ' segment.
+                            If bHatchTypes Then
+                                LineTypes2Instructions(x1, y1, x2, y2, _
+                                        POLYLINEEntities(i).Common.Linetype_name, ContoursPolyline, True)
+                            Else
+                                ptPolyline = New System.Drawing.Point(NoDecimalX(x2), NoDecimalY(y2))
+                                ContoursHatch.Add(ptPolyline)
                             End If
                         Else
                             If bHatchTypes Then
@@ -417,9 +424,7 @@ Public Class CDxfConverter
                                 ContoursHatch.Add(ptPolyline)
                             End If
                         End If
-                        ' After the bulge steps, x1 and y1 are one step short of the vertex.
-                        ' Assigning x2 and y2 here puts the next segment's start exactly on the
-                        ' vertex.
+                        ' The next segment starts exactly on the vertex.
                         x1 = x2
                         y1 = y2
 
