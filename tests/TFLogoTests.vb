@@ -200,6 +200,32 @@ Public Class TFLogoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Preview_DrawsContoursScaledIntoASquareBitmap()
+        Dim lo3 As String = TempPath(".lo3"), plt As String = TempPath(".plt")
+        File.WriteAllBytes(lo3, Lo3Bytes("L", 1, 100, 100, 2, New Byte() {&H0, &H52, &H64}))
+        File.WriteAllText(plt, "PU0 0;" & vbCrLf & "PD800 0;" & vbCrLf & "PD800 400;" & vbCrLf)
+        Try
+            Dim logo3 As New CLO3
+            logo3.Load(lo3)
+            Dim bmp As Bitmap = Nothing
+            logo3.GetPreview(bmp, 100)
+            ' Y grows upward: the line on Y = 0 lands on the bottom row.
+            Assert.Equal(101, bmp.Width)
+            Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(50, 100).ToArgb())
+            Dim logoPlt As New CPlt
+            logoPlt.Load(plt)
+            logoPlt.GetPreview(bmp, 200)
+            ' 800 x 400 keeps its aspect: the height is scaled to 101 rows.
+            Assert.Equal(201, bmp.Height)
+            Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(100, 101).ToArgb())
+            Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(200, 50).ToArgb())
+            Assert.Equal(Color.WhiteSmoke.ToArgb(), bmp.GetPixel(100, 150).ToArgb())
+        Finally
+            File.Delete(lo3) : File.Delete(plt)
+        End Try
+    End Sub
+
     Private Shared Function Dxf(ByVal ParamArray entities As String()) As String
         Return String.Join(vbCrLf, New String() {"0", "SECTION", "2", "ENTITIES"}.Concat(entities).Concat({"0", "ENDSEC", "0", "EOF"})) & vbCrLf
     End Function
