@@ -163,7 +163,7 @@ Public Class CBaseElement
     ''' The order is: add Origin, scale offset, zoom, then subtract the visible start. With InversY,
     ''' Y is mirrored about Origin.Y, so a path Y of 30 with Origin.Y 200 gives 170.
     ''' </summary>
-    Public ReadOnly Property GetFullTransformedPoints(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point()
+    Public ReadOnly Property GetFullTransformedPoints(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point()
         Get
             Dim a() As PointF = m_oPath.PathPoints
             Dim b(UBound(a)) As Point
@@ -237,7 +237,7 @@ Public Class CBaseElement
     ''' point at X=30 goes to 25, before zoom and the visible-region shift. VisibleRegion is
     ''' late-bound and only needs X and Y members.
     ''' </summary>
-    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion = Nothing, Optional ByVal ZoomFactor As Single = 1)
+    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1)
         Dim xc, yc As Integer
         xc = m_oPath.GetBounds.X + m_oPath.GetBounds.Width / 2
         yc = m_oPath.GetBounds.Y + m_oPath.GetBounds.Height / 2
@@ -266,14 +266,14 @@ Public Class CBaseElement
     ''' On an empty path this returns Nothing, which is Point (0,0). That cannot be told apart from
     ''' a real point at the origin.
     ''' </summary>
-    Public Function FirstPoint(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
+    Public Function FirstPoint(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
         If m_oPath.PointCount > 0 Then
             Return Me.GetFullTransformedPoints(VisibleStart, ZoomFactor, Origin, InversY)(0)
         Else : Return Nothing
         End If
     End Function
 
-    Public Function LastPoint(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
+    Public Function LastPoint(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
         If m_oPath.PointCount > 0 Then
             Return Me.GetFullTransformedPoints(VisibleStart, ZoomFactor, Origin, InversY)(m_oPath.PointCount - 1)
         Else : Return Nothing
@@ -520,7 +520,7 @@ Public Class CBaseElement
         If m_oSelectedIndex Is Nothing Then Exit Sub
 
         For i As Integer = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
-            If m_oSelectedIndex(i) > 1 Then
+            If m_oSelectedIndex(i) > 0 Then
                 m_oSelectedIndex(i) -= 1
             Else : m_oSelectedIndex(i) = m_oPath.PointCount - 1
             End If

@@ -142,7 +142,7 @@ Imports System.Runtime.Serialization
     ''' Origin is added before zoom, so it is in path units. With InversY the Y axis points up:
     ''' origin Y 300 and path Y 50 give 250 before zoom and shift.
     ''' </summary>
-    ReadOnly Property GetFullTransformedPoints(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point()
+    ReadOnly Property GetFullTransformedPoints(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point()
         Get
 
             Dim PathPoints As PointF() = m_oPath.PathPoints
@@ -221,7 +221,7 @@ Imports System.Runtime.Serialization
     ''' is applied before the zoom, so it is in path units. The visible-region shift comes last, in
     ''' zoomed units.
     ''' </summary>
-    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion = Nothing, Optional ByVal ZoomFactor As Single = 1)
+    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1)
         Dim Bounds As RectangleF = m_oPath.GetBounds()
         Dim CenterX As Integer = CInt(Bounds.X + Bounds.Width / 2.0F)
         Dim CenterY As Integer = CInt(Bounds.Y + Bounds.Height / 2.0F)
@@ -250,13 +250,13 @@ Imports System.Runtime.Serialization
     ''' Nothing for a Point is (0,0), so an empty path and a real point at (0,0) look the same to
     ''' the caller.
     ''' </summary>
-    Function FirstPoint(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
+    Function FirstPoint(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
         If m_oPath.PointCount > 0 Then
             Return Me.GetFullTransformedPoints(VisibleStart, ZoomFactor, Origin, InversY)(0)
         Else : Return Nothing
         End If
     End Function
-    Function LastPoint(ByVal VisibleStart, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
+    Function LastPoint(ByVal VisibleStart As Object, ByVal ZoomFactor As Single, ByVal Origin As Point, ByVal InversY As Boolean) As Point
         If m_oPath.PointCount > 0 Then
             Return Me.GetFullTransformedPoints(VisibleStart, ZoomFactor, Origin, InversY)(m_oPath.PointCount - 1)
         Else : Return Nothing
@@ -587,13 +587,13 @@ Imports System.Runtime.Serialization
         End If
     End Sub
     ''' <summary>
-    ''' Indexes 1 and 0 both wrap to the last point, so stepping back never lands on 0.
+    ''' Stepping back from point 0 wraps to the last point.
     ''' </summary>
     Sub SelectPrevPoint()
         If m_oPath.PointCount <> 0 And m_oSelectedIndex IsNot Nothing Then
             Dim i As Integer
             For i = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
-                If m_oSelectedIndex(i) > 1 Then
+                If m_oSelectedIndex(i) > 0 Then
                     m_oSelectedIndex(i) -= 1
                 Else : m_oSelectedIndex(i) = m_oPath.PointCount - 1
                 End If
@@ -621,7 +621,7 @@ Imports System.Runtime.Serialization
 
     ''' <summary>
     ''' Acts only on a selected element with more than two points. Each segment, either straight or
-    ''' built as a TFFont.CBezier from its ends and its control point, is hit-tested with a pen 2
+    ''' built as a CBezier from its ends and its control point, is hit-tested with a pen 2
     ''' wide. The point goes between the ends of the first segment hit; if none is hit, nothing
     ''' changes.
     ''' </summary>
@@ -636,7 +636,7 @@ Imports System.Runtime.Serialization
                 If m_bNoBeziers = True Then
                     PathTest.AddLine(ListePoints(i), ListePoints(i + 1))
                 Else
-                    Dim bz As New ValsaRia.CBezier(New PointF(ListePoints(i).X, ListePoints(i).Y), New PointF(ListePoints(i + 1).X, ListePoints(i + 1).Y), New PointF(m_oControlsPoint(i).X, m_oControlsPoint(i).Y))
+                    Dim bz As New CBezier(New PointF(ListePoints(i).X, ListePoints(i).Y), New PointF(ListePoints(i + 1).X, ListePoints(i + 1).Y), New PointF(m_oControlsPoint(i).X, m_oControlsPoint(i).Y))
                     bz.PointsCount = m_iBezierPointsCount
                     bz.GetPoints(ListePointsF)
                     PathTest.AddLines(ListePointsF)

@@ -19,7 +19,7 @@ Public Class CPO2Element
         Dim oBrush As Brush
         ' Nothing is drawn for an empty path or while layout is suspended.
         If m_oPath.PointCount <> 0 And Not m_bLayoutSuspended Then
-            oControlPts = Me.ControlPoints(VisibleRegion, ZoomFactor, Origin, InversY)
+            oControlPts = Me.GetFullTransformedPoints(VisibleRegion, ZoomFactor, Origin, InversY)
 
             If m_bPenDown Then
                 If Selected Then

@@ -19,7 +19,7 @@ Public Class CPO3Element
         Dim oBrush As Brush
         ' An empty path, or one with layout suspended, draws nothing.
         If m_oPath.PointCount <> 0 And Not m_bLayoutSuspended Then
-            oControlPts = Me.ControlPoints(VisibleRegion, ZoomFactor, Origin, InversY)
+            oControlPts = Me.GetFullTransformedPoints(VisibleRegion, ZoomFactor, Origin, InversY)
 
             If m_bPenDown Then
                 If Selected Then
