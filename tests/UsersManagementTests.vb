@@ -129,4 +129,33 @@ Public Class UsersManagementTests
         Assert.Equal("True", RegEdit.keyOperatorAccess.GetValue("Hours"))
         Assert.Equal("False", RegEdit.keyOperatorAccess.GetValue("ApplyOnlyOnFirstBlock"))
     End Sub
+
+    <Fact>
+    Public Sub OperatorsList_UserAdded_SavedInAccessMdbUnderCommonFiles()
+        ' CommonFilesDir (HKLM, as on Windows) points at a temporary folder for this test.
+        Dim strRoot As String = IO.Path.Combine(IO.Path.GetTempPath(), "oplist_" & Guid.NewGuid().ToString("N"))
+        Dim bNewKey As Boolean = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft") Is Nothing
+        Dim keyVersion As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion")
+        Dim oPrevious As Object = keyVersion.GetValue("CommonFilesDir")
+        keyVersion.SetValue("CommonFilesDir", strRoot)
+        Try
+            Using form As New frmOperatorsList
+                form.Show()
+                Find(Of TextBox)(form, "txtName").Text = "Paul"
+                Find(Of TextBox)(form, "txtPwd").Text = "pw"
+                Find(Of Button)(form, "btnAddUser").PerformClick()
+                Find(Of Button)(form, "btnOk").PerformClick()
+            End Using
+
+            Dim tb As New DataTable("TUsers")
+            Dim db As New Database.CDatabase(strRoot & "\Qualavik\Common\Access.mdb")
+            db.DataTableInitialisation(tb, New OleDb.OleDbDataAdapter, Nothing, Nothing)
+            db.DataTablePopulating(tb, New OleDb.OleDbDataAdapter, Nothing, Nothing)
+            Assert.Equal(New Object() {"Paul", "pw", "Operator"}, tb.Rows(0).ItemArray)
+        Finally
+            If oPrevious Is Nothing Then keyVersion.DeleteValue("CommonFilesDir") Else keyVersion.SetValue("CommonFilesDir", oPrevious)
+            If bNewKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft")
+            If IO.Directory.Exists(strRoot) Then IO.Directory.Delete(strRoot, True)
+        End Try
+    End Sub
 End Class
