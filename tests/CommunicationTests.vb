@@ -175,4 +175,15 @@ Public Class CommunicationTests
         Assert.True(oDebugFile.bSpyActivated)
         Assert.Equal("/tmp\Trace.txt", oDebugFile.strTotalFilePath)
     End Sub
+
+    <Fact>
+    Public Sub BreakOutForm_OpensAlongTheBottomOfTheScreen()
+        Using form As New frmBreakOut("UC1")
+            form.Show()
+            Assert.Equal("UC1", form.Text)
+            Assert.Equal(Screen.PrimaryScreen.WorkingArea.Width, form.Width)
+            Assert.Equal(Screen.PrimaryScreen.WorkingArea.Height, form.Top + form.Height)
+            form.Close()
+        End Using
+    End Sub
 End Class
