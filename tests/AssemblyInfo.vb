@@ -1,0 +1,2 @@
+' Forms drawn from several test classes at once crash Mono's drawing: the tests run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
