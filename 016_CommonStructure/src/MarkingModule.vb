@@ -9,6 +9,10 @@ Public Enum MachineOperationType
     SimulateBlock
     SimulateSimplifiedFile
     SimulateSimplifiedBlock
+    MarkAllParams
+    MarkParamIndex1
+    Calibration
+    TestMark
 End Enum
 #End Region
 

@@ -30,5 +30,6 @@ Public Enum Pattern2DCodes
     cross
     Square
     Circle
+    Style1
 End Enum
 #End Region

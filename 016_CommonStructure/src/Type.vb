@@ -76,6 +76,7 @@ End Class
 Public Enum CUMode
     Machine
     PC
+    NEUTRAL
 End Enum
 
 ''' <summary>
@@ -87,6 +88,15 @@ Public Enum CUGeneration
     UC4G = 2
     UC5G = 3
     UC6G = 4
+    NDynamix
+    SmartCoder4
+    SmartCoder4_ASCII
+    CUOMR
+    CUDUO
+    CUSM
+    CU_RS422
+    CUGEN300
+    CUGENERATIONXX0
 End Enum
 
 #End Region
@@ -95,6 +105,7 @@ End Enum
 Public Enum BlockStep
     StartPosition
     EndPosition
+    Markings
 End Enum
 #End Region
 

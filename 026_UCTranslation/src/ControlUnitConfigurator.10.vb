@@ -5,7 +5,7 @@ Imports TorroZa
 Imports CommonStructure
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region " Fields "
 #End Region
@@ -163,7 +163,7 @@ Partial Public Class ControlUnitConfigurator
 
             Try
                 Select Case m_CommunicationPort.CommunicationType
-                    Case CommonStructure.CommType.Serial_Port
+                    Case CommonStructure.CommType.RS232
                         ' On a serial link the extra lines go right after the first line feed, and
                         ' that line feed is dropped. On TCP/IP the first carriage return is kept
                         ' and the lines follow it.
@@ -678,7 +678,7 @@ Partial Public Class ControlUnitConfigurator
             End If
 
             'Catch answers to know CU's status, if huge variables avaibles, ... The function will not return before receiving start marking message.
-            CatchAnswersRaiseEvents(CDbl(IIf(m_CommunicationPort.CommunicationType = CommonStructure.CommType.Serial_Port, 3000, 60000)), _
+            CatchAnswersRaiseEvents(CDbl(IIf(m_CommunicationPort.CommunicationType = CommonStructure.CommType.RS232, 3000, 60000)), _
                                     True) 'CatchAnswersRaiseEvents() function include the raising of events.
         Loop Until ((m_CUStatus.strCodeMessage = "StatusMarking") OrElse _
                    (m_CUStatus.strCodeMessage = "MarkingStopAcquited")) AndAlso _

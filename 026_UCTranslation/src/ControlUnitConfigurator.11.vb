@@ -5,7 +5,7 @@ Imports TorroZa
 Imports NorteDor
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "CatchAnswersRaiseEvents"
     Public Overrides Sub CatchAnswersRaiseEvents(Optional ByVal dbTimeOut As Double = 1000, Optional ByVal bRaiseEvents As Boolean = True)
@@ -60,7 +60,7 @@ Partial Public Class ControlUnitConfigurator
                     m_CommunicationPort.WriteWithESCAPE_CR(instrResetDefault(), "", False)
                     If m_CommunicationPort.CommunicationType = CommType.RS232 Then
                         strData = m_CommunicationPort.ThreadReadUntilCR(2000)
-                    ElseIf m_CommunicationPort.CommunicationType = CommType.TCP_IP Then
+                    ElseIf m_CommunicationPort.CommunicationType = CommType.TcpIp Then
                         Do
                             strData = m_CommunicationPort.ThreadReadUntilCR(2000)
                         Loop While strData.ToUpper <> "AD 1" AndAlso strData.ToUpper <> "ER 2 2" AndAlso strData.ToUpper <> "ER 2 4"
@@ -110,7 +110,7 @@ Partial Public Class ControlUnitConfigurator
 
         Dim strData As String
 
-        If m_CommunicationPort.CommunicationType = CommType.TCP_IP Then
+        If m_CommunicationPort.CommunicationType = CommType.TcpIp Then
             bPCMarkOrder = True
             ' On TCP, resuming from a pause jumps straight to the start, without asking the status
             ' again.
@@ -125,7 +125,7 @@ Partial Public Class ControlUnitConfigurator
             ' RS232 makes one 5 s read. TCP retries 250 ms reads until a reply arrives.
             strData = m_CommunicationPort.ThreadReadUntilCR(IIf(m_CommunicationPort.CommunicationType = CommType.RS232, 5000, 250))
 
-        Loop While m_CommunicationPort.CommunicationType = CommType.TCP_IP AndAlso strData = ""
+        Loop While m_CommunicationPort.CommunicationType = CommType.TcpIp AndAlso strData = ""
 
         ' Only "ST 1" or "ST 3" allows a start. "ST 5" means a fault to reset; any other reply,
         ' including an empty one, is treated as no file loaded.
@@ -165,7 +165,7 @@ StartMarking:
 
         ' The cancel flag is set before the cancel on TCP, but on RS232 only after it and any
         ' pause. CatchAnswersRaiseEvents uses the flag to skip GetStatus.
-        If m_CommunicationPort.CommunicationType = CommType.TCP_IP Then bPCCancelOrder = True
+        If m_CommunicationPort.CommunicationType = CommType.TcpIp Then bPCCancelOrder = True
 
         Console.WriteLine("Avant envoi du AM ...")
         m_CommunicationPort.WriteWithESCAPE_CR(instrMarkingCancellation(), "", False)
@@ -236,7 +236,7 @@ StartMarking:
 #Region "SetMode"
     Public Overrides Sub SetMode(ByVal strMode As String)
 
-        m_Mode = CommonStructure.RENRENIAWritingMode.Absolute
+        m_Mode = CommonStructure.RENRENIAWritingMode.HumanReadable
         m_CommunicationPort.WriteWithESCAPE_CR("VM " + strMode, "", False)
 
     End Sub

@@ -6,7 +6,7 @@ Imports Database
 Imports TorroZa
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
     ''' <summary>
     ''' Turns each item of DataCollection into its marking text. The result has one entry per item,
@@ -550,7 +550,7 @@ Partial Public Class ControlUnitConfigurator
                                         ' When double keys are forbidden, a reused key is refused
                                         ' and cleared, so the dialog opens again.
                                         If m_ApplicationParameters.DatabaseProfiles(iProfileIndex).DoubleKeyForbidden AndAlso bDoubleKey Then
-                                            MsgBox(GetString("KeyValueAlreadyUsed"), MsgBoxStyle.Exclamation, strCurrentDatabaseKeyValue)
+                                            MsgBox(Globalizer.GetString("KeyValueAlreadyUsed"), MsgBoxStyle.Exclamation, strCurrentDatabaseKeyValue)
                                             strCurrentDatabaseKeyValue = ""
                                         End If
                                     Else
@@ -571,7 +571,7 @@ Partial Public Class ControlUnitConfigurator
                                         ' An unknown key is reported and cleared, so the operator
                                         ' is asked again.
                                         If dtrFilter.Length = 0 Then
-                                            MsgBox(GetString("KeyValueMissing"), MsgBoxStyle.Exclamation, strCurrentDatabaseKeyValue)
+                                            MsgBox(Globalizer.GetString("KeyValueMissing"), MsgBoxStyle.Exclamation, strCurrentDatabaseKeyValue)
                                             strCurrentDatabaseKeyValue = ""
                                         Else
                                             'Marking value

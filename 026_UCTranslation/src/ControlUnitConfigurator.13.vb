@@ -6,7 +6,7 @@ Imports CommonStructure.Server
 
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "Declaration Constantes"
 

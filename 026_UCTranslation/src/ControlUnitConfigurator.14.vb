@@ -1,6 +1,6 @@
 Imports CommonStructure
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 
     Public Function GetVariableSubstring(ByVal SubstringParams() As String, ByVal strDataParameters() As String, Optional ByVal strFileVariableValue As String = Nothing) As String
@@ -250,7 +250,7 @@ Partial Public Class ControlUnitConfigurator
             End If
         Else
             ' Reverse case: characters are appended from index intStart-1 down to intEnd.
-            For int = intStart - 1 To intEnd Step -1
+            For int As Integer = intStart - 1 To intEnd Step -1
                 strSubstring &= strFileVariableValue.Substring(int, 1)
             Next
         End If

@@ -1,7 +1,7 @@
 Imports CommonStructure
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 #Region "Live Code"
     'This part of the code will only be used in live mode
 #Region "Syntax description initialisation"
@@ -151,8 +151,8 @@ Partial Public Class ControlUnitConfigurator
         ' Trigo holds the Even writing-mode form and TrigoHumanReadable the HumanReadable form of
         ' the same two values, in the same order. Index i in one matches index i in the other, so
         ' keep both lists aligned when adding a value.
-        m_Machine.ParametersValues.Trigo(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.Even)
-        m_Machine.ParametersValues.Trigo(1) = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Even)
+        m_Machine.ParametersValues.Trigo(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
+        m_Machine.ParametersValues.Trigo(1) = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact)
         ReDim m_Machine.ParametersValues.TrigoHumanReadable(1)
         m_Machine.ParametersValues.TrigoHumanReadable(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.HumanReadable)
         m_Machine.ParametersValues.TrigoHumanReadable(1) = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.HumanReadable)
@@ -200,13 +200,13 @@ Partial Public Class ControlUnitConfigurator
         ReDim m_Machine.ParametersValues.DMCTextOrientation(3)
         ' DMC text orientations use the Even writing mode, unlike most option lists here, which
         ' hold HumanReadable text.
-        m_Machine.ParametersValues.DMCTextOrientation(0) = DMCTextOrientation.Down(RENRENIAWritingMode.Even)
-        m_Machine.ParametersValues.DMCTextOrientation(1) = DMCTextOrientation.Left(RENRENIAWritingMode.Even)
-        m_Machine.ParametersValues.DMCTextOrientation(2) = DMCTextOrientation.Up(RENRENIAWritingMode.Even)
-        m_Machine.ParametersValues.DMCTextOrientation(3) = DMCTextOrientation.Right(RENRENIAWritingMode.Even)
+        m_Machine.ParametersValues.DMCTextOrientation(0) = DMCTextOrientation.Down(RENRENIAWritingMode.Compact)
+        m_Machine.ParametersValues.DMCTextOrientation(1) = DMCTextOrientation.Left(RENRENIAWritingMode.Compact)
+        m_Machine.ParametersValues.DMCTextOrientation(2) = DMCTextOrientation.Up(RENRENIAWritingMode.Compact)
+        m_Machine.ParametersValues.DMCTextOrientation(3) = DMCTextOrientation.Right(RENRENIAWritingMode.Compact)
 
         ' The extensions are stored without a leading dot.
-        m_Machine.CUGeneration = CUGeneration.UC500W
+        m_Machine.CUGeneration = CUGeneration.UC5G
         m_Machine.FileExtension = "renrenia"
         m_Machine.FontExtension = "po3"
         m_Machine.LogoExtension = "lo3"

@@ -11,7 +11,9 @@ Imports CommonStructure.ViewConstants.UC_20_70
 Imports Database.DataAccess
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
+
+    Private Const UNIT_MILLIMETER As String = "mm"
 
     ''' <summary>
     ''' Bounds depend on m_Machine.Units at the time of the call. Inch limits are the millimetre

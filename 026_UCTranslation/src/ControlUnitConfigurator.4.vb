@@ -1,5 +1,5 @@
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
     ''' <summary>
     ''' Maps one answer from the control unit to message keys: states go to
     ''' m_CUStatus.strCodeMessage, most faults to strErrorCodeMessage. Each branch stops at its

@@ -1,5 +1,5 @@
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "Public override sub"
 

@@ -3,7 +3,7 @@ Imports System.IO
 Imports CommonStructure
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "Methods"
 
@@ -158,8 +158,8 @@ Partial Public Class ControlUnitConfigurator
                                     ' goes to LOGO instead of FONT. Both BLOCKTYPE and FIGURETYPE
                                     ' must be set before this line is read. Height, spacing and
                                     ' the rest are stored for every block type.
-                                    If rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database) Then
-                                        If rowBlock("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
+                                        If rowBlock("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                             TypeMatching(rowBlock, "LOGO", regExpMatch, "")
                                         Else
                                             TypeMatching(rowBlock, "FONT", regExpMatch, "")
@@ -176,8 +176,8 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "CONSTANTSTEP", regExpMatch, "")
                                 Case 17 'ANGLE for LINEAR and FIGURE
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.LINEAR(RENRENIAWritingMode.Database) AndAlso _
-                                        rowBlock("BLOCKTYPE") <> BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) AndAlso _
+                                        rowBlock("BLOCKTYPE") <> BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                         ' Only LINEAR and FIGURE blocks take this angle pattern.
                                         ' For other block types, Continue For hands the same line
                                         ' to the later angle patterns (16, 18 to 22), each of
@@ -213,7 +213,7 @@ Partial Public Class ControlUnitConfigurator
                                     Continue For
                                 Case 16 'ANGLE for CIRCULAR
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     If IsNumeric(regExpMatch.Groups("ANGLE").Value) Then
@@ -237,12 +237,12 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "MARKINGSENSE", regExpMatch, "")
                                 Case 19 'ANGLE for DMC
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                         ' The 2D-code patterns are told apart by CODETYPE as well
                                         ' as BLOCKTYPE. A mismatch on either sends the line to the
                                         ' next pattern.
                                         Continue For
-                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.DATAMATRIX(RENRENIAWritingMode.Database) Then
+                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "DATAMATRIXDIMENSIONS", regExpMatch, "")
@@ -266,9 +266,9 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "RATTRAPAGEJEUMECA", regExpMatch, "")
                                 Case 18 'ANGLE for DMC
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
-                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.DATAMATRIX(RENRENIAWritingMode.Database) Then
+                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "DATAMATRIXDIMENSIONS", regExpMatch, "")
@@ -294,12 +294,12 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "DELTASIZECELL", regExpMatch, "")
                                 Case 20 'ANGLE for QRCODE ed MQRCode
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                         ' This pattern serves both QR code and Micro QR code
                                         ' blocks.
                                         Continue For
-                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.QRCODE(RENRENIAWritingMode.Database) AndAlso _
-                                        rowBlock("CODETYPE") <> CODETYPE.MQRCODE(RENRENIAWritingMode.Database) Then
+                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable) AndAlso _
+                                        rowBlock("CODETYPE") <> CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "DATAMATRIXDIMENSIONS", regExpMatch, "")
@@ -324,9 +324,9 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "QRECLEVEL", regExpMatch, "")
                                 Case 21 'ANGLE for iQRCode
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
-                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.IQRCODE(RENRENIAWritingMode.Database) Then
+                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "DATAMATRIXDIMENSIONS", regExpMatch, "")
@@ -354,9 +354,9 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "QRCOMPRESSION", regExpMatch, "")
                                 Case 22 'ANGLE for GridMatrix
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
-                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Database) Then
+                                    ElseIf rowBlock("CODETYPE") <> CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     ' GridMatrix keeps its cell size in GMCELLSIZE, not CELLSIZE.
@@ -381,7 +381,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "RATTRAPAGEJEUMECA", regExpMatch, "")
                                 Case 23 'DMC ANGLE for DMC
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.DMC(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     If IsNumeric(regExpMatch.Groups("DMCANGLE").Value) Then
@@ -406,7 +406,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "TEMPODMC", regExpMatch, "")
                                 Case 24 'Z 1
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "ZMOVE", regExpMatch, "")
@@ -416,7 +416,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "ZSTYLUSOUTINTENSITY", regExpMatch, "")
                                 Case 25 'Z 2
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     TypeMatching(rowBlock, "ZMOVE", regExpMatch, "")
@@ -425,7 +425,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "ZSENSORVALUE", regExpMatch, "")
                                 Case 26 'Z 3 (With Variables)
                                     'Check the block type
-                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Database) Then
+                                    If rowBlock("BLOCKTYPE") <> BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable) Then
                                         Continue For
                                     End If
                                     If IsNumeric(regExpMatch.Groups("ZMOVE").Value) Then
@@ -447,7 +447,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "ZUSESENSOR", regExpMatch, "")
                                 Case 28 'ELLIPSE with variable
                                     'Set the block type
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FIGURETYPE") = "CIRCLE"
                                     If IsNumeric(regExpMatch.Groups("X").Value) Then
                                         TypeMatching(rowBlock, "X", regExpMatch, "")
@@ -486,7 +486,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "CIRCLEENDANGLE", regExpMatch, "")
                                 Case 27 'CIRCLE with variable
                                     'Set the block type
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FIGURETYPE") = "CIRCLE"
                                     If IsNumeric(regExpMatch.Groups("X").Value) Then
                                         TypeMatching(rowBlock, "X", regExpMatch, "")
@@ -526,7 +526,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "TYPERELIE", regExpMatch, "")
                                 Case 29 'LINE with variable
                                     'Set the block type
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     ' A line figure keeps all its points in the single LINES
                                     ' field.
                                     rowBlock("FIGURETYPE") = "LINE"
@@ -534,13 +534,13 @@ Partial Public Class ControlUnitConfigurator
                                 Case 39 'ADD
                                     ' Function lines always turn the current block into an FX
                                     ' block, replacing the type read from the BLOCK line.
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "ADD"
                                     TypeMatching(rowBlock, "ADDVARIABLE", regExpMatch, "")
                                     TypeMatching(rowBlock, "ADDPARAMETERA", regExpMatch, "")
                                     TypeMatching(rowBlock, "ADDPARAMETERB", regExpMatch, "")
                                 Case 40 'CSVTABLE
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     ' Pattern 40 sets FUNCTIONTYPE to "CSVLIST" and pattern 41
                                     ' sets it to "CSVTABLE". The stored value, not the pattern
                                     ' label, is what identifies the function.
@@ -557,7 +557,7 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "CSVTABLEBATCH", regExpMatch, "")
                                     TypeMatching(rowBlock, "CSVTABLECONTINUE", regExpMatch, "")
                                 Case 41 'CSVROWCONTINUE
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     ' This pattern adds the seek variable and seek row to the CSV
                                     ' fields of pattern 40.
                                     rowBlock("FUNCTIONTYPE") = "CSVTABLE"
@@ -575,89 +575,89 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "CSVTABLEBATCH", regExpMatch, "")
                                     TypeMatching(rowBlock, "CSVTABLECONTINUE", regExpMatch, "")
                                 Case 43 'DialogYesNo
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "DIALOGYESNO"
                                     TypeMatching(rowBlock, "DIALOGYESNO", regExpMatch, "")
                                     TypeMatching(rowBlock, "DIALOGYESNOQUESTiON", regExpMatch, "")
                                 Case 44 'IFBRANCH
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "BRANCH"
                                     TypeMatching(rowBlock, "IOBRANCH", regExpMatch, "")
                                 Case 45 'IOSET
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "SETOUTPUT"
                                     TypeMatching(rowBlock, "IOOUT", regExpMatch, "")
                                 Case 50 'IoWait
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "WAITINPUT"
                                     TypeMatching(rowBlock, "IOWAIT", regExpMatch, "")
                                 Case 46 'IOREAD
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARIN"
                                     TypeMatching(rowBlock, "READVAR", regExpMatch, "")
                                 Case 47 'IOREAD (PC)
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARINPC"
                                     TypeMatching(rowBlock, "READVARPC", regExpMatch, "")
                                 Case 48 'DELAY
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "DELAY"
                                     TypeMatching(rowBlock, "DELAY", regExpMatch, "")
                                 Case 49 'DMCCHUCK
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "DMCCHUCK"
                                     TypeMatching(rowBlock, "DMCCHUCK", regExpMatch, "")
                                 Case 62 'FTPGETFILE16
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     ' Patterns 61 and 62 both store FTPGETFILE; only 61 fills the
                                     ' batch field.
                                     rowBlock("FUNCTIONTYPE") = "FTPGETFILE"
                                     TypeMatching(rowBlock, "FTPGETFILETYPE", regExpMatch, "")
                                     TypeMatching(rowBlock, "FTPGETFILEFILENAME", regExpMatch, "")
                                 Case 61 'FTPGETFILE16BATCH
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "FTPGETFILE"
                                     TypeMatching(rowBlock, "FTPGETFILETYPE", regExpMatch, "")
                                     TypeMatching(rowBlock, "FTPGETFILEFILENAME", regExpMatch, "")
                                     TypeMatching(rowBlock, "FTPGETFILEFILEBATCH", regExpMatch, "")
                                 Case 51 'GOTOBLOCK
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "GOTOBLOCK"
                                     TypeMatching(rowBlock, "GOTOBLOCK", regExpMatch, "")
                                 Case 42 'DEFAULTBLOCK
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "DEFAULTBLOCK"
                                     TypeMatching(rowBlock, "DEFAULTBLOCK", regExpMatch, "")
                                 Case 52 'IFFUNCTION
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "IFFUNCTION"
                                     TypeMatching(rowBlock, "IFFUNCTION", regExpMatch, "")
                                     TypeMatching(rowBlock, "IFFUNCTIONTEXT1", regExpMatch, "")
                                     TypeMatching(rowBlock, "IFFUNCTIONTEXT2", regExpMatch, "")
                                 Case 53 'OFFSET
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "OFFSET"
                                     TypeMatching(rowBlock, "OFFSET", regExpMatch, "")
                                 Case 54 'VARBRANCH
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARBRANCH"
                                     TypeMatching(rowBlock, "VARBRANCH", regExpMatch, "")
                                 Case 55 'VARCOUNTER
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARCOUNTER"
                                     TypeMatching(rowBlock, "VARCOUNTERNUMBER", regExpMatch, "")
                                     TypeMatching(rowBlock, "VARCOUNTERTEXT", regExpMatch, "")
                                 Case 56 'VAROUT
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VAROUT"
                                     TypeMatching(rowBlock, "VAROUT", regExpMatch, "")
                                 Case 57 'VARSET
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARSET"
                                     TypeMatching(rowBlock, "VARSET", regExpMatch, "")
                                     TypeMatching(rowBlock, "VARSETVALUE", regExpMatch, "")
                                 Case 58 'VARTML
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARTML"
                                     TypeMatching(rowBlock, "VARTMLFILENAME", regExpMatch, "")
                                     TypeMatching(rowBlock, "VARTMLLINE0", regExpMatch, "")
@@ -676,11 +676,11 @@ Partial Public Class ControlUnitConfigurator
                                     TypeMatching(rowBlock, "VARTMLPOSITION4", regExpMatch, "")
                                     TypeMatching(rowBlock, "VARTMLTEXT4", regExpMatch, "")
                                 Case 59 'VARXY
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "VARXY"
                                     TypeMatching(rowBlock, "VARXY", regExpMatch, "")
                                 Case 60 'WRITELINE
-                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.Database)
+                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                     rowBlock("FUNCTIONTYPE") = "WRITELINE"
                                     TypeMatching(rowBlock, "WRITELINEFILEPATH", regExpMatch, "")
                                     TypeMatching(rowBlock, "WRITELINEFILENAME", regExpMatch, "")
@@ -716,23 +716,23 @@ Partial Public Class ControlUnitConfigurator
                                                     "Figure", _
                                                     "Arc", _
                                                     "Rectangle"
-                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Database)
+                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                                 Case "Branch", "Inputs", "IORead", _
                                                     "IOReadInv", _
                                                     "IOReset", _
                                                     "IOSet", _
                                                     "IOSetUntil", _
                                                     "Jump"
-                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.IO(RENRENIAWritingMode.Database)
+                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
                                                 Case "ZAxis", _
                                                     "ZAxisSensor", _
                                                     "ZAxisWithoutSensor", _
                                                     "ZOrigin"
-                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Database)
+                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                                                 Case "Delay"
-                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.DELAY(RENRENIAWritingMode.Database)
+                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.DELAY(RENRENIAWritingMode.HumanReadable)
                                                 Case "UCDataReception", "PCDataReception"
-                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.Database)
+                                                    rowBlock("BLOCKTYPE") = BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.HumanReadable)
                                             End Select
                                         End If
                                         'END OF ANALYSIS OF APPLICATIVECODE

@@ -4,7 +4,7 @@ Imports CommonStructure
 Imports NorteDor
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "Data"
 
@@ -56,20 +56,20 @@ Partial Public Class ControlUnitConfigurator
             GetLinesOfTextFileFormat(strTextFile, "!T500WDatabaseProfile:" & dtrFile("DatabaseProfile"), 0)
         End If
 
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FormatMachine, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockAcceleration, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.NTimesMarked, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkFileOnMainMenu, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.LightpenEnable, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BarCodeIlluminationUse, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.StandbyDisplayEnable, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FileBegin, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Speed, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BeginHeader, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginHead, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginZ, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginDmc, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DmcParam, dtrFile, False, False), 0)
 
         ' tbFileVariables is used without a Nothing check, unlike tbFileCounters, so callers must
         ' always pass a table. Rows with an empty value in column 1 are skipped.
         If tbFileVariables.Rows.Count > 0 Then
             For iBlockCount = 0 To tbFileVariables.Rows.Count - 1
                 If CStr(tbFileVariables.Rows(iBlockCount)(1)) <> "" Then
-                    If m_Mode = RENRENIAWritingMode.TEXT Then
+                    If m_Mode = RENRENIAWritingMode.HumanReadable Then
                         ' The variable number is the third character of column 0, so that name
                         ' must have at least three characters or Substring throws. For example, a
                         ' name whose third character is 2 with value ABC gives   FILEVAR(2,"ABC")
@@ -89,7 +89,7 @@ Partial Public Class ControlUnitConfigurator
                 For iBlockCount = 0 To tbFileCounters.Rows.Count - 1
                     ' TEXT mode writes the long keyword indented by two spaces; other modes write
                     ' the short keyword.
-                    If m_Mode = RENRENIAWritingMode.TEXT Then
+                    If m_Mode = RENRENIAWritingMode.HumanReadable Then
                         strWriteLine = "  FILEKOUNTER("
                     Else
                         strWriteLine = "FK("
@@ -125,8 +125,8 @@ Partial Public Class ControlUnitConfigurator
             End If
         End If
 
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.CalatogNumber, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ProtectL, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ZParam, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndHeader, dtrFile, False, False), 0)
 
         ' Every emitted block is numbered iBlockCount + 1, so numbering is 1-based. File-level
         ' lines pass 0.
@@ -139,21 +139,21 @@ Partial Public Class ControlUnitConfigurator
             ' is emitted. The default -1 matches no block, so no block lines are written then. All
             ' other modes emit every block.
             If eSimulationMode = SimulationEnum.BLOCK _
-            OrElse eSimulationMode = SimulationEnum.BLOCK_PAGE _
-            OrElse eSimulationMode = SimulationEnum.BLOCK_GROUP_PAGE Then
+            OrElse eSimulationMode = SimulationEnum.BlockWithDelay _
+            OrElse eSimulationMode = SimulationEnum.BlockSimplified Then
                 If iBlockNumber <> iBlockCount Then bInsertBlock = False
             End If         'end test mode block
             If bInsertBlock Then
-                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockN, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BeginBlock, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                 ' Block acceleration is written only when USEFILESPEEDS is exactly "NO" and the
                 ' block is linear, circular, figure or 2D code. Any other value, including empty,
                 ' leaves the block on file speeds.
                 If tbBlock.Rows(iBlockCount)("USEFILESPEEDS") = "NO" Then
                     strBlockType = tbBlock.Rows(iBlockCount)("BLOCKTYPE")
                     Select Case strBlockType
-                        Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.TEXT), BLOCKTYPE.FIGURE(RENRENIAWritingMode.TEXT), _
-                             BLOCKTYPE.CODE2D(RENRENIAWritingMode.TEXT)
-                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockAcceleration, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                        Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable), _
+                             BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Speed, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                     End Select
                 End If
 
@@ -161,35 +161,35 @@ Partial Public Class ControlUnitConfigurator
                 bAddColumnNumber = False
                 strBlockType = tbBlock.Rows(iBlockCount)("BLOCKTYPE")
                 Select Case strBlockType
-                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                         bAddColumnNumber = True
-                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.TEXT)
-                        If CStr(tbBlock.Rows(iBlockCount)("FIGURETYPE")) = FIGURETYPE.LOGO(RENRENIAWritingMode.TEXT) Then
+                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                        If CStr(tbBlock.Rows(iBlockCount)("FIGURETYPE")) = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                             bAddColumnNumber = True
                         End If
-                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                         bAddColumnNumber = True
-                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                         bAddColumnNumber = True
                 End Select
                 If bAddColumnNumber Then
-                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockColumnNumber, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Move, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                 End If
 
                 ' Max digits uses the same set as the column number, except 2D code blocks.
                 bTypeCompatible = False
                 Select Case strBlockType
-                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                         bTypeCompatible = True
-                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.TEXT)
-                        If CStr(tbBlock.Rows(iBlockCount)("FIGURETYPE")) = FIGURETYPE.LOGO(RENRENIAWritingMode.TEXT) Then
+                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                        If CStr(tbBlock.Rows(iBlockCount)("FIGURETYPE")) = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                             bTypeCompatible = True
                         End If
-                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                         bTypeCompatible = True
                 End Select
                 If bTypeCompatible Then
-                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockMaxDigits, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Font, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                 End If
 
                 ' Set for linear, circular, every figure type, 2D code and DMC blocks, but not FX
@@ -197,141 +197,141 @@ Partial Public Class ControlUnitConfigurator
                 bUsesContourAndOrSpiral = False
 
                 Select Case strBlockType
-                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT)
-                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockPowerAndDistance, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
+                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamLinear, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         bUsesContourAndOrSpiral = True
-                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                         ' Figure types other than LOGO, CIRCLE and LINE write no power line but
                         ' still get BlockColumnsNr.
                         strFigureType = tbBlock.Rows(iBlockCount)("FIGURETYPE")
                         Select Case strFigureType
                             Case "LOGO"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockPowerAndDistance, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamLinear, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "CIRCLE"
                                 ' bUC8 chooses the newer circle function; any other machine gets
                                 ' the Old variant.
                                 If m_Machine.bUC8 Then
-                                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockCirclePowerAndDistance, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ShapeCircleV2, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                                 Else
-                                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockCirclePowerAndDistanceOld, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ShapeCircle, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                                 End If
                             Case "LINE"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockLinePowerAndDistance, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ShapeLine, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         End Select
                         bUsesContourAndOrSpiral = True
-                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.TEXT)
-                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockSpiralPowerAndSpacing, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamCircular, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         bUsesContourAndOrSpiral = True
-                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                         strCodeType = tbBlock.Rows(iBlockCount)("CODETYPE")
                         Select Case strCodeType
-                            Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.TEXT)
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Code2DDataMatrixPowerAndSpacing, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
-                            Case CODETYPE.QRCODE(RENRENIAWritingMode.TEXT), CODETYPE.MQRCODE(RENRENIAWritingMode.TEXT)
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Code2DQRCodePowerAndSpacing, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
-                            Case CODETYPE.IQRCODE(RENRENIAWritingMode.TEXT)
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Code2DIQRCodePowerAndSpacing, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
-                            Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.TEXT)
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Code2DGridMatrixPowerAndSpacing, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamDatamatrix, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            Case CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable), CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamQRCode, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            Case CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamiQRCode, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamGMCode, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         End Select
                         bUsesContourAndOrSpiral = True
-                    Case BLOCKTYPE.FX(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                         strFunctionType = tbBlock.Rows(iBlockCount)("FUNCTIONTYPE")
                         ' A function type not listed here writes no function line; the block still
                         ' gets its header and BlockEnd.
                         Select Case strFunctionType
                             Case "ADD"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_Add, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Add, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "BRANCH"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_Branch, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.IOBranch, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "CSVLIST"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_CsvList, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.CsvList, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "CSVTABLE"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_CsvTable, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.CsvTable, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "DEFAULTBLOCK"
                                 GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DefaultBlock, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "DELAY"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_Delay, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Delay, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "DIALOGYESNO"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_MsgBox, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DialogYesNo, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "PNCHUCK"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_PnChuck, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DMCChuck, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "FTPGETFILE"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_FtpGetFile, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FTPGetFile, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "GOTOBLOCK"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_GotoBlock, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.GoToBlock, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "IFFUNCTION"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_IfFunction, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.IfFunction, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "OFFSET"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_Offset, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Offset, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "SETOUTPUT"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_SetOutput, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.IOOut, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARBRANCH"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarBranch, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarBranch, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARCOUNTER"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarCounter, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarCounter, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARIN"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarIn, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ReadVar, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARINPC"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarInPC, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ReadVarPc, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VAROUT"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarOut, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarOut, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARSET"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarSet, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarSet, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARTML"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarRenrenia, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarRENRENIA, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "VARXY"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_VarXy, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.VarXY, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "WAITINPUT"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_WaitInput, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.IOWait, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                             Case "WRITELINE"
-                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FX_WriteLine, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.WriteLine, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         End Select
 
-                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.TEXT)
-                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DMC_Text, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                    Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
+                        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamDMC, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         bUsesContourAndOrSpiral = True
 
-                    Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.TEXT)
+                    Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                         ' The version must match exactly 2.02 or 2.03. Any other value, higher or
                         ' lower, uses the 2.04 form.
                         If m_ApplicationParameters.OldT500WVersion = 2.02 Then
-                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Zaxis202, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamZ, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         ElseIf m_ApplicationParameters.OldT500WVersion = 2.03 Then
-                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Zaxis203, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamZWithSensorValue, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         Else
-                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Zaxis204, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                            GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkParamZWithStylusOutIntensity, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
                         End If
 
                 End Select
 
-                If bUsesContourAndOrSpiral Then GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockColumnsNr, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                If bUsesContourAndOrSpiral Then GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Quality, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
 
                 strBlockType = tbBlock.Rows(iBlockCount)("BLOCKTYPE")
-                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT) OrElse _
-                strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.TEXT) OrElse _
-                strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.TEXT) OrElse _
-                strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.TEXT) Then
+                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) OrElse _
+                strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) OrElse _
+                strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) OrElse _
+                strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                     ' This is the only call that passes bInterpretExternalData and bSave through.
                     ' All other calls pass False, False.
-                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockModeAndCase, tbBlock.Rows(iBlockCount), bInterpretExternalData, bSave), iBlockCount + 1)
+                    GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.MarkString, tbBlock.Rows(iBlockCount), bInterpretExternalData, bSave), iBlockCount + 1)
                 End If
 
                 ' Every emitted block is closed, whatever lines were written for it.
-                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BlockEnd, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
+                GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndBlock, tbBlock.Rows(iBlockCount), False, False), iBlockCount + 1)
 
             End If '----------end test mode block
 
         Next
 
         ' These file settings come after all blocks, and EndOfFile is always the last line.
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ListbatchNumber, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FileInconding, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FileCapacity, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.LightpenMode, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.IncodingNumberOfTimes, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndMain, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BeginFooter, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginHeadAfter, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginZAfter, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginDmcAfter, dtrFile, False, False), 0)
 
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndOfFile, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndFooter, dtrFile, False, False), 0)
 
         ' With an empty path nothing is written to disk and the full buffer is returned, including
         ' the Nothing slots.

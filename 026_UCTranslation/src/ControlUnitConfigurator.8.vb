@@ -10,7 +10,7 @@ Imports System
 Imports CommonStructure
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 #Region "TranslateRENRENIABlock"
 
@@ -137,7 +137,7 @@ Partial Public Class ControlUnitConfigurator
                     ' Taken from DmcParam for the Normal writing mode rather than from a
                     ' literal, so this default follows whatever DmcParam returns for that
                     ' mode.
-                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OrientationWest(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OrientationWest(RENRENIAWritingMode.Compact)
                 Case "DMC_DSens"
                     tbInfo.Columns(iInd).DefaultValue = "N"
                 Case "DMC_VDep"
@@ -201,33 +201,33 @@ Partial Public Class ControlUnitConfigurator
                 Case "BEFOREDMCORIGIN"
                     ' The BEFORE and AFTER DMC origin flags and senses share the same DmcParam
                     ' defaults. Only their batch defaults differ, "1" before and empty after.
-                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginActive(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginActive(RENRENIAWritingMode.Compact)
                 Case "BEFOREDMCORIGINSENSE"
-                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginClockwize(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
                 Case "BEFOREDMCORIGINBATCH"
                     tbInfo.Columns(iInd).DefaultValue = "1"
 
                 Case "AFTERDMCORIGIN"
-                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginActive(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginActive(RENRENIAWritingMode.Compact)
                 Case "AFTERDMCORIGINSENSE"
-                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginClockwize(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
                 Case "AFTERDMCORIGINBATCH"
                     tbInfo.Columns(iInd).DefaultValue = ""
 
                 Case "BEFOREZORIGIN"
                     ' The Z origin defaults come from ZParam in Normal writing mode. The
                     ' BEFORE and AFTER options differ, 2 before and 0 after.
-                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginActive(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginActive(RENRENIAWritingMode.Compact)
                 Case "BEFOREZORIGINTYPE"
-                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginLow(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginLow(RENRENIAWritingMode.Compact)
                 Case "BEFOREZORIGINOPTION"
                     tbInfo.Columns(iInd).DefaultValue = 2
                 Case "BEFOREZORIGINBATCH"
                     tbInfo.Columns(iInd).DefaultValue = "1"
                 Case "AFTERZORIGIN"
-                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginActive(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginActive(RENRENIAWritingMode.Compact)
                 Case "AFTERZORIGINTYPE"
-                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginLow(RENRENIAWritingMode.Normal)
+                    tbInfo.Columns(iInd).DefaultValue = ZParam.OriginLow(RENRENIAWritingMode.Compact)
                 Case "AFTERZORIGINOPTION"
                     tbInfo.Columns(iInd).DefaultValue = 0
                 Case "AFTERZORIGINBATCH"

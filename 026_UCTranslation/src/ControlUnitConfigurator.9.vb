@@ -2,7 +2,7 @@ Imports CommonStructure
 
 Partial Public Class ControlUnitConfigurator
 
-    Inherits UnitController
+    Inherits Uc
 
 #Region " Variables "
 #End Region
@@ -47,18 +47,18 @@ Partial Public Class ControlUnitConfigurator
                 tbBlocks.Columns("STRENGTH").DefaultValue = "50"
             End If
         End If
-        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.TMLWM_REPLACE)
+        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("ANGLE").DefaultValue = "0"
         tbBlocks.Columns("ANGLEINTERPRETED").DefaultValue = "NO"
         tbBlocks.Columns("ANGLECOMPOSED").DefaultValue = ""
         tbBlocks.Columns("ANGLEVARIABLENUMBER").DefaultValue = "0"
         tbBlocks.Columns("Z").DefaultValue = "0"
         tbBlocks.Columns("FILEPATH").DefaultValue = ""
-        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.TMLWM_REPLACE)
-        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.TMLWM_REPLACE)
+        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
+        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("DIAMETER").DefaultValue = "40"
-        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.TMLWM_APPEND)
-        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.TMLWM_REPLACE)
+        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
+        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("LCONTINUOUS").DefaultValue = "LDISCONTINUOUS"
         ' TPU and TPD are overwritten later with the controller's current speeds, so these "100"
         ' values never remain. Keep the later assignments after these ones.
@@ -73,7 +73,7 @@ Partial Public Class ControlUnitConfigurator
         tbBlocks.Columns("DMCANGLECOMPOSED").DefaultValue = ""
         tbBlocks.Columns("DMCANGLEVARIABLENUMBER").DefaultValue = "0"
         tbBlocks.Columns("DMCDIAMETER").DefaultValue = "40"
-        tbBlocks.Columns("DMCROTATION").DefaultValue = Trigo.CLOCKWISE_DMC(RENRENIAWritingMode.TMLWM_APPEND)
+        tbBlocks.Columns("DMCROTATION").DefaultValue = Trigo.CLOCKWISE_DMC(RENRENIAWritingMode.Compact)
         tbBlocks.Columns("FILENAME").DefaultValue = ""
         tbBlocks.Columns("L2R").DefaultValue = "L2R"
         tbBlocks.Columns("TSTAB").DefaultValue = "100"
@@ -98,8 +98,8 @@ Partial Public Class ControlUnitConfigurator
         tbBlocks.Columns("DATAMATRIXDIMENSIONS").DefaultValue = "1"
         tbBlocks.Columns("STATE").DefaultValue = "ON"
         tbBlocks.Columns("YCOEFF").DefaultValue = "100"
-        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.TMLWM_APPEND)
-        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.TMLWM_APPEND)
+        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.Compact)
+        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
         tbBlocks.Columns("CUGENERATION").DefaultValue = CUGeneration.CU_RS422
         tbBlocks.Columns("REDIRECTION").DefaultValue = "NONE"
         tbBlocks.Columns("CHECKSUM").DefaultValue = "NO"
@@ -113,7 +113,7 @@ Partial Public Class ControlUnitConfigurator
 
         tbBlocks.Columns("FUNCTIONAVAILABLE").DefaultValue = "TRUE"
 
-        tbBlocks.Columns("FIGURETYPE").DefaultValue = FIGURETYPE.LOGO(RENRENIAWritingMode.TMLWM_REPLACE)
+        tbBlocks.Columns("FIGURETYPE").DefaultValue = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
         If m_Machine.EM Then
             tbBlocks.Columns("LOGO").DefaultValue = "6"
         Else
@@ -154,8 +154,8 @@ Partial Public Class ControlUnitConfigurator
         tbBlocks.Columns("ZMOVEINTERPRETED").DefaultValue = "NO"
         tbBlocks.Columns("ZMOVECOMPOSED").DefaultValue = ""
         tbBlocks.Columns("ZMOVEVARIABLENUMBER").DefaultValue = "0"
-        tbBlocks.Columns("CODETYPE").DefaultValue = CODETYPE.DATAMATRIX(RENRENIAWritingMode.TMLWM_REPLACE)
-        tbBlocks.Columns("DATAMATRIXDIRECTION").DefaultValue = DatamatrixDirection.ESCARGOT(RENRENIAWritingMode.TMLWM_APPEND)
+        tbBlocks.Columns("CODETYPE").DefaultValue = CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
+        tbBlocks.Columns("DATAMATRIXDIRECTION").DefaultValue = DatamatrixDirection.ESCARGOT(RENRENIAWritingMode.Compact)
         tbBlocks.Columns("RATTRAPAGEJEUMECA").DefaultValue = "1"
         tbBlocks.Columns("QRECLEVEL").DefaultValue = "0"
         tbBlocks.Columns("QRSHAPE").DefaultValue = "0"
@@ -233,7 +233,7 @@ Partial Public Class ControlUnitConfigurator
         tbBlocks.Columns("VARTMLPOSITION4").DefaultValue = "0"
         tbBlocks.Columns("VARTMLTEXT4").DefaultValue = CStr(ControlChars.Quote) + CStr(ControlChars.Quote)
         tbBlocks.Columns("VARXY").DefaultValue = "0,0,0,1,1"
-        tbBlocks.Columns("DMCTEXTORIENTATION").DefaultValue = DMCTextOrientation.Down(RENRENIAWritingMode.TMLWM_APPEND)
+        tbBlocks.Columns("DMCTEXTORIENTATION").DefaultValue = DMCTextOrientation.Down(RENRENIAWritingMode.Compact)
         tbBlocks.Columns("CHARBYROTATE").DefaultValue = "1"
         tbBlocks.Columns("TEMPODMC").DefaultValue = "0"
         tbBlocks.Columns("WRITELINEFILEPATH").DefaultValue = CStr(ControlChars.Quote) + CStr(ControlChars.Quote)

@@ -5,7 +5,7 @@ Imports CommonStructure
 Imports TorroZa
 
 Partial Public Class ControlUnitConfigurator
-    Inherits UnitController
+    Inherits Uc
 
 
     Private iLinesCount As Integer
@@ -36,7 +36,7 @@ Partial Public Class ControlUnitConfigurator
     Public Sub New(ByVal CommunicationPort As GenericCommunication, ByVal oApplicationParameters As ApplicationParameters, Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "")
         m_CommunicationPort = CommunicationPort
         m_ApplicationParameters = oApplicationParameters
-        m_Machine.CUGeneration = CUGeneration.FiveG
+        m_Machine.CUGeneration = CUGeneration.UC5G
         m_Machine.Name = CCUName
 
         SyntaxDescriptionInitialisation()

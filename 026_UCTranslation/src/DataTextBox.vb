@@ -76,7 +76,7 @@ Public Class DataTextBox
                         End If
                         DataTextBoxColorisation()
 
-                    Case CUGeneration.CU5G
+                    Case CUGeneration.UC5G
                         Me.ResetText()
                         colDataToMark = Nothing
                         colDataToMark = New Collection()
@@ -153,7 +153,7 @@ Public Class DataTextBox
 
                 DataTextBoxColorisation()
 
-            Case CUGeneration.CU5G
+            Case CUGeneration.UC5G
                 '' Pas de terminaison du string pendant la saisie
 
         End Select
@@ -265,7 +265,7 @@ Public Class DataTextBox
 
         ' m_UC is used here without a null check, so UC must be set before the control gets keys.
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.CU5G
+            Case CUGeneration.UC5G
                 Select Case e.KeyData
 
                     Case Keys.Left
@@ -383,7 +383,7 @@ Public Class DataTextBox
     ''' </summary>
     Protected Overrides Sub OnKeyUp(ByVal e As KeyEventArgs)
 
-        If m_UC.m_Machine.CUGeneration <> CUGeneration.CU5G Then
+        If m_UC.m_Machine.CUGeneration <> CUGeneration.UC5G Then
 
             Me.SyntaxVerification(Me.Text)
 
@@ -396,7 +396,7 @@ Public Class DataTextBox
     ''' </summary>
     Protected Overrides Sub OnSelectionChanged(ByVal e As System.EventArgs)
 
-        If m_UC.m_Machine.CUGeneration = CUGeneration.CU5G Then
+        If m_UC.m_Machine.CUGeneration = CUGeneration.UC5G Then
 
             If Not bSelectionOfTextByCode Then
                 ' Collapses any user selection to position 0, so a range can never be selected
@@ -463,7 +463,7 @@ Public Class DataTextBox
             ReDim Preserve sngHeight(intStringNumber)
             ReDim Preserve _szStringEnd(intStringNumber)
 
-            strDataPart = strDataMarked(i).Split(CChar(ControlChars.SO))
+            strDataPart = strDataMarked(i).Split(Chr(14))
 
             Select Case strDataPart(0)
                 Case "Black"

@@ -45,7 +45,7 @@ Public Class GenericUC
 
                 Response = ""
 
-                CommunicationPort.UCType = CommonStructure.CUGeneration.Generation5
+                CommunicationPort.UCType = CommonStructure.CUGeneration.UC5G
                 ' Drops stale bytes so the line read next is the reply to this "st" request.
                 CommunicationPort.ClearInputBuffer()
 
@@ -231,7 +231,7 @@ Public Class GenericUC
                 Exit Sub
             End If
         Else
-            CommunicationPort.UCType = CommonStructure.CUGeneration.Generation4
+            CommunicationPort.UCType = CommonStructure.CUGeneration.UC4G
             ' Generation 1 gives UC201, 0 gives UC200, 2 gives UC4G; any other value leaves UCType
             ' unchanged.
             Select Case UnitController.GetCUGeneration(CommunicationPort)
@@ -253,13 +253,13 @@ Public Class GenericUC
     Public Sub New(ByRef Machine As CommonStructure.Machine, ByRef UCType As UnitController, oApplicationParameters As CommonStructure.ApplicationParameters)
         Machine.Connected = False
         Select Case Machine.CUGeneration
-            Case CommonStructure.CUGeneration.Generation0
+            Case CommonStructure.CUGeneration.UC200
                 UCType = New UC200(Machine)
-            Case CommonStructure.CUGeneration.Generation1
+            Case CommonStructure.CUGeneration.UC201
                 UCType = New UC201(Machine)
-            Case CommonStructure.CUGeneration.Generation4
+            Case CommonStructure.CUGeneration.UC4G
                 UCType = New UC4G(Machine)
-            Case CommonStructure.CUGeneration.Generation5
+            Case CommonStructure.CUGeneration.UC5G
                 UCType = New ControlUnitConfigurator(Machine, oApplicationParameters)
         End Select
     End Sub

@@ -13,7 +13,7 @@ Imports CommonStructure
 ''' default speeds, the controller's file listing and the table defaults.
 ''' </summary>
 Public Class UC200
-    Inherits UnitController
+    Inherits Uc
 
     Sub New()
         MyBase.New()
@@ -72,7 +72,7 @@ Public Class UC200
     Public Sub SyntaxDescriptionInitialisation()
 
         ' Machine ID
-        m_Machine.CUGeneration = CUGeneration.CUGEN200
+        m_Machine.CUGeneration = CUGeneration.UC200
 
         ' Fichier
         m_Machine.FileExtension = "200"
@@ -170,17 +170,17 @@ Public Class UC200
 
         ' UC200 ACTION - Block type
         For i As Integer = 0 To 7 ' LIO + S + ST + R + STN
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.UC)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
         For i As Integer = 9 To 12 ' Figure
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.UC)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
         Next
         For i As Integer = 13 To 15 ' Zaxis
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.UC)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
         Next
         ' Logical operators share the IO block type with the inputs and outputs they join.
         For i As Integer = 16 To 20 ' Opérateur
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.UC)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
 
         ' UC200 ACTION - Paramètre
@@ -785,7 +785,7 @@ Public Class UC200
         ' Type de bloc
         '------------------------------------------
         tbBlocks.Columns("STRENGTH").DefaultValue = "0"
-        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.UC)
+        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
 
         '------------------------------------------
         ' Angle de base (avant les rotations du message)
@@ -805,12 +805,12 @@ Public Class UC200
         '------------------------------------------
         ' Effet
         '------------------------------------------
-        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.UC)
+        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
 
         '------------------------------------------
         ' Justification
         '------------------------------------------
-        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.UC)
+        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.HumanReadable)
 
         '------------------------------------------
         ' Diamètre
@@ -820,7 +820,7 @@ Public Class UC200
         '------------------------------------------
         ' Sens
         '------------------------------------------
-        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.WINDOWS)
+        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
 
         '------------------------------------------
         ' DMC
@@ -830,7 +830,7 @@ Public Class UC200
         '------------------------------------------
         ' Pause
         '------------------------------------------
-        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.UC)
+        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable)
 
         '------------------------------------------
         ' Rectangle continu
@@ -917,12 +917,12 @@ Public Class UC200
         '------------------------------------------
         ' Position du bloc par rapport au cercle
         '------------------------------------------
-        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.WINDOWS)
+        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.Compact)
 
         '------------------------------------------
         ' Sens de marquage dans le cercle
         '------------------------------------------
-        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.WINDOWS)
+        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
 
         '------------------------------------------
         ' Génération

@@ -1,7 +1,7 @@
 Imports CommonStructure
 
 Public Class UC201
-    Inherits UnitController
+    Inherits Uc
 
 #Region "Constructors"
 
@@ -59,7 +59,7 @@ Public Class UC201
         Dim n_Action As Int32 = 23 'Nombre d'actions du langage
         Dim n_Texte As Int32 = 18 'Nombre de textes du langage
 
-        m_Machine.CUGeneration = CUGeneration.CUGENERATION200
+        m_Machine.CUGeneration = CUGeneration.UC201
         m_Machine.FileExtension = "201"
         m_Machine.FontExtension = "po2"
         m_Machine.LogoExtension = "plt"
@@ -176,16 +176,16 @@ Public Class UC201
 
         ' Index 8 (LP) and indices 21 to 23 get no block type here.
         For iBlockIndex = 0 To 7
-            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.TEXT)
+            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
         For iBlockIndex = 9 To 12
-            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.TEXT)
+            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
         Next
         For iBlockIndex = 13 To 15
-            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.TEXT)
+            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
         Next
         For iBlockIndex = 16 To 20
-            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.TEXT)
+            ActionSyntaxDescription(iBlockIndex).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
 
         ' Only the group brackets, 22 and 23, take no parameters.
@@ -751,16 +751,16 @@ Public Class UC201
         tbBlocks.Columns("CONSTANTSTEP").DefaultValue = "N"        'Constant step non-activé
         tbBlocks.Columns("TEXT").DefaultValue = ""             'Mémoire effacée
         tbBlocks.Columns("STRENGTH").DefaultValue = "0"        'Intensité du laser a 0
-        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.TEXT) 'Type linéaire
+        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) 'Type linéaire
         tbBlocks.Columns("ANGLE").DefaultValue = "0"              'Angle a 0
         tbBlocks.Columns("Z").DefaultValue = "0"               'Axe Z
         tbBlocks.Columns("FILEPATH").DefaultValue = ""              'Chemin vers le fichier
-        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.TEXT)   'Effet normal
-        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.TEXT)     'Justification à gauche
+        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)   'Effet normal
+        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.HumanReadable)     'Justification à gauche
         tbBlocks.Columns("DIAMETER").DefaultValue = "40"      'Diamètre
-        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.VALUE)          'Sens des aiguilles d'une montre
+        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)          'Sens des aiguilles d'une montre
         tbBlocks.Columns("DATAMATRIXDIMENSIONS").DefaultValue = "Auto"     'Dimensions automatiques pour le datamatrix
-        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.TEXT)    'Sans pause
+        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable)    'Sans pause
         tbBlocks.Columns("LCONTINUOUS").DefaultValue = "OFF"    'Marquage conditionné off
         tbBlocks.Columns("TPU").DefaultValue = "100"    'Temps montée de vitesse
         tbBlocks.Columns("TPD").DefaultValue = "100"    'Temps descente de vitesse
@@ -786,8 +786,8 @@ Public Class UC201
         tbBlocks.Columns("DATAMATRIXANGLE").DefaultValue = "0"     'Angle du datamatrix
         tbBlocks.Columns("STATE").DefaultValue = "ON"               'Bloc non masqué
         tbBlocks.Columns("YCOEFF").DefaultValue = "100" 'Coefficient hauteur particulier
-        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.VALUE) 'Positionnement avec texte à l'extérieur
-        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.VALUE)			'Sens de marquage
+        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.Compact) 'Positionnement avec texte à l'extérieur
+        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)			'Sens de marquage
         tbBlocks.Columns("CUGENERATION").DefaultValue = CUGeneration.CUGENERATIONXX0	'Forcément XX0
         tbBlocks.Columns("REDIRECTION").DefaultValue = "NONE"
         ' Valeur DEF des vitesses utilisées par les XX0

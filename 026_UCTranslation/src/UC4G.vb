@@ -9,7 +9,7 @@ Imports System.Text
 ''' value limits by unit and version, and converts marking files to and from the editor tables.
 ''' </summary>
 Public Class UC4G
-    Inherits UnitController
+    Inherits Uc
 
 
     'to know if codes are read in the datetime or in a file count
@@ -120,39 +120,39 @@ Public Class UC4G
         ReDim m_Machine.ParametersValues.BlockType(3)
         ' The first four block types are always present. Optional types are appended after
         ' them in a fixed order, so their index depends on which options the machine has.
-        m_Machine.ParametersValues.BlockType(0) = BLOCKTYPE.LINEAR(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.BlockType(1) = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.BlockType(2) = BLOCKTYPE.BYPASS(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.BlockType(3) = BLOCKTYPE.DELAY(RENRENIAWritingMode.MARKING)
+        m_Machine.ParametersValues.BlockType(0) = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.BlockType(1) = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.BlockType(2) = BLOCKTYPE.BYPASS(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.BlockType(3) = BLOCKTYPE.DELAY(RENRENIAWritingMode.HumanReadable)
 
         If m_Machine.ELEC = False Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
         End If
 
         If m_Machine.Matrix <> MATRIX.NONE Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
         End If
 
         If m_Machine.DMC <> DMC.NONE Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DMC(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
         End If
         If m_Machine.AxeZ <> Z.NONE Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
         End If
         ' The IO block type is added when the machine has inputs. Card 0 has 6 inputs and
         ' cards 1 and 2 have 8 each, so the thresholds are 6, 14 and 22 inputs.
         If m_Machine.Entrees <> 0 Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.IO(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
 
             If m_Machine.Entrees >= 6 Then
                 ' ReDim without Preserve starts the card list afresh. The two tests below only
@@ -182,7 +182,7 @@ Public Class UC4G
         If m_Machine.UCBar Then
             Dim bound As Integer = m_Machine.ParametersValues.BlockType.GetUpperBound(0) + 1
             ReDim Preserve m_Machine.ParametersValues.BlockType(bound)
-            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.MARKING)
+            m_Machine.ParametersValues.BlockType(bound) = BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.HumanReadable)
         End If
 
 
@@ -227,31 +227,31 @@ Public Class UC4G
 
         'Effect
         ReDim m_Machine.ParametersValues.Effect(3)
-        m_Machine.ParametersValues.Effect(0) = Effect.NORMAL(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.Effect(1) = Effect.MIRRORED(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.Effect(2) = Effect.INVERTED(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.Effect(3) = Effect.REFLECTED(RENRENIAWritingMode.MARKING)
+        m_Machine.ParametersValues.Effect(0) = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.Effect(1) = Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.Effect(2) = Effect.INVERTED(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.Effect(3) = Effect.REFLECTED(RENRENIAWritingMode.HumanReadable)
 
         'Justification
         ReDim m_Machine.ParametersValues.Justification(1)
-        m_Machine.ParametersValues.Justification(0) = Justification.LEFT(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.Justification(1) = Justification.CENTER(RENRENIAWritingMode.MARKING)
+        m_Machine.ParametersValues.Justification(0) = Justification.LEFT(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.Justification(1) = Justification.CENTER(RENRENIAWritingMode.HumanReadable)
         'trigo
         ReDim m_Machine.ParametersValues.Trigo(1)
         ' Trigo uses reading codes, unlike the marking codes of the other lists. The file
         ' reader and writer compare TRIGO against the same reading codes.
-        m_Machine.ParametersValues.Trigo(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.READING)
-        m_Machine.ParametersValues.Trigo(1) = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.READING)
+        m_Machine.ParametersValues.Trigo(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
+        m_Machine.ParametersValues.Trigo(1) = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact)
         'orientation of datamatrix
         ReDim m_Machine.ParametersValues.DatamatrixOrientation(1)
-        m_Machine.ParametersValues.DatamatrixOrientation(0) = Effect.NORMAL(RENRENIAWritingMode.MARKING)
-        m_Machine.ParametersValues.DatamatrixOrientation(1) = Effect.MIRRORED(RENRENIAWritingMode.MARKING)
+        m_Machine.ParametersValues.DatamatrixOrientation(0) = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
+        m_Machine.ParametersValues.DatamatrixOrientation(1) = Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
         'continuous
         ReDim m_Machine.ParametersValues.lContinuous(1)
         ' These are the values stored in the LCONTINUOUS column.
         m_Machine.ParametersValues.lContinuous(0) = "LDISCONTINUOUS"
         m_Machine.ParametersValues.lContinuous(1) = "LCONTINUOUS"
-        m_Machine.CUGeneration = CUGeneration.G4
+        m_Machine.CUGeneration = CUGeneration.UC4G
         m_Machine.FileExtension = "200"
         m_Machine.FontExtension = "po2"
         m_Machine.LogoExtension = "plt"
@@ -478,18 +478,18 @@ Public Class UC4G
         For i = 0 To 7
             ' Indexes 8 and 21-23 get no block type here. The Ellipse and Arc parse patterns
             ' at 11 and 12 are identical, so CI text alone does not tell them apart.
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.MARKING)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
         For i = 9 To 12
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
         Next
         For i = 13 To 15
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MARKING)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
         Next
 
 
         For i = 16 To 20
-            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.MARKING)
+            ActionSyntaxDescription(i).BlockType = BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
         Next
         'Action parameters
         '-----------------
@@ -1151,7 +1151,7 @@ Public Class UC4G
         GetDaysinWeeksCodesValues(Nothing)
         'Get machine mod
         Dim DialogMode() As String
-        If (m_Machine.CUGeneration = CUGeneration.G4) Then
+        If (m_Machine.CUGeneration = CUGeneration.UC4G) Then
             ' From version 6 the data reception codes come from the controller. Older versions
             ' use the fixed codes below, which CodeInterpretation compares against.
             If m_Machine.iVersion >= 6 Then
@@ -1163,7 +1163,7 @@ Public Class UC4G
         End If
 
         ' Days-in-month codes are read only from version 6.12, and only on the 4G generation.
-        If m_Machine.iVersion >= 6.12 And (m_Machine.CUGeneration = CUGeneration.G4) Then
+        If m_Machine.iVersion >= 6.12 And (m_Machine.CUGeneration = CUGeneration.UC4G) Then
             GetDaysinMonthCodesValues(Nothing)
         End If
         m_Machine.sngMaxHeightmm = 80.0
@@ -1348,13 +1348,13 @@ Public Class UC4G
                     Select Case dtrFiles("DMC_DAxe")
                         Case "X"
                             Select Case values(1)
-                                Case "D" : dtrFiles("DMC_DPos") = DmcParam.OrientationEast(RENRENIAWritingMode.READING)
-                                Case "G" : dtrFiles("DMC_DPos") = DmcParam.OrientationWest(RENRENIAWritingMode.READING)
+                                Case "D" : dtrFiles("DMC_DPos") = DmcParam.OrientationEast(RENRENIAWritingMode.Compact)
+                                Case "G" : dtrFiles("DMC_DPos") = DmcParam.OrientationWest(RENRENIAWritingMode.Compact)
                             End Select
                         Case "Y"
                             Select Case values(1)
-                                Case "D" : dtrFiles("DMC_DPos") = DmcParam.OrientationSouth(RENRENIAWritingMode.READING)
-                                Case "G" : dtrFiles("DMC_DPos") = DmcParam.OrientationNorth(RENRENIAWritingMode.READING)
+                                Case "D" : dtrFiles("DMC_DPos") = DmcParam.OrientationSouth(RENRENIAWritingMode.Compact)
+                                Case "G" : dtrFiles("DMC_DPos") = DmcParam.OrientationNorth(RENRENIAWritingMode.Compact)
                             End Select
                     End Select
                 Case "DMC_DSENS", "DSENS" : dtrFiles("DMC_DSens") = values(1)
@@ -1399,22 +1399,22 @@ Public Class UC4G
                     ' both branch on BLOCKTYPE.
                     Select Case Convert.ToInt32(values(1))
                         Case 1, 2
-                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.MARKING)
+                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                         Case 3
-                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.MARKING)
+                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                         Case 4
                             bFunctionBlock = True
                         Case 5
                             'DataMatrix
-                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.MARKING)
-                            tbBlocks.Rows(iBlockNumber).Item("CODETYPE") = CODETYPE.DATAMATRIX(RENRENIAWritingMode.MARKING)
+                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+                            tbBlocks.Rows(iBlockNumber).Item("CODETYPE") = CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
 
                             ' Setting the dimensions to "0" makes CTAILLE below load as the
                             ' cell size.
                             tbBlocks.Rows(iBlockNumber).Item("DATAMATRIXDIMENSIONS") = "0"
                             tbBlocks.Rows(iBlockNumber).Item("CELLSIZE") = "0.25"
-                        Case 6 : tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.DMC(RENRENIAWritingMode.MARKING)
-                        Case 7 : tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MARKING)
+                        Case 6 : tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
+                        Case 7 : tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                     End Select
                 Case "SELECT"
                     ' Only "N" switches the block off. Any other value leaves it on.
@@ -1450,7 +1450,7 @@ Public Class UC4G
                 Case "CTAILLE"
                     ' For a datamatrix block with dimensions 0, CTAILLE is the cell size and
                     ' the height is set equal to it.
-                    If tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                         If CInt(tbBlocks.Rows(iBlockNumber).Item("DATAMATRIXDIMENSIONS")) = 0 Then
                             If tileres Then
                                 tbBlocks.Rows(iBlockNumber).Item("CELLSIZE") = CDbl(values(1)) * 25.4
@@ -1504,41 +1504,41 @@ Public Class UC4G
                     End If
                 Case "SENS"
                     'circular
-                    If tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.MARKING) Then
-                        tbBlocks.Rows(iBlockNumber).Item("EFFECT") = Effect.NORMAL(RENRENIAWritingMode.MARKING)
+                    If tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
+                        tbBlocks.Rows(iBlockNumber).Item("EFFECT") = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
                         ' Circular blocks store the direction instead of the effect: "00" is
                         ' clockwise and "10" counter-clockwise. The effect is forced to
                         ' normal.
                         If values(1) = "00" Then
-                            tbBlocks.Rows(iBlockNumber).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.READING)
+                            tbBlocks.Rows(iBlockNumber).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
                         ElseIf values(1) = "10" Then
-                            tbBlocks.Rows(iBlockNumber).Item("TRIGO") = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.READING)
+                            tbBlocks.Rows(iBlockNumber).Item("TRIGO") = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact)
                         End If
                         'DMC
-                    ElseIf tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.DMC(RENRENIAWritingMode.MARKING) Then
+                    ElseIf tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                         ' DMC blocks turn the effect's reading code into a text orientation:
                         ' normal becomes down, mirrored right, inverted up and reflected left.
-                        If values(1) = Effect.NORMAL(RENRENIAWritingMode.READING) Then
-                            values(1) = DMCTextOrientation.Down(RENRENIAWritingMode.READING)
-                        ElseIf values(1) = Effect.MIRRORED(RENRENIAWritingMode.READING) Then
-                            values(1) = DMCTextOrientation.Right(RENRENIAWritingMode.READING)
-                        ElseIf values(1) = Effect.INVERTED(RENRENIAWritingMode.READING) Then
-                            values(1) = DMCTextOrientation.Up(RENRENIAWritingMode.READING)
-                        ElseIf values(1) = Effect.REFLECTED(RENRENIAWritingMode.READING) Then
-                            values(1) = DMCTextOrientation.Left(RENRENIAWritingMode.READING)
+                        If values(1) = Effect.NORMAL(RENRENIAWritingMode.Compact) Then
+                            values(1) = DMCTextOrientation.Down(RENRENIAWritingMode.Compact)
+                        ElseIf values(1) = Effect.MIRRORED(RENRENIAWritingMode.Compact) Then
+                            values(1) = DMCTextOrientation.Right(RENRENIAWritingMode.Compact)
+                        ElseIf values(1) = Effect.INVERTED(RENRENIAWritingMode.Compact) Then
+                            values(1) = DMCTextOrientation.Up(RENRENIAWritingMode.Compact)
+                        ElseIf values(1) = Effect.REFLECTED(RENRENIAWritingMode.Compact) Then
+                            values(1) = DMCTextOrientation.Left(RENRENIAWritingMode.Compact)
                         End If
                         tbBlocks.Rows(iBlockNumber).Item("DMCTEXTORIENTATION") = values(1)
                     Else
                         ' Other blocks accept "00" as normal as well as the reading codes, and
                         ' store the matching marking code.
-                        If values(1) = Effect.NORMAL(RENRENIAWritingMode.READING) OrElse values(1) = "00" Then
-                            values(1) = Effect.NORMAL(RENRENIAWritingMode.MARKING)
-                        ElseIf values(1) = Effect.MIRRORED(RENRENIAWritingMode.READING) Then
-                            values(1) = Effect.MIRRORED(RENRENIAWritingMode.MARKING)
-                        ElseIf values(1) = Effect.INVERTED(RENRENIAWritingMode.READING) Then
-                            values(1) = Effect.INVERTED(RENRENIAWritingMode.MARKING)
-                        ElseIf values(1) = Effect.REFLECTED(RENRENIAWritingMode.READING) Then
-                            values(1) = Effect.REFLECTED(RENRENIAWritingMode.MARKING)
+                        If values(1) = Effect.NORMAL(RENRENIAWritingMode.Compact) OrElse values(1) = "00" Then
+                            values(1) = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
+                        ElseIf values(1) = Effect.MIRRORED(RENRENIAWritingMode.Compact) Then
+                            values(1) = Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
+                        ElseIf values(1) = Effect.INVERTED(RENRENIAWritingMode.Compact) Then
+                            values(1) = Effect.INVERTED(RENRENIAWritingMode.HumanReadable)
+                        ElseIf values(1) = Effect.REFLECTED(RENRENIAWritingMode.Compact) Then
+                            values(1) = Effect.REFLECTED(RENRENIAWritingMode.HumanReadable)
                         End If
                         tbBlocks.Rows(iBlockNumber).Item("EFFECT") = values(1)
                     End If
@@ -1558,16 +1558,16 @@ Public Class UC4G
                     ' Only "O" centres. Any other value, including "N", gives left
                     ' justification.
                     If values(1) = "O" Then
-                        tbBlocks.Rows(iBlockNumber).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.MARKING)
+                        tbBlocks.Rows(iBlockNumber).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                     Else
-                        tbBlocks.Rows(iBlockNumber).Item("JUSTIFICATION") = Justification.LEFT(RENRENIAWritingMode.MARKING)
+                        tbBlocks.Rows(iBlockNumber).Item("JUSTIFICATION") = Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                     End If
                 Case "PAUSE"
                     ' Only "O" sets a pause.
                     If values(1).Trim = "O" Then
-                        tbBlocks.Rows(iBlockNumber).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.MARKING)
+                        tbBlocks.Rows(iBlockNumber).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable)
                     Else
-                        tbBlocks.Rows(iBlockNumber).Item("PAUSE") = PAUSE.CONTINUE(RENRENIAWritingMode.MARKING)
+                        tbBlocks.Rows(iBlockNumber).Item("PAUSE") = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable)
                     End If
                 Case "COMPRESS"
                     ' The file holds a ratio and the table holds it times 100, so 0.85 becomes
@@ -1592,7 +1592,7 @@ Public Class UC4G
                             ' CIRCLE(10,10,10,0.5,0,360) gives X radius 5 and Y radius 2.5.
                             ' All three branches below follow this rule.
                             Dim Points As String() = values(1).Substring(7, values(1).Length - 8).Split(",")
-                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                             tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = "CIRCLE"
                             tbBlocks.Rows(iBlockNumber).Item("X") = Points(0)
                             tbBlocks.Rows(iBlockNumber).Item("Y") = Points(1)
@@ -1615,7 +1615,7 @@ Public Class UC4G
                             ' The points string is stored as it is unless the Cn21xSp flag is
                             ' set.
                             Dim Points As String = values(1).Substring(5, values(1).Length - 6)
-                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+                            tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                             tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = "LINE"
 
                             ' Every odd-indexed coordinate is a Y value and is mirrored as 100
@@ -1657,12 +1657,12 @@ Public Class UC4G
                                 Dim values2 As String() = strValue.Split(";")
                                 Dim E As String = values2(0).Substring(values2(0).IndexOf(",") + 1)
                                 Dim F As String = values2(1).Substring(values2(1).IndexOf(",") + 1)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "BRANCH"
                                 tbBlocks.Rows(iBlockNumber).Item("IOBRANCH") = E & "," & F
                             ElseIf strBuffer.Length = 6 AndAlso strBuffer.StartsWith(";RO") Then
                                 strValue = strBuffer.Substring(3)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "SETOUTPUT"
                                 If strValue.StartsWith("0,") Then
                                     strValue = strValue.Substring(2)
@@ -1679,7 +1679,7 @@ Public Class UC4G
                                 End If
                             ElseIf strBuffer.Length = 6 AndAlso strBuffer.StartsWith(";SO") Then
                                 strValue = strBuffer.Substring(3)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "SETOUTPUT"
                                 If strValue.StartsWith("0,") Then
                                     strValue = strValue.Substring(2)
@@ -1696,7 +1696,7 @@ Public Class UC4G
                                 End If
                             ElseIf strBuffer.Length = 7 AndAlso strBuffer.StartsWith(";STO") Then
                                 strValue = strBuffer.Substring(4)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "SETOUTPUT"
                                 If strValue.StartsWith("0,") Then
                                     strValue = strValue.Substring(2)
@@ -1715,12 +1715,12 @@ Public Class UC4G
                                 ' Substring(5) keeps "(n)", and the trims leave n, so
                                 ' DELAY(250) stores 250.
                                 strValue = strBuffer.Substring(5).Trim("(").Trim(")")
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "DELAY"
                                 tbBlocks.Rows(iBlockNumber).Item("DELAY") = strValue
                             ElseIf strBuffer.ToUpper.StartsWith("LOGO") Then
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
-                                tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                                tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                 ' The logo name is everything after the four letters LOGO,
                                 ' with its case kept as it is.
                                 tbBlocks.Rows(iBlockNumber).Item("LOGO") = strBuffer.Substring(4)
@@ -1729,7 +1729,7 @@ Public Class UC4G
                                 ' is stored the same way.
                                 strValue = strBuffer.Substring(2).Trim("(").Trim(")")
                                 Dim Points As String() = strValue.Split(",")
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = "CIRCLE"
                                 tbBlocks.Rows(iBlockNumber).Item("X") = Points(0)
                                 tbBlocks.Rows(iBlockNumber).Item("Y") = Points(1)
@@ -1751,7 +1751,7 @@ Public Class UC4G
 
                             ElseIf strBuffer.Length >= 2 AndAlso strBuffer.Substring(0, 2) = "LI" Then
                                 strValue = strBuffer.Substring(2).Trim("(").Trim(")")
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = "LINE"
                                 tbBlocks.Rows(iBlockNumber).Item("LINES") = strValue
 
@@ -1763,7 +1763,7 @@ Public Class UC4G
                                 Dim pc As String = Points(2)
                                 Dim pd As String = Points(3)
 
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FIGURETYPE") = "LINE"
                                 ' RE(a,b,c,d) becomes a closed five-point polyline through the
                                 ' four corners. RE(0,0,10,5) gives "0,0,10,0,10,5,0,5,0,0".
@@ -1772,7 +1772,7 @@ Public Class UC4G
                                 ' VS(text;n) sets variable n to a fixed free text.
                                 strValue = strBuffer.Substring(3, strBuffer.Length - 4)
                                 Dim CIConfig As String() = strValue.Split(";"c)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "VARSET"
                                 'variable is a free text
                                 tbBlocks.Rows(iBlockNumber).Item("VARSETVALUE") = "FreeText" & vbLf & CIConfig(0) & vbFormFeed
@@ -1783,7 +1783,7 @@ Public Class UC4G
                                 ' absolute without one. ZT(...) below is always relative and
                                 ' uses the sensor.
                                 Dim zmove As String = strBuffer.Substring(2, strBuffer.IndexOf(";") - 2)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("ZUSESENSOR") = "N"
                                 If zmove.StartsWith("+") OrElse zmove.StartsWith("-") Then
                                     tbBlocks.Rows(iBlockNumber).Item("ZABSOLUTEMOVE") = "N"
@@ -1794,7 +1794,7 @@ Public Class UC4G
 
                             ElseIf strBuffer.Length > 4 AndAlso strBuffer.StartsWith("ZT(") Then
                                 Dim zmove As String = strBuffer.Substring(3, strBuffer.IndexOf(";") - 3)
-                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MARKING)
+                                tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("ZUSESENSOR") = "Y"
                                 tbBlocks.Rows(iBlockNumber).Item("ZABSOLUTEMOVE") = "N"
                                 tbBlocks.Rows(iBlockNumber).Item("ZMOVE") = zmove
@@ -2095,9 +2095,9 @@ strBuffer.Substring(0, 3) = "#29" Then
 
             Select Case tbBlocks.Rows(i).Item("BLOCKTYPE")
                 ' BYPASS is written as TYPE=2 with an empty TEXTE, so it loads back as LINEAR.
-                Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.MARKING), BLOCKTYPE.BYPASS(RENRENIAWritingMode.MARKING)
+                Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.BYPASS(RENRENIAWritingMode.HumanReadable)
                     FileWriter.WriteLine("TYPE=2")
-                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2109,14 +2109,14 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("Y=" & tbBlocks.Rows(i).Item("Y"))
                     FileWriter.WriteLine("CTAILLE=" & tbBlocks.Rows(i).Item("HEIGHT"))
                     Select Case tbBlocks.Rows(i).Item("EFFECT")
-                        Case Effect.NORMAL(RENRENIAWritingMode.MARKING) : tempString = Effect.NORMAL(RENRENIAWritingMode.READING)
-                        Case Effect.MIRRORED(RENRENIAWritingMode.MARKING) : tempString = Effect.MIRRORED(RENRENIAWritingMode.READING)
-                        Case Effect.INVERTED(RENRENIAWritingMode.MARKING) : tempString = Effect.INVERTED(RENRENIAWritingMode.READING)
-                        Case Effect.REFLECTED(RENRENIAWritingMode.MARKING) : tempString = Effect.REFLECTED(RENRENIAWritingMode.READING)
+                        Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable) : tempString = Effect.NORMAL(RENRENIAWritingMode.Compact)
+                        Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.MIRRORED(RENRENIAWritingMode.Compact)
+                        Case Effect.INVERTED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.INVERTED(RENRENIAWritingMode.Compact)
+                        Case Effect.REFLECTED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.REFLECTED(RENRENIAWritingMode.Compact)
                     End Select
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
-                    If Convert.ToString(tbBlocks.Rows(i).Item("JUSTIFICATION")) = Justification.CENTER(RENRENIAWritingMode.MARKING) Then
+                    If Convert.ToString(tbBlocks.Rows(i).Item("JUSTIFICATION")) = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2127,9 +2127,9 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("ESPACE=" & tbBlocks.Rows(i).Item("SPACING"))
                     FileWriter.WriteLine("POLICE=" & tbBlocks.Rows(i).Item("FONT"))
                     FileWriter.WriteLine("ANGLE=" & tbBlocks.Rows(i).Item("ANGLE"))
-                Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.MARKING)
+                Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                     FileWriter.WriteLine("TYPE=3")
-                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2139,14 +2139,14 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("Y=" & tbBlocks.Rows(i).Item("Y"))
                     FileWriter.WriteLine("CTAILLE=" & tbBlocks.Rows(i).Item("HEIGHT"))
                     ' Same mapping as the reader: clockwise is "00" and anything else "10".
-                    If tbBlocks.Rows(i).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.READING) Then
+                    If tbBlocks.Rows(i).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact) Then
                         tempString = "00"
                     Else
                         tempString = "10"
                     End If
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
-                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2158,9 +2158,9 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("POLICE=" & tbBlocks.Rows(i).Item("FONT"))
                     FileWriter.WriteLine("ANGLE=" & tbBlocks.Rows(i).Item("ANGLE"))
                     FileWriter.WriteLine("DIAM=" & tbBlocks.Rows(i).Item("DIAMETER"))
-                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.MARKING)
+                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
                     FileWriter.WriteLine("TYPE=5")
-                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2170,14 +2170,14 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("Y=" & tbBlocks.Rows(i).Item("Y"))
                     FileWriter.WriteLine("CTAILLE=" & tbBlocks.Rows(i).Item("HEIGHT"))
                     Select Case tbBlocks.Rows(i).Item("EFFECT")
-                        Case Effect.NORMAL(RENRENIAWritingMode.MARKING) : tempString = Effect.NORMAL(RENRENIAWritingMode.READING)
-                        Case Effect.MIRRORED(RENRENIAWritingMode.MARKING) : tempString = Effect.MIRRORED(RENRENIAWritingMode.READING)
-                        Case Effect.INVERTED(RENRENIAWritingMode.MARKING) : tempString = Effect.INVERTED(RENRENIAWritingMode.READING)
-                        Case Effect.REFLECTED(RENRENIAWritingMode.MARKING) : tempString = Effect.REFLECTED(RENRENIAWritingMode.READING)
+                        Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable) : tempString = Effect.NORMAL(RENRENIAWritingMode.Compact)
+                        Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.MIRRORED(RENRENIAWritingMode.Compact)
+                        Case Effect.INVERTED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.INVERTED(RENRENIAWritingMode.Compact)
+                        Case Effect.REFLECTED(RENRENIAWritingMode.HumanReadable) : tempString = Effect.REFLECTED(RENRENIAWritingMode.Compact)
                     End Select
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
-                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.READING) Then
+                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.Compact) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2198,9 +2198,9 @@ strBuffer.Substring(0, 3) = "#29" Then
                     End If
                     FileWriter.WriteLine("LTCPP=" & tempString)
                     FileWriter.WriteLine("VDM=" & tbBlocks.Rows(i).Item("VDM"))
-                Case BLOCKTYPE.DMC(RENRENIAWritingMode.MARKING)
+                Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                     FileWriter.WriteLine("TYPE=6")
-                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2209,14 +2209,14 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("X=" & tbBlocks.Rows(i).Item("X"))
                     FileWriter.WriteLine("Y=" & tbBlocks.Rows(i).Item("Y"))
                     FileWriter.WriteLine("CTAILLE=" & tbBlocks.Rows(i).Item("HEIGHT"))
-                    If tbBlocks.Rows(i).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.READING) Then
+                    If tbBlocks.Rows(i).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact) Then
                         tempString = "00"
                     Else
                         tempString = "10"
                     End If
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
-                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.MARKING) Then
+                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"
@@ -2236,7 +2236,7 @@ strBuffer.Substring(0, 3) = "#29" Then
                 tempString = "N"
             End If
             FileWriter.WriteLine("CHECKSUM=" & tempString)
-            If tbBlocks.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.BYPASS(RENRENIAWritingMode.MARKING) Then
+            If tbBlocks.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.BYPASS(RENRENIAWritingMode.HumanReadable) Then
                 FileWriter.WriteLine("TEXTE=")
             Else
                 FileWriter.WriteLine("TEXTE=" & DataCollectionToString(GetDataCollectionFromString((tbBlocks.Rows(i).Item("TEXT")), False), False, False))
@@ -2345,16 +2345,16 @@ strBuffer.Substring(0, 3) = "#29" Then
         tbBlocks.Columns("CONSTANTSTEP").DefaultValue = "NO"
         tbBlocks.Columns("TEXT").DefaultValue = ""
         tbBlocks.Columns("STRENGTH").DefaultValue = "0"
-        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.MARKING)
+        tbBlocks.Columns("BLOCKTYPE").DefaultValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("ANGLE").DefaultValue = "0"
         tbBlocks.Columns("Z").DefaultValue = "0"
         tbBlocks.Columns("FILEPATH").DefaultValue = ""
-        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.MARKING)
-        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.MARKING)
+        tbBlocks.Columns("EFFECT").DefaultValue = Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
+        tbBlocks.Columns("JUSTIFICATION").DefaultValue = Justification.LEFT(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("DIAMETER").DefaultValue = "40"
-        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.READING)
+        tbBlocks.Columns("TRIGO").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
         tbBlocks.Columns("DATAMATRIXDIMENSIONS").DefaultValue = "Auto"
-        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.MARKING)
+        tbBlocks.Columns("PAUSE").DefaultValue = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable)
         tbBlocks.Columns("LCONTINUOUS").DefaultValue = "LDISCONTINUOUS"
         tbBlocks.Columns("TPU").DefaultValue = "100"
         tbBlocks.Columns("TPD").DefaultValue = "100"
@@ -2380,9 +2380,9 @@ strBuffer.Substring(0, 3) = "#29" Then
         tbBlocks.Columns("STATE").DefaultValue = "ON"
         'default values for file display options
         tbBlocks.Columns("YCOEFF").DefaultValue = "100"
-        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.READING)
-        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.READING)
-        tbBlocks.Columns("CUGENERATION").DefaultValue = CUGeneration.G4
+        tbBlocks.Columns("TEXTPOSITIONONCIRCLE").DefaultValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.Compact)
+        tbBlocks.Columns("MARKINGSENSE").DefaultValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
+        tbBlocks.Columns("CUGENERATION").DefaultValue = CUGeneration.UC4G
         tbBlocks.Columns("REDIRECTION").DefaultValue = "NONE"
         tbBlocks.Columns("CHECKSUM").DefaultValue = "NO"
 

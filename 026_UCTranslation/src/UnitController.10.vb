@@ -40,15 +40,15 @@ Partial Public MustInherit Class UnitController
         If RENRENIA(RENRENIAFunction).RENRENIAParameters Is Nothing Then
 
             ' The RENRENIA Function does not have Parameters
-            If m_Mode = RENRENIAWritingMode.HUMAN_INTERFACE Then
+            If m_Mode = RENRENIAWritingMode.HumanReadable Then
 
                 ' In human mode, the name is indented by function: one space for LetterEndsBlock
                 ' and Caption, and two for the listed functions. The numeric cases are enum
                 ' values.
                 Select Case RENRENIAFunction
-                    Case RENRENIAFunctions.LetterEndsBlock_7, RENRENIAFunctions.Caption_8
+                    Case RENRENIAFunctions.EndBlock, RENRENIAFunctions.BeginFooter
                         strRENRENIAText = " "
-                    Case 10 To 17, 19, 31, 32, RENRENIAFunctions.Image_35, RENRENIAFunctions.Pause_36, RENRENIAFunctions.EndDat_37
+                    Case 10 To 17, 19, 31, 32, RENRENIAFunctions.OriginDmc, RENRENIAFunctions.OriginDmcAfter, RENRENIAFunctions.DmcParam
                         strRENRENIAText = "  "
                 End Select
                 strRENRENIAText = strRENRENIAText & RENRENIA(RENRENIAFunction).RENRENIALongFunctionName
@@ -62,12 +62,12 @@ Partial Public MustInherit Class UnitController
         Else
 
             strRENRENIAParametersReplacedInHeader = RENRENIA(RENRENIAFunction).RENRENIAParametersReplace
-            If m_Mode = RENRENIAWritingMode.HUMAN_INTERFACE Then
+            If m_Mode = RENRENIAWritingMode.HumanReadable Then
                 ' With parameters, OutsideText gets no indent, LetterEndsBlock and Caption get one
                 ' space, and every other function gets two.
                 Select Case RENRENIAFunction
-                    Case RENRENIAFunctions.OutsideText_5
-                    Case RENRENIAFunctions.LetterEndsBlock_7, RENRENIAFunctions.Caption_8
+                    Case RENRENIAFunctions.EndMain
+                    Case RENRENIAFunctions.EndBlock, RENRENIAFunctions.BeginFooter
                         strRENRENIAText = " "
                     Case Else
                         strRENRENIAText = "  "
@@ -108,7 +108,7 @@ Partial Public MustInherit Class UnitController
                     Case "FONT"
                         ' For logo figures, the FONT slot carries the logo number instead of the
                         ' font. A logo value that is not numeric is written as "0".
-                        If dtrBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HUMAN_INTERFACE) AndAlso dtrBlock("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If dtrBlock("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) AndAlso dtrBlock("FIGURETYPE") = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                             If IsNumeric(dtrBlock("LOGO")) Then
                                 strReturnedText = CInt(dtrBlock("LOGO"))
                             Else
@@ -122,11 +122,11 @@ Partial Public MustInherit Class UnitController
                         ' Stored values are accepted in either the machine or human spelling and
                         ' are rewritten in the spelling of the current mode, so rows saved in
                         ' either form produce the same command.
-                        If strRENRENIAParameterValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = BLOCKTYPE.LINEAR(m_Mode)
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = BLOCKTYPE.CIRCULAR(m_Mode)
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.FIGURE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                             ' Figure blocks are written as their figure type, not as the block
                             ' type itself.
                             Select Case dtrBlock("FIGURETYPE")
@@ -134,70 +134,70 @@ Partial Public MustInherit Class UnitController
                                 Case "CIRCLE" : strReturnedText = FIGURETYPE.CIRCLE(m_Mode)
                                 Case "LINE" : strReturnedText = FIGURETYPE.LINE(m_Mode)
                             End Select
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.CODE2D(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.CODE2D(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             Select Case dtrBlock("CODETYPE")
-                                Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.HUMAN_INTERFACE) : strReturnedText = CODETYPE.DATAMATRIX(m_Mode)
-                                Case CODETYPE.QRCODE(RENRENIAWritingMode.HUMAN_INTERFACE) : strReturnedText = CODETYPE.QRCODE(m_Mode)
-                                Case CODETYPE.MQRCODE(RENRENIAWritingMode.HUMAN_INTERFACE) : strReturnedText = CODETYPE.MQRCODE(m_Mode)
-                                Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HUMAN_INTERFACE) : strReturnedText = CODETYPE.GRIDMATRIX(m_Mode)
-                                Case CODETYPE.IQRCODE(RENRENIAWritingMode.HUMAN_INTERFACE) : strReturnedText = CODETYPE.IQRCODE(m_Mode)
+                                Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable) : strReturnedText = CODETYPE.DATAMATRIX(m_Mode)
+                                Case CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable) : strReturnedText = CODETYPE.QRCODE(m_Mode)
+                                Case CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable) : strReturnedText = CODETYPE.MQRCODE(m_Mode)
+                                Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable) : strReturnedText = CODETYPE.GRIDMATRIX(m_Mode)
+                                Case CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable) : strReturnedText = CODETYPE.IQRCODE(m_Mode)
                             End Select
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.FX(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.FX(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.FX(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable) Then
                             ' The function block type is written literally, as "F" for the machine
                             ' and "FUNCTION" for humans.
-                            If m_Mode = RENRENIAWritingMode.MACHINE_INTERPRETED Then
+                            If m_Mode = RENRENIAWritingMode.Compact Then
                                 strReturnedText = "F"
                             Else
                                 strReturnedText = "FUNCTION"
                             End If
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.DMC(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.DMC(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.DMC(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = BLOCKTYPE.DMC(m_Mode)
 
-                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = BLOCKTYPE.ZAXIS(m_Mode)
 
                         End If
                     Case "JUSTIFICATION"
-                        If strRENRENIAParameterValue = Justification.LEFT(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Justification.LEFT(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = Justification.LEFT(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Justification.LEFT(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Justification.LEFT(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Justification.CENTER(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Justification.CENTER(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Justification.CENTER(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Justification.CENTER(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Justification.RIGHT(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Justification.RIGHT(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Justification.RIGHT(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Justification.RIGHT(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Justification.RIGHT(m_Mode)
                         End If
                     Case "EFFECT"
-                        If strRENRENIAParameterValue = Effect.INVERTED(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Effect.INVERTED(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = Effect.INVERTED(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Effect.INVERTED(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Effect.INVERTED(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Effect.MIRRORED(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Effect.MIRRORED(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Effect.MIRRORED(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Effect.MIRRORED(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Effect.MIRRORED(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Effect.NORMAL(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Effect.NORMAL(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Effect.NORMAL(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Effect.NORMAL(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Effect.NORMAL(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Effect.REFLECTED(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Effect.REFLECTED(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Effect.REFLECTED(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Effect.REFLECTED(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Effect.REFLECTED(m_Mode)
                         End If
                     Case "CONSTANTSTEP"
-                        If strRENRENIAParameterValue = ConstantStep.YES(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = ConstantStep.YES(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = ConstantStep.YES(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = ConstantStep.YES(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = ConstantStep.YES(m_Mode)
-                        ElseIf strRENRENIAParameterValue = ConstantStep.NO(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = ConstantStep.NO(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = ConstantStep.NO(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = ConstantStep.NO(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = ConstantStep.NO(m_Mode)
                         End If
                     Case "TEXTPOSITIONONCIRCLE"
-                        If strRENRENIAParameterValue = TextPositionOnCircle.INSIDE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = TextPositionOnCircle.INSIDE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = TextPositionOnCircle.INSIDE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = TextPositionOnCircle.INSIDE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = TextPositionOnCircle.INSIDE(m_Mode)
-                        ElseIf strRENRENIAParameterValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = TextPositionOnCircle.OUTSIDE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = TextPositionOnCircle.OUTSIDE(m_Mode)
                         End If
 
                     Case "MARKINGSENSE"
-                        If strRENRENIAParameterValue = Trigo.CLOCKWISE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Trigo.CLOCKWISE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Trigo.CLOCKWISE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Trigo.CLOCKWISE(m_Mode)
-                        ElseIf strRENRENIAParameterValue = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = Trigo.COUNTERCLOCKWISE(m_Mode)
                         End If
                     Case "PAUSE"
-                        If strRENRENIAParameterValue = PAUSE.CONTINUE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = PAUSE.CONTINUE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        If strRENRENIAParameterValue = PAUSE.CONTINUE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = PAUSE.CONTINUE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = PAUSE.CONTINUE(m_Mode)
-                        ElseIf strRENRENIAParameterValue = PAUSE.PAUSE(RENRENIAWritingMode.MACHINE_INTERPRETED) OrElse strRENRENIAParameterValue = PAUSE.PAUSE(RENRENIAWritingMode.HUMAN_INTERFACE) Then
+                        ElseIf strRENRENIAParameterValue = PAUSE.PAUSE(RENRENIAWritingMode.Compact) OrElse strRENRENIAParameterValue = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                             strReturnedText = PAUSE.PAUSE(m_Mode)
                         End If
                         ' On bUC8 machines, the impact-dot value is appended to the pause value

@@ -33,80 +33,80 @@ Partial Public MustInherit Class UnitController
                 ' A value no Case lists falls through unchanged and is still written at the
                 ' end.
                 Select Case sTemp
-                    Case CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.BYPASS(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         ' On NDynamix a 2D code becomes a CODE2D block plus a CODETYPE, both
                         ' written to fixed column names. Exit Sub then skips the final write,
                         ' so strColumnDestination is ignored on this path.
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("CODETYPE") = CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("CODETYPE") = CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("CODETYPE") = CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("CODETYPE") = CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("CODETYPE") = CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("CODETYPE") = CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.DELAY(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     ' LOGO is matched against the FIGURETYPE table, not BLOCKTYPE. On either
                     ' generation the block becomes FIGURE with FIGURETYPE LOGO. Only NDynamix
                     ' exits early; the other path stores FIGURE through strColumnDestination
                     ' at the end.
-                    Case CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
-                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("FIGURETYPE") = CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Advanced)
+                            dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("FIGURETYPE") = CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
                         Else
-                            sTemp = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            dtr("FIGURETYPE") = CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Advanced)
+                            sTemp = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            dtr("FIGURETYPE") = CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
-                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 End Select
             Case "PAUSE"
                 Dim tabPause As String()
@@ -115,18 +115,18 @@ Partial Public MustInherit Class UnitController
                 ' to IMPACTSDOT. Anything after a second comma is dropped.
                 If sTemp.IndexOf(",") = -1 Then
                     Select Case sTemp
-                        Case CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            sTemp = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        Case CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            sTemp = CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Advanced)
+                        Case CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            sTemp = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        Case CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            sTemp = CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     End Select
                 Else
                     tabPause = sTemp.Split(",")
                     Select Case tabPause(0)
-                        Case CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            sTemp = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        Case CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Advanced)
-                            sTemp = CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Advanced)
+                        Case CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            sTemp = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        Case CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                            sTemp = CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     End Select
                     dtr("IMPACTSDOT") = tabPause(1)
                 End If
@@ -136,105 +136,105 @@ Partial Public MustInherit Class UnitController
             ' accepted on input either way.
             Case "CONSTANTSTEP"
                 Select Case sTemp
-                    Case CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.ConstantStep.YES(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.ConstantStep.NO(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "JUSTIFICATION"
                 Select Case sTemp
-                    Case CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 End Select
             Case "EFFECT"
                 Select Case sTemp
-                    Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 End Select
             Case "TEXTPOSITIONONCIRCLE"
                 Select Case sTemp
-                    Case CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.TextPositionOnCircle.INSIDE(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.TextPositionOnCircle.OUTSIDE(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "MARKINGSENSE"
                 ' MARKINGSENSE, TRIGO and DMCROTATION share the Trigo table, so a change to it
                 ' affects all three columns.
                 Select Case sTemp
-                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "TRIGO"
                 Select Case sTemp
-                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "DMCROTATION"
                 Select Case sTemp
-                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "DMCTEXTORIENTATION"
                 Select Case sTemp
-                    Case CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DMCTextOrientation.Down(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DMCTextOrientation.Left(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DMCTextOrientation.Up(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DMCTextOrientation.Right(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "DATAMATRIXDIRECTION"
                 Select Case sTemp
-                    Case CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Advanced)
-                    Case CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Advanced)
+                    Case CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                    Case CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 End Select
             Case "BEFOREDMCORIGIN", "AFTERDMCORIGIN"
                 Select Case sTemp
-                    Case CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OriginActive(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OriginDisabled(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "BEFOREDMCORIGINSENSE", "AFTERDMCORIGINSENSE"
                 Select Case sTemp
-                    Case CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OriginClockwize(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OriginCounterClockwise(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OriginShortest(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             Case "DMC_DPos"     'DMC de l'orientation
                 Select Case sTemp
-                    Case CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.Compatibility)
-                    Case CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.Compatibility), CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.Advanced)
-                        sTemp = CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.Compatibility)
+                    Case CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OrientationEast(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OrientationNorth(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OrientationWest(CommonStructure.RENRENIAWritingMode.Compact)
+                    Case CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.HumanReadable)
+                        sTemp = CommonStructure.DmcParam.OrientationSouth(CommonStructure.RENRENIAWritingMode.Compact)
                 End Select
             ' Lengths are converted from millimetres to inches only when Units is exactly
             ' "inch"; otherwise the captured text passes through. Math.Round rounds half to

@@ -175,11 +175,11 @@ Partial Public MustInherit Class UnitController
             ' nothing, so after that entry the positions in imglstCodeType stop lining up with the
             ' positions in CodeType. For example, with CodeType = {DATAMATRIX, X, QRCODE}, the
             ' QRCODE icon sits at index 1, not 2.
-            If m_Machine.ParametersValues.CodeType(i) = CODETYPE.DATAMATRIX(RENRENIAWritingMode.accMode) Then
+            If m_Machine.ParametersValues.CodeType(i) = CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable) Then
                 m_Machine.Images.imglstCodeType.Images.Add(images.GetObject("DMX"))
-            ElseIf m_Machine.ParametersValues.CodeType(i) = CODETYPE.QRCODE(RENRENIAWritingMode.accMode) Then
+            ElseIf m_Machine.ParametersValues.CodeType(i) = CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable) Then
                 m_Machine.Images.imglstCodeType.Images.Add(images.GetObject("QRCODE"))
-            ElseIf m_Machine.ParametersValues.CodeType(i) = CODETYPE.MQRCODE(RENRENIAWritingMode.accMode) Then
+            ElseIf m_Machine.ParametersValues.CodeType(i) = CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable) Then
                 m_Machine.Images.imglstCodeType.Images.Add(images.GetObject("MQRCODE"))
             End If
         Next i

@@ -27,11 +27,11 @@ Partial Public MustInherit Class UnitController
         strAnswerExtract = strAnswer.Remove(0, strAnswer.IndexOf("=") + 1)
 
         If (strAnswerExtract = "FF") Then
-            sngCUVersion = CUGeneration.CU5X
+            sngCUVersion = CUGeneration.UC4G
         ElseIf (strAnswerExtract = "0") Then '("SE RETROUVE AVEC UN CU35 ou CU40 soit CUGeneration.CU35")
-            sngCUVersion = CUGeneration.CU3X
-        Else '("SE RETROUVE AVEC UN CU2001, CU2002, CU3001 ou CU3002 soit CUGeneration.CU2X")
-            sngCUVersion = CUGeneration.CU2X
+            sngCUVersion = CUGeneration.UC201
+        Else '("SE RETROUVE AVEC UN CU2001, CU2002, CU3001 ou CU3002 soit CUGeneration.UC200")
+            sngCUVersion = CUGeneration.UC200
 
             'On RECUPERE LE TYPE DE LA MACHINE
             CommunicationPort.ClearInputBuffer()
@@ -69,7 +69,7 @@ Partial Public MustInherit Class UnitController
         Dim N As Integer
 
 
-        If m_Machine.CUGeneration = CUGeneration.RENRENIA Then
+        If m_Machine.CUGeneration = CUGeneration.UC5G Then
             ' RENRENIA text is sent as Unicode without translation.
             Return Buffer
         End If
@@ -180,7 +180,7 @@ Partial Public MustInherit Class UnitController
         End If
 
         Select Case m_Machine.CUGeneration
-            Case CUGeneration.CU2X
+            Case CUGeneration.UC200
                 drVersionBase = GetVersionBase("TLanguages")
 
                 If drVersionBase IsNot Nothing Then
@@ -200,13 +200,13 @@ Partial Public MustInherit Class UnitController
                     Next
                 End If
 
-            Case CUGeneration.RENRENIA
+            Case CUGeneration.UC5G
             Case Else
                 'Rien
         End Select
 
         ' RENRENIA limits are applied after the Select, whatever the version row held.
-        If m_Machine.CUGeneration = CUGeneration.RENRENIA Then
+        If m_Machine.CUGeneration = CUGeneration.UC5G Then
             m_Machine.Block.MaxNumberOfBlocks = 100
             m_Machine.Block.MaxTextLength = 256
 
@@ -654,13 +654,13 @@ Partial Public MustInherit Class UnitController
     Public Overridable Function instrDirection(ByVal strEffect As String) As String
         Select Case strEffect
             ' An effect that matches none of the four cases leaves the result Nothing.
-            Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.SpecificWritingMode)
+            Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 instrDirection = "E"
-            Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.SpecificWritingMode)
+            Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 instrDirection = "F"
-            Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.SpecificWritingMode)
+            Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 instrDirection = "H"
-            Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.SpecificWritingMode)
+            Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 instrDirection = "G"
         End Select
 

@@ -343,7 +343,7 @@ Partial Public MustInherit Class UnitController
             SetInches()
         End If
         ' Marking priority is sent only to UC4 controllers.
-        If m_Machine.CUGeneration = CUGeneration.UC4 Then
+        If m_Machine.CUGeneration = CUGeneration.UC4G Then
             m_CommunicationPort.WriteWithESCAPE_CR(InstrSetMarkingPriority(dtrFileInfo("MarkingPriority")), "", False)
         End If
         If m_Machine.DMC > 0 Then

@@ -245,7 +245,7 @@ Partial Public MustInherit Class UnitController
     Overridable Function colSimulationSequence(ByVal MarkingData As DataTable, ByVal Action As CommonStructure.BlockStep, ByVal Operation As CommonStructure.MachineOperationType, ByVal iBlockNumber As Integer, Optional ByVal FileUnits As String = "mm") As Collection
         Dim colSimulSequence As New Collection
         Select Case Action
-            Case BlockStep.Before_Actions
+            Case BlockStep.StartPosition
                 '･･･/ Read order from sprogramming data table in order to build a collection of command numbers /･･･
                 Dim actionrow As DataRow
                 actionrow = MarkingData.Rows(iBlockNumber)
@@ -353,7 +353,7 @@ Partial Public MustInherit Class UnitController
                         colSimulSequence = colMarkingFileSequence(MarkingData, 999, Operation, FileUnits, iBlockNumber)
                 End Select
             ' Nothing is produced for this step, so an empty collection is returned.
-            Case BlockStep.After_Actions
+            Case BlockStep.EndPosition
         End Select
 
         Return colSimulSequence

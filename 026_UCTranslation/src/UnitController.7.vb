@@ -64,7 +64,7 @@ Partial Public MustInherit Class UnitController
 
         ' Writing and cleaning start and end at the origin: the return is added here and again
         ' before the program end.
-        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
             'Back to origine
             ColInstr.Add(Me.instrBackToOriginFromX)
         End If
@@ -205,7 +205,7 @@ Partial Public MustInherit Class UnitController
 
                         ' In writing and cleaning the strength is sent only when it changed; for
                         ' any other operation force -1 is sent for every block.
-                        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+                        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
                             If Me.LastValues.Stroke <> Convert.ToString(DataRow("STRENGTH")) Then
                                 ColInstr.Add(Me.instrForce(CInt(DataRow("STRENGTH"))))
                             End If
@@ -241,7 +241,7 @@ Partial Public MustInherit Class UnitController
                             ColInstr.Add(Me.instrSize(DataRow("HEIGHT")))
                         End If
 
-                        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+                        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
                             If Me.LastValues.Stroke <> Convert.ToString(DataRow("STRENGTH")) Then
                                 ColInstr.Add(Me.instrForce(CInt(DataRow("STRENGTH"))))
                             End If
@@ -265,7 +265,7 @@ Partial Public MustInherit Class UnitController
                             ColInstr.Add(Me.instrSize(DataRow("HEIGHT")))
                         End If
 
-                        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+                        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
                             If Me.LastValues.Stroke <> Convert.ToString(DataRow("STRENGTH")) Then
                                 ColInstr.Add(Me.instrForce(CInt(DataRow("STRENGTH"))))
                             End If
@@ -310,7 +310,7 @@ Partial Public MustInherit Class UnitController
                             ColInstr.Add(Me.instrSize(DataRow("HEIGHT")))
                         End If
 
-                        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+                        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
                             If Me.LastValues.Stroke <> Convert.ToString(DataRow("STRENGTH")) Then
                                 ColInstr.Add(Me.instrForce(CInt(DataRow("STRENGTH"))))
                             End If
@@ -354,7 +354,7 @@ Partial Public MustInherit Class UnitController
                         ColInstr.Add(Me.instrDelay(DataRow("DELAY")))
 
                     Case CommonStructure.BLOCKTYPE.FIGURE
-                        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+                        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
                             ' FIGURE sends the strength every time, without comparing with
                             ' LastValues.
                             ColInstr.Add(Me.instrForce(DataRow("STRENGTH")))
@@ -414,7 +414,7 @@ Partial Public MustInherit Class UnitController
         Next
 
 
-        If Operation = CommonStructure.MachineOperationType.WRITING Or Operation = CommonStructure.MachineOperationType.NORMALCLEANING Then
+        If Operation = CommonStructure.MachineOperationType.MarkFile Or Operation = CommonStructure.MachineOperationType.MarkBlock Then
             'Back to origine
             ColInstr.Add(Me.instrBackToOriginFromX)
         End If

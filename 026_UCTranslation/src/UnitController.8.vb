@@ -184,9 +184,9 @@ Partial Public MustInherit Class UnitController
             ' segment.
             For iSegmentNumber = 0 To 1
                 If iSegmentNumber = 0 Then
-                    m_colDataToMark = colSimulationSequence(m_tbDataToMark, CommonStructure.BlockStep.SimulationBefore, SimulationType, iBlockNumber, "mm")
+                    m_colDataToMark = colSimulationSequence(m_tbDataToMark, CommonStructure.BlockStep.StartPosition, SimulationType, iBlockNumber, "mm")
                 ElseIf iSegmentNumber = 1 Then
-                    m_colDataToMark = colSimulationSequence(m_tbDataToMark, CommonStructure.BlockStep.SimulationAfter, SimulationType, iBlockNumber, "mm")
+                    m_colDataToMark = colSimulationSequence(m_tbDataToMark, CommonStructure.BlockStep.EndPosition, SimulationType, iBlockNumber, "mm")
                 End If
                 If SendFile(m_colDataToMark) Then
 

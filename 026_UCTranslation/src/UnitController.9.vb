@@ -368,7 +368,7 @@ LectureVarInPcSuivante:
         m_CommunicationPort.WriteWithESCAPE_CR(Me.instrResetDefault(), "", False)
         ' The wait is 5 s over Ethernet and 0.5 s otherwise. The reply is not checked, and the
         ' status is set to acknowledged regardless.
-        m_CommunicationPort.ThreadReadUntilCR(IIf(Me.m_CommunicationPort.CommunicationType = CommonStructure.CommType.Ethernet, 5000, 500))
+        m_CommunicationPort.ThreadReadUntilCR(IIf(Me.m_CommunicationPort.CommunicationType = CommonStructure.CommType.TcpIp, 5000, 500))
         m_CUStatus.strCodeMessage = "MarkingStopAcquited"
     End Sub
 
