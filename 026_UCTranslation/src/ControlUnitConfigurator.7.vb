@@ -56,13 +56,13 @@ Partial Public Class ControlUnitConfigurator
             GetLinesOfTextFileFormat(strTextFile, "!T500WDatabaseProfile:" & dtrFile("DatabaseProfile"), 0)
         End If
 
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.FileBegin, dtrFile, False, False), 0)
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Speed, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BeginHeader, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.Speed, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginHead, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginZ, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.OriginDmc, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.DmcParam, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ZParam, dtrFile, False, False), 0)
 
         ' tbFileVariables is used without a Nothing check, unlike tbFileCounters, so callers must
         ' always pass a table. Rows with an empty value in column 1 are skipped.
@@ -125,8 +125,8 @@ Partial Public Class ControlUnitConfigurator
             End If
         End If
 
-        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.ZParam, dtrFile, False, False), 0)
         GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.EndHeader, dtrFile, False, False), 0)
+        GetLinesOfTextFileFormat(strTextFile, ConstructRENRENIAFunctions(RENRENIAFunctions.BeginMain, dtrFile, False, False), 0)
 
         ' Every emitted block is numbered iBlockCount + 1, so numbering is 1-based. File-level
         ' lines pass 0.

@@ -1,0 +1,222 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports CommonStructure
+Imports UCTranslation
+Imports Xunit
+
+Public Class UCTranslationTests
+
+    ''' <summary>
+    ''' A unit on 127.0.0.1 that answers each command line with what Answer returns for it.
+    ''' </summary>
+    Private Class LoopbackUnit
+        Implements IDisposable
+        Private ReadOnly m_Listener As New TcpListener(IPAddress.Loopback, 0)
+        Private ReadOnly m_Answer As Func(Of String, String)
+        Private m_Client As TcpClient
+        Public ReadOnly Received As New List(Of String)
+
+        Public Sub New(ByVal Answer As Func(Of String, String))
+            m_Answer = Answer
+            m_Listener.Start()
+            Dim t As New Thread(AddressOf Serve)
+            t.IsBackground = True
+            t.Start()
+        End Sub
+
+        Public ReadOnly Property Port As Integer
+            Get
+                Return CType(m_Listener.LocalEndpoint, IPEndPoint).Port
+            End Get
+        End Property
+
+        Private Sub Serve()
+            Try
+                m_Client = m_Listener.AcceptTcpClient()
+                Dim stream As NetworkStream = m_Client.GetStream()
+                Dim line As New Text.StringBuilder
+                Dim b As Integer = stream.ReadByte()
+                While b >= 0
+                    If b = 13 OrElse b = 10 Then
+                        If line.Length > 0 Then
+                            Dim command As String = line.ToString()
+                            line.Clear()
+                            SyncLock Received
+                                Received.Add(command)
+                            End SyncLock
+                            Dim reply As String = m_Answer(command)
+                            If reply IsNot Nothing Then
+                                Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(reply)
+                                stream.Write(bytes, 0, bytes.Length)
+                            End If
+                        End If
+                    Else
+                        line.Append(ChrW(b))
+                    End If
+                    b = stream.ReadByte()
+                End While
+            Catch
+            End Try
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Try
+                If m_Client IsNot Nothing Then m_Client.Close()
+            Catch
+            End Try
+            m_Listener.Stop()
+        End Sub
+    End Class
+
+    Private Shared Function Connect(ByVal unit As LoopbackUnit) As Communication.CTCPIP
+        Dim port As New Communication.CTCPIP
+        Assert.True(port.open("127.0.0.1", unit.Port, False))
+        Return port
+    End Function
+
+    ''' <summary>
+    ''' The answers of a 5G unit: status, information, directory and options; anything else gets
+    ''' the bare prompt.
+    ''' </summary>
+    Private Shared Function Unit5G(ByVal status As String) As Func(Of String, String)
+        Return Function(command As String) As String
+                   Select Case command
+                       Case "st" : Return status & vbCrLf & ">"
+                       Case "gi *" : Return "sn: 4711" & vbCr & "vsoftware: V3.10" & vbCr & "head: M1" & vbCr & ">"
+                       Case "op" : Return "DATAMATRIX" & vbCr & "ETHERNET" & vbCr & ">"
+                       Case Else : Return ">"
+                   End Select
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub GenericUC_StatusAnswerGivesA5GControllerWithTheUnitsInformation()
+        Using unit As New LoopbackUnit(Unit5G("ST 0 0"))
+            Dim port As Communication.CTCPIP = Connect(unit)
+            Dim uc As Uc = Nothing
+            Dim params As New ApplicationParameters
+            params.Units = "mm"
+            Dim generic As New GenericUC(port, uc, params, "mm", "Line 1")
+
+            Assert.IsType(Of ControlUnitConfigurator)(uc)
+            Assert.Equal(CUGeneration.UC5G, uc.m_Machine.CUGeneration)
+            Assert.Equal(CUGeneration.UC5G, port.UCType)
+            Assert.Equal("Line 1", uc.m_Machine.Name)
+            Assert.Equal("4711", uc.m_Machine.Serie)
+            Assert.Equal(3.1F, uc.m_Machine.iVersion)
+            Assert.False(uc.m_Machine.ResetDefault)
+            Assert.True(uc.m_Machine.AvailableOptions.Datamatrix)
+            Assert.False(uc.m_Machine.AvailableOptions.QRCode)
+            Assert.Equal("StatusWaitingForProgrammation", uc.m_CUStatus.strCodeMessage)
+            Assert.Contains("st", unit.Received)
+            Assert.Contains("gi *", unit.Received)
+            port.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GenericUC_ResetStatusMarksTheMachineResetDefault()
+        Using unit As New LoopbackUnit(Unit5G("ST 5 0"))
+            Dim port As Communication.CTCPIP = Connect(unit)
+            Dim uc As UnitController = Nothing
+            Dim generic As New GenericUC(port, uc, New ApplicationParameters, "mm", "")
+
+            Assert.NotNull(uc)
+            Assert.True(uc.m_Machine.ResetDefault)
+            port.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UC5G_BlockToProgramTextAndBack()
+        Dim uc As New UC5G
+        Dim file As DataRow = uc.tbFilesInformations.NewRow()
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        Dim freeText As New Collection
+        freeText.Add("FreeText" & vbLf & "AB-12")
+        Dim text As String = Nothing
+        MethodsProvider.GetStringFromDataCollection(freeText, text)
+        block("TEXT") = text
+        block("X") = "12.5"
+        block("Y") = "7"
+        block("HEIGHT") = "4"
+        block("EFFECT") = Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
+        blocks.Rows.Add(block)
+
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            uc.ConvertToTextFileFormat(file, blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone(), path, False)
+            Dim program As String = IO.File.ReadAllText(path)
+            Assert.Contains("""AB-12""", program)
+
+            Dim fileBack As DataRow = uc.tbFilesInformations.NewRow()
+            Dim blocksBack As DataTable = uc.tbBlocks.Clone()
+            uc.ConvertToDatabaseFormat(path, fileBack, blocksBack, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+
+            Assert.Equal(1, blocksBack.Rows.Count)
+            Dim back As DataRow = blocksBack.Rows(0)
+            Assert.Equal(text, CStr(back("TEXT")))
+            Assert.Equal(12.5, CDbl(back("X")))
+            Assert.Equal(7.0, CDbl(back("Y")))
+            Assert.Equal(4.0, CDbl(back("HEIGHT")))
+            Assert.Equal(BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), CStr(back("BLOCKTYPE")))
+            Assert.Equal(Effect.MIRRORED(RENRENIAWritingMode.HumanReadable), CStr(back("EFFECT")))
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the unlock exchange against a unit that sends challenge and answers reply to every
+    ''' WK line, and gives back the WK lines it received.
+    ''' </summary>
+    Private Shared Function Unlock(ByVal serial As String, ByVal challenge As String, ByVal reply As String, ByRef unlocked As Boolean) As List(Of String)
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           If command = "RK" Then Return challenge & vbCr
+                                           If command.StartsWith("WK") Then Return reply & vbCr
+                                           Return Nothing
+                                       End Function)
+            Dim port As Communication.CTCPIP = Connect(unit)
+            Dim machine As New Machine
+            machine.Units = "mm"
+            machine.Serie = serial
+            Dim uc As New UC4G(machine)
+            uc.m_Machine.Serie = serial
+            uc.m_CommunicationPort = port
+            unlocked = uc.DecodeUC4G()
+            port.Close()
+            SyncLock unit.Received
+                Return unit.Received.Where(Function(c) c.StartsWith("WK")).ToList()
+            End SyncLock
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub UC4G_UnlockAnswerFollowsChallengeAndSerial()
+        Dim unlocked As Boolean
+        Dim first As List(Of String) = Unlock("123456", "AB0123456789CD", "OK", unlocked)
+        Assert.True(unlocked)
+        Assert.Single(first)
+        Assert.Matches("^WK[0-9A-F]+$", first(0))
+
+        Dim again As List(Of String) = Unlock("123456", "AB0123456789CD", "OK", unlocked)
+        Assert.Equal(first(0), again(0))
+
+        Dim otherChallenge As List(Of String) = Unlock("123456", "AB0123456789CE", "OK", unlocked)
+        Assert.NotEqual(first(0), otherChallenge(0))
+
+        Dim otherSerial As List(Of String) = Unlock("123457", "AB0123456789CD", "OK", unlocked)
+        Assert.NotEqual(first(0), otherSerial(0))
+    End Sub
+
+    <Fact>
+    Public Sub UC4G_UnlockRefusedGivesFalseAfterItsRetries()
+        Dim unlocked As Boolean = True
+        Dim tries As List(Of String) = Unlock("123456", "AB0123456789CD", "NO", unlocked)
+        Assert.False(unlocked)
+        Assert.Equal(6, tries.Count)
+    End Sub
+End Class
