@@ -219,4 +219,19 @@ Public Class UCTranslationTests
         Assert.False(unlocked)
         Assert.Equal(6, tries.Count)
     End Sub
+    <Fact>
+    Public Sub Forms_KeyEntryAndTextEntryShowWithTheirResources()
+        Using keyForm As New frmKeyValue("Serial", New String() {"A1", "B2"})
+            keyForm.Show()
+            Assert.Equal("Serial", keyForm.Text)
+            keyForm.Close()
+        End Using
+        Using typeForm As New frmType(8, "Operator", "Batch")
+            typeForm.Show()
+            Assert.Equal("Batch", typeForm.Text)
+            Assert.Equal("OK", typeForm.Controls.Find("btnOk", True)(0).Text)
+            Assert.Equal("Operator", typeForm.Controls.Find("lblV", True)(0).Text)
+            typeForm.Close()
+        End Using
+    End Sub
 End Class
