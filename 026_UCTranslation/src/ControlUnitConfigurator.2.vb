@@ -148,7 +148,7 @@ Partial Public Class ControlUnitConfigurator
 
         'trigo circle
         ReDim m_Machine.ParametersValues.Trigo(1)
-        ' Trigo holds the Even writing-mode form and TrigoHumanReadable the HumanReadable form of
+        ' Trigo holds the Compact writing-mode form and TrigoHumanReadable the HumanReadable form of
         ' the same two values, in the same order. Index i in one matches index i in the other, so
         ' keep both lists aligned when adding a value.
         m_Machine.ParametersValues.Trigo(0) = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact)
@@ -198,7 +198,7 @@ Partial Public Class ControlUnitConfigurator
 
         'DMC Text orientation
         ReDim m_Machine.ParametersValues.DMCTextOrientation(3)
-        ' DMC text orientations use the Even writing mode, unlike most option lists here, which
+        ' DMC text orientations use the Compact writing mode, unlike most option lists here, which
         ' hold HumanReadable text.
         m_Machine.ParametersValues.DMCTextOrientation(0) = DMCTextOrientation.Down(RENRENIAWritingMode.Compact)
         m_Machine.ParametersValues.DMCTextOrientation(1) = DMCTextOrientation.Left(RENRENIAWritingMode.Compact)

@@ -32,7 +32,7 @@ Public Class GenericUC
 
     ''' <summary>
     ''' iId of 100 or more (the default) polls the unit with the "st" status request; a lower iId
-    ''' uses the Generation4 query instead.
+    ''' uses the UC4G generation query instead.
     ''' </summary>
     Public Sub New(ByVal CommunicationPort As GenericCommunication, ByRef UCType As UnitController, ByVal oApplicationParameters As CommonStructure.ApplicationParameters, _
                    Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "", Optional iId As Integer = 100)

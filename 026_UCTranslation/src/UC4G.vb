@@ -2177,7 +2177,7 @@ strBuffer.Substring(0, 3) = "#29" Then
                     End Select
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
-                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.Compact) Then
+                    If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
                     Else
                         tempString = "N"

@@ -29,7 +29,7 @@ Partial Public MustInherit Class UnitController
                     sTemp = ""
                 End If
             Case "BLOCKTYPE"
-                ' Both spellings of each keyword are accepted and stored as the Advanced one.
+                ' Both spellings of each keyword are accepted and stored as the HumanReadable one.
                 ' A value no Case lists falls through unchanged and is still written at the
                 ' end.
                 Select Case sTemp
@@ -130,9 +130,9 @@ Partial Public MustInherit Class UnitController
                     End Select
                     dtr("IMPACTSDOT") = tabPause(1)
                 End If
-            ' BLOCKTYPE, JUSTIFICATION, EFFECT and DATAMATRIXDIRECTION settle on the Advanced
+            ' BLOCKTYPE, JUSTIFICATION, EFFECT and DATAMATRIXDIRECTION settle on the HumanReadable
             ' spelling. This column and the circle, sense, DMC orientation and DMC origin
-            ' columns settle on the Compatibility spelling instead. Both spellings are
+            ' columns settle on the Compact spelling instead. Both spellings are
             ' accepted on input either way.
             Case "CONSTANTSTEP"
                 Select Case sTemp

@@ -41,7 +41,7 @@ Partial Public MustInherit Class UnitController
             strAnswerExtract = strAnswer.Remove(0, strAnswer.IndexOf("=") + 1)
         End If
 
-        ' "FF" and "0" are never empty, so this test can only catch the CU2X branch, where it
+        ' "FF" and "0" are never empty, so this test can only catch the UC200 branch, where it
         ' checks the LE TYPE answer. -9999 tells the caller that no usable answer came back.
         If (strAnswerExtract = "") Then
             'Reponse impossible... Probablement à cause d'un passage en LC ??..
