@@ -234,4 +234,20 @@ Public Class UCTranslationTests
             typeForm.Close()
         End Using
     End Sub
+    <Theory>
+    <InlineData("REV=FF", "", 2)>
+    <InlineData("REV=0", "", 1)>
+    <InlineData("REV=3", "TYPE=CU2001", 0)>
+    <InlineData("REV=3", "TYPE=", -9999)>
+    Public Sub GetCUGeneration_RevisionAnswerGivesTheGenerationGenericUCBuilds(ByVal rev As String, ByVal type As String, ByVal expected As Integer)
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           If command = "LE REV" Then Return rev & vbCr
+                                           If command = "LE TYPE" Then Return type & vbCr
+                                           Return Nothing
+                                       End Function)
+            Dim port As Communication.CTCPIP = Connect(unit)
+            Assert.Equal(expected, UnitController.GetCUGeneration(port))
+            port.Close()
+        End Using
+    End Sub
 End Class
