@@ -132,7 +132,7 @@ Public Class UCDateHourConfiguration
             m_UC.m_CommunicationPort.WriteWithESCAPE_CR("st", "", False)
             str = m_UC.m_CommunicationPort.ThreadReadUntilCR(500)
             If (str.StartsWith("ST ")) Then
-                If (CommonStructure.StatusIO.get_ControlledMode(str) = False) Then
+                If (CommonStructure.StatusIO.ControlledMode(str) = False) Then
                     MsgBox(Globalizer.GetString("CCUNotInControlledMode"), MsgBoxStyle.Exclamation, m_UC.m_Machine.Name)
                     Return (False)
                 End If

@@ -62,10 +62,10 @@ Public Class frmSetRazDatetime
         Me.cmbDays.DataBindings.Add("Visible", Me.rbEveryWeek, "Visible")
         Me.nudWeek.DataBindings.Add("Visible", Me.lblWeek, "Visible")
 
-        ' G3_CV3 has no weekly reset. From version 6.5 the shift radio moves up into the freed
+        ' UC4G has no weekly reset. From version 6.5 the shift radio moves up into the freed
         ' slot; below that version, shift is hidden too.
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.G3_CV3
+            Case CUGeneration.UC4G
                 rbEveryWeek.Visible = False
                 If m_UC.m_Machine.iVersion >= 6.5 Then
                     rbEveryShift.Top = rbEveryWeek.Top
@@ -88,7 +88,7 @@ Public Class frmSetRazDatetime
         Me.lblInput.Text = Globalizer.GetString("Input")
 
         ' Sets the default weekday before the string is loaded. RefreshInterface overrides it for
-        ' a weekly string on G3_CV4. The list needs at least one item, or this assignment throws.
+        ' a weekly string on UC5G. The list needs at least one item, or this assignment throws.
         Me.cmbDays.SelectedIndex = 0
         RefreshInterface()
 
@@ -758,7 +758,7 @@ Public Class frmSetRazDatetime
     Private Sub RefreshInterface()
         FormLoad = True
         Dim mch As Match
-        ' The string must hold at least two comma fields, or lst(1) throws. The G3_CV4 branches
+        ' The string must hold at least two comma fields, or lst(1) throws. The UC5G branches
         ' read up to lst(6), so they need seven fields. A Nothing string throws at Split.
         Dim lst() As String = Me.m_strRAZString.Split(","c)
         ' Cases 1 to 15 are the bit sums, and the month checkbox stays enabled only when bit 1 is
@@ -1004,8 +1004,8 @@ Public Class frmSetRazDatetime
         If mch.Success Then
             Me.rbEveryYear.Checked = True
             Select Case m_UC.m_Machine.CUGeneration
-                Case CUGeneration.G3_CV4
-                    ' On G3_CV4 the fields are read by position: 2 input, 3 month, 4 day, 5 hour,
+                Case CUGeneration.UC5G
+                    ' On UC5G the fields are read by position: 2 input, 3 month, 4 day, 5 hour,
                     ' 6 minute. This is the same order as the arguments passed to
                     ' BuildResetstringValue. Assigning a value outside a control's Minimum to
                     ' Maximum range throws ArgumentOutOfRangeException, for example day 0 into
@@ -1027,7 +1027,7 @@ Public Class frmSetRazDatetime
         If mch.Success Then
             Me.rbEveryMonth.Checked = True
             Select Case m_UC.m_Machine.CUGeneration
-                Case CUGeneration.G3_CV4
+                Case CUGeneration.UC5G
                     Me.nudDay.Value = lst(4)
                     Me.nudHour.Value = lst(5)
                     Me.nudMinute.Value = lst(6)
@@ -1042,9 +1042,9 @@ Public Class frmSetRazDatetime
         mch = Regex.Match(Me.m_strRAZString, m_UC.RazSyntax.EachWeek)
         If mch.Success Then
             Me.rbEveryWeek.Checked = True
-            ' Only G3_CV4 restores the weekly values; other generations keep the defaults.
+            ' Only UC5G restores the weekly values; other generations keep the defaults.
             Select Case m_UC.m_Machine.CUGeneration
-                Case CUGeneration.G3_CV4
+                Case CUGeneration.UC5G
                     ' Inverse of the mapping in btnApply_Click: weekday 0 goes to index 6, and
                     ' weekday 3 goes to index 2.
                     If lst(3) = "0" Then
@@ -1063,7 +1063,7 @@ Public Class frmSetRazDatetime
         If mch.Success Then
             Me.rbEveryDay.Checked = True
             Select Case m_UC.m_Machine.CUGeneration
-                Case CUGeneration.G3_CV4
+                Case CUGeneration.UC5G
                     Me.nudHour.Value = lst(5)
                     Me.nudMinute.Value = lst(6)
                 Case Else
@@ -1080,7 +1080,7 @@ Public Class frmSetRazDatetime
             Me.rbEveryHour.Checked = True
             Me.nudMinute.Enabled = True
             Select Case m_UC.m_Machine.CUGeneration
-                Case CUGeneration.G3_CV4
+                Case CUGeneration.UC5G
                     Me.nudMinute.Value = lst(6)
                 Case Else
                     Me.nudMinute.Value = Convert.ToInt32(mch.Groups(1).Value)

@@ -97,6 +97,10 @@ Public Enum CUGeneration
     CU_RS422
     CUGEN300
     CUGENERATIONXX0
+    OHD
+    BSP
+    PC
+    Rainbow
 End Enum
 
 #End Region
@@ -119,6 +123,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
