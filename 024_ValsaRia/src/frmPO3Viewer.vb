@@ -46,8 +46,8 @@ Public Class frmPO3Viewer
         For Each Character As CCharacter In CurrentFont.Characters
             Dim bmp As New Bitmap(PreviewWidth, PreviewHeight)
             CurrentFont.GetImage(bmp, Character.Unicode_or_ASCII_code)
+            ' The list keeps the picture itself until it is drawn, so it is not disposed here.
             MyImageList.Images.Add(bmp)
-            bmp.Dispose()
             ListView.Items.Add(CStr(Character.Unicode_or_ASCII_code), MyImageList.Images.Count - 1)
         Next
         Me.Cursor = Cursors.Default
