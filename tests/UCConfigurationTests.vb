@@ -165,14 +165,14 @@ Public Class UCConfigurationTests
 
     <Fact>
     Public Sub Shifts_PageReadsTheShiftFileAndWritesItBackWithTheEdits()
-        Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
-        ' The page writes its times as day/month text, as on the units' French systems.
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("fr-FR")
-        Try
-            Dim file As String = Hex("!TEAMS", "T0D0(A,6,14.30,1)", "T1D0(B,14.31,22,1)", "X0(keep)")
-            Using unit As New LoopbackUnit(Function(c) If(c = "GF ""variables.conf"" H", file & vbCr & ">", Nothing))
-                Dim params As ApplicationParameters = Nothing
-                Dim uc As Uc = Connect(unit, params)
+        Dim file As String = Hex("!TEAMS", "T0D0(A,6,14.30,1)", "T1D0(B,14.31,22,1)", "X0(keep)")
+        Using unit As New LoopbackUnit(Function(c) If(c = "GF ""variables.conf"" H", file & vbCr & ">", Nothing))
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+            ' The page writes its times as day/month text, as on the units' French systems.
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("fr-FR")
+            Try
                 Using f As Form = Host(New UCShiftsCodesConfiguration(uc, params))
                     Dim sunday As TableLayoutPanel = Find(Of TableLayoutPanel)(f, "tlpSunday")
                     Dim row0 As CheckBox = CType(sunday.GetControlFromPosition(0, 0), CheckBox)
@@ -199,11 +199,11 @@ Public Class UCConfigurationTests
                     Assert.Equal("X0(keep)", lines(36))
                     f.Close()
                 End Using
-                uc.m_CommunicationPort.Close()
-            End Using
-        Finally
-            Thread.CurrentThread.CurrentCulture = culture
-        End Try
+            Finally
+                Thread.CurrentThread.CurrentCulture = culture
+            End Try
+            uc.m_CommunicationPort.Close()
+        End Using
     End Sub
 
     <Fact>
@@ -321,6 +321,20 @@ Public Class UCConfigurationTests
                 f.Close()
             End Using
             uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CounterReset_5GStringOpensOnItsModeWithTheValuesByPosition()
+        Dim uc As New UC5G
+        uc.m_Machine.CUGeneration = CUGeneration.UC5G
+        ' Reset each day at 08:30: activated, mode 4 (hour), input 0, month 1, day 1, 8, 30.
+        Using dlg As New frmSetRazDatetime(uc, "1,4,0,1,1,8,30,0")
+            dlg.Show()
+            Application.DoEvents()
+            Assert.True(Find(Of RadioButton)(dlg, "rbEveryDay").Checked)
+            Assert.Equal(8D, Find(Of NumericUpDown)(dlg, "nudHour").Value)
+            Assert.Equal(30D, Find(Of NumericUpDown)(dlg, "nudMinute").Value)
+            dlg.Close()
         End Using
     End Sub
 End Class
