@@ -160,8 +160,8 @@ Public Class frmDatabase
 
         'Connects to database (if the exists)
         Select Case (m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider)
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
-                CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
+            Case CommonStructure.DatabaseProviderEnum.Excel
+                CurrentProvider = CommonStructure.DatabaseProviderEnum.Excel
                 tabProviders.SelectedTab = tabExcel
                 txtExcelFile.Text = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath
                 chkFirstRowExcel.Checked = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).IncludeFirstRow
@@ -171,8 +171,8 @@ Public Class frmDatabase
 
                 ConnectExcelDatabase()
 
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
-                CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
+            Case CommonStructure.DatabaseProviderEnum.Access
+                CurrentProvider = CommonStructure.DatabaseProviderEnum.Access
                 tabProviders.SelectedTab = tabAccess
                 txtAccessFile.Text = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath
                 txtUserIDAccess.Text = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).User
@@ -183,8 +183,8 @@ Public Class frmDatabase
 
                 ConnectAccessDatabase()
 
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eText
-                CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eText
+            Case CommonStructure.DatabaseProviderEnum.Text
+                CurrentProvider = CommonStructure.DatabaseProviderEnum.Text
                 tabProviders.SelectedTab = tabText
                 txtTextFolder.Text = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath
                 chkFirstRowText.Checked = m_ApplicationParameters.DatabaseProfiles(iProfileIndex).IncludeFirstRow
@@ -314,16 +314,16 @@ Public Class frmDatabase
 
     Private Sub btnDisplayDatabase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDisplayDatabase.Click
 
-        Dim frmDPrev As frmDatabasePreview = Nothing
+        Dim frmDPrev As frmDisplayDatabase = Nothing
         ' Display is disabled whenever CurrentProvider is 0, which is the only case that leaves
         ' frmDPrev as Nothing.
         Select Case CurrentProvider
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
-                frmDPrev = New frmDatabasePreview(ExcelConnection, cmbExcelTable.Text, False)
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
-                frmDPrev = New frmDatabasePreview(AccessConnection, cmbAccessTable.Text, False)
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eText
-                frmDPrev = New frmDatabasePreview(TextConnection, cmbTextFile.Text, False)
+            Case CommonStructure.DatabaseProviderEnum.Excel
+                frmDPrev = New frmDisplayDatabase(ExcelConnection, cmbExcelTable.Text, False)
+            Case CommonStructure.DatabaseProviderEnum.Access
+                frmDPrev = New frmDisplayDatabase(AccessConnection, cmbAccessTable.Text, False)
+            Case CommonStructure.DatabaseProviderEnum.Text
+                frmDPrev = New frmDisplayDatabase(TextConnection, cmbTextFile.Text, False)
         End Select
         frmDPrev.ShowDialog()
 
@@ -333,7 +333,7 @@ Public Class frmDatabase
     Private Sub btnBrowseTextFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseTextFolder.Click
 
         If FolderBrowserDialogDb.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eText
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.Text
             ' ClearConfigurations keeps the active provider's fields, so the old file list is
             ' removed here.
             cmbTextFile.Items.Clear()
@@ -365,7 +365,7 @@ Public Class frmDatabase
         If OpenFileDialogDb.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
             ' This must precede ClearConfigurations so that the Excel fields are the ones kept.
-            CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.Excel
             ' ClearConfigurations skips the active provider, so its old table list is cleared
             ' here.
             cmbExcelTable.Items.Clear()
@@ -397,7 +397,7 @@ Public Class frmDatabase
         OpenFileDialogDb.Filter = "Access|*.mdb"
         If OpenFileDialogDb.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-            CurrentProvider = CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.Access
             ' ClearConfigurations keeps the active provider's fields, so the old table list is
             ' removed here.
             cmbAccessTable.Items.Clear()
@@ -480,8 +480,8 @@ Public Class frmDatabase
 
         'si on type Excel, on ne prend pas en compte les champs liés à Access (et vise versa...)
         Select Case CurrentProvider
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
-                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProfileStruct.providerEnum.eExcel
+            Case CommonStructure.DatabaseProviderEnum.Excel
+                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProviderEnum.Excel
                 keyProfile.SetValue("Provider", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider)
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath = txtExcelFile.Text
                 keyProfile.SetValue("FilePath", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath)
@@ -489,8 +489,8 @@ Public Class frmDatabase
                 keyProfile.SetValue("IncludeFirstRow", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).IncludeFirstRow)
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Table = cmbExcelTable.Text
                 keyProfile.SetValue("Table", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Table)
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
-                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProfileStruct.providerEnum.eAccess
+            Case CommonStructure.DatabaseProviderEnum.Access
+                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProviderEnum.Access
                 keyProfile.SetValue("Provider", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider)
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath = txtAccessFile.Text
                 keyProfile.SetValue("FilePath", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath)
@@ -508,8 +508,8 @@ Public Class frmDatabase
                     m_ApplicationParameters.DatabaseProfiles(iProfileIndex).StoredUpdatedProcedureName = txtTimeStampSQL.Text
                     keyProfile.SetValue("StoredUpdateProcedureName", txtTimeStampSQL.Text)
                 End If
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eText
-                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProfileStruct.providerEnum.eText
+            Case CommonStructure.DatabaseProviderEnum.Text
+                m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider = CommonStructure.DatabaseProviderEnum.Text
                 keyProfile.SetValue("Provider", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Provider)
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath = txtTextFolder.Text
                 keyProfile.SetValue("FilePath", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FilePath)
@@ -521,7 +521,7 @@ Public Class frmDatabase
                 keyProfile.SetValue("FieldSeparator", m_ApplicationParameters.DatabaseProfiles(iProfileIndex).FieldSeparator)
 
             ' No provider is selected, so the profile is emptied in memory and in the registry.
-            Case CommonStructure.DatabaseProfileStruct.providerEnum.eNone
+            Case CommonStructure.DatabaseProviderEnum.None
                 'Reset settings
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex) = New CommonStructure.DatabaseProfileStruct()
                 ' This matches the default given to a newly added profile.
@@ -759,7 +759,7 @@ Public Class frmDatabase
 
         ' Settings of the provider in CurrentProvider are kept and the other providers are
         ' cleared. Callers therefore set CurrentProvider before calling this.
-        If CurrentProvider <> CommonStructure.DatabaseProfileStruct.providerEnum.eExcel Then
+        If CurrentProvider <> CommonStructure.DatabaseProviderEnum.Excel Then
             txtExcelFile.Text = ""
             gbExcel.Enabled = False
             chkFirstRowExcel.Checked = False
@@ -767,7 +767,7 @@ Public Class frmDatabase
             If (Not ExcelConnection Is Nothing) AndAlso (ExcelConnection.State = ConnectionState.Open) Then ExcelConnection = Nothing
 
         End If
-        If CurrentProvider <> CommonStructure.DatabaseProfileStruct.providerEnum.eAccess Then
+        If CurrentProvider <> CommonStructure.DatabaseProviderEnum.Access Then
             txtAccessFile.Text = ""
             gbAccess.Enabled = False
             ' This resets to the same default user the designer puts in the box.
@@ -776,7 +776,7 @@ Public Class frmDatabase
             cmbAccessTable.Items.Clear()
             If (Not AccessConnection Is Nothing) AndAlso (AccessConnection.State = ConnectionState.Open) Then AccessConnection = Nothing
         End If
-        If CurrentProvider <> CommonStructure.DatabaseProfileStruct.providerEnum.eText Then
+        If CurrentProvider <> CommonStructure.DatabaseProviderEnum.Text Then
             txtTextFolder.Text = ""
             gbText.Enabled = False
             chkFirstRowText.Checked = False

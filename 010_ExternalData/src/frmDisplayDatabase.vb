@@ -18,6 +18,21 @@ Public Class frmDisplayDatabase
         Me.DataView.Table = dtData
     End Sub
 
+    ''' <summary> Shows the table strTable read through the connection (edits only when bEditable). </summary>
+    Public Sub New(ByVal connection As Data.OleDb.OleDbConnection, ByVal strTable As String, ByVal bEditable As Boolean)
+        Me.New(ReadTable(connection, strTable))
+        Me.DataView.AllowEdit = bEditable
+        Me.DataView.AllowNew = bEditable
+        Me.DataView.AllowDelete = bEditable
+    End Sub
+
+    Private Shared Function ReadTable(ByVal connection As Data.OleDb.OleDbConnection, ByVal strTable As String) As DataTable
+        Dim dtData As New DataTable(strTable)
+        Dim adapter As New Data.OleDb.OleDbDataAdapter("Select * From [" & strTable & "]", connection)
+        adapter.Fill(dtData)
+        Return dtData
+    End Function
+
 #End Region
 
     Public Sub SetInterfaceLanguage()

@@ -52,9 +52,9 @@ Public Class frmLogFileConfiguration
         cmbType.SelectedIndex() = m_ApplicationParameters.LogFileConfig.iLogFileType
         txtAccessPath.Text = m_ApplicationParameters.LogFileConfig.strLogFileFolder
 
-        rdbSingleLogFile.Checked = (m_ApplicationParameters.LogFileConfig.iLogFileFrequency = CommonStructure.LogFileFrequency.ONE_SINGLE_LOG_FILE)
+        rdbSingleLogFile.Checked = (m_ApplicationParameters.LogFileConfig.iLogFileFrequency = CommonStructure.LogFileFrequency.OnlyOne)
         txtFilename.Text = m_ApplicationParameters.LogFileConfig.strLogFileName
-        rdbSeveralLogFiles.Checked = (m_ApplicationParameters.LogFileConfig.iLogFileFrequency <> CommonStructure.LogFileFrequency.ONE_SINGLE_LOG_FILE)
+        rdbSeveralLogFiles.Checked = (m_ApplicationParameters.LogFileConfig.iLogFileFrequency <> CommonStructure.LogFileFrequency.OnlyOne)
 
         ' Items are added on every Load, so this form instance must be loaded only once, or the
         ' list doubles.
@@ -66,7 +66,7 @@ Public Class frmLogFileConfiguration
         ' The frequency list is filled just above, so an index can be set. List index is frequency
         ' minus 1: "OneByMonth" at index 1 is stored as 2 in the Apply handler. A single file
         ' still selects index 0, so switching to several files starts at one per year.
-        cmbFrequency.SelectedIndex = IIf(m_ApplicationParameters.LogFileConfig.iLogFileFrequency = CommonStructure.LogFileFrequency.ONE_SINGLE_LOG_FILE, _
+        cmbFrequency.SelectedIndex = IIf(m_ApplicationParameters.LogFileConfig.iLogFileFrequency = CommonStructure.LogFileFrequency.OnlyOne, _
                                                         0, _
                                                         m_ApplicationParameters.LogFileConfig.iLogFileFrequency - 1)
 
@@ -127,7 +127,7 @@ Public Class frmLogFileConfiguration
         m_ApplicationParameters.LogFileConfig.iLogFileType = cmbType.SelectedIndex
         m_ApplicationParameters.LogFileConfig.strLogFileFolder = txtAccessPath.Text
         ' Several files store the list index plus 1, so year 1, month 2, week 3 and day 4.
-        m_ApplicationParameters.LogFileConfig.iLogFileFrequency = IIf(rdbSingleLogFile.Checked, CommonStructure.LogFileFrequency.ONE_SINGLE_LOG_FILE, cmbFrequency.SelectedIndex + 1)
+        m_ApplicationParameters.LogFileConfig.iLogFileFrequency = IIf(rdbSingleLogFile.Checked, CommonStructure.LogFileFrequency.OnlyOne, cmbFrequency.SelectedIndex + 1)
         m_ApplicationParameters.LogFileConfig.strLogFileName = txtFilename.Text
         m_ApplicationParameters.LogFileConfig.cLogFileFieldSeparator = txtFieldSeparator.Text
         ' Variable width is stored as 0, and fixed width as 1 to 128 from nudFixedWidth.
@@ -173,13 +173,13 @@ Public Class frmLogFileConfiguration
 
     Private Sub cmbFrequency_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFrequency.SelectedIndexChanged
         Select Case (cmbFrequency.SelectedIndex + 1)
-            Case CommonStructure.LogFileFrequency.ONE_YEAR
+            Case CommonStructure.LogFileFrequency.OneByYear
                 txtLogFileName.Text = Now.Year.ToString + strLogFileExtension
-            Case CommonStructure.LogFileFrequency.ONE_MONTH
+            Case CommonStructure.LogFileFrequency.OneByMonth
                 txtLogFileName.Text = Now.Year & "-01" & strLogFileExtension & " --> " & Now.Year & "-12" & strLogFileExtension
-            Case CommonStructure.LogFileFrequency.ONE_WEEK
+            Case CommonStructure.LogFileFrequency.OneByWeek
                 txtLogFileName.Text = Now.Year & "-01" & strLogFileExtension & " --> " & Now.Year & "-53" & strLogFileExtension
-            Case CommonStructure.LogFileFrequency.ONE_DAY
+            Case CommonStructure.LogFileFrequency.OneByDay
                 txtLogFileName.Text = Now.Year & "-01" & strLogFileExtension & " --> " & Now.Year & "-366" & strLogFileExtension
         End Select
     End Sub
