@@ -476,7 +476,7 @@ Public Class frmDatabase
         ' The profile subkey must already exist. OpenSubKey returns Nothing for a missing key, and
         ' it is opened writable because values are set on it.
         Dim keyProfile As Microsoft.Win32.RegistryKey = CommonStructure.RegEdit.keyDatabaseProfiles.OpenSubKey(cmbProfile.Text, True)
-        Dim keyKeysUsed As Microsoft.Win32.RegistryKey = keyProfile.OpenSubKey("KeysUsed", True)
+        Dim keyKeysUsed As Microsoft.Win32.RegistryKey = keyProfile.CreateSubKey("KeysUsed")
 
         'si on type Excel, on ne prend pas en compte les champs liés à Access (et vise versa...)
         Select Case CurrentProvider
