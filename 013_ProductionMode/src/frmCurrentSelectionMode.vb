@@ -46,19 +46,19 @@ Public Class frmCurrentSelectionMode
         ' A mode not listed here leaves no radio checked, and OK then falls back to manual
         ' selection.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case SelectionModeEnum.SelectWithManualFileSelection
+            Case SelectionModeEnum.Manual
                 Me.rdbManual.Checked = True
-            Case SelectionModeEnum.SelectByBarcodeReading
+            Case SelectionModeEnum.Barcode
                 Me.rdbBarcode.Checked = True
-            Case SelectionModeEnum.SelectByDataBase
+            Case SelectionModeEnum.Access
                 Me.rdbAccess.Checked = True
-            Case SelectionModeEnum.SelectByExcel
+            Case SelectionModeEnum.Excel
                 Me.rdbExcel.Checked = True
-            Case SelectionModeEnum.SelectByASCII
+            Case SelectionModeEnum.ASCII
                 Me.rdbASCII.Checked = True
-            Case SelectionModeEnum.SelectByIOScan
+            Case SelectionModeEnum.Inputs
                 Me.rdbInputs.Checked = True
-            Case SelectionModeEnum.SelectByFolderScanning
+            Case SelectionModeEnum.FolderScanning
                 Me.rbFolderScanning.Checked = True
         End Select
 
@@ -99,27 +99,27 @@ Public Class frmCurrentSelectionMode
     End Sub
 
     Private Sub btnSettingAccess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingAccess.Click
-        Setting_Click(SelectionModeEnum.SelectByDataBase)
+        Setting_Click(SelectionModeEnum.Access)
     End Sub
 
     Private Sub btnSettingExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingExcel.Click
-        Setting_Click(SelectionModeEnum.SelectByExcel)
+        Setting_Click(SelectionModeEnum.Excel)
     End Sub
 
     Private Sub btnSettingBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingBarcode.Click
-        Setting_Click(SelectionModeEnum.SelectByBarcodeReading)
+        Setting_Click(SelectionModeEnum.Barcode)
     End Sub
 
     Private Sub btnSettingASCII_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingASCII.Click
-        Setting_Click(SelectionModeEnum.SelectByASCII)
+        Setting_Click(SelectionModeEnum.ASCII)
     End Sub
 
     Private Sub btnSettingInputs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingInputs.Click
-        Setting_Click(SelectionModeEnum.SelectByIOScan)
+        Setting_Click(SelectionModeEnum.Inputs)
     End Sub
 
     Private Sub btnSettingFolderScanning_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettingFolderScanning.Click
-        Setting_Click(SelectionModeEnum.SelectByFolderScanning)
+        Setting_Click(SelectionModeEnum.FolderScanning)
     End Sub
 
     ''' <summary>
@@ -145,21 +145,21 @@ Public Class frmCurrentSelectionMode
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
         If Me.rdbAccess.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByDataBase
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Access
         ElseIf Me.rdbExcel.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByExcel
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Excel
         ElseIf Me.rdbBarcode.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByBarcodeReading
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Barcode
         ElseIf Me.rdbASCII.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByASCII
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.ASCII
         ElseIf Me.rdbInputs.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByIOScan
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Inputs
         ElseIf Me.rdbManual.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectWithManualFileSelection
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Manual
         ElseIf Me.rbFolderScanning.Checked Then
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectByFolderScanning
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.FolderScanning
         Else
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.SelectWithManualFileSelection
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.Manual
         End If
         ' The enum is stored by name, e.g. "SelectByExcel", not by number.
         RegEdit.keyProduction.SetValue("SelectionMode", m_ProductionModeConfig.iSelectionMode.ToString)

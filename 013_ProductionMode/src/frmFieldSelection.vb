@@ -37,7 +37,7 @@ Public Class frmFieldSelection
 
         Select Case m_ProductionModeConfig.iSelectionMode
 
-            Case CommonStructure.ProductionMode.Access
+            Case CommonStructure.SelectionModeEnum.Access
                 ' The mask field index must lie within the Access field array. The main field
                 ' shown here is never offered for selection.
                 txtMainField.Text = m_ProductionModeConfig.strAccessFields(m_ProductionModeConfig.iAccessMaskFieldIndex)
@@ -91,7 +91,7 @@ Public Class frmFieldSelection
                 End Select
 
             ' Same steps as for Access, on the Excel field array and indexes.
-            Case CommonStructure.ProductionMode.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 txtMainField.Text = m_ProductionModeConfig.strExcelFields(m_ProductionModeConfig.iExcelMaskFieldIndex)
                 For L As Integer = 0 To m_ProductionModeConfig.strExcelFields.GetUpperBound(0)
                     If m_ProductionModeConfig.strExcelFields(L) <> txtMainField.Text Then lstbFields.Items.Add(m_ProductionModeConfig.strExcelFields(L))
@@ -132,7 +132,7 @@ Public Class frmFieldSelection
                         End If
                 End Select
 
-            Case CommonStructure.ProductionMode.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 txtMainField.Text = m_ProductionModeConfig.strASCIIFields(m_ProductionModeConfig.iASCIIMaskFieldIndex)
                 For L As Integer = 0 To m_ProductionModeConfig.strASCIIFields.GetUpperBound(0)
                     If m_ProductionModeConfig.strASCIIFields(L) <> txtMainField.Text Then lstbFields.Items.Add(m_ProductionModeConfig.strASCIIFields(L))
@@ -161,14 +161,14 @@ Public Class frmFieldSelection
         ' With no item selected, OK still returns DialogResult.OK and leaves FieldIndex unchanged.
         If lstbFields.SelectedIndex <> -1 Then
             Select Case m_ProductionModeConfig.iSelectionMode
-                Case CommonStructure.ProductionMode.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     ' The list holds names, not positions, and the main field is left out, so list
                     ' positions shift against the source. IndexOf maps the chosen name back to its
                     ' first position in the full field array.
                     iFieldIndex = Array.IndexOf(m_ProductionModeConfig.strAccessFields, lstbFields.SelectedItem)
-                Case CommonStructure.ProductionMode.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     iFieldIndex = Array.IndexOf(m_ProductionModeConfig.strExcelFields, lstbFields.SelectedItem)
-                Case CommonStructure.ProductionMode.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     iFieldIndex = Array.IndexOf(m_ProductionModeConfig.strASCIIFields, lstbFields.SelectedItem)
             End Select
         End If

@@ -34,7 +34,7 @@ Public Class frmODBCHistory
         ' A selection mode other than Access or Excel leaves every field empty, and OK then saves
         ' nothing.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case SelectionMode.Access
+            Case SelectionModeEnum.Access
                 'Datenbank Felder
                 Me.txtDatabase.Text = m_ProductionModeConfig.strAccessDatabasePath
                 Me.txtTable.Text = m_ProductionModeConfig.strAccessTableName
@@ -89,7 +89,7 @@ Public Class frmODBCHistory
                     Me.cmbMarkingNumberCurrentCycle.SelectedIndex = 0
                 End If
 
-            Case SelectionMode.Excel
+            Case SelectionModeEnum.Excel
                 'Datenbank Felder
                 Me.txtDatabase.Text = m_ProductionModeConfig.strExcelFilePath
                 Me.txtTable.Text = m_ProductionModeConfig.strExcelTableName
@@ -150,7 +150,7 @@ Public Class frmODBCHistory
 
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case SelectionMode.Access
+            Case SelectionModeEnum.Access
                 'Datum und Zeit
                 If chkDateTimeMarking.Checked Then
                     ' The drop-down list allows only listed names, so IndexOf maps the name back
@@ -179,7 +179,7 @@ Public Class frmODBCHistory
                 End If
                 RegEdit.keyProductionAccess.SetValue("HistoryMarkingNumberFieldIndex", m_ProductionModeConfig.iAccessMarkingNumberFieldIndex)
 
-            Case SelectionMode.Excel
+            Case SelectionModeEnum.Excel
                 'Datum und Zeit
                 If chkDateTimeMarking.Checked Then
                     m_ProductionModeConfig.iExcelDateTimeFieldIndex = Array.IndexOf(m_ProductionModeConfig.strExcelFields, cmbDateTimeMarking.Text)
@@ -220,11 +220,11 @@ Public Class frmODBCHistory
 	Private Sub chkDateTimeMarking_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDateTimeMarking.CheckedChanged
 		If chkDateTimeMarking.Checked = True Then
 			Select Case m_ProductionModeConfig.iSelectionMode
-				Case SelectionMode.Access
+				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessDateTimeFieldIndex <> -1 Then
 						Me.cmbDateTimeMarking.SelectedIndex = m_ProductionModeConfig.iAccessDateTimeFieldIndex
 					End If
-				Case SelectionMode.Excel
+				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelDateTimeFieldIndex <> -1 Then
 						Me.cmbDateTimeMarking.SelectedIndex = m_ProductionModeConfig.iExcelDateTimeFieldIndex
 					End If
@@ -239,11 +239,11 @@ Public Class frmODBCHistory
 	Private Sub chkFilenameMarkedFile_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilenameMarkedFile.CheckedChanged
 		If chkFilenameMarkedFile.Checked = True Then
 			Select Case m_ProductionModeConfig.iSelectionMode
-				Case SelectionMode.Access
+				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessMarkingFilenameFieldIndex <> -1 Then
 						Me.cmbFilenameMarkedFile.SelectedIndex = m_ProductionModeConfig.iAccessMarkingFilenameFieldIndex
 					End If
-				Case SelectionMode.Excel
+				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelMarkingFilenameFieldIndex <> -1 Then
 						Me.cmbFilenameMarkedFile.SelectedIndex = m_ProductionModeConfig.iExcelMarkingFilenameFieldIndex
 					End If
@@ -258,11 +258,11 @@ Public Class frmODBCHistory
 	Private Sub chkMarkingNumberCurrentCycle_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMarkingNumberCurrentCycle.CheckedChanged
 		If chkMarkingNumberCurrentCycle.Checked = True Then
 			Select Case m_ProductionModeConfig.iSelectionMode
-				Case SelectionMode.Access
+				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessMarkingNumberFieldIndex <> -1 Then
 						Me.cmbMarkingNumberCurrentCycle.SelectedIndex = m_ProductionModeConfig.iAccessMarkingNumberFieldIndex
 					End If
-				Case SelectionMode.Excel
+				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelMarkingNumberFieldIndex <> -1 Then
 						Me.cmbMarkingNumberCurrentCycle.SelectedIndex = m_ProductionModeConfig.iExcelMarkingNumberFieldIndex
 					End If

@@ -53,7 +53,7 @@ Public Class frmRecordsSelection
         Dim MyDataAdapter As New OleDb.OleDbDataAdapter
 
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smAccessDB
+            Case CommonStructure.SelectionModeEnum.Access
 
                 ' Reset drops columns as well as rows, so the grid's column count reflects only
                 ' this query.
@@ -92,7 +92,7 @@ Public Class frmRecordsSelection
                     Next
                 Next
 
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smExcelFile
+            Case CommonStructure.SelectionModeEnum.Excel
 
                 MyDataTable.Reset()
                 ' OLE DB addresses a worksheet as its name followed by "$", and the brackets allow
@@ -125,7 +125,7 @@ Public Class frmRecordsSelection
                     Next
                 Next
 
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smASCIIFile
+            Case CommonStructure.SelectionModeEnum.ASCII
 
                 ' Without a header, the first line of the file is still shown in grid row 0, and
                 ' record numbers still count from row 1.
@@ -176,7 +176,7 @@ Public Class frmRecordsSelection
     Private Sub SetRecordsColor()
 
         Select Case Me.m_ProductionModeConfig.iSelectionMode
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smAccessDB
+            Case CommonStructure.SelectionModeEnum.Access
 
                 If Me.m_ProductionModeConfig.strAccessFreeSelectionRecords <> "" Then
                     ' An empty setting leaves every row at the default colour.
@@ -203,7 +203,7 @@ Public Class frmRecordsSelection
                     Next
                 End If
 
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smExcelFile
+            Case CommonStructure.SelectionModeEnum.Excel
 
                 If Me.m_ProductionModeConfig.strExcelFreeSelectionRecords <> "" Then
                     Dim tabRecords() As String = Me.m_ProductionModeConfig.strExcelFreeSelectionRecords.Split(New String() {","}, StringSplitOptions.None)
@@ -227,7 +227,7 @@ Public Class frmRecordsSelection
                     Next
                 End If
 
-            Case CommonStructure.ProductionModeConfiguration.eSelectionMode.smASCIIFile
+            Case CommonStructure.SelectionModeEnum.ASCII
 
                 If Me.m_ProductionModeConfig.strASCIIFreeSelectionRecords <> "" Then
                     Dim tabRecords() As String = Me.m_ProductionModeConfig.strASCIIFreeSelectionRecords.Split(New String() {","}, StringSplitOptions.None)

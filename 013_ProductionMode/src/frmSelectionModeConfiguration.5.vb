@@ -428,7 +428,7 @@ Partial Public Class frmSelectionModeConfiguration
             RegEdit.keyProductionByFolderScanning.SetValue("FolderPath", m_ProductionModeConfig.strFolderPath)
 
             'Files selection order
-            m_ProductionModeConfig.iFolderSelectionOrder = IIf(Me.rdbNewerToOlder.Checked, ProductionByFolderSelectionOrderEnum.Newer_To_Older, IIf(Me.rdbOlderToNewer.Checked, ProductionByFolderSelectionOrderEnum.Older_To_Newer, IIf(Me.rdbAZ.Checked, ProductionByFolderSelectionOrderEnum.AZ, ProductionByFolderSelectionOrderEnum.ZA)))
+            m_ProductionModeConfig.iFolderSelectionOrder = IIf(Me.rdbNewerToOlder.Checked, ProductionByFolderSelectionOrderEnum.NewerToOlder, IIf(Me.rdbOlderToNewer.Checked, ProductionByFolderSelectionOrderEnum.OlderToNewer, IIf(Me.rdbAZ.Checked, ProductionByFolderSelectionOrderEnum.AZ, ProductionByFolderSelectionOrderEnum.ZA)))
             ' The nested IIf falls back to ZA when none of the other three order buttons is
             ' checked. IIf evaluates every branch, which costs nothing here because each branch is
             ' a constant.

@@ -55,7 +55,7 @@ Partial Class frmSelectionModeConfiguration
                 MainTab.TabPages.Remove(tabExcel)
                 MainTab.TabPages.Remove(tabASCII)
                 MainTab.TabPages.Remove(tabInputs)
-            Case CommonStructure.SelectionModeEnum.StaticInputs
+            Case CommonStructure.SelectionModeEnum.Inputs
                 MainTab.TabPages.Remove(tabAccess)
                 MainTab.TabPages.Remove(tabExcel)
                 MainTab.TabPages.Remove(tabASCII)

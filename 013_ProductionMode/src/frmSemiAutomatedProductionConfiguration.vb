@@ -26,29 +26,29 @@ Public Class frmSemiAutomatedProductionConfiguration
         ' False checks none of its siblings, so when the stored value is shutdown, or matches no
         ' option, the designer defaults (shutdown, password input) stay checked.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case CommonStructure.SelectionBy.DataBase
-                rdbHoldInputNextPO.Checked = (m_ProductionModeConfig.iAccessPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.eHoldInputNextPO)
-                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox)
-                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)
+            Case CommonStructure.SelectionModeEnum.Access
+                rdbHoldInputNextPO.Checked = (m_ProductionModeConfig.iAccessPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.HoldInputNextPO)
+                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox)
+                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)
 
-                rdbIgnoreRecordsWithDuplicate.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eIgnoreRecordsWithDuplicate)
-                rdbAllowMarkingAfterValidationRequest.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterValidationRequest)
-                rdbAllowMarkingAfterPasswordInput.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterPasswordInput)
-            Case CommonStructure.SelectionBy.Excel
-                rdbHoldInputNextPO.Checked = (m_ProductionModeConfig.iExcelPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.eHoldInputNextPO)
-                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox)
-                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)
+                rdbIgnoreRecordsWithDuplicate.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore)
+                rdbAllowMarkingAfterValidationRequest.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest)
+                rdbAllowMarkingAfterPasswordInput.Checked = (m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput)
+            Case CommonStructure.SelectionModeEnum.Excel
+                rdbHoldInputNextPO.Checked = (m_ProductionModeConfig.iExcelPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.HoldInputNextPO)
+                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox)
+                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)
 
-                rdbIgnoreRecordsWithDuplicate.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eIgnoreRecordsWithDuplicate)
-                rdbAllowMarkingAfterValidationRequest.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterValidationRequest)
-                rdbAllowMarkingAfterPasswordInput.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterPasswordInput)
+                rdbIgnoreRecordsWithDuplicate.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore)
+                rdbAllowMarkingAfterValidationRequest.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest)
+                rdbAllowMarkingAfterPasswordInput.Checked = (m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput)
             ' Text-file sources keep only the free-selection setting, so the other two groups are
             ' hidden and their values are neither shown nor saved.
-            Case CommonStructure.SelectionBy.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 gbProductionByPO.Visible = False
                 gbProductionWithDuplicateChecking.Visible = False
-                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox)
-                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)
+                rdbDisplayRecordsSelectionBox.Checked = (m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox)
+                rdbAutomaticReinitializationOfSelection.Checked = (m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration = CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)
 
         End Select
     End Sub
@@ -56,10 +56,10 @@ Public Class frmSemiAutomatedProductionConfiguration
         ' A selection mode outside these three cases saves nothing, yet the dialog still returns
         ' OK.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case CommonStructure.SelectionBy.DataBase
+            Case CommonStructure.SelectionModeEnum.Access
                 m_ProductionModeConfig.iAccessPOProductionConfiguration = CInt(IIf(rdbAutomaticShutdownProductionPO.Checked, _
-                                                                                             CommonStructure.ProductionByPOConfigurationEnum.eAutomaticShutdownProduction, _
-                                                                                             CommonStructure.ProductionByPOConfigurationEnum.eHoldInputNextPO))
+                                                                                             CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown, _
+                                                                                             CommonStructure.ProductionByPOConfigurationEnum.HoldInputNextPO))
 
 
                 ' Only the shutdown and selection-box buttons are tested. When neither is checked,
@@ -67,19 +67,19 @@ Public Class frmSemiAutomatedProductionConfiguration
                 ' IIf evaluates every argument, which does no harm here because all of them are
                 ' enum constants.
                 m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration = CInt(IIf(rdbAutomaticShutdownProductionFS.Checked, _
-                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticShutdownProduction, _
+                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticShutdown, _
                                                                                       IIf(rdbDisplayRecordsSelectionBox.Checked, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)))
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox, _
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)))
 
 
                 ' Password input is stored when neither of the other two buttons is checked, which
                 ' matches the designer default.
                 m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration = CInt(IIf(rdbIgnoreRecordsWithDuplicate.Checked, _
-                                                                                   CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eIgnoreRecordsWithDuplicate, _
+                                                                                   CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore, _
                                                                                    IIf(rdbAllowMarkingAfterValidationRequest.Checked, _
-                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterValidationRequest, _
-                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterPasswordInput)))
+                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest, _
+                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput)))
 
                 ' Each field is assigned before its registry value is written. If a write throws,
                 ' the configuration already holds the new choice, later values are not written,
@@ -87,36 +87,36 @@ Public Class frmSemiAutomatedProductionConfiguration
                 CommonStructure.RegEdit.keyProductionAccess.SetValue("POProductionConfig", m_ProductionModeConfig.iAccessPOProductionConfiguration)
                 CommonStructure.RegEdit.keyProductionAccess.SetValue("FreeSelectionProductionConfig", m_ProductionModeConfig.iAccessFreeSelectionProductionConfiguration)
                 CommonStructure.RegEdit.keyProductionAccess.SetValue("DuplicateCheckingProductionConfig", m_ProductionModeConfig.iAccessDuplicateCheckingProductionConfiguration)
-            Case CommonStructure.SelectionBy.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 m_ProductionModeConfig.iExcelPOProductionConfiguration = CInt(IIf(rdbAutomaticShutdownProductionPO.Checked, _
-                                                                                             CommonStructure.ProductionByPOConfigurationEnum.eAutomaticShutdownProduction, _
-                                                                                             CommonStructure.ProductionByPOConfigurationEnum.eHoldInputNextPO))
+                                                                                             CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown, _
+                                                                                             CommonStructure.ProductionByPOConfigurationEnum.HoldInputNextPO))
 
 
                 m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration = CInt(IIf(rdbAutomaticShutdownProductionFS.Checked, _
-                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticShutdownProduction, _
+                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticShutdown, _
                                                                                       IIf(rdbDisplayRecordsSelectionBox.Checked, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)))
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox, _
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)))
 
 
                 m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration = CInt(IIf(rdbIgnoreRecordsWithDuplicate.Checked, _
-                                                                                   CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eIgnoreRecordsWithDuplicate, _
+                                                                                   CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore, _
                                                                                    IIf(rdbAllowMarkingAfterValidationRequest.Checked, _
-                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterValidationRequest, _
-                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.eAllowMarkingOfDataItemsAfterPasswordInput)))
+                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest, _
+                                                                                       CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput)))
 
                 ' These are the same value names as under the database key; only the key tells the
                 ' data sources apart.
                 CommonStructure.RegEdit.keyProductionExcel.SetValue("POProductionConfig", m_ProductionModeConfig.iExcelPOProductionConfiguration)
                 CommonStructure.RegEdit.keyProductionExcel.SetValue("FreeSelectionProductionConfig", m_ProductionModeConfig.iExcelFreeSelectionProductionConfiguration)
                 CommonStructure.RegEdit.keyProductionExcel.SetValue("DuplicateCheckingProductionConfig", m_ProductionModeConfig.iExcelDuplicateCheckingProductionConfiguration)
-            Case CommonStructure.SelectionBy.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration = CInt(IIf(rdbAutomaticShutdownProductionFS.Checked, _
-                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticShutdownProduction, _
+                                                                                      CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticShutdown, _
                                                                                       IIf(rdbDisplayRecordsSelectionBox.Checked, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eDisplayRecordsSelectionBox, _
-                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.eAutomaticReinitializationOfSelection)))
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox, _
+                                                                                          CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection)))
                 CommonStructure.RegEdit.keyProductionASCII.SetValue("FreeSelectionProductionConfig", m_ProductionModeConfig.iASCIIFreeSelectionProductionConfiguration)
         End Select
         ' The caller reads DialogResult to tell whether the settings were saved.

@@ -105,22 +105,22 @@ Public Class frmWaitingData
         ' the stop button.
         Select Case (m_ProductionModeConfig.iSelectionMode)
 
-            Case CommonStructure.PRODMODE_SELECTION.ACCESS
+            Case CommonStructure.SelectionModeEnum.ACCESS
                 WaitingForAccessRecord()
 
-            Case CommonStructure.PRODMODE_SELECTION.EXCEL
+            Case CommonStructure.SelectionModeEnum.EXCEL
                 WaitingForExcelRecord()
 
-            Case CommonStructure.PRODMODE_SELECTION.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 WaitingForASCIIRecord()
 
-            Case CommonStructure.PRODMODE_SELECTION.BARCODE
+            Case CommonStructure.SelectionModeEnum.BARCODE
                 WaitingForBarcode()
 
-            Case CommonStructure.PRODMODE_SELECTION.INPUTS
+            Case CommonStructure.SelectionModeEnum.INPUTS
                 WaitingForInputs()
 
-            Case CommonStructure.PRODMODE_SELECTION.FOLDER_SCANNING
+            Case CommonStructure.SelectionModeEnum.FolderScanning
                 WaitingForFileInFolder()
 
         End Select
@@ -488,15 +488,15 @@ Public Class frmWaitingData
 
         Select Case m_ProductionModeConfig.iFolderSelectionOrder
 
-            Case CommonStructure.PRODMODE_FILESELECTION.TOP
-                ' TOP and BOTTOM take the first or last entry returned by Directory.GetFiles,
+            Case CommonStructure.ProductionByFolderSelectionOrderEnum.AZ
+                ' AZ and ZA take the first or last entry returned by Directory.GetFiles,
                 ' whose order is not guaranteed.
                 m_ProductionModeConfig.strFolderScanningWorkingFilePath = strFiles(0)
 
-            Case CommonStructure.PRODMODE_FILESELECTION.BOTTOM
+            Case CommonStructure.ProductionByFolderSelectionOrderEnum.ZA
                 m_ProductionModeConfig.strFolderScanningWorkingFilePath = strFiles(strFiles.GetUpperBound(0))
 
-            Case CommonStructure.PRODMODE_FILESELECTION.ASCENDING_DATE, CommonStructure.PRODMODE_FILESELECTION.DESCENDING_DATE
+            Case CommonStructure.ProductionByFolderSelectionOrderEnum.NewerToOlder, CommonStructure.ProductionByFolderSelectionOrderEnum.OlderToNewer
                 Dim dLastWriteTime, dLastWriteTimeCpt As Date
                 Dim List As New List(Of String)
 
@@ -525,9 +525,9 @@ Public Class frmWaitingData
 
                 Next i
 
-                ' The list is oldest first, so DESCENDING_DATE takes the oldest file and
-                ' ASCENDING_DATE the newest.
-                If (m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.PRODMODE_FILESELECTION.DESCENDING_DATE) Then
+                ' The list is oldest first, so OlderToNewer takes the oldest file and
+                ' NewerToOlder the newest.
+                If (m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.ProductionByFolderSelectionOrderEnum.OlderToNewer) Then
                     m_ProductionModeConfig.strFolderScanningWorkingFilePath = List(0)
                 Else
                     m_ProductionModeConfig.strFolderScanningWorkingFilePath = List(List.Count - 1)
@@ -595,8 +595,8 @@ Public Class frmWaitingData
 
     Private Sub btnStopProductionMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStopProductionMode.Click
         ' bExit is checked only by the barcode and folder loops, so only those modes set it.
-        If (m_ProductionModeConfig.iSelectionMode = CommonStructure.PRODMODE_SELECTION.BARCODE OrElse _
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.PRODMODE_SELECTION.FOLDER_SCANNING) Then
+        If (m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.BARCODE OrElse _
+            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.FolderScanning) Then
             bExit = True
         End If
 

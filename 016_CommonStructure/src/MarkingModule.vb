@@ -39,6 +39,7 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
+    None = -1
 End Enum
 
 ''' <summary>
