@@ -13,11 +13,12 @@ Partial Public Class frmSelectionModeConfiguration
 
     Private Sub frmSelectionModeConfiguration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetInterfaceLanguage()
-        ' The order None, Even, Odd must stay as is. LoadTabBarcode uses the stored parity
-        ' directly as the index into this list, and a value outside 0..2 throws.
+        ' The order None, Odd, Even is the serial link's parity code (0, 1, 2). LoadTabBarcode
+        ' uses the stored parity directly as the index into this list, and a value outside 0..2
+        ' throws.
         cmbParity.Items.Add(Globalizer.GetString("None"))
-        cmbParity.Items.Add(Globalizer.GetString("Even"))
         cmbParity.Items.Add(Globalizer.GetString("Odd"))
+        cmbParity.Items.Add(Globalizer.GetString("Even"))
 
         ' Each character range box is enabled only while its partial-range option is checked.
         ' These bindings exist before the tabs load, so the loaded radio states drive them at

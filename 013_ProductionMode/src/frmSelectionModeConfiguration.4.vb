@@ -202,11 +202,11 @@ Partial Public Class frmSelectionModeConfiguration
         ' locked.
         If chkFolderASCIICR.Checked = True Then
             cmbFolderASCIISeparator.Enabled = False
-            chkHeaderASCIIFile.Checked = False
-            chkHeaderASCIIFile.Enabled = False
+            chkFolderASCIIHeader.Checked = False
+            chkFolderASCIIHeader.Enabled = False
         Else
             cmbFolderASCIISeparator.Enabled = True
-            chkHeaderASCIIFile.Enabled = True
+            chkFolderASCIIHeader.Enabled = True
         End If
     End Sub
 

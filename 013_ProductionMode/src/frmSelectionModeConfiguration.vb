@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmSelectionModeConfiguration
     Inherits System.Windows.Forms.Form
 
-    Private Globalizer As CGlobalize
+    Private Globalizer As New CGlobalize
     Private m_ProductionModeConfig As ProductionModeConfiguration
     ''' <summary>
     ''' Not declared WithEvents, so no Handles clause can bind to this dialog's events; any event
