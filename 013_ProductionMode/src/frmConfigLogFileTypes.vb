@@ -104,4 +104,17 @@ Public Class frmConfigLogFileTypes
         DialogResult = Windows.Forms.DialogResult.Cancel
         Close()
     End Sub
+
+    ''' <summary>
+    ''' The folder boxes are read-only, so a log folder is chosen only through these buttons.
+    ''' </summary>
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseASCII.Click, btnBrowseExcel.Click
+        Dim txtPath As TextBox = CType(IIf(sender Is btnBrowseASCII, txtASCIIAccessPath, txtExcelAccessPath), TextBox)
+        Dim FileBrowser As New FolderBrowserDialog
+        FileBrowser.SelectedPath = txtPath.Text
+        If FileBrowser.ShowDialog = DialogResult.OK Then
+            txtPath.Text = FileBrowser.SelectedPath
+        End If
+        FileBrowser.Dispose()
+    End Sub
 End Class
