@@ -304,6 +304,14 @@ Public Class frmEditLogo
         If Screen.PrimaryScreen.Bounds.Size.Width < 1280 Then
             RearrangeMainToolbarButtons()
         End If
+        DongleLO3EditorThread = New System.Threading.Thread(AddressOf ReadDongleLO3EditorContinuous)
+        DongleLO3EditorThread.Priority = System.Threading.ThreadPriority.Lowest
+        DongleLO3EditorThread.IsBackground = True
+        DongleLO3EditorThread.Start()
+    End Sub
+
+    Private Sub frmEditLogo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If Not DongleLO3EditorThread Is Nothing Then DongleLO3EditorThread.Abort()
     End Sub
 
     Private Sub RearrangeMainToolbarButtons()
@@ -527,7 +535,7 @@ Public Class frmEditLogo
     End Sub
 
     Private Sub chlClose_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlClose.CheckedChanged
-        CtrlLogoEditor1.CloseContours = chlClose.Checked
+        CtrlLogoEditor1.LockLastAndFirstPoints = chlClose.Checked
     End Sub
 
     Private Sub rdbLo3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbLo3.CheckedChanged
@@ -568,7 +576,7 @@ Public Class frmEditLogo
                 End If
             End If
 
-            ManageInterfaceAccess(True)
+            ManageInterfaceAccess(bDonglePresent)
 
         End While
     End Sub
@@ -1375,7 +1383,7 @@ Public Class frmEditLogo
 #Region "SELECTION"
     Private Sub btnSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelection.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.[Select])
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.Selection)
         End If
     End Sub
 #End Region
@@ -1383,7 +1391,7 @@ Public Class frmEditLogo
 #Region "INSERT"
     Private Sub btnInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInsert.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.InsertPoint)
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.InsertPoints)
         End If
     End Sub
 #End Region
@@ -1392,7 +1400,7 @@ Public Class frmEditLogo
 #Region "ADD POINT"
     Private Sub btnAddPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddPoint.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.AddToPath)
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.AddPoints)
         End If
     End Sub
 #End Region
@@ -1400,7 +1408,7 @@ Public Class frmEditLogo
 #Region "RECTANGLE"
     Private Sub btnRect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRect.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.RECTANGLE)
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.InsertRect)
         End If
     End Sub
 #End Region
@@ -1408,7 +1416,7 @@ Public Class frmEditLogo
 #Region "ELLIPSE"
     Private Sub btnEllipse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEllipse.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.ELLIPSE)
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.InsertEllipse)
         End If
     End Sub
 #End Region
@@ -1416,7 +1424,7 @@ Public Class frmEditLogo
 #Region "FOREEHAND FREE PEN"
     Private Sub btnFreePen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFreePen.Click
         If Not CtrlLogoEditor1 Is Nothing Then
-            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.FREEPEN)
+            CtrlLogoEditor1.ChangeTool(TFDrawingEditor.CtrlDrawingEditor.CTools.FreePen)
         End If
     End Sub
 #End Region

@@ -87,6 +87,8 @@ Public Enum CUGeneration
     UC4G = 2
     UC5G = 3
     UC6G = 4
+    V3
+    YAXIS
 End Enum
 
 #End Region
