@@ -1,0 +1,94 @@
+Imports TFLogo
+Imports Xunit
+
+Public Class ZenvaRixTests
+    Private Shared Function NewFolder() As String
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "ZenvaRixTests" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Return strFolder
+    End Function
+
+    ' The editor as frmEditLogo builds it when a logo is opened (InitForm), then loaded.
+    Private Shared Function EditorWith(ByVal strLogo As String) As ZenvaRix.frmEditLogo
+        Dim f As New ZenvaRix.frmEditLogo(False)
+        f.CtrlLogoEditor1 = New ZenvaRix.CtrlLogoEditor
+        f.Controls.Add(f.CtrlLogoEditor1)
+        f.LoadLogo(strLogo)
+        Return f
+    End Function
+
+    Private Shared Function Points(ByVal Contours As Collection) As String
+        Dim s As New Text.StringBuilder
+        For Each Contour As Collection In Contours
+            For Each p As Point In Contour
+                s.Append(p.X & "," & p.Y & " ")
+            Next
+            s.Append("|")
+        Next
+        Return s.ToString()
+    End Function
+
+    <Fact>
+    Public Sub EditLogo_OpenedAsTheProgramOpensIt_ShowsTheConverterWithItsImages()
+        Dim f As New ZenvaRix.frmEditLogo(False)
+        f.Show()
+        Application.DoEvents()
+        Assert.StartsWith("LO3 Converter - v3.00", f.Text)
+        Dim toolbar As ToolStrip = DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip)
+        Assert.NotNull(toolbar.Items("btnOpen").Image)
+        f.Close()
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PltConvertedToLo3_KeepsItsContoursAndName()
+        Dim strFolder As String = NewFolder()
+        Try
+            Dim strPlt As String = IO.Path.Combine(strFolder, "square.plt")
+            IO.File.WriteAllText(strPlt, "IN;" & vbCrLf & "SP1;" & vbCrLf & "PU0 0;" & vbCrLf & "PD100 0;" & vbCrLf & "PD100 50;" & vbCrLf & "PD0 50;" & vbCrLf & "PU20 10;" & vbCrLf & "PD30 20;" & vbCrLf & "SP0;" & vbCrLf)
+            Dim Plt As New CPlt
+            Assert.True(Plt.Load(strPlt))
+
+            Dim f As ZenvaRix.frmEditLogo = EditorWith(strPlt)
+            Dim Lo3 As New CLO3
+            f.CtrlLogoEditor1.ExportLogoLO3(Lo3)
+            Dim strLo3 As String = IO.Path.Combine(strFolder, "square.lo3")
+            Assert.True(Lo3.SaveAs(strLo3, "square", False, False))
+            f.Dispose()
+
+            Dim Saved As New CLO3
+            Assert.True(Saved.Load(strLo3))
+            Assert.Equal(Points(Plt.Contours), Points(Saved.Contours))
+            Assert.Equal("square", CLO3.GetLogoName(strLo3))
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Lo3_SavedUnderANewName_WritesTheSameLogo()
+        Dim strFolder As String = NewFolder()
+        Try
+            Dim strPlt As String = IO.Path.Combine(strFolder, "l.plt")
+            IO.File.WriteAllText(strPlt, "PU0 0;" & vbCrLf & "PD40 0;" & vbCrLf & "PD40 90;" & vbCrLf)
+            Dim Plt As New CPlt
+            Plt.Load(strPlt)
+            Dim Original As New CLO3
+            Original.Contours = Plt.Contours
+            Original.Loaded = True
+            Dim strLo3 As String = IO.Path.Combine(strFolder, "l.lo3")
+            Assert.True(Original.SaveAs(strLo3, "l"))
+
+            Dim f As ZenvaRix.frmEditLogo = EditorWith(strLo3)
+            DirectCast(f.Controls.Find("txtLogoName", True)(0), TextBox).Text = "copy"
+            DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip).Items("btnSave").PerformClick()
+            f.Dispose()
+
+            Dim Saved As New CLO3
+            Assert.True(Saved.Load(IO.Path.Combine(strFolder, "copy.lo3")))
+            Assert.Equal(Points(Plt.Contours), Points(Saved.Contours))
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
+End Class
