@@ -2,6 +2,7 @@ Imports CommonStructure
 Imports Microsoft.Win32
 Imports Xunit
 
+<Collection("Registry")>
 Public Class VirtualCUTests
     ' The shipped fonts and logos land in the output beside the tests, as they do beside the program.
     Private Shared ReadOnly DataPath As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
@@ -17,7 +18,7 @@ Public Class VirtualCUTests
     ' A model written as the program's start writes its models, naming every shipped font and logo.
     Private Shared Sub WithModel(ByVal test As Action)
         RegEdit.keyMachines = Registry.CurrentUser.CreateSubKey("Software\VirtualCUTests\Machines")
-        Dim key As RegistryKey = RegEdit.keyMachines.CreateSubKey("Impact p")
+        Dim key As RegistryKey = RegEdit.keyMachines.CreateSubKey("impact p")
         key.SetValue("XPath", 100)
         key.SetValue("YPath", 120)
         key.SetValue("EM", False)
@@ -49,11 +50,11 @@ Public Class VirtualCUTests
         WithModel(Sub()
                       Dim f As New VirtualCU.frmNoConnections(Parameters(), "No connection")
                       Dim list As ListView = Find(Of ListView)(f, "lvVirtualMachines")
-                      Assert.Equal("Impact p", list.Items(0).Text)
+                      Assert.Equal("impact p", list.Items(0).Text)
                       Assert.Equal("Pn", list.Items(0).Group.Tag)
                       Assert.Equal(DialogResult.OK, ChooseFirstAndOk(f))
                       Dim m As Machine = f.Machine
-                      Assert.Equal("Impact p", m.Name)
+                      Assert.Equal("impact p", m.Name)
                       Assert.Equal(CUGeneration.V3, m.CUGeneration)
                       Assert.Equal(100.0F, m.CourseX)
                       Assert.Equal(120.0F, m.CourseYmm)
