@@ -29,13 +29,28 @@ Public Class ZenvaRixTests
     End Function
 
     <Fact>
-    Public Sub EditLogo_OpenedAsTheProgramOpensIt_ShowsTheConverterWithItsImages()
+    Public Sub EditLogo_OpenedAsTheProgramOpensIt_WithoutTheDongleShutsOffEditing()
         Dim f As New ZenvaRix.frmEditLogo(False)
         f.Show()
-        Application.DoEvents()
         Assert.StartsWith("LO3 Converter - v3.00", f.Text)
         Dim toolbar As ToolStrip = DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip)
         Assert.NotNull(toolbar.Items("btnOpen").Image)
+        ' The dongle check tells that the key is missing; once that is acknowledged, editing is off.
+        Dim message As Form = Nothing
+        For i As Integer = 1 To 100
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+            message = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f)
+            If message IsNot Nothing Then Exit For
+        Next
+        Assert.Equal("Dongle", message.Text)
+        message.Invoke(New MethodInvoker(AddressOf message.Close))
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.False(toolbar.Items("btnSave").Enabled)
+        Assert.True(toolbar.Items("btnOpen").Enabled)
         f.Close()
         f.Dispose()
     End Sub
