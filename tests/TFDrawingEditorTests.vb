@@ -169,4 +169,51 @@ Public Class TFDrawingEditorTests
             frm.Close()
         End Using
     End Sub
+
+    Private Shared Function Nud(ByVal win As Form, ByVal name As String) As NumericUpDown
+        Return CType(win.Controls.Find(name, True)(0), NumericUpDown)
+    End Function
+
+    <Fact>
+    Public Sub Editor_TextToolOpensTheTextWindowAndTurnsTheTextIntoContours()
+        Using frm As New Form
+            Dim editor As New CtrlDrawingEditor
+            frm.ClientSize = New Size(600, 560)
+            frm.Controls.Add(editor)
+            frm.Show()
+            editor.ChangeTool(CtrlDrawingEditor.CTools.Text)
+            ' Inside the margin the drawing position is negative.
+            Mouse(editor, "OnMouseDown", 10, 2)
+            Dim win As frmTextParameters = GetType(CtrlDrawingEditor).GetField("MyTextWindow", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(editor)
+            Assert.Equal(-10D, Nud(win, "nudX").Value)
+            Assert.Equal(-3D, Nud(win, "nudY").Value)
+
+            ' A font whose "A" is a pen-up move, a stroke, and a pen-up exit.
+            Dim font As New ValsaRia.CFontPO2
+            font.CreateNewFont("Text.PO2")
+            font.CodeASCIIpremiercaractere = 65
+            Dim a As ValsaRia.CCharacterPO2 = font.NewChar(65)
+            a.Largeur = 24
+            For Each xy As Integer() In {New Integer() {2, 0}, New Integer() {2, 0, 12, 30, 22, 0}, New Integer() {24, 0}}
+                Dim f As New Collection
+                For i As Integer = 0 To xy.Length - 1 Step 2
+                    f.Add(New Point(xy(i), xy(i + 1)))
+                Next
+                a.Contours.Add(f)
+            Next
+            win.MyFont = font
+            Nud(win, "nudHeight").Value = 40
+            win.Controls.Find("txtText", True)(0).Text = "AA"
+            win.Close()
+
+            ' One contour per figure; the second "A" is the first moved by its width and a half space.
+            Assert.Equal(6, UBound(editor.DrawingElements))
+            Dim s1() As Point = editor.DrawingElements(2).GetPoints
+            Dim s2() As Point = editor.DrawingElements(5).GetPoints
+            Assert.Equal(New Point(s1(0).X + 10, s1(0).Y - 30), s1(1))
+            Assert.Equal(New Point(s1(0).X + 20, s1(0).Y), s1(2))
+            Assert.Equal(New Point() {New Point(s1(0).X + 32, s1(0).Y), New Point(s1(1).X + 32, s1(1).Y), New Point(s1(2).X + 32, s1(2).Y)}, s2)
+            frm.Close()
+        End Using
+    End Sub
 End Class
