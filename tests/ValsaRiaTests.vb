@@ -300,4 +300,22 @@ Public Class ValsaRiaTests
         Assert.Equal({3, 4}, {CInt(po3.HVersion), CInt(po3.LVersion)})
     End Sub
 
+    <Fact>
+    Public Sub PO3Viewer_ShowsEachCharacterOfTheFont()
+        Dim file As String = TempFile(".po3")
+        IO.File.WriteAllBytes(file, PO3Bytes())
+        Try
+            Using viewer As New frmPO3Viewer(file)
+                viewer.Show()
+                Assert.False(viewer.IsDisposed)
+                Dim list As ListView = CType(viewer.Controls.Find("lstvChars", True)(0), ListView)
+                Assert.Equal(2, list.Items.Count)
+                Assert.Equal("66 B", list.Items(1).Text)
+                viewer.Close()
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
