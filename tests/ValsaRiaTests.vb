@@ -96,6 +96,21 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO2_LoadForT500WMakesOnePolylinePerPenDownRun()
+        Dim file As String = TempFile(".POL")
+        IO.File.WriteAllBytes(file, PO2Bytes())
+        Try
+            Dim font As New CFontPO2
+            font.LoadForT500W(file)
+            ' Pen-up moves leave the position they start from; the last position closes the list.
+            Assert.Equal("(0,0) (2,0)(12,30)(22,0) (24,0)", Shape(font.Characters("65")))
+            Assert.Equal("(0,0) (10,0)", Shape(font.Characters("66")))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO2_SaveWritesTheFormatLoadReads()
         Dim font As New CFontPO2
         Dim file As String = TempFile(".PO2")
