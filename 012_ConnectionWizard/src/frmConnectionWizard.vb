@@ -548,7 +548,7 @@ Public Class frmConnectionWizard
         'Delete de la clée RS232
         keyConnections.DeleteSubKeyTree("RS232")
         'Creation de la clé RS232
-        keyConnections.CreateSubKey("RS232")
+        keyRS232 = keyConnections.CreateSubKey("RS232")
 
         tvwRS232.Nodes.Clear()
         tvwRS232.Refresh()
@@ -610,8 +610,8 @@ Public Class frmConnectionWizard
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).DataBits = databitsTab(dataBits)
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).StopBits = stopbytesTab(stopbts)
 
-                                    ' keyRS232 is reopened here because the RS232 key it pointed
-                                    ' to was deleted and recreated at the start of the scan.
+                                    ' keyRS232 is reopened here on the RS232 key recreated at
+                                    ' the start of the scan.
                                     keyRS232 = keyConnections.OpenSubKey("RS232", True)
                                     keyRS232.CreateSubKey("COM" & com.ToString)
                                     Dim regSubKey As Microsoft.Win32.RegistryKey = keyRS232.OpenSubKey("COM" & com.ToString, True)

@@ -1,0 +1,147 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports CommonStructure
+Imports ConnectionWizard
+Imports Microsoft.Win32
+Imports Xunit
+
+''' <summary>
+''' The connection wizard of 012 with RegEdit's connection keys pointed at a test key of the
+''' current user (as frmMain opens them), deleted afterwards.
+''' </summary>
+<Collection("Registry")>
+Public Class ConnectionWizardTests
+    Implements IDisposable
+
+    Private ReadOnly m_strTestKey As String = "Software\ConnectionWizardTests_" & Guid.NewGuid().ToString("N")
+    Private m_Parameters As ApplicationParameters
+
+    Public Sub New()
+        RegEdit.keyConnections = Registry.CurrentUser.CreateSubKey(m_strTestKey).CreateSubKey("Connections")
+        RegEdit.keyRS232 = RegEdit.keyConnections.CreateSubKey("RS232")
+        RegEdit.keyEthernet = RegEdit.keyConnections.CreateSubKey("Ethernet")
+        m_Parameters.MainColor = Color.White
+        m_Parameters.SecondaryColor = Color.White
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Registry.CurrentUser.DeleteSubKeyTree(m_strTestKey, False)
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal strName As String) As T
+        Return CType(form.Controls.Find(strName, True)(0), T)
+    End Function
+
+    ''' <summary> Fills the next dialog of type T the wizard opens and presses its OK, as a user would. </summary>
+    Private Shared Sub Answer(Of T As Form)(ByVal fill As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    If TypeOf f Is T Then
+                        timer.Stop()
+                        fill(f)
+                        Find(Of Button)(f, "btnOk").PerformClick()
+                        Return
+                    End If
+                Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub Ethernet_AddedAndModified_InRegistryWhereProgramReadsIt()
+        Using form As New frmConnectionWizard(m_Parameters)
+            form.Show()
+            Answer(Of frmAddEthernetConnexion)(Sub(f)
+                                                   Find(Of TextBox)(f, "txtMachineName").Text = "Line1"
+                                                   Find(Of TextBox)(f, "txtIPAddress").Text = "127.0.0.1"
+                                                   Find(Of TextBox)(f, "txtPort").Text = "55556"
+                                                   Find(Of CheckBox)(f, "chkActive").Checked = False
+                                               End Sub)
+            Find(Of Button)(form, "btnAddEthernet").PerformClick()
+
+            Dim key As RegistryKey = RegEdit.keyEthernet.OpenSubKey("Line1")
+            Assert.Equal("127.0.0.1", key.GetValue("IP"))
+            Assert.Equal("55556", key.GetValue("Port"))
+            Assert.False(CBool(key.GetValue("Active")))
+            Assert.Equal("Line1", form.EthernetConnections(0).Name)
+
+            Dim tvw As TreeView = Find(Of TreeView)(form, "tvwEthernet")
+            tvw.SelectedNode = tvw.Nodes(0)
+            Answer(Of frmAddEthernetConnexion)(Sub(f)
+                                                   Find(Of TextBox)(f, "txtIPAddress").Text = "127.0.0.2"
+                                                   Find(Of CheckBox)(f, "chkActive").Checked = True
+                                               End Sub)
+            Find(Of Button)(form, "btnModifyEthernet").PerformClick()
+            key = RegEdit.keyEthernet.OpenSubKey("Line1")
+            Assert.Equal("127.0.0.2", key.GetValue("IP"))
+            Assert.True(CBool(key.GetValue("Active")))
+            Assert.Equal(1, RegEdit.keyEthernet.SubKeyCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RS232_Added_InRegistryWithParityCode_AndShownAgainByName()
+        Using form As New frmConnectionWizard(m_Parameters)
+            form.Show()
+            Find(Of TabControl)(form, "tcConnections").SelectedTab = Find(Of TabPage)(form, "tabRS232")
+            Answer(Of frmAddRS232Connexion)(Sub(f)
+                                                Find(Of TextBox)(f, "txtMachineName").Text = "Line2"
+                                                Find(Of ComboBox)(f, "cboCommPort").Text = "3"
+                                                Find(Of ComboBox)(f, "cboBaudRate").Text = "19200"
+                                                Find(Of ComboBox)(f, "cboParity").SelectedIndex = 2
+                                                Find(Of ComboBox)(f, "cboDataBits").SelectedItem = "7"
+                                                Find(Of ComboBox)(f, "cboStopBits").SelectedItem = "2"
+                                            End Sub)
+            Find(Of Button)(form, "btnAddRS232").PerformClick()
+            m_Parameters.RS232Connections = form.RS232Connections
+        End Using
+
+        ' Read back under the value names and types frmMain's ReadConnections uses.
+        Dim key As RegistryKey = RegEdit.keyRS232.OpenSubKey("Line2")
+        Assert.Equal("3", CStr(key.GetValue("COMPort")))
+        Assert.Equal("19200", CStr(key.GetValue("Bauds")))
+        Assert.Equal(CInt(Communication.CRs232.DataParity.ODDEVEN_PARITY_EVEN), CInt(key.GetValue("Parity")))
+        Assert.Equal(7, CInt(key.GetValue("DataBits")))
+        Assert.Equal(CInt(Communication.CRs232.DataStopBit.Two), CInt(key.GetValue("StopBits")))
+        Assert.True(CBool(key.GetValue("Active")))
+
+        Using form As New frmConnectionWizard(m_Parameters)
+            form.Show()
+            Dim node As TreeNode = Find(Of TreeView)(form, "tvwRS232").Nodes(0)
+            Assert.Equal("Line2", node.Text)
+            Assert.EndsWith(": Even", node.Nodes(2).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Broadcast_AnswerOfAKnownFirmwareListed_OthersDropped()
+        Dim form As New frmBroadcast
+        ' The form's listener, started as a detection starts it, without sending a broadcast.
+        GetType(frmBroadcast).GetMethod("Read", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, Nothing)
+        Try
+            Using unit As New UdpClient
+                For Each strReply As String In {"FIRMWARE = x99;IP = 127.0.0.9;SN = 1;",
+                                                "PROTOCOL = 2;FIRMWARE = t05l;MAC = 00-11-22;IP = 127.0.0.1;SN = 4711;DHCP = No;"}
+                    Dim buff() As Byte = Encoding.ASCII.GetBytes(strReply)
+                    unit.Send(buff, buff.Length, New IPEndPoint(IPAddress.Loopback, 49153))
+                Next
+            End Using
+            Dim lv As ListView = Find(Of ListView)(form, "lvMachines")
+            Dim sw As Stopwatch = Stopwatch.StartNew()
+            While lv.Items.Count = 0 AndAlso sw.ElapsedMilliseconds < 5000
+                Threading.Thread.Sleep(20)
+            End While
+            Threading.Thread.Sleep(100)
+            Assert.Equal(1, lv.Items.Count)
+            Assert.Equal(New String() {"127.0.0.1", "55555", "4711", "UC5G (T05L)", "00-11-22", "No"},
+                         lv.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
+        Finally
+            GetType(frmBroadcast).GetMethod("frmBroadcast_Closed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {form, EventArgs.Empty})
+            form.Dispose()
+        End Try
+    End Sub
+End Class
