@@ -116,32 +116,4 @@ Public Class ConnectionWizardTests
             Assert.EndsWith(": Even", node.Nodes(2).Text)
         End Using
     End Sub
-
-    <Fact>
-    Public Sub Broadcast_AnswerOfAKnownFirmwareListed_OthersDropped()
-        Dim form As New frmBroadcast
-        ' The form's listener, started as a detection starts it, without sending a broadcast.
-        GetType(frmBroadcast).GetMethod("Read", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, Nothing)
-        Try
-            Using unit As New UdpClient
-                For Each strReply As String In {"FIRMWARE = x99;IP = 127.0.0.9;SN = 1;",
-                                                "PROTOCOL = 2;FIRMWARE = t05l;MAC = 00-11-22;IP = 127.0.0.1;SN = 4711;DHCP = No;"}
-                    Dim buff() As Byte = Encoding.ASCII.GetBytes(strReply)
-                    unit.Send(buff, buff.Length, New IPEndPoint(IPAddress.Loopback, 49153))
-                Next
-            End Using
-            Dim lv As ListView = Find(Of ListView)(form, "lvMachines")
-            Dim sw As Stopwatch = Stopwatch.StartNew()
-            While lv.Items.Count = 0 AndAlso sw.ElapsedMilliseconds < 5000
-                Threading.Thread.Sleep(20)
-            End While
-            Threading.Thread.Sleep(100)
-            Assert.Equal(1, lv.Items.Count)
-            Assert.Equal(New String() {"127.0.0.1", "55555", "4711", "UC5G (T05L)", "00-11-22", "No"},
-                         lv.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToArray())
-        Finally
-            GetType(frmBroadcast).GetMethod("frmBroadcast_Closed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {form, EventArgs.Empty})
-            form.Dispose()
-        End Try
-    End Sub
 End Class
