@@ -110,6 +110,32 @@ Public Class ProductionModeTests
         Assert.Equal({"b.renrenia", "5"}, params.ProductionMode.strASCIIData)
     End Sub
 
+    ''' <summary> A unit whose digital inputs read as given. </summary>
+    Private Class InputsUnit
+        Inherits UCTranslation.ControlUnitConfigurator
+        Public Inputs() As String
+        Public Overrides Sub GetInputsValues(ByRef strInputsValues() As String)
+            strInputsValues = Inputs
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub WaitingData_InputsModeHandsBackTheFileOfTheBinaryInputCode()
+        Dim params As New ApplicationParameters
+        params.ProductionMode = New ProductionModeConfiguration
+        With params.ProductionMode
+            .iSelectionMode = SelectionModeEnum.Inputs
+            .iFirstCodingInput = 1
+            .iLastCodingInput = 3
+            .strInputsAssociations = {"*****", "*****", "*****", "*****", "*****", "five.renrenia", "*****", "*****"}
+        End With
+        Dim form As New frmWaitingData(params)
+        ' Inputs 1 and 3 on: bit 0 and bit 2 of the code.
+        form.UC = New InputsUnit With {.Inputs = {"1", "1", "0", "1", "1"}}
+        Assert.Equal(DialogResult.OK, ShowWaiting(form))
+        Assert.Equal("five.renrenia", form.MarkingFile)
+    End Sub
+
     <Fact>
     Public Sub WaitingData_FolderScanningTakesTheNewestOrOldestFileAsConfigured()
         Dim params As New ApplicationParameters
