@@ -9,6 +9,10 @@ Public Enum MachineOperationType
     SimulateBlock
     SimulateSimplifiedFile
     SimulateSimplifiedBlock
+    MarkAllParams
+    MarkParamIndex1
+    Calibration
+    TestMark
 End Enum
 #End Region
 
@@ -39,6 +43,7 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
+    None = -1
 End Enum
 
 ''' <summary>
