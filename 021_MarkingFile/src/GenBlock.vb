@@ -379,18 +379,18 @@ Partial Public MustInherit Class GenBlock
                 ' reception). A change inside one group, or to or from any other type, keeps the
                 ' text.
                 Select Case AnteriorType
-                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Standard), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Standard), BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.Standard), BLOCKTYPE.DMC(RENRENIAWritingMode.Standard)
+                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
 
                         Select Case m_row("BLOCKTYPE")
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Standard), BLOCKTYPE.IO(RENRENIAWritingMode.Standard), BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Standard), BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.Standard)
+                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.HumanReadable)
 
                                 m_row("TEXT") = ""
 
                         End Select
-                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Standard), BLOCKTYPE.IO(RENRENIAWritingMode.Standard), BLOCKTYPE.ZAXIS(RENRENIAWritingMode.Standard), BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.Standard)
+                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DATARECEPTION(RENRENIAWritingMode.HumanReadable)
 
                         Select Case m_row("BLOCKTYPE")
-                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Standard), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Standard), BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.Standard), BLOCKTYPE.DMC(RENRENIAWritingMode.Standard)
+                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
 
                                 m_row("TEXT") = ""
 
@@ -403,13 +403,13 @@ Partial Public MustInherit Class GenBlock
 
             Case "FIGURETYPE"
 
-                If cmbFigureType.Text = FIGURETYPE.LOGO(RENRENIAWritingMode.Standard) Then
+                If cmbFigureType.Text = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                     LoadLogoParameters()
                 End If
 
             ' The logo combo is named after the LOGO constant. Only the part before the first ":"
             ' goes into FONT. Empty text stores "", because Split then returns one empty element.
-            Case FIGURETYPE.LOGO(RENRENIAWritingMode.Standard)
+            Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
 
                 'This code has been modified in order to manage the logo description when 
                 'this was loaded empty from a filemarking.
@@ -504,7 +504,7 @@ Partial Public MustInherit Class GenBlock
 
     Public Overridable Sub AdjustmentWizard()
 
-        Dim bResult As Boolean = m_row("BLOCKTYPE") <> BLOCKTYPE.DELAY(RENRENIAWritingMode.Standard) And m_row("BLOCKTYPE") <> BLOCKTYPE.FIGURE(RENRENIAWritingMode.Standard) And m_row("BLOCKTYPE") <> BLOCKTYPE.IO(RENRENIAWritingMode.Standard)
+        Dim bResult As Boolean = m_row("BLOCKTYPE") <> BLOCKTYPE.DELAY(RENRENIAWritingMode.HumanReadable) And m_row("BLOCKTYPE") <> BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) And m_row("BLOCKTYPE") <> BLOCKTYPE.IO(RENRENIAWritingMode.HumanReadable)
 
     End Sub
 

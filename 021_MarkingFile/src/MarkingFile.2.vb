@@ -554,11 +554,11 @@ Partial Public Class MarkingFile
         ' Types are compared in their database form. Any other BLOCKTYPE, or a FIGURETYPE other
         ' than LOGO, CIRCLE or LINE, leaves oBlock as Nothing.
         Select Case MyNewRow("BLOCKTYPE")
-            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 oBlock = New BlocksUC5G.CLinearBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
-            Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 oBlock = New BlocksUC5G.CRadialBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
-            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 Select Case MyNewRow("FIGURETYPE")
                     Case "LOGO"
                         oBlock = New BlocksUC5G.CLogoBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
@@ -567,11 +567,11 @@ Partial Public Class MarkingFile
                     Case "LINE"
                         oBlock = New BlocksUC5G.CLineBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
                 End Select
-            Case CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 oBlock = New BlocksUC5G.CDatamatrixBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
-            Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 oBlock = New BlocksUC5G.CDmcBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
-            Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Database)
+            Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 oBlock = New BlocksUC5G.CZAxisBlock(m_Uc, MyNewRow, NumberOfBlocks, m_ApplicationParameters, m_dtFileCounters)
         End Select
 

@@ -291,7 +291,7 @@ Partial Public Class MarkingFile
         m_Uc.SendFileAndManageMarking(m_FileStatus.iBlockPosition)
     End Sub
 
-    Public Sub StandardMarking(ByRef ApplicationParameters As ApplicationParameters, ByVal iNumberOfMarkings As Integer, Optional ByVal eSimulationMode As SimulationEnum = SimulationEnum.SIMULATIONOFF, Optional ByVal bProduction As Boolean = False)
+    Public Sub StandardMarking(ByRef ApplicationParameters As ApplicationParameters, ByVal iNumberOfMarkings As Integer, Optional ByVal eSimulationMode As SimulationEnum = SimulationEnum.No, Optional ByVal bProduction As Boolean = False)
 
         'check PC is slave
         m_Uc.m_CommunicationPort.WriteWithESCAPE_CR("st")

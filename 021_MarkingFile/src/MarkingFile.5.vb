@@ -37,7 +37,7 @@ Partial Public Class MarkingFile
     ''' program already on the controller, and any other count marks that many times. Counters
     ''' are read back only when simulation is disabled.
     ''' </summary>
-    Public Sub StandardMarkingNew(ByRef ApplicationParameters As CommonStructure.ApplicationParameters, ByVal iNumberOfMarkings As Integer, Optional ByVal eSimulationMode As CommonStructure.SimulationEnum = CommonStructure.SimulationEnum.Disabled, Optional ByVal bProduction As Boolean = False)
+    Public Sub StandardMarkingNew(ByRef ApplicationParameters As CommonStructure.ApplicationParameters, ByVal iNumberOfMarkings As Integer, Optional ByVal eSimulationMode As CommonStructure.SimulationEnum = CommonStructure.SimulationEnum.No, Optional ByVal bProduction As Boolean = False)
         Dim i, j As Integer
         Dim strTemp As String
         Dim CounterSaved() As String
@@ -233,7 +233,7 @@ Partial Public Class MarkingFile
 
 
                 'Get the DataRowFile back into memory to transfer it to the database
-                If m_dtFileCounters.Rows.Count > 0 AndAlso eSimulationMode = CommonStructure.SimulationEnum.Disabled Then 'File Counter inscrementing
+                If m_dtFileCounters.Rows.Count > 0 AndAlso eSimulationMode = CommonStructure.SimulationEnum.No Then 'File Counter inscrementing
 
                     ' An empty FilePath is replaced by "C:\" in the row itself. Example:
                     ' "D:\Jobs" and "D:\Jobs\" with FileName "Part" both give
@@ -343,9 +343,9 @@ Partial Public Class MarkingFile
             'Write temporary file
             Select Case m_Uc.SimulationMode
                 ' These three modes write from tbBlockSimulation, and they are the same three
-                ' that save and restore counters below. FullSimulation, DatabaseSimulation and
-                ' LoadFileSimulation write from tbBlock like a run with simulation disabled.
-                Case CommonStructure.SimulationEnum.MarkingSimulation, CommonStructure.SimulationEnum.ExternalSoftware, CommonStructure.SimulationEnum.MessageSimulation
+                ' that save and restore counters below. File, FileWithDelay and
+                ' FileSimplified write from tbBlock like a run with simulation disabled.
+                Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.BlockSimplified
                     m_Uc.ConvertToTextFileFormat(dtrFileInformation, tbBlockSimulation, m_dtFileCounters, m_dtFileVariables, m_Uc.m_FileToTransfer.FilePath, False, True, m_FileStatus.iBlockPosition)
                 Case Else
                     'Bouchon ZODIAC (CounterTab_ArgumentChanged)
@@ -370,7 +370,7 @@ Partial Public Class MarkingFile
             Select Case m_Uc.SimulationMode
                 'Save Counters in simulation mode cause they will be modified between .
                 ' tbbloc has been save, but not counter !!! So !!!
-                Case CommonStructure.SimulationEnum.MarkingSimulation, CommonStructure.SimulationEnum.ExternalSoftware, CommonStructure.SimulationEnum.MessageSimulation
+                Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.BlockSimplified
                     ' Only counters referenced in the current block are saved. The rest stay
                     ' "" and are skipped when restoring after each marking, so a simulated run
                     ' leaves counter values as they were before it.
@@ -399,15 +399,15 @@ Partial Public Class MarkingFile
                 'Download datas (dictionary and database) to the CU
                 Select Case m_Uc.SimulationMode
                     ' Each simulation setting loads with its own mode letter: "n" for
-                    ' Disabled, and "s", "sp" or "ss" for the groups below. A SimulationMode
+                    ' No, and "s", "sp" or "ss" for the groups below. A SimulationMode
                     ' not listed here loads nothing.
-                    Case CommonStructure.SimulationEnum.Disabled
+                    Case CommonStructure.SimulationEnum.No
                         m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "n")
-                    Case CommonStructure.SimulationEnum.MarkingSimulation, CommonStructure.SimulationEnum.FullSimulation
+                    Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.File
                         m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "s")
-                    Case CommonStructure.SimulationEnum.ExternalSoftware, CommonStructure.SimulationEnum.DatabaseSimulation
+                    Case CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.FileWithDelay
                         m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "sp")
-                    Case CommonStructure.SimulationEnum.MessageSimulation, CommonStructure.SimulationEnum.LoadFileSimulation
+                    Case CommonStructure.SimulationEnum.BlockSimplified, CommonStructure.SimulationEnum.FileSimplified
                         m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "ss")
                 End Select
 
@@ -478,7 +478,7 @@ Partial Public Class MarkingFile
                     End If
 
                     Select Case m_Uc.SimulationMode
-                        Case CommonStructure.SimulationEnum.MarkingSimulation, CommonStructure.SimulationEnum.ExternalSoftware, CommonStructure.SimulationEnum.MessageSimulation
+                        Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.BlockSimplified
                             For j = 0 To m_Uc.m_Machine.Counters.Count - 1
                                 ' This puts back the values saved before sending, undoing what
                                 ' the simulated marking changed. Only the three modes that
@@ -908,7 +908,7 @@ Partial Public Class MarkingFile
                     RaiseEvent VisualizationRefresh()
 
                     'Get the DataRowFile back into memory to transfer it to the database
-                    If m_dtFileCounters.Rows.Count > 0 AndAlso eSimulationMode = CommonStructure.SimulationEnum.Disabled Then 'File Counter inscrementing
+                    If m_dtFileCounters.Rows.Count > 0 AndAlso eSimulationMode = CommonStructure.SimulationEnum.No Then 'File Counter inscrementing
 
                         If m_dtrFileInformation("FilePath") = "" Then
                             m_dtrFileInformation("FilePath") = "C:\"

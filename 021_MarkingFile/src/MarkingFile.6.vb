@@ -31,7 +31,7 @@ Partial Class MarkingFile
     ''' </summary>
     Public Sub StandardMarkingOld(ByRef ApplicationParameters As ApplicationParameters,
                                   ByVal iNumberOfMarkings As Integer,
-                                  Optional ByVal eSimulationMode As SimulationEnum = SimulationEnum.NoSimulation,
+                                  Optional ByVal eSimulationMode As SimulationEnum = SimulationEnum.No,
                                   Optional ByVal bProduction As Boolean = False)
         Dim iii As Integer
         Dim jjj As Integer
@@ -206,7 +206,7 @@ Partial Class MarkingFile
                         ' counter. Simulated runs leave both the job file and m_dtFileCounters
                         ' unchanged.
                         If m_dtFileCounters.Rows.Count > 0 AndAlso
-                           eSimulationMode = SimulationEnum.NoSimulation Then
+                           eSimulationMode = SimulationEnum.No Then
                             Dim strFilePath As String
 
                             ' An empty FilePath is replaced by C:\ and written back into the file
@@ -430,9 +430,9 @@ Partial Class MarkingFile
                     ' The marking-with-target simulation modes build the program from
                     ' tbBlockSimulation instead of tbBlock.
                     Select Case m_Uc.SimulationMode
-                        Case SimulationEnum.MarkingWTarget_Counter,
-                             SimulationEnum.MarkingWTarget_Msg,
-                             SimulationEnum.MarkingWTarget_CounterMsg
+                        Case SimulationEnum.Block,
+                             SimulationEnum.BlockWithDelay,
+                             SimulationEnum.BlockSimplified
                             m_Uc.ConvertToTextFileFormat(dtrFileInformation, tbBlockSimulation, m_dtFileCounters, m_dtFileVariables, m_Uc.m_FileToTransfer.FilePath, False, True, m_FileStatus.iBlockPosition)
                         Case Else
                             If m_ApplicationParameters.SpecName = "ZODIAC" OrElse m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710" Then 'introduction du label XDC dans le fichier temp.renrenia
@@ -452,9 +452,9 @@ Partial Class MarkingFile
                     End If
 
                     Select Case m_Uc.SimulationMode
-                        Case SimulationEnum.MarkingWTarget_Counter,
-                             SimulationEnum.MarkingWTarget_Msg,
-                             SimulationEnum.MarkingWTarget_CounterMsg
+                        Case SimulationEnum.Block,
+                             SimulationEnum.BlockWithDelay,
+                             SimulationEnum.BlockSimplified
                             ' In the marking-with-target simulation modes, each counter used by
                             ' the current block is read from the CU before marking and set back to
                             ' that value after it. The counters therefore end the session with the
@@ -488,19 +488,19 @@ Partial Class MarkingFile
 
                     If m_Uc.m_CUStatus.strCodeMessage = "DownloadingComplete" Then
                         Select Case m_Uc.SimulationMode
-                            Case SimulationEnum.NoSimulation
+                            Case SimulationEnum.No
                                 m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "n")
 
-                            Case SimulationEnum.Simulation_NoTarget,
-                                 SimulationEnum.MarkingWTarget_Counter
+                            Case SimulationEnum.File,
+                                 SimulationEnum.Block
                                 m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "s")
 
-                            Case SimulationEnum.Simulation_WithTarget,
-                                 SimulationEnum.MarkingWTarget_Msg
+                            Case SimulationEnum.FileWithDelay,
+                                 SimulationEnum.BlockWithDelay
                                 m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "sp")
 
-                            Case SimulationEnum.Simulation_WithTarget_AndCoherencyTest,
-                                 SimulationEnum.MarkingWTarget_CounterMsg
+                            Case SimulationEnum.FileSimplified,
+                                 SimulationEnum.BlockSimplified
                                 m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "ss")
 
                         End Select
@@ -520,9 +520,9 @@ Partial Class MarkingFile
                         End If
 
                         Select Case m_Uc.SimulationMode
-                            Case SimulationEnum.MarkingWTarget_Counter,
-                                 SimulationEnum.MarkingWTarget_Msg,
-                                 SimulationEnum.MarkingWTarget_CounterMsg
+                            Case SimulationEnum.Block,
+                                 SimulationEnum.BlockWithDelay,
+                                 SimulationEnum.BlockSimplified
                                 ' Only counters with a saved value are written back. An empty
                                 ' entry means the block did not use that counter.
                                 For iii = 0 To m_Uc.m_Machine.Counters.Count - 1
@@ -533,7 +533,7 @@ Partial Class MarkingFile
                         End Select
 
                         If m_dtFileCounters.Rows.Count > 0 AndAlso
-                           eSimulationMode = SimulationEnum.NoSimulation Then
+                           eSimulationMode = SimulationEnum.No Then
                             Dim strFilePath As String
 
                             If m_dtrFileInformation("FilePath") = "" Then

@@ -22,7 +22,7 @@ Partial Public Class MarkingFile
     Public Delegate Sub FileReadyToBeMarkedEventHandler()
     Public Delegate Sub UserStopDatabaseAccessEventHandler()
     Public Delegate Sub VisualizationRefreshEventHandler()
-    Public Delegate Sub ZALVIVO_IncrementXDCPrintLabelEventHandler()
+    Public Delegate Sub ZODIAC_IncrementXDCPrintLabelEventHandler()
 
     Private Structure PCDateStruct
         Public PCDate As DateTime

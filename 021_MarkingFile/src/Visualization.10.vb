@@ -18,9 +18,7 @@ Partial Public Class Visualization
     Inherits System.Windows.Forms.UserControl
 
 
-    Private Property m_tbBlocks As System.Data.DataTable
 
-    Public Property CourseX As Single
 
 
     Private Sub btnLeftAlign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLeftAlign.Click

@@ -94,11 +94,11 @@ Partial Public Class Visualization
                     ' branch is left as it is, apart from the clamp below.
                     sBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("BLOCKTYPE")
 
-                    If sBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                    If sBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                         sBlockType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
 
-                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                             ' element refers to the row in m_tbBlocks, so the -= writes
                             ' straight into the table.
@@ -109,17 +109,17 @@ Partial Public Class Visualization
                             ' pixels with conversion 2 lower X by 50.
                             element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X) / sngPixelConversion
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                             ' X is set RADIUS short of the reference edge, so X + RADIUS lands
                             ' on it. Example: edge at 200 units and radius 30 give X = 170.
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
 
-                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                             sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
 
-                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -133,7 +133,7 @@ Partial Public Class Visualization
 
                             End If
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -145,11 +145,11 @@ Partial Public Class Visualization
                         ' above changed its X.
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
 
-                    ElseIf sBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                    ElseIf sBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                         sBlockType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
 
-                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -158,7 +158,7 @@ Partial Public Class Visualization
                             ' from the reference's ExtremPoints.
                             element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                             ' Both circular blocks end with the same X + RADIUS. Example:
                             ' reference X 100 and radius 40, own radius 25, give X = 115, and
@@ -166,11 +166,11 @@ Partial Public Class Visualization
                             ' number first.
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X")) + CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("RADIUS")) - CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS"))
 
-                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                             sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
 
-                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -182,7 +182,7 @@ Partial Public Class Visualization
 
                             End If
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -193,31 +193,31 @@ Partial Public Class Visualization
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
 
 
-                    ElseIf sBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                    ElseIf sBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                         ' A figure reference branches on its own FIGURETYPE. Only LOGO and
                         ' "CIRCLE" references move anything.
                         sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("FIGURETYPE")
 
-                        If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                        If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                             sBlockType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
 
-                            If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                            If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
                                 element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X) / sngPixelConversion
 
-                            ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
 
-                            ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                                 sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
 
-                                If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                                If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                                     element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -229,7 +229,7 @@ Partial Public Class Visualization
 
                                 End If
 
-                            ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -243,7 +243,7 @@ Partial Public Class Visualization
 
                             sBlockType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
 
-                            If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                            If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -252,15 +252,15 @@ Partial Public Class Visualization
                                 ' reference's row.
                                 element("X") -= ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("XRADIUS") * sngPixelConversion) - iXPosition) / sngPixelConversion)
 
-                            ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("XRADIUS")
 
-                            ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                                 sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
 
-                                If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                                If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                                     element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -274,7 +274,7 @@ Partial Public Class Visualization
 
                                 End If
 
-                            ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                            ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -286,25 +286,25 @@ Partial Public Class Visualization
 
                         End If
 
-                    ElseIf sBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                    ElseIf sBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                         sBlockType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
 
-                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.English) Then
+                        If sBlockType2 = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
                             element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X) / sngPixelConversion
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition)).ExtremPoints(1).X - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
 
-                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                             sFigureType2 = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
 
-                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.English) Then
+                            If sFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -316,7 +316,7 @@ Partial Public Class Visualization
 
                             End If
 
-                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.English) Then
+                        ElseIf sBlockType2 = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
@@ -326,7 +326,7 @@ Partial Public Class Visualization
 
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
 
-                    ElseIf sBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.English) Then
+                    ElseIf sBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                     End If
 
                     ' TP 399 : adding some modifications in selected blocks

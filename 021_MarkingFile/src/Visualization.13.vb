@@ -60,30 +60,30 @@ Partial Public Class Visualization
                     ' every pass.
                     Dim firstBlockType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("BLOCKTYPE")
 
-                    If firstBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal) Then
+                    If firstBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
-                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 ' Linear blocks keep their Y and are shifted by the pixel gap
                                 ' between the two tops, turned into file units. Example: own top
                                 ' at pixel 120, reference at 100, 4 pixels per unit, so Y goes
                                 ' down by 5.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
-                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 ' A circular block's Y is its centre, so it is set to the
                                 ' reference top in file units plus its own radius. Example:
                                 ' reference top at pixel 140, offset 20, 4 pixels per unit gives
                                 ' (140 - 20) / 4 = 30, and a radius of 10 gives Y = 40.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
-                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
                                     Case "CIRCLE"
                                         ' A circle figure's Y is its centre, and YRADIUS is its
                                         ' vertical half-size.
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                 End Select
-                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                 ' The top of a 2D code is read from ExtremPoints(3), not
                                 ' ExtremPoints(0).
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
@@ -91,88 +91,88 @@ Partial Public Class Visualization
                         ' Only the moved block is flagged. The reference block keeps its Modified
                         ' state.
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
-                    ElseIf firstBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal) Then
+                    ElseIf firstBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
-                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 ' With a circular reference block its top is taken from its table
                                 ' row as Y minus RADIUS, not from its drawn point. Example:
                                 ' reference Y 50 and RADIUS 10 give a top of 40. A block drawn at
                                 ' pixel 260, with offset 20 and 4 pixels per unit, has its top at
                                 ' 60, so its Y drops by 60 - 50 + 10 = 20.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("RADIUS"))
-                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("RADIUS")) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
-                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("RADIUS"))
                                     Case "CIRCLE"
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("RADIUS") + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                 End Select
-                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("RADIUS"))
                         End Select
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
-                    ElseIf firstBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal) Then
+                    ElseIf firstBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                         ' A figure reference only moves anything when it is a logo or a circle.
                         ' For any other figure type the target rows keep their Y, but they are
                         ' still clamped below and FileModified is still raised.
                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("FIGURETYPE"))
-                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
-                                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
-                                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
-                                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
-                                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
                                             Case "CIRCLE"
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                         End Select
-                                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(0).Y) / sngPixelConversion)
                                 End Select
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                             Case "CIRCLE"
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
-                                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                         ' For a circle figure reference, YRADIUS takes the place
                                         ' of RADIUS when its top is worked out from its row.
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("YRADIUS"))
-                                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("YRADIUS") + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
-                                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
-                                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("YRADIUS"))
                                             Case "CIRCLE"
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("YRADIUS") + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                         End Select
-                                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - (((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).Y - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(Index))("YRADIUS"))
                                 End Select
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                         End Select
 
-                    ElseIf firstBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal) Then
+                    ElseIf firstBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
-                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 ' With a 2D code as reference, its top is ExtremPoints(3), and
                                 ' linear blocks and logos are measured from their ExtremPoints(1)
                                 ' in this branch.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
-                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
-                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
                                     Case "CIRCLE"
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                 End Select
-                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
                         End Select
                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True

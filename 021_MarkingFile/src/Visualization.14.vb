@@ -45,26 +45,26 @@ Partial Public Class Visualization
                     ' Each selection slot holds a row index that also indexes Block, so the
                     ' DataTable rows and the Block array must stay in the same order.
                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(FirstSelected))("BLOCKTYPE"), String)
-                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"), String)
-                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                     ' Centre is ExtremPoints(3).X plus half of (1).X - (3).X; half
                                     ' the target's width is then taken off. With reference
                                     ' 300..500, a target 100 wide, iMoveOffset 50 and
                                     ' sngPixelConversion 2: (400 - 50 - 50) / 2 = 150.
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion
-                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                     ' A circular target takes the reference centre itself as X,
                                     ' without subtracting any width.
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion
-                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"), String)
-                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion
                                         Case "CIRCLE"
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion
                                     End Select
-                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                     ' The width of a 2D code target is taken from ExtremPoints(2)
                                     ' and (0), not from (1) and (3).
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(2).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - iMoveOffset) / sngPixelConversion
@@ -72,54 +72,54 @@ Partial Public Class Visualization
                             ' Set for any target under a linear reference, even when its type or
                             ' figure type matches no case and X is left unchanged.
                             Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
-                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"), String)
-                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                     ' The circular reference's stored X is its centre, which
                                     ' becomes pixels as X * sngPixelConversion + iMoveOffset. The
                                     ' target moves by the pixel gap between the two centres. With
                                     ' target centre 420, reference X 150, factor 2 and offset 50,
                                     ' the gap is 420 - 350 = 70, so X drops by 35.
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion)
-                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                     ' Both values are centres in stored units, so copying X gives
                                     ' an exact match.
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X")
-                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"), String)
-                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion)
                                         Case "CIRCLE"
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X")
                                     End Select
-                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion) 'alignment in the center of a Circular mark
                             End Select
                             Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                         ' Only LOGO and "CIRCLE" reference figures move anything. Any other figure
                         ' type leaves targets unchanged but still clamps them.
-                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(FirstSelected))("FIGURETYPE"), String)
-                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"), String)
-                                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                             ' Both centres are screen pixels, so iMoveOffset
                                             ' cancels out. With target centre 420, reference
                                             ' centre 380 and factor 2, X drops by 20.
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion) 'alignment in the center of a Logo mark
-                                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                             ' Logo reference centre is taken from ExtremPoints(0)
                                             ' and (1), then set absolutely, because the circular
                                             ' target's X is a centre.
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2 - iMoveOffset) / sngPixelConversion
-                                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"), String)
-                                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion)
                                                 Case "CIRCLE"
                                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2 - iMoveOffset) / sngPixelConversion
                                             End Select
-                                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion)
                                     End Select
                                     Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
@@ -128,46 +128,46 @@ Partial Public Class Visualization
                                 ' circular-reference case.
                                 Case "CIRCLE"
                                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"), String)
-                                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion) 'alignment in the center of a Circular mark
-                                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X")
-                                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"), String)
-                                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                                Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion)
                                                 Case "CIRCLE"
                                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X")
                                             End Select
-                                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected))("X") * sngPixelConversion - iMoveOffset) / sngPixelConversion) 'alignment in the center of a Circular mark
                                     End Select
                                     Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                             End Select
                         ' A 2D code reference is handled like a logo reference for relative moves,
                         ' using ExtremPoints(0) and (1).
-                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                        Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                             Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"), String)
-                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion)
-                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                     ' For centred targets, the 2D code reference's centre is taken
                                     ' from ExtremPoints(3) and (1).
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion 'alignment in the center of a Circular mark
-                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                     Select Case CType(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"), String)
-                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.Normal)
+                                        Case CommonStructure.FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion)
                                         Case "CIRCLE"
                                             m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X + (Block(m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(3).X) / 2 - iMoveOffset) / sngPixelConversion 'alignment in the center of a Circular mark
                                     End Select
-                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.Normal)
+                                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                     m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(Me.m_FileStatus.iSelectedBlocksPositions(i))("X") - ((Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).X) / 2 - (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X + (Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(1).X - Block(Me.m_FileStatus.iSelectedBlocksPositions(FirstSelected)).ExtremPoints(0).X) / 2)) / sngPixelConversion)
                             End Select
                             Block(Me.m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                         ' A DMC reference moves nothing and sets no Modified flag. The clamp below
                         ' and FileModified still run.
-                        Case CommonStructure.BLOCKTYPE.DMC(RENRENIAWritingMode.Normal)
+                        Case CommonStructure.BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                             'dmc alignment is not ready yet
                     End Select
 

@@ -58,30 +58,30 @@ Partial Public Class Visualization
                         strRefBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("BLOCKTYPE")
 
                         'Branch on linear block type
-                        If strRefBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                        If strRefBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                             strBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("BLOCKTYPE")
-                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                                 ' The middle of a block is P3.Y + (P0.Y - P3.Y) / 2, which equals
                                 ' (P0.Y + P3.Y) / 2 in pixels. The target moves by the pixel gap
                                 ' between its middle and the reference middle, converted to Y
                                 ' units. For example, a target middle of 120, a reference middle
                                 ' of 80 and a conversion of 2 lower Y by 20.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
-                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                 ' Circular targets get an absolute Y rather than a shift, because
                                 ' their Y is turned back into a pixel row as Y *
                                 ' sngPixelConversion + iYPixelOffset. For example, a reference
                                 ' middle of 130, an offset of 10 and a conversion of 2 give Y =
                                 ' 60.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
-                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                 Dim strFigureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("FIGURETYPE")
-                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                                 ElseIf strFigureType = "CIRCLE" Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
                                 End If
-                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                             End If
 
@@ -91,33 +91,33 @@ Partial Public Class Visualization
                             Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).Modified = True
 
                             'Branch on circular block type
-                        ElseIf strRefBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                        ElseIf strRefBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                             strBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("BLOCKTYPE")
-                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                                 ' With a circular reference, the reference middle comes from its
                                 ' stored Y mapped to pixels (Y * sngPixelConversion +
                                 ' iYPixelOffset), not from its extreme points. The target then
                                 ' shifts by its pixel gap to that row, converted back to Y units.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
-                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                 ' Circle to circle uses the same Y-to-pixel mapping on both sides,
                                 ' so copying Y lines up their middles without any conversion.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y")
-                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                 Dim strFigureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("FIGURETYPE")
-                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
                                 ElseIf strFigureType = "CIRCLE" Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y")
                                 End If
-                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
                             End If
 
                             Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).Modified = True
 
                             'Branch on figure block type
-                        ElseIf strRefBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                        ElseIf strRefBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
                             ' A figure reference is handled by its FIGURETYPE. A logo is measured
                             ' like a linear block, from its extreme points, and a circle like a
@@ -125,21 +125,21 @@ Partial Public Class Visualization
                             ' target untouched and not flagged.
                             Dim strFigureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("FIGURETYPE")
 
-                            If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                            If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                 strBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("BLOCKTYPE")
-                                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
-                                ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
-                                ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                     Dim strFigureType2 As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("FIGURETYPE")
 
-                                    If strFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                                    If strFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                                     ElseIf strFigureType2 = "CIRCLE" Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
                                     End If
-                                ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                                 End If
 
@@ -147,18 +147,18 @@ Partial Public Class Visualization
 
                             ElseIf strFigureType = "CIRCLE" Then
                                 strBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("BLOCKTYPE")
-                                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                                If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
-                                ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y")
-                                ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                     Dim strFigureType2 As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("FIGURETYPE")
-                                    If strFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                                    If strFigureType2 = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
                                     ElseIf strFigureType2 = "CIRCLE" Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y")
                                     End If
-                                ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                                ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= ((Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y) / 2) - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRefBlock))("Y") * sngPixelConversion - iYPixelOffset) / sngPixelConversion
                                 End If
 
@@ -167,24 +167,24 @@ Partial Public Class Visualization
                             End If
 
                             'Branch to code 2D block type
-                        ElseIf strRefBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                        ElseIf strRefBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             strBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("BLOCKTYPE")
 
-                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIA) Then
+                            If strBlockType = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                                 ' The operands here are swapped (P0 + (P3 - P0) / 2), but this is
                                 ' the same midpoint as in the other branches, so the shift is
                                 ' computed the same way.
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
-                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
-                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
                                 Dim strFigureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("FIGURETYPE")
-                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.RENRENIA) Then
+                                If strFigureType = FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable) Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                                 ElseIf strFigureType = "CIRCLE" Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") = (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2 - iYPixelOffset) / sngPixelConversion
                                 End If
-                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIA) Then
+                            ElseIf strBlockType = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex))("Y") -= (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(3).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iSelectedIndex)).ExtremPoints(0).Y) / 2 - (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y + (Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(0).Y - Me.Block(m_FileStatus.iSelectedBlocksPositions(iRefBlock)).ExtremPoints(3).Y) / 2)) / sngPixelConversion
                             End If
 

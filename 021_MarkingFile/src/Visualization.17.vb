@@ -31,13 +31,13 @@ Partial Public Class Visualization
                 RemoveHandler Me.Paint, AddressOf Visualization_Paint
 
                 Select Case CStr(m_tbBlocks.Rows(iIndex)("BLOCKTYPE"))
-                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.BOTTOMTOP)
+                    Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                         BlockParamsPanel = New LinearBlockPreviewParameters()
-                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.BOTTOMTOP)
+                    Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                         BlockParamsPanel = New RadialBlockPreviewParameters()
-                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.BOTTOMTOP)
+                    Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                         Select Case CStr(m_tbBlocks.Rows(iIndex)("FIGURETYPE"))
-                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.BOTTOMTOP)
+                            Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                                 BlockParamsPanel = New LogoBlockPreviewParameters()
                             ' Circle and line figures are matched by literal strings, which must
                             ' equal the FIGURETYPE values stored in the table. AddToBlocksList
@@ -49,26 +49,26 @@ Partial Public Class Visualization
                             Case Else
                                 GoTo ending
                         End Select
-                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.BOTTOMTOP)
+                    Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                         Select Case CStr(m_tbBlocks.Rows(iIndex)("CODETYPE"))
                             ' Both writing-mode values of a code type are accepted, but the panel
                             ' is always built with the BOTTOMTOP block type.
-                            Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.BOTTOMTOP), CODETYPE.DATAMATRIX(RENRENIAWritingMode.TOPBOTTOM)
-                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.BOTTOMTOP))
+                            Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), CODETYPE.DATAMATRIX(RENRENIAWritingMode.Compact)
+                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable))
                                 ' Only 2D code panels raise CellSizeChanged, so only they get this
                                 ' extra handler.
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
-                            Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.BOTTOMTOP), CODETYPE.QRCODE(RENRENIAWritingMode.TOPBOTTOM)
-                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.QRCODE(RENRENIAWritingMode.BOTTOMTOP))
+                            Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.HumanReadable), CODETYPE.QRCODE(RENRENIAWritingMode.Compact)
+                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.QRCODE(RENRENIAWritingMode.HumanReadable))
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
-                            Case BLOCKTYPE.MQRCODE(RENRENIAWritingMode.BOTTOMTOP), CODETYPE.MQRCODE(RENRENIAWritingMode.TOPBOTTOM)
-                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.MQRCODE(RENRENIAWritingMode.BOTTOMTOP))
+                            Case BLOCKTYPE.MQRCODE(RENRENIAWritingMode.HumanReadable), CODETYPE.MQRCODE(RENRENIAWritingMode.Compact)
+                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.MQRCODE(RENRENIAWritingMode.HumanReadable))
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
-                            Case BLOCKTYPE.IQRCODE(RENRENIAWritingMode.BOTTOMTOP), CODETYPE.IQRCODE(RENRENIAWritingMode.TOPBOTTOM)
-                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.IQRCODE(RENRENIAWritingMode.BOTTOMTOP))
+                            Case BLOCKTYPE.IQRCODE(RENRENIAWritingMode.HumanReadable), CODETYPE.IQRCODE(RENRENIAWritingMode.Compact)
+                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.IQRCODE(RENRENIAWritingMode.HumanReadable))
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
-                            Case BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.BOTTOMTOP), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.TOPBOTTOM)
-                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.BOTTOMTOP))
+                            Case BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
+                                BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable))
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
                             Case Else
                                 GoTo ending
@@ -203,16 +203,16 @@ ending:
 
         Select Case CStr(dtr("BLOCKTYPE"))
 
-            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                 lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Linear"), dtr))
 
-            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                 lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Radial"), dtr))
 
-            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
 
                 Select Case CStr(dtr("FIGURETYPE"))
-                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.BOTTOMTOP)
+                    Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Logo"), dtr))
                     Case "CIRCLE"
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Circle"), dtr))
@@ -220,31 +220,31 @@ ending:
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Line"), dtr))
                 End Select
 
-            Case BLOCKTYPE.FX(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
 
                 ' Function blocks show their FUNCTIONTYPE after the translated word, for example
                 ' "FUNCTION X" when FUNCTIONTYPE is "X".
                 lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Function") & " " & CStr(dtr("FUNCTIONTYPE")), dtr))
 
-            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
 
                 Select Case CStr(dtr("CODETYPE"))
-                    Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.BOTTOMTOP)
+                    Case CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("Datamatrix"), dtr))
-                    Case CODETYPE.QRCODE(RENRENIAWritingMode.BOTTOMTOP)
+                    Case CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("QRCode"), dtr))
-                    Case CODETYPE.MQRCODE(RENRENIAWritingMode.BOTTOMTOP)
+                    Case CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("MicroQRCode"), dtr))
-                    Case CODETYPE.IQRCODE(RENRENIAWritingMode.BOTTOMTOP)
+                    Case CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("IQRCode"), dtr))
-                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.BOTTOMTOP)
+                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)
                         lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("GridMatrix"), dtr))
                 End Select
 
-            Case BLOCKTYPE.DMC(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                 lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("DMC"), dtr))
 
-            Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.BOTTOMTOP)
+            Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                 lbBlocks.Items.Add(BlocksListString(iBlock, Globalizer.GetString("ZAxis"), dtr))
 
         End Select
@@ -317,15 +317,6 @@ ending:
     End Structure
 
     Public Delegate Sub BlocksNumbersEventHandler(ByVal bDisplayBlocksNumbers As Boolean)
-
-    Private Structure CursorsStruct
-        Public cursorArrow As Cursor
-        Public cursorMoveBlock As Cursor
-        Public cursorChangeBlockHeight As Cursor
-        Public cursorChangeBlockHeightLength As Cursor
-        Public cursorChangeBlockLength As Cursor
-        Public cursorChangeBlockAngle As Cursor
-    End Structure
 
     Public Delegate Sub FileModifiedEventHandler()
     Public Delegate Sub GridEventHandler(ByVal bDisplayGrid As Boolean)

@@ -81,7 +81,6 @@ Partial Public Class Visualization
 
     Private bNoRedraw As Boolean = False
 
-    Dim m_tbBlocks As New DataTable
 
     ''' <summary>
     ''' Defines the methods to draw in the page

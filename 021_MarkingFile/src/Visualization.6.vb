@@ -98,7 +98,7 @@ Partial Public Class Visualization
                             location = (BlockTracker.MouseUp(sender, e))
 
                             Dim LineFlag As Boolean = False
-                            If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")) = BLOCKTYPE.FIGURE(RENRENIAWritingMode.Current) AndAlso _
+                            If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")) = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) AndAlso _
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE") = "LINE" Then
 
                                 ' Admins can always move line points. Operators need X or Y
@@ -158,7 +158,7 @@ LineDone:
                                         ' block lets every selected block leave the course. An X
                                         ' out of range skips this block entirely, including its Y
                                         ' and its Modified flag.
-                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) AndAlso (x < 0 OrElse x > m_UC.m_Machine.CourseX) Then Continue For
+                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (x < 0 OrElse x > m_UC.m_Machine.CourseX) Then Continue For
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("X") = x
                                     End If
                                     If m_ApplicationParameters.AdminMode OrElse Not m_ApplicationParameters.AdminMode AndAlso m_ApplicationParameters.OperatorAccess.Y Then
@@ -169,7 +169,7 @@ LineDone:
                                             y = Math.Round(Convert.ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("Y")) + (location.Y / sngPixelConversion), m_UC.m_Machine.NumberOfDecimalPlaces)
                                         End If
 
-                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) AndAlso (y < 0 OrElse y > m_UC.m_Machine.CourseY) Then Continue For
+                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (y < 0 OrElse y > m_UC.m_Machine.CourseY) Then Continue For
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("Y") = y
                                     End If
                                 End If
@@ -190,11 +190,11 @@ LineDone:
                                 Dim deltaY As Single
                                 Dim previousHeight As Single
 
-                                If Not m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.Current) Then
+                                If Not m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                     previousHeight = ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT"))
                                 Else
                                     Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CODETYPE"))
-                                        Case CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Compact)
                                             ' DATAMATRIXDIMENSIONS "0" means the cell size is the
                                             ' height itself. Otherwise the height is the cell size
                                             ' times the count read from the start of the dimension
@@ -205,23 +205,23 @@ LineDone:
                                                 Dim strValue As String = m_UC.strDatamatrixDimensions(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS"))
                                                 previousHeight = CSng(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") * Mid(strValue, 1, strValue.IndexOf("*") - 1))
                                             End If
-                                        Case CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Compact)
                                             If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS") = "0" Then
                                                 previousHeight = CSng(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE")) ' CellSize 
                                             Else
                                                 Dim strValue As String = m_UC.strQRCodeDimensions(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS"))
                                                 previousHeight = CSng(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") * Mid(strValue, 1, strValue.IndexOf("*") - 1))
                                             End If
-                                        Case CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Compact)
                                             If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS") = "0" Then
                                                 previousHeight = CSng(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE")) ' CellSize 
                                             Else
                                                 Dim strValue As String = m_UC.strMQRCodeDimensions(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS"))
                                                 previousHeight = CSng(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") * Mid(strValue, 1, strValue.IndexOf("*") - 1))
                                             End If
-                                        Case CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Compact)
                                             previousHeight = ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT"))
-                                        Case CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
                                             previousHeight = ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("GMCELLSIZE")) * 18
                                     End Select
                                 End If
@@ -264,9 +264,9 @@ LineDone:
                                     dNewHeight = previousHeight * deltaY
                                 End If
 
-                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.Current) Then
+                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                                     Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CODETYPE"))
-                                        Case CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.DATAMATRIX(RENRENIAWritingMode.Compact)
                                             If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS") = "0" Then
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight 'CellSize
@@ -278,7 +278,7 @@ LineDone:
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight / Mid(strValue, 1, strValue.IndexOf("*") - 1)
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight ' CellSize * nr_elementsX
                                             End If
-                                        Case CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.QRCODE(RENRENIAWritingMode.Compact)
                                             If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS") = "0" Then
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight 'CellSize
@@ -287,7 +287,7 @@ LineDone:
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight / Mid(strValue, 1, strValue.IndexOf("*") - 1)
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight ' CellSize * nr_elementsX
                                             End If
-                                        Case CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.MQRCODE(RENRENIAWritingMode.Compact)
                                             If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("DATAMATRIXDIMENSIONS") = "0" Then
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight 'CellSize
@@ -296,17 +296,17 @@ LineDone:
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight / Mid(strValue, 1, strValue.IndexOf("*") - 1)
                                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight ' CellSize * nr_elementsX
                                             End If
-                                        Case CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.IQRCODE(RENRENIAWritingMode.Compact)
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("CELLSIZE") = dNewHeight 'CellSize
-                                        Case CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Current), CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Legacy)
+                                        Case CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("GMCELLSIZE") = dNewHeight / 18
                                     End Select
                                 Else
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = dNewHeight
                                     'modify the compression like in circular case - the visual length and the compression remains the same
-                                    If Not m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) Then
+                                    If Not m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE") = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = sngCompression
                                     End If
 
@@ -323,7 +323,7 @@ LineDone:
                                 Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
                                 ' Compression and font drags do not apply to circular blocks, 2D
                                 ' codes, circles or lines.
-                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Current) _
+                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
                                     Dim dLocY As Single = ToSingle(CSng(BlockTracker.MouseUp(sender, e)))
@@ -355,7 +355,7 @@ LineDone:
                         For ii As Integer = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
                             If m_FileStatus.iSelectedBlocksPositions(ii) <> -1 Then
                                 Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
-                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.Current) _
+                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
                                     location = (BlockTracker.MouseUp(sender, e))
@@ -393,8 +393,8 @@ LineDone:
                                 Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
                                 ' DMC blocks are never rotated but are still flagged as modified
                                 ' below.
-                                If figureType <> BLOCKTYPE.DMC(RENRENIAWritingMode.Current) Then
-                                    If figureType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Current) Then
+                                If figureType <> BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
+                                    If figureType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                         Dim dLocAngle As Single = CSng(BlockTracker.MouseUp(sender, e))
                                         ' Circular trackers dragged clockwise return a positive
                                         ' angle that must lower ANGLE, so the sign is flipped.

@@ -465,7 +465,7 @@ Partial Public Class Visualization
 					' Display "text" only blocks (Circle, line, barcode, DMtx)
 					Dim switchExpr As String = CStr(m_tbBlocks.Rows(i).Item("BLOCKTYPE"))
 					Select Case switchExpr
-						Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.RENRENIAText), BLOCKTYPE.DMC(RENRENIAWritingMode.RENRENIAText), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.RENRENIAText)
+						Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
 							' Display only with label on
 							If m_tbBlocks.Rows(i).Item("TEXT") <> "" Then
 								' Numbers shown are 1-based, so block 0 appears as "#1" at its
@@ -473,10 +473,10 @@ Partial Public Class Visualization
 								.DrawString("#" + CStr(i + 1) + " - " + m_tbBlocks.Rows(i).Item("LABEL"), fntBlocksNumber, brushBlocksNumber, Block(i).RealBeginPoint)
 							End If
 
-						Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.RENRENIAText)
+						Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
 							.DrawString("#" + CStr(i + 1) + " - " + m_tbBlocks.Rows(i).Item("LABEL"), fntBlocksNumber, brushBlocksNumber, Block(i).RealBeginPoint)
 
-						Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.RENRENIAText)
+						Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
 							.DrawString("#" + CStr(i + 1) + " - " + m_tbBlocks.Rows(i).Item("LABEL"), fntBlocksNumber, brushBlocksNumber, Block(i).RealBeginPoint)
 
 					End Select

@@ -80,10 +80,10 @@ Partial Public Class Visualization
                         ' 2D codes step their cell size by a fixed 0.01 rather than a machine
                         ' increment. Grid Matrix (in both writing and reading mode) keeps it in
                         ' GMCELLSIZE, and every other code type in CELLSIZE.
-                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.WRITING_MODE) Then
+                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 Then
                                 Select Case m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CODETYPE")
-                                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.WRITING_MODE), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.READING_MODE)
+                                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("GMCELLSIZE") += 0.01
                                     Case Else
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CELLSIZE") += 0.01
@@ -93,7 +93,7 @@ Partial Public Class Visualization
                             If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 Then
                                 ' For a circle, X and Y radii each grow by their own machine
                                 ' increment. Other block types change HEIGHT.
-                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.WRITING_MODE) AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("FIGURETYPE") = "CIRCLE" Then
+                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("FIGURETYPE") = "CIRCLE" Then
                                     'CERCLE seulement (on peut imaginer une épaisseur de ligne plus tard...)
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("XRADIUS") += m_UC.m_Machine.XRadiusCharacteristics.decIncrement
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("YRADIUS") += m_UC.m_Machine.YRadiusCharacteristics.decIncrement
@@ -106,11 +106,11 @@ Partial Public Class Visualization
                     bChanges = True
                 Case Keys.Down, Keys.Subtract
                     For lCount = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
-                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.WRITING_MODE) Then
+                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 Then
                                 Select Case m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CODETYPE")
                                         'beta5|18 Aug 2010|Datamatrix |
-                                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.WRITING_MODE), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.READING_MODE)
+                                    Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("GMCELLSIZE") -= 0.01
                                     Case Else
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CELLSIZE") -= 0.01
@@ -121,7 +121,7 @@ Partial Public Class Visualization
                                 ' On shrinking, each radius is checked against its own minimum.
                                 ' One radius can therefore stop while the other keeps getting
                                 ' smaller.
-                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.WRITING_MODE) AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("FIGURETYPE") = "CIRCLE" Then
+                                If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("FIGURETYPE") = "CIRCLE" Then
                                     'CERCLE seulement (on peut imaginer une épaisseur de ligne plus tard...)
                                     If (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("XRADIUS") - m_UC.m_Machine.XRadiusCharacteristics.decIncrement >= m_UC.m_Machine.XRadiusCharacteristics.decMinimum) Then
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("XRADIUS") -= m_UC.m_Machine.XRadiusCharacteristics.decIncrement
@@ -179,7 +179,7 @@ Partial Public Class Visualization
                     ' position.
                     If Not chkMultiSelection.Checked Then
                         'beta5|15 Jun 2011|Calcul longueur bloc|
-                        If m_tbBlocks.Rows(iPos)("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.WRITING_MODE) Then
+                        If m_tbBlocks.Rows(iPos)("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                             'afficher l’épaisseur du block sélectionné
                             iOrX = Block(iPos).PathStylusDown.PathPoints(0).X
                             ' The loop finds the smallest and largest X of the stylus-down path.

@@ -38,14 +38,14 @@ Public Class frmBlocksOrder
 
             Select Case m_tbBlocks.Rows(i)("BLOCKTYPE")
 
-                Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("Linear")
 
 
-                Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("Radial")
 
-                Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
 
                     Select Case m_tbBlocks.Rows(i)("FIGURETYPE")
 
@@ -58,7 +58,7 @@ Public Class frmBlocksOrder
 
                     End Select
 
-                Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
 
                     Select Case m_tbBlocks.Rows(i)("CODETYPE")
                         ' 2D code names are fixed strings and are not translated.
@@ -74,14 +74,14 @@ Public Class frmBlocksOrder
                             sBlockType = "GridMatrix"
                     End Select
 
-                Case BLOCKTYPE.FX(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                     ' Function blocks show the stored FUNCTIONTYPE text without translation.
                     sBlockType = m_tbBlocks.Rows(i)("FUNCTIONTYPE")
-                Case BLOCKTYPE.DMC(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("DMC")
 
 
-                Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.NORMAL)
+                Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("ZAxis")
 
             End Select

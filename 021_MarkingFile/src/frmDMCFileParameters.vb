@@ -75,13 +75,13 @@ Public Class frmDMCFileParameters
         Select Case m_dtrFile("DMC_DPos")
             ' Only the Normal writing mode values are matched. Any other stored value leaves no
             ' button checked and the row unchanged.
-            Case DmcParam.OrientationWest(RENRENIAWritingMode.Normal)
+            Case DmcParam.OrientationWest(RENRENIAWritingMode.Compact)
                 rdbDMCWest.Checked = True
-            Case DmcParam.OrientationNorth(RENRENIAWritingMode.Normal)
+            Case DmcParam.OrientationNorth(RENRENIAWritingMode.Compact)
                 rdbDMCNorth.Checked = True
-            Case DmcParam.OrientationEast(RENRENIAWritingMode.Normal)
+            Case DmcParam.OrientationEast(RENRENIAWritingMode.Compact)
                 rdbDMCEast.Checked = True
-            Case DmcParam.OrientationSouth(RENRENIAWritingMode.Normal)
+            Case DmcParam.OrientationSouth(RENRENIAWritingMode.Compact)
                 rdbDMCSouth.Checked = True
         End Select
 
@@ -92,25 +92,25 @@ Public Class frmDMCFileParameters
     Private Sub rdbDMCWest_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbDMCWest.CheckedChanged
         If rdbDMCWest.Checked Then
             ' This also runs when Load checks a button, writing the same value back into the row.
-            m_dtrFile("DMC_DPos") = DmcParam.OrientationWest(RENRENIAWritingMode.Normal)
+            m_dtrFile("DMC_DPos") = DmcParam.OrientationWest(RENRENIAWritingMode.Compact)
         End If
     End Sub
 
     Private Sub rdbDMCNorth_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbDMCNorth.CheckedChanged
         If rdbDMCNorth.Checked Then
-            m_dtrFile("DMC_DPos") = DmcParam.OrientationNorth(RENRENIAWritingMode.Normal)
+            m_dtrFile("DMC_DPos") = DmcParam.OrientationNorth(RENRENIAWritingMode.Compact)
         End If
     End Sub
 
     Private Sub rdbDMCEast_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbDMCEast.CheckedChanged
         If rdbDMCEast.Checked Then
-            m_dtrFile("DMC_DPos") = DmcParam.OrientationEast(RENRENIAWritingMode.Normal)
+            m_dtrFile("DMC_DPos") = DmcParam.OrientationEast(RENRENIAWritingMode.Compact)
         End If
     End Sub
 
     Private Sub rdbDMCSouth_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdbDMCSouth.CheckedChanged
         If rdbDMCSouth.Checked Then
-            m_dtrFile("DMC_DPos") = DmcParam.OrientationSouth(RENRENIAWritingMode.Normal)
+            m_dtrFile("DMC_DPos") = DmcParam.OrientationSouth(RENRENIAWritingMode.Compact)
         End If
     End Sub
 

@@ -96,7 +96,7 @@ Public Class frmUC5GStylusMovement
         bShowZAxis = oShowZAxis
 
 
-        If strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.Extended) Then
+        If strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
 
             nudAngle.Value = oAngle
             tckbrRotaryDevice.Value = CInt(oAngle)
@@ -106,7 +106,7 @@ Public Class frmUC5GStylusMovement
         ' For a circular block, oX and oY are the centre. The stylus is placed on the circle at
         ' Angle instead. Y is subtracted because panel Y grows downward. Example: centre (50, 50),
         ' radius 10, 30° gives (58.66, 45).
-        If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Extended) Then
+        If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
             If Angle > 0 And Angle < 90 Then
                 X += Radius * Math.Cos(AngleInRadians)
@@ -255,12 +255,12 @@ Public Class frmUC5GStylusMovement
             End If
         End If
 
-        pctTrigoW.Visible = (strTrigo = Trigo.CLOCKWISE(RENRENIAWritingMode.Normal))
-        pctTrigoC.Visible = (strTrigo = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Normal))
+        pctTrigoW.Visible = (strTrigo = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact))
+        pctTrigoC.Visible = (strTrigo = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact))
 
         ' The rotation direction is given by the sign placed before the absolute angle in MD
         ' commands. Clockwise uses "-".
-        If strTrigo = Trigo.CLOCKWISE(RENRENIAWritingMode.Normal) Then
+        If strTrigo = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact) Then
             cDMCSign = CType("-", Char)
         Else
             cDMCSign = CType("+", Char)
@@ -355,7 +355,7 @@ Public Class frmUC5GStylusMovement
 
         If bDMCBlock Then
             m_uc.GetBackToDMCOrigin()
-            If strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.Extended) Then
+            If strBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                 MoveDMC("MD A " + cDMCSign & nudAngle.Value.ToString + " 50")
             End If
         End If
@@ -495,7 +495,7 @@ Public Class frmUC5GStylusMovement
             ' the absolute position in every mode.
             OldXCoord = CSng(txtXRef.Text)
             OldYCoord = CSng(txtYRef.Text)
-            If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Extended) Then
+            If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
                 nupX.Minimum = m_uc.m_Machine.CourseX * -1
                 nupY.Minimum = m_uc.m_Machine.CourseY * -1
@@ -859,7 +859,7 @@ Public Class frmUC5GStylusMovement
             OldYCoord = CSng(txtYRef.Text)
         End If
 
-        If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.Extended) Then
+        If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
             ' Maps the final start point back to a circle centre by the same offset the start
             ' point moved. Example: centre (50, 50), loaded start (58.66, 45), final (60, 45)
             ' gives centre (51.34, 50).

@@ -106,7 +106,7 @@ Public Class frmUC5GStylusMovementInches
     bDMCBlock = oDMCBlock
     bShowZAxis = oShowZAxis
 
-    If strBlockType = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.TFKernel) Then
+    If strBlockType = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
       ' nudAngle allows 0 to 360, so the block angle must be in that range.
       nudAngle.Value = CDec(oAngle)
       tckbrRotaryDevice.Value = CInt(oAngle)
@@ -116,7 +116,7 @@ Public Class frmUC5GStylusMovementInches
     'If Circular then i have to take the point
     ' in x =  X + radius * cos 
     ' in y =  Y - radius * sin
-    If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.TFKernel) Then
+    If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
       ' The start point is the centre plus Radius along Angle in degrees. Y is subtracted because
       ' field Y grows downward. Example: centre (1, 1), Radius 0.5 and Angle 30 give (1.433,
       ' 0.75).
@@ -230,11 +230,11 @@ Public Class frmUC5GStylusMovementInches
       Me.Height = pnlField.Top + pnlField.Height + 90
     End If
 
-    pctTrigoW.Visible = (strTrigo = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.NoneKernel))
-    pctTrigoC.Visible = (strTrigo = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.NoneKernel))
+    pctTrigoW.Visible = (strTrigo = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact))
+    pctTrigoC.Visible = (strTrigo = CommonStructure.Trigo.COUNTERCLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact))
 
     ' cDMCSign prefixes every non-zero angle in MD commands: minus for clockwise, plus otherwise.
-    If strTrigo = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.NoneKernel) Then cDMCSign = "-"c Else cDMCSign = "+"c
+    If strTrigo = CommonStructure.Trigo.CLOCKWISE(CommonStructure.RENRENIAWritingMode.Compact) Then cDMCSign = "-"c Else cDMCSign = "+"c
 
   End Sub
 #End Region
@@ -311,7 +311,7 @@ Public Class frmUC5GStylusMovementInches
       ' The rotary device is homed for any DMC block, but only a DMC block type turns to its
       ' angle.
       m_uc.GetBackToDMCOrigin()
-      If strBlockType = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.TFKernel) Then
+      If strBlockType = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
 
         MoveDMC("MD A " & cDMCSign & nudAngle.Value.ToString & " 50")
 
@@ -461,7 +461,7 @@ Public Class frmUC5GStylusMovementInches
       OldXCoord = CSng(txtXRef.Text)
       OldYCoord = CSng(txtYRef.Text)
       'Si bloque circulaire alors nouvelle DC
-      If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.TFKernel) Then
+      If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
         ' Circular blocks keep negative minimums, as in the constructor.
         nupX.Minimum = CDec(m_uc.m_Machine.CourseX * -1)
         nupY.Minimum = CDec(m_uc.m_Machine.CourseY * -1)
@@ -821,7 +821,7 @@ Public Class frmUC5GStylusMovementInches
       OldYCoord = CSng(txtYRef.Text)
     End If
 
-    If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.TFKernel) Then
+    If strBlockType = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
       ' A circular block returns a centre, not a point: the centre plus the displacement from the
       ' start point. Example: centre X 1, XLoad 1.5 and final X 1.7 give 1.2.
       OldXCoord = CSng(XCircleCenter + (OldXCoord - XLoad))
