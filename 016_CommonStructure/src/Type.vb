@@ -99,6 +99,7 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    MACHINE_MINIMARKPRO
 End Enum
 
 #End Region

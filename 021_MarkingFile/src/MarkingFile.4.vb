@@ -62,10 +62,10 @@ Partial Public Class MarkingFile
         Select Case Blocks(m_FileStatus.iBlockPosition).RowOfData("BLOCKTYPE")
 
             Case BLOCKTYPE.LINEAR
-                ' Detail editors are shown only on Gen5 units. On other units the block stays
+                ' Detail editors are shown only on UC5G units. On other units the block stays
                 ' at its small height with no editor. DMC blocks are the only type without
                 ' this check.
-                If m_Uc.m_Machine.CUGeneration = CUGeneration.Gen5 Then
+                If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
                     ' Top is read before the block grows, so the editor sits just under the
                     ' collapsed block. Example: Top 100 and small height 40 put the editor at
                     ' 140. An editor 200 high then makes the block 250 high, which includes a
@@ -79,7 +79,7 @@ Partial Public Class MarkingFile
                 End If
 
             Case BLOCKTYPE.CIRCULAR
-                If m_Uc.m_Machine.CUGeneration = CUGeneration.Gen5 Then
+                If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
                     ctrlRadialBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                     Blocks(m_FileStatus.iBlockPosition).Height
                     ctrlRadialBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
@@ -89,7 +89,7 @@ Partial Public Class MarkingFile
                 End If
 
             Case BLOCKTYPE.FIGURE
-                If m_Uc.m_Machine.CUGeneration = CUGeneration.Gen5 Then
+                If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
 
                     Select Case Blocks(m_FileStatus.iBlockPosition).RowOfData("FIGURETYPE")
 
@@ -121,7 +121,7 @@ Partial Public Class MarkingFile
                 End If
 
             Case BLOCKTYPE.CODE2D
-                If m_Uc.m_Machine.CUGeneration = CUGeneration.Gen5 Then
+                If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
 
                     ctrlDatamatrixBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                                                                    Blocks(m_FileStatus.iBlockPosition).Height
@@ -138,7 +138,7 @@ Partial Public Class MarkingFile
                 End If
 
             Case BLOCKTYPE.FX
-                If m_Uc.m_Machine.CUGeneration = CUGeneration.Gen5 Then
+                If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
 
                     Select Case Blocks(m_FileStatus.iBlockPosition).RowOfData("FUNCTIONTYPE")
 

@@ -71,7 +71,7 @@ Partial Public Class MarkingFile
 
             ' The original block is kept because the manual and ODBC modes change it for each
             ' marking. It is restored after every marking.
-            If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso m_Uc.SeldelioMode <> CommonStructure.SeldelioSP19074Modes.Automatic Then
+            If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso m_Uc.SeldelioMode <> CommonStructure.SeldelioSP19074Modes.StandardGallelio Then
                 SeldelioSaveOriginaltbBlock()
             End If
 
@@ -216,7 +216,7 @@ Partial Public Class MarkingFile
                     End If
 
 
-                    If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso CommonStructure.Seldelio_SP19074.Mode <> CommonStructure.SeldelioSP19074Modes.Automatic Then
+                    If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso CommonStructure.Seldelio_SP19074.Mode <> CommonStructure.SeldelioSP19074Modes.StandardGallelio Then
                         SeldelioRestoreOriginaltbBlock()
                     End If
 
@@ -335,7 +335,7 @@ Partial Public Class MarkingFile
             m_Uc.MarkingsCount = 1
 
             'Seldelio SP19074 Only ; Save the original file block content
-            If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso m_Uc.SeldelioMode <> CommonStructure.SeldelioSP19074Modes.Automatic Then
+            If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso m_Uc.SeldelioMode <> CommonStructure.SeldelioSP19074Modes.StandardGallelio Then
                 SeldelioSaveOriginaltbBlock()
             End If
 
@@ -506,7 +506,7 @@ Partial Public Class MarkingFile
                     End If
 
 
-                    If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso CommonStructure.Seldelio_SP19074.Mode <> CommonStructure.SeldelioSP19074Modes.Automatic Then
+                    If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso CommonStructure.Seldelio_SP19074.Mode <> CommonStructure.SeldelioSP19074Modes.StandardGallelio Then
                         SeldelioRestoreOriginaltbBlock()
                     End If
 
@@ -574,7 +574,7 @@ Partial Public Class MarkingFile
                                                 ' the match, and so are null cells, because
                                                 ' "[Field]=?" with a null value never matches a row
                                                 ' in SQL.
-                                                If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot DBNull.Value Then
+                                                If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
 
 
                                                     ' The first condition opens with WHERE, and later
@@ -696,7 +696,7 @@ Partial Public Class MarkingFile
 
                                             For j = 0 To .dtMarkingDataTable.Columns.Count - 1
 
-                                                If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot DBNull.Value Then
+                                                If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
 
                                                     strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                     strWhere = strWhere & "[" & .strExcelFields(j) & "]="

@@ -72,10 +72,10 @@ Partial Class MarkingFile
 
                 ' For this spec, tbBlock is saved once before the loop and restored after every
                 ' downloaded marking. Each pass therefore starts from the original block, even
-                ' though the entry mode may change it. Clipboard mode neither saves nor restores
+                ' though the entry mode may change it. The standard mode neither saves nor restores
                 ' the block.
                 If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso
-                   m_Uc.SeldelioMode <> SeldelioSP19074Modes.ClipboardEntryMode Then
+                   m_Uc.SeldelioMode <> SeldelioSP19074Modes.StandardGallelio Then
 
                     SeldelioSaveOriginaltbBlock()
 
@@ -98,13 +98,13 @@ Partial Class MarkingFile
 
                     If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" Then
                         Select Case m_Uc.SeldelioMode
-                            Case SeldelioSP19074Modes.SerialPortEntryMode
+                            Case SeldelioSP19074Modes.Manual
                                 If SeldelioManualMode() = False Then
                                     frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
 
-                            Case SeldelioSP19074Modes.LabviewEntryMode_ODBC
+                            Case SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
                                     frmMarkingProgress.Close()
                                     Exit Sub
@@ -319,14 +319,14 @@ Partial Class MarkingFile
                         End If
 
                         If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" Then
-                            If Seldelio_SP19074.Mode <> SeldelioSP19074Modes.ClipboardEntryMode Then
+                            If Seldelio_SP19074.Mode <> SeldelioSP19074Modes.StandardGallelio Then
                                 SeldelioRestoreOriginaltbBlock()
                             End If
 
                             ' In ODBC mode, each completed marking appends CurrentSN to a .mrk
                             ' history file named after the first PNList entry. The StreamWriter
                             ' creates the file if it does not exist.
-                            If (Seldelio_SP19074.Mode = SeldelioSP19074Modes.LabviewEntryMode_ODBC AndAlso
+                            If (Seldelio_SP19074.Mode = SeldelioSP19074Modes.ODBC AndAlso
                                 m_Uc.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                                 Dim HistoMrk As New StreamWriter(Seldelio_SP19074.HistoFolder & "\" & Seldelio_SP19074.PNList(0) & ".mrk", True)
                                 HistoMrk.WriteLine(Seldelio_SP19074.CurrentSN)
@@ -395,7 +395,7 @@ Partial Class MarkingFile
 
                 m_Uc.MarkingsCount = 0
                 If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" AndAlso
-                   m_Uc.SeldelioMode <> SeldelioSP19074Modes.ClipboardEntryMode Then
+                   m_Uc.SeldelioMode <> SeldelioSP19074Modes.StandardGallelio Then
                     SeldelioSaveOriginaltbBlock()
                 End If
                 For jjj = 1 To iNumberOfMarkings
@@ -413,13 +413,13 @@ Partial Class MarkingFile
 
                     If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" Then
                         Select Case m_Uc.SeldelioMode
-                            Case SeldelioSP19074Modes.SerialPortEntryMode
+                            Case SeldelioSP19074Modes.Manual
                                 If SeldelioManualMode() = False Then
                                     frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
 
-                            Case SeldelioSP19074Modes.LabviewEntryMode_ODBC
+                            Case SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
                                     frmMarkingProgress.Close()
                                     Exit Sub
@@ -624,7 +624,7 @@ Partial Class MarkingFile
                         End If
 
                         If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" Then
-                            If Seldelio_SP19074.Mode <> SeldelioSP19074Modes.ClipboardEntryMode Then
+                            If Seldelio_SP19074.Mode <> SeldelioSP19074Modes.StandardGallelio Then
                                 SeldelioRestoreOriginaltbBlock()
                             End If
                         End If
@@ -633,7 +633,7 @@ Partial Class MarkingFile
                             With m_ApplicationParameters.ProductionMode
                                 '----------Access
                                 Select Case .iSelectionMode
-                                    Case ProductionModes.iAccess
+                                    Case SelectionModeEnum.Access
                                         If .iAccessDateTimeFieldIndex <> -1 OrElse
                                            .iAccessMarkingFilenameFieldIndex <> -1 OrElse
                                            .iAccessMarkingNumberFieldIndex <> -1 Then
@@ -761,7 +761,7 @@ Partial Class MarkingFile
                                         End If
 
                                         '----------Excel
-                                    Case ProductionModes.iExcel
+                                    Case SelectionModeEnum.Excel
                                         If .iExcelDateTimeFieldIndex <> -1 OrElse
                                            .iExcelMarkingFilenameFieldIndex <> -1 OrElse
                                            .iExcelMarkingNumberFieldIndex <> -1 Then
@@ -877,7 +877,7 @@ Partial Class MarkingFile
                                 ' mode leaves everything unchanged.
                                 If Not .bSemiAutoProduction Then
                                     Select Case .iSelectionMode
-                                        Case ProductionModes.iAccess
+                                        Case SelectionModeEnum.Access
                                             If jjj = iNumberOfMarkings Then
                                                 .iAccessCurrentRow += 1
                                                 RegEdit.keyProductionAccess.SetValue("CurrentRow", .iAccessCurrentRow)
@@ -901,7 +901,7 @@ Partial Class MarkingFile
                                                 End If
                                             End If
 
-                                        Case ProductionModes.iExcel
+                                        Case SelectionModeEnum.Excel
                                             If jjj = iNumberOfMarkings Then
                                                 .iExcelCurrentRow += 1
                                                 RegEdit.keyProductionExcel.SetValue("CurrentRow", .iExcelCurrentRow)
@@ -925,7 +925,7 @@ Partial Class MarkingFile
                                                 End If
                                             End If
 
-                                        Case ProductionModes.iASCII_File
+                                        Case SelectionModeEnum.ASCII
                                             If jjj = iNumberOfMarkings Then
                                                 .iASCIICurrentRow += 1
                                                 RegEdit.keyProductionASCII.SetValue("CurrentRow", .iASCIICurrentRow)
@@ -949,7 +949,7 @@ Partial Class MarkingFile
                                                 End If
                                             End If
 
-                                        Case ProductionModes.iBarcodeReader
+                                        Case SelectionModeEnum.Barcode
                                             If jjj = iNumberOfMarkings Then
                                                 If Not .bIntegratedBatch Then
                                                     .iBarcodeInputedBatchCurrentValue = 0

@@ -86,8 +86,8 @@ Partial Public Class MarkingFile
 
             'Evaluate the text and return the text to display, 
             'calculate the counters increment and resolve the variables
-            If m_Uc.m_Machine.CUGeneration = CUGeneration.CU200 Then
-                ' Only CU200 resolves the file variables and counters while evaluating. Other
+            If m_Uc.m_Machine.CUGeneration = CUGeneration.UC200 Then
+                ' Only UC200 resolves the file variables and counters while evaluating. Other
                 ' generations pass Nothing for both.
                 m_Uc.TextEvaluation(strTextDisplayedOnEachBlock, True, Me.strTextEvaluation(i), m_dtFileVariables, m_dtFileCounters)
             Else
@@ -119,10 +119,10 @@ Partial Public Class MarkingFile
                 End If
 
                 Select Case m_Uc.m_Machine.CUGeneration
-                    ' CU1000 does nothing here even after the user has confirmed clearing.
-                    Case CUGeneration.CU1000
+                    ' UC201 does nothing here even after the user has confirmed clearing.
+                    Case CUGeneration.UC201
 
-                    Case CUGeneration.CU200
+                    Case CUGeneration.UC200
                         Dim frmProgress As New frmProgress
                         frmProgress.Show()
 

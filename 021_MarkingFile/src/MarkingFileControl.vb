@@ -262,11 +262,11 @@ Partial Public Class MarkingFile
 
         '===> To display all blocks within the screen
         Select Case m_Uc.m_Machine.CUGeneration
-            Case CUGeneration.UC4, CUGeneration.UC5, CUGeneration.UC5G
+            Case CUGeneration.UC4G
                 m_ApplicationParameters.BlockCaracteristics.BlockHeight = 75
-            ' The detail controls are created only for UC8. On other generations these fields
-            ' stay Nothing, so code that uses them assumes a UC8 machine.
-            Case CUGeneration.UC8
+            ' The detail controls are created only for UC5G. On other generations these fields
+            ' stay Nothing, so code that uses them assumes a UC5G machine.
+            Case CUGeneration.UC5G
                 m_ApplicationParameters.BlockCaracteristics.BlockHeight = 115
 
                 ctrlLinearBlockDetailsUC5G = New BlocksUC5G.CLinearBlockDetailsUC5G(Me.m_Uc, Me.m_ApplicationParameters)

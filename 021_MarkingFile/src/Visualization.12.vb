@@ -28,17 +28,17 @@ Partial Public Class Visualization
                 If m_FileStatus.iSelectedBlocksPositions(i) <> -1 AndAlso i <> iBaseBlock Then
                     ' When the base is a DMC block, no block moves. The clamp below still runs on
                     ' each selected block.
-                    If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("BLOCKTYPE")) = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
+                    If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("BLOCKTYPE")) = CommonStructure.BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                         ' Do nothing.
                     Else
                         blockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
                         Select Case blockType
-                            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")
                                 ' Rows of m_tbBlocks and entries of Block are indexed by the same
                                 ' position here.
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
-                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 ' For circular and circle-figure blocks, Y is offset by the
                                 ' radius. For example, with a base Y of 100 and a moved block
                                 ' RADIUS of 5, the moved block gets 95.
@@ -46,7 +46,7 @@ Partial Public Class Visualization
                                     CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")) - _
                                     CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS"))
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 diagType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE")
                                 Select Case diagType
                                     Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
@@ -58,7 +58,7 @@ Partial Public Class Visualization
                                             CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS"))
                                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                                 End Select
-                            Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
                         End Select
@@ -68,9 +68,9 @@ Partial Public Class Visualization
                         ' 115.
                         Dim [type] As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("BLOCKTYPE")
                         Select Case [type]
-                            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") += CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("RADIUS"))
-                            Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                            Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("FIGURETYPE")) = "CIRCLE" Then
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") += CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("YRADIUS"))
                                 End If

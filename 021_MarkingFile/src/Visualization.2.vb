@@ -202,12 +202,12 @@ Partial Public Class Visualization
 
         PixelConversion()
 
-        ' PO0, PO1 and PO2 share the PO2 font. Only PO3 also sets CurrentLogo. Any other
+        ' UC200, UC201 and UC4G share the PO2 font. Only UC5G (PO3) also sets CurrentLogo. Any other
         ' generation leaves both CurrentFont and CurrentLogo unassigned.
         Select Case m_UC.m_Machine.CUGeneration
-            Case CommonStructure.CUGeneration.PO0, CommonStructure.CUGeneration.PO1, CommonStructure.CUGeneration.PO2
+            Case CommonStructure.CUGeneration.UC200, CommonStructure.CUGeneration.UC201, CommonStructure.CUGeneration.UC4G
                 CurrentFont = New CFontPO2
-            Case CommonStructure.CUGeneration.PO3
+            Case CommonStructure.CUGeneration.UC5G
                 CurrentFont = New CFontPO3
                 CurrentLogo = New CLO3
         End Select

@@ -52,9 +52,9 @@ Partial Public Class Visualization
 
                         Select Case m_UC.m_Machine.CUGeneration
 
-                            ' This range covers every generation value that lies between CU3000
-                            ' and CU4000 in the enumeration.
-                            Case CommonStructure.CUGeneration.CU3000 To CommonStructure.CUGeneration.CU4000
+                            ' This range covers every generation value that lies between UC200
+                            ' and UC4G in the enumeration.
+                            Case CommonStructure.CUGeneration.UC200 To CommonStructure.CUGeneration.UC4G
 
                                 ' The font number is right-aligned to three characters and the
                                 ' spaces become zeros. For example, font "7" gives "007.pol" and
@@ -62,7 +62,7 @@ Partial Public Class Visualization
                                 ' unchanged.
                                 sFontFilename = m_ApplicationParameters.DataPath & "Fonts\" & String.Format("{0,3}", System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("FONT"))).Replace(" ", "0") & ".pol"
 
-                            Case CommonStructure.CUGeneration.CU4000HD
+                            Case CommonStructure.CUGeneration.UC5G
 
                                 sFontFilename = m_ApplicationParameters.DataPath & "Fonts\PO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("FONT")) & ".po3"
 
@@ -128,15 +128,15 @@ Partial Public Class Visualization
                                     lblCCUNotConnected.Visible = False
 
                                     ' The font class follows the generation, in the same way as
-                                    ' the file extension above: PO2 for CU3000 through CU4000 and
-                                    ' PO3 for CU4000HD.
+                                    ' the file extension above: PO2 for UC200 through UC4G and
+                                    ' PO3 for UC5G.
                                     Select Case m_UC.m_Machine.CUGeneration
 
-                                        Case CommonStructure.CUGeneration.CU3000 To CommonStructure.CUGeneration.CU4000
+                                        Case CommonStructure.CUGeneration.UC200 To CommonStructure.CUGeneration.UC4G
 
                                             FontsLoaded(iFontInstance) = New ValsaRia.CFontPO2
 
-                                        Case CommonStructure.CUGeneration.CU4000HD
+                                        Case CommonStructure.CUGeneration.UC5G
 
                                             FontsLoaded(iFontInstance) = New ValsaRia.CFontPO3
 
@@ -211,10 +211,10 @@ Partial Public Class Visualization
 
                                 If Not bLogoAlreadyLoaded Then
 
-                                    ' Only the CU4000HD generation creates a logo instance here.
+                                    ' Only the UC5G generation creates a logo instance here.
                                     Select Case m_UC.m_Machine.CUGeneration
 
-                                        Case CommonStructure.CUGeneration.CU4000HD
+                                        Case CommonStructure.CUGeneration.UC5G
                                             LogosLoaded(iLogoInstance) = New TFLogo.CLO3
 
                                     End Select

@@ -333,13 +333,13 @@ LineDone:
                                     ' a drag of 20 give 1.2, so compression 80 becomes 96.
                                     Dim newHeight As Single = (dLocY + originalHeight) / originalHeight
                                     ' Rounding depends on the control unit generation: two
-                                    ' decimals for NEVO, CU21 and CU5, and whole numbers for
-                                    ' IPOINT. Other generations keep the old value before
+                                    ' decimals for UC200, UC201 and UC4G, and whole numbers for
+                                    ' UC5G. Other generations keep the old value before
                                     ' clamping.
                                     Select Case m_UC.m_Machine.CUGeneration
-                                        Case CUGeneration.NEVO, CUGeneration.CU21, CUGeneration.CU5
+                                        Case CUGeneration.UC200, CUGeneration.UC201, CUGeneration.UC4G
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * newHeight, 2)
-                                        Case CUGeneration.IPOINT
+                                        Case CUGeneration.UC5G
                                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * newHeight, 0)
                                     End Select
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Max(ToDecimal(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")), m_UC.m_Machine.CompressionCharacteristics.decMinimum).ToString

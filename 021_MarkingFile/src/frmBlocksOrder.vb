@@ -38,14 +38,14 @@ Public Class frmBlocksOrder
 
             Select Case m_tbBlocks.Rows(i)("BLOCKTYPE")
 
-                Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("Linear")
 
 
-                Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("Radial")
 
-                Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
 
                     Select Case m_tbBlocks.Rows(i)("FIGURETYPE")
 
@@ -58,7 +58,7 @@ Public Class frmBlocksOrder
 
                     End Select
 
-                Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
 
                     Select Case m_tbBlocks.Rows(i)("CODETYPE")
                         ' 2D code names are fixed strings and are not translated.
@@ -74,14 +74,14 @@ Public Class frmBlocksOrder
                             sBlockType = "GridMatrix"
                     End Select
 
-                Case BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                     ' Function blocks show the stored FUNCTIONTYPE text without translation.
                     sBlockType = m_tbBlocks.Rows(i)("FUNCTIONTYPE")
-                Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("DMC")
 
 
-                Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
+                Case CommonStructure.BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                     sBlockType = Globalizer.GetString("ZAxis")
 
             End Select
