@@ -38,7 +38,7 @@ Public Class CBranchBlock
         ' BLOCKPOSITION is zero-based, so position 0 of 5 blocks shows "1/5".
         txtBlockPosition.Text = (m_row("BLOCKPOSITION") + 1).ToString & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row("LABEL")
-        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.writing))
+        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

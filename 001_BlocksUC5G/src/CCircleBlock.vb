@@ -41,7 +41,7 @@ Public Class CCircleBlock
         ' "1/5".
         txtBlockPosition.Text = (m_row("BLOCKPOSITION") + 1).ToString + "/" + m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row("LABEL")
-        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.PLC))
+        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf Me.chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf Me.txtLabel_TextChanged

@@ -126,7 +126,7 @@ Public Class CCsvListBlock
         For Each ctl In Me.Controls
             ' AccessibleName doubles as the resource key for the tooltip. Only direct children are
             ' visited, so the controls inside GroupBox1 are not reached here.
-            If Not ctl.AccessibleName Is Nothing Then HelpTips.SetToolTip(ctl, GetString(ctl.AccessibleName))
+            If Not ctl.AccessibleName Is Nothing Then HelpTips.SetToolTip(ctl, Globalizer.GetString(ctl.AccessibleName))
         Next
 
         ' Set block Not available For Not expected Blocktype / firmware
@@ -225,7 +225,7 @@ Public Class CCsvListBlock
 
 
     Private Sub btnFilename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilename.Click
-        Dim strTemp As String = "CSVLIST - " & GetString("CSVLIST.txtFilename.Help")
+        Dim strTemp As String = "CSVLIST - " & Globalizer.GetString("CSVLIST.txtFilename.Help")
         Dim frmTextFilename As New frmComposedTextBlock(strTemp, m_UC, DataColFilename, Me.m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
         If frmTextFilename.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim strD As String = ""
@@ -243,7 +243,7 @@ Public Class CCsvListBlock
     End Sub
 
     Private Sub btnTxtAppend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTxtAppend.Click
-        Dim strTemp As String = "CSVLIST - " & GetString("CSVLIST.txtTxtAppend.Help")
+        Dim strTemp As String = "CSVLIST - " & Globalizer.GetString("CSVLIST.txtTxtAppend.Help")
         Dim frmTextFilename As New frmComposedTextBlock(strTemp, m_UC, DataColTxtAppend, Me.m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
         If frmTextFilename.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim strD As String = ""

@@ -345,11 +345,11 @@ Public Class CDMCBlockDetailsUC5G
         End Select
         ' Justification is stored in full form, unlike orientation and rotation.
         Select Case CStr(RowOfData("JUSTIFICATION"))
-            Case Justification.LEFT(RENRENIAWritingMode.Full)
+            Case Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = Me.mnuLeft.Image
-            Case Justification.CENTER(RENRENIAWritingMode.Full)
+            Case Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = Me.mnuCentered.Image
-            Case Justification.RIGHT(RENRENIAWritingMode.Full)
+            Case Justification.RIGHT(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = Me.mnuRight.Image
         End Select
 
@@ -576,15 +576,15 @@ Public Class CDMCBlockDetailsUC5G
 
     Private Sub mnuLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLeft.Click
         cmbJustification.Image = Me.mnuLeft.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.Full), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
     Private Sub mnuCentered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCentered.Click
         cmbJustification.Image = Me.mnuCentered.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.Full), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
     Private Sub mnuRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRight.Click
         cmbJustification.Image = Me.mnuRight.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.Full), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
     Private Sub mnuL2R_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuL2R.Click
         cmbMarkingDirection.Image = Me.mnuL2R.Image

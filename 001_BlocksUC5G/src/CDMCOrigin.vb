@@ -31,9 +31,9 @@ Public Class CDMCOrigin
 
     Private Sub chkBeforeOrigin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBeforeOrigin.CheckedChanged
         If chkBeforeOrigin.Checked Then
-            strTempo = DmcParam.OriginActive(RENRENIAWritingMode.Standard)
+            strTempo = DmcParam.OriginActive(RENRENIAWritingMode.Compact)
         Else
-            strTempo = DmcParam.OriginDisabled(RENRENIAWritingMode.Standard)
+            strTempo = DmcParam.OriginDisabled(RENRENIAWritingMode.Compact)
         End If
         RaiseEvent ValueChanged("BEFOREDMCORIGIN", strTempo)
     End Sub
@@ -42,20 +42,20 @@ Public Class CDMCOrigin
         ' Index 2 ("Fast") maps to the shortest-way origin return.
         Select Case cmbBeforeOriginType.SelectedIndex
             Case 0
-                strTempo = DmcParam.OriginClockwize(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
             Case 1
-                strTempo = DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Compact)
             Case 2
-                strTempo = DmcParam.OriginShortest(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginShortest(RENRENIAWritingMode.Compact)
         End Select
         RaiseEvent ValueChanged("BEFOREDMCORIGINSENSE", strTempo)
     End Sub
 
     Private Sub chkAfterOrigin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAfterOrigin.CheckedChanged
         If chkAfterOrigin.Checked Then
-            strTempo = DmcParam.OriginActive(RENRENIAWritingMode.Standard)
+            strTempo = DmcParam.OriginActive(RENRENIAWritingMode.Compact)
         Else
-            strTempo = DmcParam.OriginDisabled(RENRENIAWritingMode.Standard)
+            strTempo = DmcParam.OriginDisabled(RENRENIAWritingMode.Compact)
         End If
         RaiseEvent ValueChanged("AFTERDMCORIGIN", strTempo)
     End Sub
@@ -63,13 +63,13 @@ Public Class CDMCOrigin
     Private Sub cmbAfterOriginType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAfterOriginType.SelectedIndexChanged
         Select Case cmbAfterOriginType.SelectedIndex
             Case 0
-                strTempo = DmcParam.OriginClockwize(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
 
             Case 1
-                strTempo = DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Compact)
 
             Case 2
-                strTempo = DmcParam.OriginShortest(RENRENIAWritingMode.Standard)
+                strTempo = DmcParam.OriginShortest(RENRENIAWritingMode.Compact)
 
         End Select
         RaiseEvent ValueChanged("AFTERDMCORIGINSENSE", strTempo)
@@ -107,30 +107,30 @@ Public Class CDMCOrigin
 
         ' Setting Checked or SelectedIndex here runs the handlers above, so ValueChanged is raised
         ' for every loaded value that differs from the control's current state.
-        chkBeforeOrigin.Checked = (RowOfData("BEFOREDMCORIGIN") = DmcParam.OriginActive(RENRENIAWritingMode.Standard))
+        chkBeforeOrigin.Checked = (RowOfData("BEFOREDMCORIGIN") = DmcParam.OriginActive(RENRENIAWritingMode.Compact))
         ' If the value matches no case, the selection is left unchanged (no item on a first load)
         ' and no event is raised.
         Select Case RowOfData("BEFOREDMCORIGINSENSE")
-            Case DmcParam.OriginClockwize(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
                 cmbBeforeOriginType.SelectedIndex = 0
-            Case DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Compact)
                 cmbBeforeOriginType.SelectedIndex = 1
-            Case DmcParam.OriginShortest(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginShortest(RENRENIAWritingMode.Compact)
                 cmbBeforeOriginType.SelectedIndex = 2
         End Select
 
         ' This throws if the stored value is outside the box's range of 1 to 9999.
         nupBatch.Value = Convert.ToDecimal(RowOfData("BEFOREDMCORIGINBATCH"))
 
-        chkAfterOrigin.Checked = (RowOfData("AFTERDMCORIGIN") = DmcParam.OriginActive(RENRENIAWritingMode.Standard))
+        chkAfterOrigin.Checked = (RowOfData("AFTERDMCORIGIN") = DmcParam.OriginActive(RENRENIAWritingMode.Compact))
         Select Case RowOfData("AFTERDMCORIGINSENSE")
-            Case DmcParam.OriginClockwize(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginClockwize(RENRENIAWritingMode.Compact)
                 cmbAfterOriginType.SelectedIndex = 0
 
-            Case DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginCounterClockwise(RENRENIAWritingMode.Compact)
                 cmbAfterOriginType.SelectedIndex = 1
 
-            Case DmcParam.OriginShortest(RENRENIAWritingMode.Standard)
+            Case DmcParam.OriginShortest(RENRENIAWritingMode.Compact)
                 cmbAfterOriginType.SelectedIndex = 2
 
         End Select

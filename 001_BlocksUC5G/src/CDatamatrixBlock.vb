@@ -257,15 +257,15 @@ Public Class CDatamatrixBlock
         ' lacks the option for its code type.
         If m_UC.m_Machine.Connected Then
             Select Case RowOfData("CODETYPE")
-                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.Legacy), BLOCKTYPE.DATAMATRIX
+                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.Compact), BLOCKTYPE.DATAMATRIX
                     If Not m_UC.m_Machine.bUC8 AndAlso Not m_UC.m_Machine.AvailableOptions.Datamatrix Then
                         SetBlockNotAvalaible()
                     End If
-                Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.Legacy), BLOCKTYPE.QRCODE, BLOCKTYPE.MQRCODE, BLOCKTYPE.MQRCODE(RENRENIAWritingMode.Legacy)
+                Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.Compact), BLOCKTYPE.QRCODE, BLOCKTYPE.MQRCODE, BLOCKTYPE.MQRCODE(RENRENIAWritingMode.Compact)
                     If Not m_UC.m_Machine.bUC8 AndAlso Not m_UC.m_Machine.AvailableOptions.QRCode Then
                         SetBlockNotAvalaible()
                     End If
-                Case BLOCKTYPE.GRIDMATRIX, BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Legacy)
+                Case BLOCKTYPE.GRIDMATRIX, BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
                     If Not m_UC.m_Machine.bUC8 AndAlso Not m_UC.m_Machine.AvailableOptions.GridMatrix Then
                         SetBlockNotAvalaible()
                     End If

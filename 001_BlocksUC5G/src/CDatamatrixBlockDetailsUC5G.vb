@@ -125,7 +125,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         m_iBlockPosition = RowOfData("BLOCKPOSITION")
 
         'Gestion visibilité rotation 180° pour datamatrix automatique
-        mnuSnail.Visible = ((RowOfData("CODETYPE") = CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Extended)) OrElse (RowOfData("CODETYPE") = CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Extended)) OrElse (RowOfData("CODETYPE") = CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Extended)))
+        mnuSnail.Visible = ((RowOfData("CODETYPE") = CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)) OrElse (RowOfData("CODETYPE") = CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)) OrElse (RowOfData("CODETYPE") = CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)))
 
 
         'Load Strength
@@ -173,13 +173,13 @@ Public Class CDatamatrixBlockDetailsUC5G
         'Load Cell Size
         Dim intMax As Single = IIf(m_Machine.Units = "mm", 5, 0.196)
         ' IQR codes hide the cell size field.
-        nupCellSize.Visible = Not (RowOfData("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Extended))
+        nupCellSize.Visible = Not (RowOfData("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable))
 
         RemoveHandler nupCellSize.ValueChanged, AddressOf nupCellSize_ValueChanged
         nupCellSize.Minimum = IIf(m_Machine.Units = "mm", 0.01, 0.001)
         ' With zero dimensions, the stored cell size becomes the upper limit. Below, the control
         ' is also disabled in that case, so the stored value stays fixed.
-        If RowOfData("DATAMATRIXDIMENSIONS") = 0 AndAlso Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Standard)) Then
+        If RowOfData("DATAMATRIXDIMENSIONS") = 0 AndAlso Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
             nupCellSize.Maximum = IIf(IsDBNull(RowOfData("CELLSIZE")), intMax, RowOfData("CELLSIZE"))
         Else
             nupCellSize.Maximum = intMax
@@ -188,7 +188,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         Dim d As Integer
         d = 10
 
-        If Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Standard)) Then
+        If Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
             If Not IsDBNull(RowOfData("CELLSIZE")) Then
                 If RowOfData("CELLSIZE") > nupCellSize.Maximum Then
                     nupCellSize.Value = nupCellSize.Maximum
@@ -220,30 +220,30 @@ Public Class CDatamatrixBlockDetailsUC5G
         AddHandler nupCellSize.ValueChanged, AddressOf nupCellSize_ValueChanged
         ' The cell size can be edited only with non-zero dimensions or for either grid matrix
         ' mode.
-        nupCellSize.Enabled = (CInt(RowOfData("DATAMATRIXDIMENSIONS")) <> 0 OrElse (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Standard) OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Extended)))
+        nupCellSize.Enabled = (CInt(RowOfData("DATAMATRIXDIMENSIONS")) <> 0 OrElse (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact) OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)))
 
         'Groupe de boutons direction de marquage
         Dim strMarkingDirection As String = RowOfData("DATAMATRIXDIRECTION")
         ' On load, both the Extended and the Standard spelling of each direction are accepted.
         ' Menu clicks always report the Standard spelling.
-        If strMarkingDirection = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Extended) _
-        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Standard) Then
+        If strMarkingDirection = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Compact) Then
             pbMarkingDirection.Image = mnuSimple.Image
             cmbMarkingDirection.Image = mnuSimple.Image
-        ElseIf strMarkingDirection = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Extended) _
-        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Standard) Then
+        ElseIf strMarkingDirection = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Compact) Then
             pbMarkingDirection.Image = mnuDouble.Image
             cmbMarkingDirection.Image = mnuDouble.Image
-        ElseIf strMarkingDirection = CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.Extended) _
-        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.Standard) Then
+        ElseIf strMarkingDirection = CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+        OrElse strMarkingDirection = CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.Compact) Then
             ' Escargot is shown only for DataMatrix, QR and MQR blocks. Other types display
             ' Simple, but the stored direction is not changed.
-            If RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Extended) _
-            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard) _
-            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Extended) _
-            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Standard) _
-            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Extended) _
-            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Standard) Then
+            If RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact) _
+            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compact) _
+            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable) _
+            OrElse RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compact) Then
                 pbMarkingDirection.Image = mnuSnail.Image
                 cmbMarkingDirection.Image = mnuSnail.Image
             Else
@@ -253,7 +253,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         End If
 
         'Niveau de correction d'erreurs
-        cmbQRecLevel.Visible = Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard))
+        cmbQRecLevel.Visible = Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact))
         cmbQRecLevel.Items.Clear()
         ' The list is rebuilt for each code type, and QRECLEVEL is an index into it: 0 to 3 for L
         ' to H, and 0 to 4 for the grid matrix and IQR lists. Setting SelectedIndex outside the
@@ -261,20 +261,20 @@ Public Class CDatamatrixBlockDetailsUC5G
         RemoveHandler cmbQRecLevel.SelectedIndexChanged, AddressOf cmbQRecLevel_SelectedIndexChanged
 
         Select Case RowOfData("CODETYPE")
-            Case CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Extended), CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Extended), CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Extended)
+            Case CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable), CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbQRecLevel.Items.Add("L")
                 cmbQRecLevel.Items.Add("M")
                 cmbQRecLevel.Items.Add("Q")
                 cmbQRecLevel.Items.Add("H")
                 cmbQRecLevel.SelectedIndex = RowOfData("QRECLEVEL")
-            Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Extended)
+            Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbQRecLevel.Items.Add("1")
                 cmbQRecLevel.Items.Add("2")
                 cmbQRecLevel.Items.Add("3")
                 cmbQRecLevel.Items.Add("4")
                 cmbQRecLevel.Items.Add("5")
                 cmbQRecLevel.SelectedIndex = RowOfData("QRECLEVEL")
-            Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Extended)
+            Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbQRecLevel.Items.Add("L")
                 cmbQRecLevel.Items.Add("M")
                 cmbQRecLevel.Items.Add("Q")
@@ -285,7 +285,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         AddHandler cmbQRecLevel.SelectedIndexChanged, AddressOf cmbQRecLevel_SelectedIndexChanged
 
         'Shape for IQRCode
-        cmbQRShape.Visible = RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Extended)
+        cmbQRShape.Visible = RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
         cmbQRShape.Items.Clear()
         cmbQRShape.Items.Add(Globalizer.GetString("Square"))
         cmbQRShape.Items.Add(Globalizer.GetString("Rectangle"))
@@ -295,7 +295,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         AddHandler cmbQRShape.SelectedIndexChanged, AddressOf cmbQRShape_SelectedIndexChanged
 
         'Compression for IQRCode
-        chkCompression.Visible = (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Extended))
+        chkCompression.Visible = (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable))
         RemoveHandler chkCompression.CheckedChanged, AddressOf chkCompression_CheckedChanged
         ' QRCOMPRESSION is stored as the string "1" or "0", not as a Boolean.
         chkCompression.Checked = (RowOfData("QRCOMPRESSION") = "1")
@@ -348,7 +348,7 @@ Public Class CDatamatrixBlockDetailsUC5G
 
         ' A Standard grid matrix keeps its cell size in GMCELLSIZE, matching the load path, so the
         ' change is reported under that name.
-        If Not (m_RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Standard)) Then
+        If Not (m_RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
             RaiseEvent ValueChanged("CELLSIZE", nupCellSize.Value.ToString, m_iBlockPosition)
         Else
             RaiseEvent ValueChanged("GMCELLSIZE", nupCellSize.Value.ToString, m_iBlockPosition)
@@ -463,20 +463,20 @@ Public Class CDatamatrixBlockDetailsUC5G
     Private Sub mnuSimple_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSimple.Click
         pbMarkingDirection.Image = mnuSimple.Image
         cmbMarkingDirection.Image = mnuSimple.Image
-        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Standard), m_iBlockPosition)
+        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection._SIMPLE(CommonStructure.RENRENIAWritingMode.Compact), m_iBlockPosition)
     End Sub
 
     Private Sub mnuDouble_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDouble.Click
         pbMarkingDirection.Image = mnuDouble.Image
         cmbMarkingDirection.Image = mnuDouble.Image
-        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Standard), m_iBlockPosition)
+        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection._DOUBLE(CommonStructure.RENRENIAWritingMode.Compact), m_iBlockPosition)
 
     End Sub
 
     Private Sub mnuSnail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSnail.Click
         pbMarkingDirection.Image = mnuSnail.Image
         cmbMarkingDirection.Image = mnuSnail.Image
-        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.Standard), m_iBlockPosition)
+        RaiseEvent ValueChanged("DATAMATRIXDIRECTION", CommonStructure.DatamatrixDirection.ESCARGOT(CommonStructure.RENRENIAWritingMode.Compact), m_iBlockPosition)
     End Sub
 
     Private Sub nupAngle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles nupAngle.Click, nupAngle.Enter, nupCellSize.Click, nupCellSize.Enter

@@ -36,7 +36,7 @@ Public Class CDmcBlock
         ' BLOCKPOSITION is zero-based, so position 0 of 3 blocks shows "1/3".
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row.Item("LABEL")
-        pbPause.Visible = m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.PAUSE_ALL)
+        pbPause.Visible = m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable)
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged
 

@@ -56,7 +56,7 @@ Public Class CFTPGetFileBlock
         txtBlockPosition.Text = CStr(m_row("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = CStr(m_row("LABEL"))
 
-        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.TABLE))
+        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

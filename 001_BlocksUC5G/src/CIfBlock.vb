@@ -57,7 +57,7 @@ Public Class CIfBlock
 
         txtLabel.Text = m_row.Item("LABEL")
 
-        pbPause.Visible = (m_row.Item("PAUSE") = CommonStructure.PAUSE.PAUSE(RENRENIAWritingMode.NORMALMODE))
+        pbPause.Visible = (m_row.Item("PAUSE") = CommonStructure.PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

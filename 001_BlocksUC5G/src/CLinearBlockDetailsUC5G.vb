@@ -198,24 +198,24 @@ Public Class CLinearBlockDetailsUC5G
 
             ' Rows hold the French-mode codes. A value matching none of the cases leaves the
             ' button image unchanged.
-            Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuNormal.Image
-            Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuMirrored.Image
-            Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuInverted.Image
-            Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuReflected.Image
         End Select
 
         Select Case CStr(RowOfData.Item("JUSTIFICATION"))
-            Case CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuLeft.Image
 
-            Case CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuCentered.Image
 
-            Case CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.FRENCH)
+            Case CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuRight.Image
 
         End Select
@@ -414,42 +414,42 @@ Public Class CLinearBlockDetailsUC5G
     Private Sub mnuNormal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNormal.Click
 
         cmbEffect.Image = mnuNormal.Image
-        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
     Private Sub mnuMirrored_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuMirrored.Click
 
         cmbEffect.Image = mnuMirrored.Image
-        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuInverted_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuInverted.Click
 
         cmbEffect.Image = mnuInverted.Image
-        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuReflected_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReflected.Click
 
         cmbEffect.Image = mnuReflected.Image
-        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", CommonStructure.Effect.REFLECTED(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLeft.Click
 
         cmbJustification.Image = mnuLeft.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuCentered_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCentered.Click
 
         cmbJustification.Image = mnuCentered.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuRight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRight.Click
 
         cmbJustification.Image = mnuRight.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.FRENCH), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuL2R_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuL2R.Click

@@ -172,22 +172,22 @@ Partial Public Class CLogoBlockDetailsUC5G
 
         ' A value that matches no case leaves the current image unchanged.
         Select Case CType(RowOfData("EFFECT"), String)
-            Case Effect.NORMAL(RENRENIAWritingMode.Horizontal)
+            Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuNormal.Image
-            Case Effect.MIRRORED(RENRENIAWritingMode.Horizontal)
+            Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuMirrored.Image
-            Case Effect.INVERTED(RENRENIAWritingMode.Horizontal)
+            Case Effect.INVERTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuInverted.Image
-            Case Effect.REFLECTED(RENRENIAWritingMode.Horizontal)
+            Case Effect.REFLECTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuReflected.Image
         End Select
 
         Select Case CType(RowOfData("JUSTIFICATION"), String)
-            Case Justification.LEFT(RENRENIAWritingMode.Horizontal)
+            Case Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuLeft.Image
-            Case Justification.CENTER(RENRENIAWritingMode.Horizontal)
+            Case Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuCentered.Image
-            Case Justification.RIGHT(RENRENIAWritingMode.Horizontal)
+            Case Justification.RIGHT(RENRENIAWritingMode.HumanReadable)
                 cmbJustification.Image = mnuRight.Image
         End Select
 
@@ -364,37 +364,37 @@ Partial Public Class CLogoBlockDetailsUC5G
 #Region "MenuToolStripitem click connections"
     Private Sub mnuNormal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNormal.Click
         cmbEffect.Image = mnuNormal.Image
-        RaiseEvent ValueChanged("EFFECT", Effect.NORMAL(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", Effect.NORMAL(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuMirrored_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMirrored.Click
         cmbEffect.Image = mnuMirrored.Image
-        RaiseEvent ValueChanged("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuInverted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInverted.Click
         cmbEffect.Image = mnuInverted.Image
-        RaiseEvent ValueChanged("EFFECT", Effect.INVERTED(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", Effect.INVERTED(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuReflected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReflected.Click
         cmbEffect.Image = mnuReflected.Image
-        RaiseEvent ValueChanged("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLeft.Click
         cmbJustification.Image = mnuLeft.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuCentered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCentered.Click
         cmbJustification.Image = mnuCentered.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRight.Click
         cmbJustification.Image = mnuRight.Image
-        RaiseEvent ValueChanged("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.Horizontal), m_iBlockPosition)
+        RaiseEvent ValueChanged("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.HumanReadable), m_iBlockPosition)
     End Sub
 
     Private Sub mnuL2R_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuL2R.Click

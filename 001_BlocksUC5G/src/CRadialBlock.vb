@@ -42,7 +42,7 @@ Public Class CRadialBlock
         txtLabel.Text = m_row.Item("LABEL")
 
         'affectation de la visibilité du panel pause
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.Extended))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         'rétablissement de l'appel de la méthode de sauvegarde
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged

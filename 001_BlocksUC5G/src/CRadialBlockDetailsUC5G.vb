@@ -465,7 +465,7 @@ Partial Public Class CRadialBlockDetailsUC5G
 
     Private Sub DisplayOrNotDotmm()
         'Display or hide dotmm for EM UC8
-        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso Not m_Machine.Fonts.Dpd.Item(cmbFont.SelectedIndex)
+        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex)
     End Sub
 
     Private Sub EditAngleWithCCUVariable(ByRef nud As NumericUpDown, ByRef PreviewCCUCodes As ucComposedText, ByRef DataCol As Collection, ByVal PropertyToChange As String)

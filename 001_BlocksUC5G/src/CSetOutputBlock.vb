@@ -39,7 +39,7 @@ Public Class CSetOutputBlock
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row.Item("LABEL")
 
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.PAUSE))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

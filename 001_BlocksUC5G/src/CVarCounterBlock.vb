@@ -29,7 +29,7 @@ Partial Public Class CVarCounterBlock
         txtBlockPosition.BackColor = IIf(chkActive.Checked, clrBlockActivated, clrBlockDeactivated)
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row.Item("LABEL")
-        pbPause.Visible = (m_row.Item("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.STM))
+        pbPause.Visible = (m_row.Item("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

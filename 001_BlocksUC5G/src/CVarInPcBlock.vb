@@ -38,14 +38,14 @@ Public Class CVarInPcBlock
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = CStr(m_row.Item("LABEL"))
         'Pause 
-        pbPause.Visible = m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.WRITING_MODE_45)
+        pbPause.Visible = m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable)
         'Put the EventHandler back
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged
 
         'Mettre ici les instructions du chargement propre au CVarInPcBlock
         LoadBlockType()
-        PropertyValueChanged("PAUSE", PAUSE.PAUSE(RENRENIAWritingMode.WRITING_MODE_45))
+        PropertyValueChanged("PAUSE", PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         SetFunctionsListVisible = True
         SetFunctionName = "Var In PC"
@@ -71,7 +71,7 @@ Public Class CVarInPcBlock
         nupBatch.Value = Convert.ToDecimal(strBatch)
         txtComment.Text = strComment
 
-        PropertyValueChanged("PAUSE", PAUSE.PAUSE(RENRENIAWritingMode.WRITING_MODE_45))
+        PropertyValueChanged("PAUSE", PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
         ' Rewrites the whole setting after the comment box is filled, replacing anything the
         ' handlers wrote while it was still empty. It also normalises the numbers, so "05" is
         ' stored as "5".

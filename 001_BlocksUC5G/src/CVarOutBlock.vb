@@ -75,7 +75,7 @@ Public Class CVarOutBlock
 
 
         '*** Visualizzazione Pause
-        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.NewProgramming))
+        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         ' Attivo evento CheckedChanged
         AddHandler Me.chkActive.CheckedChanged, AddressOf Me.chkActive_CheckedChanged

@@ -56,7 +56,7 @@ Public Class CVarRENRENIABlock
         ' shows "3/5".
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) + "/" + m_iTotalNumberOfBlocks.ToString()
         txtLabel.Text = m_row.Item("LABEL")
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.Editor))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

@@ -54,7 +54,7 @@ Public Class CVarXYBlock
         ' shows as "3/5".
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) + "/" + m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row.Item("LABEL")
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.renreniaAlways))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf Me.chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf Me.txtLabel_TextChanged

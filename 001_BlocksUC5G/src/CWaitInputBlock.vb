@@ -49,7 +49,7 @@ Public Class CWaitInputBlock
         txtBlockPosition.Text = CStr(m_row("BLOCKPOSITION") + 1) + "/" + m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row("LABEL")
 
-        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.Pause))
+        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged
 

@@ -55,7 +55,7 @@ Public Class CZAxisBlock
         ' Positions are stored from 0 and shown from 1, e.g. 0 of 12 shows "1/12".
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row.Item("LABEL")
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.ADA))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged

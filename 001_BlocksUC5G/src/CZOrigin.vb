@@ -65,9 +65,9 @@ Public Class CZOrigin
 
     Private Sub chkBeforeOrigin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkBeforeOrigin.CheckedChanged
         If chkBeforeOrigin.Checked Then
-            strTempo = ZParam.OriginActive(RENRENIAWritingMode.Normal)
+            strTempo = ZParam.OriginActive(RENRENIAWritingMode.Compact)
         Else
-            strTempo = ZParam.OriginDisabled(RENRENIAWritingMode.Normal)
+            strTempo = ZParam.OriginDisabled(RENRENIAWritingMode.Compact)
         End If
         RaiseEvent ValueChanged("BEFOREZORIGIN", strTempo)
     End Sub
@@ -102,9 +102,9 @@ Public Class CZOrigin
 
     Private Sub chkAfterOrigin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAfterOrigin.CheckedChanged
         If chkAfterOrigin.Checked Then
-            strTempo = ZParam.OriginActive(RENRENIAWritingMode.Normal)
+            strTempo = ZParam.OriginActive(RENRENIAWritingMode.Compact)
         Else
-            strTempo = ZParam.OriginDisabled(RENRENIAWritingMode.Normal)
+            strTempo = ZParam.OriginDisabled(RENRENIAWritingMode.Compact)
         End If
         RaiseEvent ValueChanged("AFTERZORIGIN", strTempo)
     End Sub
@@ -143,13 +143,13 @@ Public Class CZOrigin
     ''' values.
     ''' </summary>
     Public Sub LoadData(ByVal RowOfData As DataRow)
-        If RowOfData("BEFOREZORIGIN") = ZParam.OriginActive(RENRENIAWritingMode.Normal) Then
+        If RowOfData("BEFOREZORIGIN") = ZParam.OriginActive(RENRENIAWritingMode.Compact) Then
             chkBeforeOrigin.Checked = True
         Else
             chkBeforeOrigin.Checked = False
         End If
         ' Any value other than OriginHigh, including an empty one, selects index 1 ("LOW").
-        If RowOfData("BEFOREZORIGINTYPE") = ZParam.OriginHigh(RENRENIAWritingMode.Normal) Then
+        If RowOfData("BEFOREZORIGINTYPE") = ZParam.OriginHigh(RENRENIAWritingMode.Compact) Then
             cmbBeforeOriginType.SelectedIndex = 0
         Else
             cmbBeforeOriginType.SelectedIndex = 1
@@ -176,7 +176,7 @@ Public Class CZOrigin
             chkAfterOrigin.Checked = False
         End If
 
-        If RowOfData("AFTERZORIGINTYPE") = ZParam.OriginHigh(RENRENIAWritingMode.Normal) Then
+        If RowOfData("AFTERZORIGINTYPE") = ZParam.OriginHigh(RENRENIAWritingMode.Compact) Then
             cmbAfterOriginType.SelectedIndex = 0
         Else
             cmbAfterOriginType.SelectedIndex = 1

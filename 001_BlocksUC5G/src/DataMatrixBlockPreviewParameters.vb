@@ -125,15 +125,15 @@ Public Class DataMatrixBlockPreviewParameters
         cmbDimensions.Items.Clear()
         cmbDimensions.BeginUpdate()
         Select Case m_Code2DType
-            Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.Normal)
+            Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
                 cmbDimensions.Items.AddRange(m_UC.strDatamatrixDimensions)
-            Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.Normal)
+            Case BLOCKTYPE.QRCODE(RENRENIAWritingMode.HumanReadable)
                 cmbDimensions.Items.AddRange(m_UC.strQRCodeDimensions)
-            Case BLOCKTYPE.MQRCODE(RENRENIAWritingMode.Normal)
+            Case BLOCKTYPE.MQRCODE(RENRENIAWritingMode.HumanReadable)
                 cmbDimensions.Items.AddRange(m_UC.strMQRCodeDimensions)
-            Case BLOCKTYPE.IQRCODE(RENRENIAWritingMode.Normal)
+            Case BLOCKTYPE.IQRCODE(RENRENIAWritingMode.HumanReadable)
                 cmbDimensions.Items.AddRange(m_UC.striQRCodeDimensions)
-            Case BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal)
+            Case BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)
                 cmbDimensions.Items.AddRange(m_UC.strGridMatrixCodeDimensions)
         End Select
 
@@ -150,7 +150,7 @@ Public Class DataMatrixBlockPreviewParameters
         nudHeight.Minimum = m_Machine.HeightCharacteristics.decMinimum
         nudHeight.Maximum = m_Machine.HeightCharacteristics.decMaximum
         nudHeight.Increment = m_Machine.HeightCharacteristics.decIncrement
-        If m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal) Then
+        If m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable) Then
             nudHeight.Visible = False
         Else
             nudHeight.Visible = True
@@ -179,7 +179,7 @@ Public Class DataMatrixBlockPreviewParameters
         nudCellSize.DecimalPlaces = m_Machine.HeightCharacteristics.iDecimalPlaces
         nudCellSize.Minimum = IIf(m_Machine.Units = "mm", 0.01, 0.001)
         nudCellSize.Increment = IIf(m_Machine.Units = "mm", 0.01, 0.001)
-        If (m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal)) Then
+        If (m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)) Then
             ' 0.1968503937007874 is 5 / 25.4, the same 5 mm limit expressed in inches.
             nudCellSize.Maximum = IIf(m_Machine.Units = "mm", 5, 0.1968503937007874)
             nudCellSize.Enabled = True
@@ -195,7 +195,7 @@ Public Class DataMatrixBlockPreviewParameters
             End If
             nudCellSize.Value = CDec(m_BlockParams("CELLSIZE"))
             ' For IQR codes the cell size is hidden and the shape list is shown instead.
-            nudCellSize.Visible = (m_Code2DType <> BLOCKTYPE.IQRCODE(RENRENIAWritingMode.Normal))
+            nudCellSize.Visible = (m_Code2DType <> BLOCKTYPE.IQRCODE(RENRENIAWritingMode.HumanReadable))
         End If
         AddHandler nudCellSize.ValueChanged, AddressOf nudCellSize_ValueChanged
 
@@ -203,7 +203,7 @@ Public Class DataMatrixBlockPreviewParameters
         cmbSquareRectangle.Items.Clear()
         cmbSquareRectangle.Items.Add(Globalizer.GetString("Square"))
         cmbSquareRectangle.Items.Add(Globalizer.GetString("Rectangle"))
-        cmbSquareRectangle.Visible = (m_Code2DType = BLOCKTYPE.IQRCODE(RENRENIAWritingMode.Normal))
+        cmbSquareRectangle.Visible = (m_Code2DType = BLOCKTYPE.IQRCODE(RENRENIAWritingMode.HumanReadable))
         ' The index matches the add order: 0 is Square, 1 is Rectangle. It is set even when the
         ' list is hidden.
         cmbSquareRectangle.SelectedIndex = m_BlockParams("QRSHAPE")
@@ -223,7 +223,7 @@ Public Class DataMatrixBlockPreviewParameters
         txtLabel.Enabled = m_ApplicationParameters.AdminMode
         cmbDimensions.Enabled = m_ApplicationParameters.AdminMode
         ' Cell size is editable only by an admin, and only when it is not locked to the height.
-        nudCellSize.Enabled = (m_ApplicationParameters.AdminMode AndAlso (cmbDimensions.SelectedIndex <> 0 OrElse m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal)))
+        nudCellSize.Enabled = (m_ApplicationParameters.AdminMode AndAlso (cmbDimensions.SelectedIndex <> 0 OrElse m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)))
         cmbSquareRectangle.Enabled = m_ApplicationParameters.AdminMode
 
         If Not m_ApplicationParameters.AdminMode Then
@@ -350,7 +350,7 @@ Public Class DataMatrixBlockPreviewParameters
     Private Sub cmbDimensions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDimensions.SelectedIndexChanged
 
         ' For Grid Matrix a size change neither touches the cell size nor sends a parameter.
-        If m_Code2DType <> BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal) Then
+        If m_Code2DType <> BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable) Then
             RemoveHandler nudCellSize.ValueChanged, AddressOf nudCellSize_ValueChanged
             If cmbDimensions.SelectedIndex = 0 Then
                 ' The Maximum is set before Value so that copying a large height does not throw.
@@ -380,7 +380,7 @@ Public Class DataMatrixBlockPreviewParameters
         ' Detached so the height change below does not recompute cell size. For that reason, only
         ' CELLSIZE is sent, not HEIGHT.
         RemoveHandler nudHeight.ValueChanged, AddressOf nudHeight_ValueChanged
-        If (m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.Normal)) Then
+        If (m_Code2DType = BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)) Then
             ' The Grid Matrix cell size is separate from height, which stays hidden for that type.
             RaisedParamChangedFromDerivedClass("GMCELLSIZE", nudCellSize.Value)
         Else

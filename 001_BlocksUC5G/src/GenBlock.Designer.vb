@@ -45,8 +45,8 @@ Partial Class GenBlock
         Me.cmbFunctions = New System.Windows.Forms.ComboBox
         Me.HelpTips = New System.Windows.Forms.ToolTip(Me.components)
         Me.pbPause = New System.Windows.Forms.PictureBox
-        Me.cmbBlockType = New NorteDor.ComboBoxWithImage
-        Me.cmBlockType = New NorteDor.BlockContextMenu
+        Me.cmbBlockType = New BlocksUC5G.ComboBoxWithImage
+        Me.cmBlockType = New BlocksUC5G.BlockContextMenu
         Me.mnuLinear = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuCircular = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuShape = New System.Windows.Forms.ToolStripMenuItem
@@ -424,7 +424,7 @@ Partial Class GenBlock
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents cmBlockType As NorteDor.BlockContextMenu
+    Friend WithEvents cmBlockType As BlocksUC5G.BlockContextMenu
     Friend WithEvents mnuLinear As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuShape As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFunction As System.Windows.Forms.ToolStripMenuItem
@@ -448,7 +448,7 @@ Partial Class GenBlock
     Friend WithEvents mnuCoordinatesSetting As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuMarkingSimulation As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents cmbBlockType As NorteDor.ComboBoxWithImage      '**  Block type combobox
+    Friend WithEvents cmbBlockType As BlocksUC5G.ComboBoxWithImage      '**  Block type combobox
 
 #End Region
 

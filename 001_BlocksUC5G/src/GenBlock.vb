@@ -268,25 +268,25 @@ Partial Public Class GenBlock
         mnuZAxis.Visible = True
 
         Select Case RowOfData("BLOCKTYPE")
-            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuLinear.Image
                 mnuLinear.Visible = False
-            Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuCircular.Image
                 mnuCircular.Visible = False
-            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuShape.Image
                 mnuShape.Visible = False
-            Case CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuFunction.Image
                 mnuFunction.Visible = False
-            Case CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnu2DCode.Image
                 mnu2DCode.Visible = False
-            Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuDMC.Image
                 mnuDMC.Visible = False
-            Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 cmbBlockType.Image = mnuZAxis.Image
                 mnuZAxis.Visible = False
         End Select
@@ -304,12 +304,12 @@ Partial Public Class GenBlock
     Public Sub ChangePause()
         ' The row is read again after the event on the next lines. The pause marker shows the new
         ' state only if a ValueChanged handler has written the new PAUSE value into m_row.
-        If m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Standard) Then
-            PropertyValueChanged("PAUSE", CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.Standard))
+        If m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
+            PropertyValueChanged("PAUSE", CommonStructure.PAUSE.CONTINUE(CommonStructure.RENRENIAWritingMode.HumanReadable))
         Else
-            PropertyValueChanged("PAUSE", CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Standard))
+            PropertyValueChanged("PAUSE", CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
         End If
-        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.Standard))
+        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Public Sub FocusBlock()
@@ -390,19 +390,19 @@ Partial Public Class GenBlock
                 End If
 
                 Select Case m_row("BLOCKTYPE")
-                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If Me.ActiveControl.Name = "nupHeight" Then
                             RaiseEvent GetNextBlockControl()
                         Else
                             Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End If
-                    Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If Me.ActiveControl.Name = "nupDiameter" Then
                             RaiseEvent GetNextBlockControl()
                         Else
                             Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End If
-                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         ' A FIGURETYPE other than LOGO, CIRCLE or LINE leaves focus where it is.
                         Select Case m_row("FIGURETYPE")
                             Case "LOGO"
@@ -424,7 +424,7 @@ Partial Public Class GenBlock
                                     Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                                 End If
                         End Select
-                    Case CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         ' Every listed function type only moves to the next field; function blocks
                         ' never raise GetNextBlockControl. Types not listed, such as ADD,
                         ' FTPGETFILE or PNCHUCK, leave focus where it is.
@@ -472,13 +472,13 @@ Partial Public Class GenBlock
                             Case "WRITELINE"
                                 Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End Select
-                    Case CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If Me.ActiveControl.Name = "cmbDatamatrixDimensions" Then
                             RaiseEvent GetNextBlockControl()
                         Else
                             Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                         End If
-                    Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         If Me.ActiveControl.Name = "nupHeight" Then
                             RaiseEvent GetNextBlockControl()
                         Else
@@ -543,26 +543,26 @@ Partial Public Class GenBlock
         ' DATAMATRIX, DMC and the group FIGURE, IO, ZAXIS, DATARECEPTION. A change inside one
         ' group keeps the text. Types in neither list never clear it.
         Select Case strOldBlockType
-            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 Select Case m_row("BLOCKTYPE")
-                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         PropertyValueChanged("TEXT", "")
                 End Select
-            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard), _
-                 CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Standard)
+            Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                 CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 Select Case m_row("BLOCKTYPE")
-                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard), _
-                         CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+                    Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                         CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         PropertyValueChanged("TEXT", "")
                 End Select
         End Select
@@ -584,26 +584,26 @@ Partial Public Class GenBlock
             ' Same clearing rule as MidalinBlockType_TypeSelected. Keep both lists the same when
             ' adding a block type.
             Select Case strOldBlockType
-                Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+                Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     Select Case m_row("BLOCKTYPE")
-                        Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Standard)
+                        Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             PropertyValueChanged("TEXT", "")
                     End Select
-                Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard), _
-                     CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.Standard)
+                Case CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.IO(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.BLOCKTYPE.DATARECEPTION(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     Select Case m_row("BLOCKTYPE")
-                        Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Standard), _
-                             CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard)
+                        Case CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                             CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             PropertyValueChanged("TEXT", "")
                     End Select
             End Select
@@ -655,12 +655,12 @@ Partial Public Class GenBlock
         ' column named by the tag.
         Select Case nupControl.Tag
             Case "X"
-                decMin = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), m_Machine.XCircularCharacteristics.decMinimum, m_Machine.XCharacteristics.decMinimum))
-                decMax = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), m_Machine.XCircularCharacteristics.decMaximum, m_Machine.XCharacteristics.decMaximum))
+                decMin = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), m_Machine.XCircularCharacteristics.decMinimum, m_Machine.XCharacteristics.decMinimum))
+                decMax = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), m_Machine.XCircularCharacteristics.decMaximum, m_Machine.XCharacteristics.decMaximum))
                 decValue = CDec(m_row("X"))
             Case "Y"
-                decMin = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), m_Machine.YCircularCharacteristics.decMinimum, m_Machine.YCharacteristics.decMinimum))
-                decMax = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard), m_Machine.YCircularCharacteristics.decMaximum, m_Machine.YCharacteristics.decMaximum))
+                decMin = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), m_Machine.YCircularCharacteristics.decMinimum, m_Machine.YCharacteristics.decMinimum))
+                decMax = CDec(IIf(m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable), m_Machine.YCircularCharacteristics.decMaximum, m_Machine.YCharacteristics.decMaximum))
                 decValue = CDec(m_row("Y"))
             Case "HEIGHT"
                 decMin = m_Machine.HeightCharacteristics.decMinimum
@@ -706,31 +706,31 @@ Partial Public Class GenBlock
 #Region "Block type menu"
 
     Private Sub mnuLinear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLinear.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.LINEAR(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuCircular_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCircular.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuShape_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuShape.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuFunction_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFunction.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.FX(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnu2DCode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu2DCode.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuDMC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDMC.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuZAxis_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuZAxis.Click
-        ChangeBlockType(CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard))
+        ChangeBlockType(CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable))
     End Sub
 
 #End Region
@@ -751,8 +751,8 @@ Partial Public Class GenBlock
         ' The position colour is left as it is for a DMC block on a connected machine with no
         ' DMCName, and for a ZAXIS block on a connected machine with no AxeZName. Otherwise it is
         ' green when checked, orange when checked but marked unavailable, and red when unchecked.
-        If Not (m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Standard) AndAlso m_Machine.Connected AndAlso m_Machine.DMCName = "") _
-           AndAlso Not (m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.Standard) AndAlso m_Machine.Connected AndAlso m_Machine.AxeZName = "") Then
+        If Not (m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso m_Machine.Connected AndAlso m_Machine.DMCName = "") _
+           AndAlso Not (m_row("BLOCKTYPE") = CommonStructure.BLOCKTYPE.ZAXIS(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso m_Machine.Connected AndAlso m_Machine.AxeZName = "") Then
             txtBlockPosition.BackColor = CType(IIf(chkActive.Checked, IIf(Not bUnactivatedOption, clrBlockActivated, clrBlockOptionUnactivated), clrBlockDeactivated), Color)
         End If
     End Sub

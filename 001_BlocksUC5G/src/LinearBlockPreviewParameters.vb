@@ -149,22 +149,22 @@ Public Class LinearBlockPreviewParameters
 
         'Effect
         Select Case CStr(m_BlockParams("EFFECT"))
-            Case Effect.NORMAL(RENRENIAWritingMode.MIXED)
+            Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuNormal.Image
-            Case Effect.MIRRORED(RENRENIAWritingMode.MIXED)
+            Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuMirrored.Image
-            Case Effect.INVERTED(RENRENIAWritingMode.MIXED)
+            Case Effect.INVERTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuInverted.Image
-            Case Effect.REFLECTED(RENRENIAWritingMode.MIXED)
+            Case Effect.REFLECTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuReflected.Image
         End Select
         'Aligment       
         Select Case CStr(m_BlockParams("JUSTIFICATION"))
-            Case Justification.LEFT(RENRENIAWritingMode.MIXED)
+            Case Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuLeft.Image
-            Case Justification.CENTER(RENRENIAWritingMode.MIXED)
+            Case Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuCentered.Image
-            Case Justification.RIGHT(RENRENIAWritingMode.MIXED)
+            Case Justification.RIGHT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuRight.Image
         End Select
 
@@ -264,38 +264,38 @@ Public Class LinearBlockPreviewParameters
         cmbEffect.Image = mnuNormal.Image
         ' The MIXED form must match the values LoadData compares against, or the icon will not be
         ' restored on the next load.
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.HumanReadable))
 
     End Sub
 
     Private Sub mnuMirrored_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMirrored.Click
         cmbEffect.Image = mnuMirrored.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuInverted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInverted.Click
         cmbEffect.Image = mnuInverted.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.INVERTED(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.INVERTED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuReflected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReflected.Click
         cmbEffect.Image = mnuReflected.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLeft.Click
         cmbAlignment.Image = mnuLeft.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuCentered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCentered.Click
         cmbAlignment.Image = mnuCentered.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRight.Click
         cmbAlignment.Image = mnuRight.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.MIXED))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
 End Class

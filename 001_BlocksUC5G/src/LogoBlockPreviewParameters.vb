@@ -129,21 +129,21 @@ Public Class LogoBlockPreviewParameters
         ' Values are compared with the vertical writing mode strings. A value that matches none
         ' leaves the current image in place.
         Select Case CStr(m_BlockParams("EFFECT"))
-            Case Effect.NORMAL(RENRENIAWritingMode.Vertical)
+            Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuNormal.Image
-            Case Effect.MIRRORED(RENRENIAWritingMode.Vertical)
+            Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuMirrored.Image
-            Case Effect.INVERTED(RENRENIAWritingMode.Vertical)
+            Case Effect.INVERTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuInverted.Image
-            Case Effect.REFLECTED(RENRENIAWritingMode.Vertical)
+            Case Effect.REFLECTED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuReflected.Image
         End Select
         Select Case CStr(m_BlockParams("JUSTIFICATION"))
-            Case Justification.LEFT(RENRENIAWritingMode.Vertical)
+            Case Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuLeft.Image
-            Case Justification.CENTER(RENRENIAWritingMode.Vertical)
+            Case Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuCentered.Image
-            Case Justification.RIGHT(RENRENIAWritingMode.Vertical)
+            Case Justification.RIGHT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuRight.Image
         End Select
         ' This runs last so the Enabled states set here are not changed by the loading above.
@@ -216,37 +216,37 @@ Public Class LogoBlockPreviewParameters
         cmbEffect.Image = mnuNormal.Image
         ' The preview image is updated before the change is raised, so it shows the new effect
         ' even if a listener fails.
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuMirrored_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMirrored.Click
         cmbEffect.Image = mnuMirrored.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuInverted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInverted.Click
         cmbEffect.Image = mnuInverted.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.INVERTED(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.INVERTED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuReflected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReflected.Click
         cmbEffect.Image = mnuReflected.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.REFLECTED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLeft.Click
         cmbAlignment.Image = mnuLeft.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuCentered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCentered.Click
         cmbAlignment.Image = mnuCentered.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRight.Click
         cmbAlignment.Image = mnuRight.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.Vertical))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
 #End Region

@@ -161,19 +161,19 @@ Public Class RadialBlockPreviewParameters
         'EFFECT
         Select Case CStr(m_BlockParams("EFFECT"))
             ' A value matching neither case leaves the picture as it was.
-            Case Effect.NORMAL(RENRENIAWritingMode.Standard)
+            Case Effect.NORMAL(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuNormal.Image
-            Case Effect.MIRRORED(RENRENIAWritingMode.Standard)
+            Case Effect.MIRRORED(RENRENIAWritingMode.HumanReadable)
                 cmbEffect.Image = mnuMirrored.Image
         End Select
 
         'JUSTIFICATION
         Select Case CStr(m_BlockParams("JUSTIFICATION"))
-            Case Justification.LEFT(RENRENIAWritingMode.Standard)
+            Case Justification.LEFT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuLeft.Image
-            Case Justification.CENTER(RENRENIAWritingMode.Standard)
+            Case Justification.CENTER(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuCentered.Image
-            Case Justification.RIGHT(RENRENIAWritingMode.Standard)
+            Case Justification.RIGHT(RENRENIAWritingMode.HumanReadable)
                 cmbAlignment.Image = mnuRight.Image
         End Select
 
@@ -304,27 +304,27 @@ Public Class RadialBlockPreviewParameters
 
     Private Sub mnuNormal_Click(sender As Object, e As EventArgs) Handles mnuNormal.Click
         cmbEffect.Image = mnuNormal.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.Standard))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.NORMAL(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuMirrored_Click(sender As Object, e As EventArgs) Handles mnuMirrored.Click
         cmbEffect.Image = mnuMirrored.Image
-        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.Standard))
+        RaisedParamChangedFromDerivedClass("EFFECT", Effect.MIRRORED(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuLeft_Click(sender As Object, e As EventArgs) Handles mnuLeft.Click
         cmbAlignment.Image = mnuLeft.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.Standard))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.LEFT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuCentered_Click(sender As Object, e As EventArgs) Handles mnuCentered.Click
         cmbAlignment.Image = mnuCentered.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.Standard))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.CENTER(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuRight_Click(sender As Object, e As EventArgs) Handles mnuRight.Click
         cmbAlignment.Image = mnuRight.Image
-        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.Standard))
+        RaisedParamChangedFromDerivedClass("JUSTIFICATION", Justification.RIGHT(RENRENIAWritingMode.HumanReadable))
     End Sub
 
     Private Sub mnuClockwise_Click(sender As Object, e As EventArgs) Handles mnuClockwise.Click

@@ -43,7 +43,7 @@ Partial Public Class CVarSetBlock
         ' BLOCKPOSITION is zero-based and shown one-based, so 0 of 12 displays "1/12".
         txtBlockPosition.Text = CStr(m_row.Item("BLOCKPOSITION") + 1) + "/" + m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = (CType(m_row.Item("LABEL"), String))
-        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.Standard))
+        pbPause.Visible = (m_row.Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler Me.txtLabel.TextChanged, AddressOf txtLabel_TextChanged
@@ -60,7 +60,7 @@ Partial Public Class CVarSetBlock
         RemoveHandler Me.chkUseFileVariables.CheckedChanged, AddressOf Me.chkUseFileVariables_CheckedChanged
         'Specific properties
         Dim TheVarSet As String = Convert.ToString(m_row.Item("VARSET"))
-        VarValue = m_UC.DataCollectionToString(GetDataCollectionFromString(m_row("VARSETVALUE"), False), True, False)
+        VarValue = m_UC.DataCollectionToString(MethodsProvider.GetDataCollectionFromString(m_row("VARSETVALUE"), False), True, False)
 
         ' VARSET holds a plain variable number such as "7", or "f" plus a file variable number
         ' such as "f3". Maximum is set before Value because NumericUpDown rejects a value above
