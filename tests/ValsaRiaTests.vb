@@ -96,6 +96,21 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO2_LoadForT500WMakesOnePolylinePerPenDownRun()
+        Dim file As String = TempFile(".POL")
+        IO.File.WriteAllBytes(file, PO2Bytes())
+        Try
+            Dim font As New CFontPO2
+            font.LoadForT500W(file)
+            ' Pen-up moves leave the position they start from; the last position closes the list.
+            Assert.Equal("(0,0) (2,0)(12,30)(22,0) (24,0)", Shape(font.Characters("65")))
+            Assert.Equal("(0,0) (10,0)", Shape(font.Characters("66")))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO2_SaveWritesTheFormatLoadReads()
         Dim font As New CFontPO2
         Dim file As String = TempFile(".PO2")
@@ -298,6 +313,24 @@ Public Class ValsaRiaTests
         Assert.True(po3.IsPointParPoint(), "Type")
         CType(po3.MyParametersPanel.Controls.Find("txtVersion", True)(0), TextBox).Text = "3.4"
         Assert.Equal({3, 4}, {CInt(po3.HVersion), CInt(po3.LVersion)})
+    End Sub
+
+    <Fact>
+    Public Sub PO3Viewer_ShowsEachCharacterOfTheFont()
+        Dim file As String = TempFile(".po3")
+        IO.File.WriteAllBytes(file, PO3Bytes())
+        Try
+            Using viewer As New frmPO3Viewer(file)
+                viewer.Show()
+                Assert.False(viewer.IsDisposed)
+                Dim list As ListView = CType(viewer.Controls.Find("lstvChars", True)(0), ListView)
+                Assert.Equal(2, list.Items.Count)
+                Assert.Equal("66 B", list.Items(1).Text)
+                viewer.Close()
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
     End Sub
 
 End Class

@@ -97,6 +97,8 @@ Public Enum CUGeneration
     CU_RS422
     CUGEN300
     CUGENERATIONXX0
+    V3
+    YAXIS
 End Enum
 
 #End Region
