@@ -160,7 +160,7 @@ Public Class CTecIT
         '************************************************************************************************************
         '************************************************************************************************************
         Select Case dtrBlock.Item("CODETYPE")
-            Case CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.A)
+            Case CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact)
                 '----------------------------------------------------------------
                 '     DataMatrix
                 '----------------------------------------------------------------
@@ -244,7 +244,7 @@ Public Class CTecIT
                 Else
                     Return False
                 End If
-            Case CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.A)
+            Case CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compact)
                 'Conversion du string en UTF-8
                 Dim objUTF8Encoding As New System.Text.UTF8Encoding(True)
                 Dim arrayBytes() As Byte
@@ -304,7 +304,7 @@ Public Class CTecIT
                 Else
                     Return False
                 End If
-            Case CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.A)
+            Case CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compact)
                 'Suppression d'une éventuelle ancienne image
                 If System.IO.File.Exists(strZintResult) = True Then
                     System.IO.File.Delete(strZintResult)
@@ -356,7 +356,7 @@ Public Class CTecIT
                 Else
                     Return False
                 End If
-            Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.A)
+            Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compact)
                 'A mes risques et périls ;)
                 'Faire choisir la version utilisée --> Redimensionner le tableau de data
                 'La matrice n'ayant qu'une taille, si on est OK, on imprime les carrés rescencés alors que
@@ -582,7 +582,7 @@ Public Class CTecIT
                     Next
                 Next
 
-            Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.A)
+            Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)
                 '----------------------------------------------------------------
                 '     GridMatrix
                 '----------------------------------------------------------------
@@ -648,14 +648,14 @@ Public Class CTecIT
         ReDim FlexSegments(iNumberOfPoints)
 
         '2--> Remplissage des dataflex
-        If dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.A) OrElse _
-           dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.B) Then
+        If dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact) OrElse _
+           dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
             ' For Grid Matrix, GMCELLSIZE is the size of one cell. It is converted to pixels with
             ' the machine's conversion factor.
             sngCurentPixelCell = dtrBlock("GMCELLSIZE") * AxisConfiguration.sngPixelConversion
         ElseIf CInt(dtrBlock.Item("DATAMATRIXDIMENSIONS")) = 0 Then
-            If dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.A) OrElse _
-            dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.B) Then
+            If dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compact) OrElse _
+            dtrBlock("CODETYPE") = CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
                 ' With automatic size, CELLSIZE is the size of the whole symbol and is split over
                 ' its cells. The iQR branch divides by lines so that a rectangular symbol fits
                 ' CELLSIZE in height: CELLSIZE 5 at 20 px per unit over 5 lines gives 20 px per
@@ -839,8 +839,8 @@ Public Class CTecIT
         ' width at zero.
         Select Case m_UC.m_Machine.Units
             Case "mm"
-                If dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.A) OrElse _
-                dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.B) Then
+                If dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact) OrElse _
+                dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
                     ' Cells under half a unit get dots a quarter of the pixel conversion wide;
                     ' larger cells get a third. At 12 px per mm that is 3 px or 4 px.
                     sngObjectWidth = IIf(dtrBlock("GMCELLSIZE") < 0.5, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3)
@@ -854,8 +854,8 @@ Public Class CTecIT
                     End If
                 End If
             Case "inch"
-                If dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.A) OrElse _
-                dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.B) Then
+                If dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact) OrElse _
+                dtrBlock("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
                     ' In inches the threshold is half a millimetre, (1/25.4)/2, about 0.0197 inch,
                     ' and the chosen width is divided by 25.4 again.
                     sngObjectWidth = IIf(dtrBlock("GMCELLSIZE") < (1 / 25.4) / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3) / 25.4
@@ -872,31 +872,31 @@ Public Class CTecIT
         For i = 0 To FlexSegments.GetUpperBound(0) Step 1
             ' Code types with no case here add no ellipse for their dots.
             Select Case CStr(dtrBlock("CODETYPE"))
-                Case CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.A), _
-                     CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.B), _
-                     CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.A), _
-                     CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.B)
+                Case CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact), _
+                     CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable), _
+                     CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compact), _
+                     CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     ' Rounding with Convert.ToInt32 snaps each dot position to whole pixels, with
                     ' halves going to the even value. The width is not rounded.
                     PathStylusDown.AddEllipse(Convert.ToInt32(FlexSegments(i).pt.X + sngCurentPixelCell / 2 + sngObjectRelativeX), _
                             Convert.ToInt32(FlexSegments(i).pt.Y + (sngCurentPixelCell / 2) + sngObjectRelativeY), _
                             sngObjectWidth, sngObjectWidth)
-                Case CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.A), _
-                    CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.B)
+                Case CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compact), _
+                    CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     ' Micro QR applies the X offset three times and ignores the Y offset, so any
                     ' change to sngObjectRelativeX moves these dots three times as far.
                     PathStylusDown.AddEllipse(Convert.ToInt32(FlexSegments(i).pt.X - sngCurentPixelCell / 8 - (sngObjectRelativeX * 3)), _
                         Convert.ToInt32(FlexSegments(i).pt.Y + (sngCurentPixelCell / 2)), _
                         sngObjectWidth, sngObjectWidth)
-                Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.A), _
-                     CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.B)
+                Case CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compact), _
+                     CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     ' iQR uses only the Y offset, applied six times, and measures from half a cell
                     ' above the dot position.
                     PathStylusDown.AddEllipse(Convert.ToInt32(FlexSegments(i).pt.X + (sngCurentPixelCell / 2)), _
                         Convert.ToInt32(FlexSegments(i).pt.Y - (sngCurentPixelCell / 2) - (sngObjectRelativeY * 6)), _
                         sngObjectWidth, sngObjectWidth)
-                Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.A), _
-                     CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.B)
+                Case CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact), _
+                     CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
 
                     ' Grid Matrix centres the dot vertically on its row position and applies the Y
                     ' offset twice.
