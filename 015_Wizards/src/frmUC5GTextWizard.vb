@@ -229,14 +229,14 @@ Public Class frmUC5GTextWizard
         DateTimeCodeNode.Nodes.Add(YearCodeNode)
         DateTimeCodeNode.Nodes.Add(MonthCodeNode)
         DateTimeCodeNode.Nodes.Add(DayCodeNode)
-        ' Day-in-month codes exist on TRITON5G from version 6.12 and on every PULSATIO. Other
+        ' Day-in-month codes exist on UC4G from version 6.12 and on every UC5G. Other
         ' generations never get this node. It sits between the day and hour codes when present.
         Select Case m_Uc.m_Machine.CUGeneration
-            Case TRITON5G
+            Case CommonStructure.CUGeneration.UC4G
                 If m_Uc.m_Machine.iVersion >= 6.12 Then
                     DateTimeCodeNode.Nodes.Add(DayInMonthCodeNode)
                 End If
-            Case PULSATIO
+            Case CommonStructure.CUGeneration.UC5G
                 DateTimeCodeNode.Nodes.Add(DayInMonthCodeNode)
         End Select
         DateTimeCodeNode.Nodes.Add(HourCodeNode)
@@ -254,9 +254,9 @@ Public Class frmUC5GTextWizard
 
         tvwDataElements.Nodes.Add(DatabaseNode)
 
-        ' AsciiCode is offered only on TRITON5G from version 6.1. "And" evaluates both conditions,
+        ' AsciiCode is offered only on UC4G from version 6.1. "And" evaluates both conditions,
         ' not just the first.
-        If m_Uc.m_Machine.CUGeneration = TRITON5G _
+        If m_Uc.m_Machine.CUGeneration = CommonStructure.CUGeneration.UC4G _
             And m_Uc.m_Machine.iVersion >= 6.1 Then
             tvwDataElements.Nodes.Add(AsciiCodeNode)
         End If
@@ -316,128 +316,128 @@ Public Class frmUC5GTextWizard
         ' nodes (Variables, Counters, Machine, UID) exit without closing. So does any node that
         ' falls to Case Else, such as the date code, time and symbol headers, or no selection. The
         ' dialog stays open in those cases.
-        Select Case tvwDataElements.SelectedNode
-            Case VariablesNode
+        Select Case True
+            Case tvwDataElements.SelectedNode Is VariablesNode
                 Exit Sub
-            Case UCVariablesNode
+            Case tvwDataElements.SelectedNode Is UCVariablesNode
                 ' EditNonFreeText returns an empty string when its chooser is not confirmed. The
                 ' dialog still closes with OK below, so CodeToAdd can be empty on an OK result.
                 m_strCodeToAdd = EditNonFreeText("UCVariable")
-            Case PCVariablesNode
+            Case tvwDataElements.SelectedNode Is PCVariablesNode
                 m_strCodeToAdd = EditNonFreeText("FileVariable")
-            Case CountersNode
+            Case tvwDataElements.SelectedNode Is CountersNode
                 Exit Sub
-            Case UCCountersNode
+            Case tvwDataElements.SelectedNode Is UCCountersNode
                 m_strCodeToAdd = EditNonFreeText("Counter")
-            Case FileCountersNode
+            Case tvwDataElements.SelectedNode Is FileCountersNode
                 m_strCodeToAdd = EditNonFreeText("FileCounter")
-            Case UCShiftsNode
+            Case tvwDataElements.SelectedNode Is UCShiftsNode
                 m_strCodeToAdd = "Q"
-            Case YearCodeNode
+            Case tvwDataElements.SelectedNode Is YearCodeNode
                 m_strCodeToAdd = "YS"
-            Case MonthCodeNode
+            Case tvwDataElements.SelectedNode Is MonthCodeNode
                 m_strCodeToAdd = "MS"
-            Case DayCodeNode
+            Case tvwDataElements.SelectedNode Is DayCodeNode
                 m_strCodeToAdd = "DS"
-            Case DayInMonthCodeNode
+            Case tvwDataElements.SelectedNode Is DayInMonthCodeNode
                 m_strCodeToAdd = "JS"
-            Case HourCodeNode
+            Case tvwDataElements.SelectedNode Is HourCodeNode
                 m_strCodeToAdd = "HS"
-            Case DayInMonthNode
+            Case tvwDataElements.SelectedNode Is DayInMonthNode
                 m_strCodeToAdd = "DD"
-            Case MonthNode
+            Case tvwDataElements.SelectedNode Is MonthNode
                 m_strCodeToAdd = "MM"
-            Case YearNode
+            Case tvwDataElements.SelectedNode Is YearNode
                 ' Unlike the other time parts, year and minute open a chooser, so the code
                 ' returned is "YYYY" or "mm", a line feed, and the chosen option.
                 m_strCodeToAdd = EditNonFreeText("YYYY")
-            Case HourNode
+            Case tvwDataElements.SelectedNode Is HourNode
                 m_strCodeToAdd = "hh"
-            Case MinuteNode
+            Case tvwDataElements.SelectedNode Is MinuteNode
                 m_strCodeToAdd = EditNonFreeText("mm")
-            Case SecondNode
+            Case tvwDataElements.SelectedNode Is SecondNode
                 m_strCodeToAdd = "ss"
-            Case WeekNode
+            Case tvwDataElements.SelectedNode Is WeekNode
                 m_strCodeToAdd = "WW"
-            Case DayInYearNode
+            Case tvwDataElements.SelectedNode Is DayInYearNode
                 m_strCodeToAdd = "CCC"
-            Case DatabaseNode
+            Case tvwDataElements.SelectedNode Is DatabaseNode
                 m_strCodeToAdd = EditNonFreeText("Database")
-            Case AsciiCodeNode
+            Case tvwDataElements.SelectedNode Is AsciiCodeNode
                 m_strCodeToAdd = EditNonFreeText("AsciiCode")
-            Case MachineNode
+            Case tvwDataElements.SelectedNode Is MachineNode
                 Exit Sub
-            Case MacAddressNode
+            Case tvwDataElements.SelectedNode Is MacAddressNode
                 m_strCodeToAdd = "MAC"
-            Case IPNode
+            Case tvwDataElements.SelectedNode Is IPNode
                 m_strCodeToAdd = "IP"
-            Case SerialNumberNode
+            Case tvwDataElements.SelectedNode Is SerialNumberNode
                 m_strCodeToAdd = "SN"
-            Case UCNameNode
+            Case tvwDataElements.SelectedNode Is UCNameNode
                 m_strCodeToAdd = "UN"
-            Case HeadNameNode
+            Case tvwDataElements.SelectedNode Is HeadNameNode
                 m_strCodeToAdd = "HN"
-            Case OperatorNameNode
+            Case tvwDataElements.SelectedNode Is OperatorNameNode
                 m_strCodeToAdd = "OperatorName"
-            Case DiameterNode
+            Case tvwDataElements.SelectedNode Is DiameterNode
                 m_strSymbolToAdd = "Ø"
-            Case EuroNode
+            Case tvwDataElements.SelectedNode Is EuroNode
                 m_strSymbolToAdd = "€"
-            Case LivreNode
+            Case tvwDataElements.SelectedNode Is LivreNode
                 m_strSymbolToAdd = "£"
-            Case YenNode
+            Case tvwDataElements.SelectedNode Is YenNode
                 m_strSymbolToAdd = "¥"
-            Case TradeMarkNode
+            Case tvwDataElements.SelectedNode Is TradeMarkNode
                 m_strSymbolToAdd = "™"
-            Case CopyrightNode
+            Case tvwDataElements.SelectedNode Is CopyrightNode
                 m_strSymbolToAdd = "©"
-            Case MarqueDeposeeNode
+            Case tvwDataElements.SelectedNode Is MarqueDeposeeNode
                 m_strSymbolToAdd = "®"
-            Case CarreNode
+            Case tvwDataElements.SelectedNode Is CarreNode
                 m_strSymbolToAdd = "²"
-            Case CubeNode
+            Case tvwDataElements.SelectedNode Is CubeNode
                 m_strSymbolToAdd = "³"
-            Case QuartNode
+            Case tvwDataElements.SelectedNode Is QuartNode
                 m_strSymbolToAdd = "¼"
-            Case DemiNode
+            Case tvwDataElements.SelectedNode Is DemiNode
                 m_strSymbolToAdd = "½"
-            Case TroisQuartNode
+            Case tvwDataElements.SelectedNode Is TroisQuartNode
                 m_strSymbolToAdd = "¾"
-            Case PlusMoinsNode
+            Case tvwDataElements.SelectedNode Is PlusMoinsNode
                 m_strSymbolToAdd = "±"
-            Case OmegaNode
+            Case tvwDataElements.SelectedNode Is OmegaNode
                 m_strSymbolToAdd = "Ω"
-            Case PiNode
+            Case tvwDataElements.SelectedNode Is PiNode
                 m_strSymbolToAdd = "π"
-            Case CelsiusNode
+            Case tvwDataElements.SelectedNode Is CelsiusNode
                 m_strSymbolToAdd = "°C"
-            Case MuNode
+            Case tvwDataElements.SelectedNode Is MuNode
                 m_strSymbolToAdd = "µ"
-            Case SimpleQuoteOuvranteNode
+            Case tvwDataElements.SelectedNode Is SimpleQuoteOuvranteNode
                 m_strSymbolToAdd = "‘"
-            Case SimpleQuoteFermanteNode
+            Case tvwDataElements.SelectedNode Is SimpleQuoteFermanteNode
                 m_strSymbolToAdd = "’"
-            Case DoubleQuoteOuvranteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteOuvranteNode
                 m_strSymbolToAdd = "«"
-            Case DoubleQuoteFermanteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteFermanteNode
                 m_strSymbolToAdd = "»"
-            Case DoubleQuoteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteNode
                 m_strSymbolToAdd = """"
-            Case MarkingData
+            Case tvwDataElements.SelectedNode Is MarkingData
                 m_strCodeToAdd = "MD"
-            Case Production
+            Case tvwDataElements.SelectedNode Is Production
                 m_strCodeToAdd = EditNonFreeText("Production")
-            Case UID
+            Case tvwDataElements.SelectedNode Is UID
                 Exit Sub
-            Case BS
+            Case tvwDataElements.SelectedNode Is BS
                 ' The "[)>" header is returned as a symbol, while GS, RS and EOT are returned as
                 ' codes.
                 m_strSymbolToAdd = "[)>"
-            Case GS
+            Case tvwDataElements.SelectedNode Is GS
                 m_strCodeToAdd = "GS"
-            Case RS
+            Case tvwDataElements.SelectedNode Is RS
                 m_strCodeToAdd = "RS"
-            Case EOT
+            Case tvwDataElements.SelectedNode Is EOT
                 m_strCodeToAdd = "EOT"
             Case Else
                 Exit Sub
@@ -514,122 +514,122 @@ Public Class frmUC5GTextWizard
 
         ' Double-clicking a group node also toggles its expansion. Returning without a result
         ' keeps the dialog open.
-        Select Case tvwDataElements.SelectedNode
-            Case VariablesNode
+        Select Case True
+            Case tvwDataElements.SelectedNode Is VariablesNode
                 Exit Sub
-            Case UCVariablesNode
+            Case tvwDataElements.SelectedNode Is UCVariablesNode
                 m_strCodeToAdd = EditNonFreeText("UCVariable")
-            Case PCVariablesNode
+            Case tvwDataElements.SelectedNode Is PCVariablesNode
                 m_strCodeToAdd = EditNonFreeText("FileVariable")
-            Case CountersNode
+            Case tvwDataElements.SelectedNode Is CountersNode
                 Exit Sub
-            Case UCCountersNode
+            Case tvwDataElements.SelectedNode Is UCCountersNode
                 m_strCodeToAdd = EditNonFreeText("Counter")
-            Case FileCountersNode
+            Case tvwDataElements.SelectedNode Is FileCountersNode
                 m_strCodeToAdd = EditNonFreeText("FileCounter")
-            Case UCShiftsNode
+            Case tvwDataElements.SelectedNode Is UCShiftsNode
                 m_strCodeToAdd = "Q"
-            Case YearCodeNode
+            Case tvwDataElements.SelectedNode Is YearCodeNode
                 m_strCodeToAdd = "YS"
-            Case MonthCodeNode
+            Case tvwDataElements.SelectedNode Is MonthCodeNode
                 m_strCodeToAdd = "MS"
-            Case DayCodeNode
+            Case tvwDataElements.SelectedNode Is DayCodeNode
                 m_strCodeToAdd = "DS"
-            Case DayInMonthCodeNode
+            Case tvwDataElements.SelectedNode Is DayInMonthCodeNode
                 m_strCodeToAdd = "JS"
-            Case HourCodeNode
+            Case tvwDataElements.SelectedNode Is HourCodeNode
                 m_strCodeToAdd = "HS"
-            Case DayInMonthNode
+            Case tvwDataElements.SelectedNode Is DayInMonthNode
                 m_strCodeToAdd = "DD"
-            Case MonthNode
+            Case tvwDataElements.SelectedNode Is MonthNode
                 m_strCodeToAdd = "MM"
-            Case YearNode
+            Case tvwDataElements.SelectedNode Is YearNode
                 m_strCodeToAdd = EditNonFreeText("YYYY")
-            Case HourNode
+            Case tvwDataElements.SelectedNode Is HourNode
                 m_strCodeToAdd = "hh"
-            Case MinuteNode
+            Case tvwDataElements.SelectedNode Is MinuteNode
                 m_strCodeToAdd = EditNonFreeText("mm")
-            Case SecondNode
+            Case tvwDataElements.SelectedNode Is SecondNode
                 m_strCodeToAdd = "ss"
-            Case WeekNode
+            Case tvwDataElements.SelectedNode Is WeekNode
                 m_strCodeToAdd = "WW"
-            Case DayInYearNode
+            Case tvwDataElements.SelectedNode Is DayInYearNode
                 m_strCodeToAdd = "CCC"
-            Case DatabaseNode
+            Case tvwDataElements.SelectedNode Is DatabaseNode
                 m_strCodeToAdd = EditNonFreeText("Database")
-            Case AsciiCodeNode
+            Case tvwDataElements.SelectedNode Is AsciiCodeNode
                 m_strCodeToAdd = EditNonFreeText("AsciiCode")
-            Case MachineNode
+            Case tvwDataElements.SelectedNode Is MachineNode
                 Exit Sub
-            Case MacAddressNode
+            Case tvwDataElements.SelectedNode Is MacAddressNode
                 m_strCodeToAdd = "MAC"
-            Case IPNode
+            Case tvwDataElements.SelectedNode Is IPNode
                 m_strCodeToAdd = "IP"
-            Case SerialNumberNode
+            Case tvwDataElements.SelectedNode Is SerialNumberNode
                 m_strCodeToAdd = "SN"
-            Case UCNameNode
+            Case tvwDataElements.SelectedNode Is UCNameNode
                 m_strCodeToAdd = "UN"
-            Case HeadNameNode
+            Case tvwDataElements.SelectedNode Is HeadNameNode
                 m_strCodeToAdd = "HN"
-            Case OperatorNameNode
+            Case tvwDataElements.SelectedNode Is OperatorNameNode
                 m_strCodeToAdd = "OperatorName"
-            Case DiameterNode
+            Case tvwDataElements.SelectedNode Is DiameterNode
                 m_strSymbolToAdd = "Ø"
-            Case EuroNode
+            Case tvwDataElements.SelectedNode Is EuroNode
                 m_strSymbolToAdd = "€"
-            Case LivreNode
+            Case tvwDataElements.SelectedNode Is LivreNode
                 m_strSymbolToAdd = "£"
-            Case YenNode
+            Case tvwDataElements.SelectedNode Is YenNode
                 m_strSymbolToAdd = "¥"
-            Case TradeMarkNode
+            Case tvwDataElements.SelectedNode Is TradeMarkNode
                 m_strSymbolToAdd = "™"
-            Case CopyrightNode
+            Case tvwDataElements.SelectedNode Is CopyrightNode
                 m_strSymbolToAdd = "©"
-            Case MarqueDeposeeNode
+            Case tvwDataElements.SelectedNode Is MarqueDeposeeNode
                 m_strSymbolToAdd = "®"
-            Case CarreNode
+            Case tvwDataElements.SelectedNode Is CarreNode
                 m_strSymbolToAdd = "²"
-            Case CubeNode
+            Case tvwDataElements.SelectedNode Is CubeNode
                 m_strSymbolToAdd = "³"
-            Case QuartNode
+            Case tvwDataElements.SelectedNode Is QuartNode
                 m_strSymbolToAdd = "¼"
-            Case DemiNode
+            Case tvwDataElements.SelectedNode Is DemiNode
                 m_strSymbolToAdd = "½"
-            Case TroisQuartNode
+            Case tvwDataElements.SelectedNode Is TroisQuartNode
                 m_strSymbolToAdd = "¾"
-            Case PlusMoinsNode
+            Case tvwDataElements.SelectedNode Is PlusMoinsNode
                 m_strSymbolToAdd = "±"
-            Case OmegaNode
+            Case tvwDataElements.SelectedNode Is OmegaNode
                 m_strSymbolToAdd = "Ω"
-            Case PiNode
+            Case tvwDataElements.SelectedNode Is PiNode
                 m_strSymbolToAdd = "π"
-            Case CelsiusNode
+            Case tvwDataElements.SelectedNode Is CelsiusNode
                 m_strSymbolToAdd = "°C"
-            Case MuNode
+            Case tvwDataElements.SelectedNode Is MuNode
                 m_strSymbolToAdd = "µ"
-            Case SimpleQuoteOuvranteNode
+            Case tvwDataElements.SelectedNode Is SimpleQuoteOuvranteNode
                 m_strSymbolToAdd = "‘"
-            Case SimpleQuoteFermanteNode
+            Case tvwDataElements.SelectedNode Is SimpleQuoteFermanteNode
                 m_strSymbolToAdd = "’"
-            Case DoubleQuoteOuvranteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteOuvranteNode
                 m_strSymbolToAdd = "«"
-            Case DoubleQuoteFermanteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteFermanteNode
                 m_strSymbolToAdd = "»"
-            Case DoubleQuoteNode
+            Case tvwDataElements.SelectedNode Is DoubleQuoteNode
                 m_strSymbolToAdd = """"
-            Case MarkingData
+            Case tvwDataElements.SelectedNode Is MarkingData
                 m_strCodeToAdd = "MD"
-            Case Production
+            Case tvwDataElements.SelectedNode Is Production
                 m_strCodeToAdd = EditNonFreeText("Production")
-            Case UID
+            Case tvwDataElements.SelectedNode Is UID
                 Exit Sub
-            Case BS
+            Case tvwDataElements.SelectedNode Is BS
                 m_strSymbolToAdd = "[)>"
-            Case GS
+            Case tvwDataElements.SelectedNode Is GS
                 m_strCodeToAdd = "GS"
-            Case RS
+            Case tvwDataElements.SelectedNode Is RS
                 m_strCodeToAdd = "RS"
-            Case EOT
+            Case tvwDataElements.SelectedNode Is EOT
                 m_strCodeToAdd = "EOT"
             Case Else
                 Exit Sub

@@ -104,7 +104,7 @@ Partial Public Class frmUIDWizard
     Private Sub txtDataElement1_Leave( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs _
-    )
+    ) Handles txtDataElement1.Leave
         ' Re-formats the field each time it loses focus.
         ControlTB1Format()
     End Sub
@@ -112,14 +112,14 @@ Partial Public Class frmUIDWizard
     Private Sub txtDataElement2_Leave( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs _
-    )
+    ) Handles txtDataElement2.Leave
         ControlTB2Format()
     End Sub
 
     Private Sub txtDataElement3_Leave( _
         ByVal sender As Object, _
         ByVal e As System.EventArgs _
-    )
+    ) Handles txtDataElement3.Leave
         ControlTB3Format()
     End Sub
 
