@@ -99,6 +99,10 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
     MACHINE_MINIMARKPRO
 End Enum
 
@@ -122,6 +126,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
