@@ -1,0 +1,303 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports CommonStructure
+Imports UCTranslation
+Imports Xunit
+
+Public Class MarkingFileTests
+
+    ''' <summary>
+    ''' An offline 5G unit, as the program holds a virtual machine; the program runs in admin mode.
+    ''' </summary>
+    Private Shared Function NewUnit(ByRef params As ApplicationParameters) As Uc
+        Dim machine As New Machine
+        machine.CUGeneration = CUGeneration.UC5G
+        machine.Units = "mm"
+        machine.Tete = "Pn"
+        machine.StylusType = "Pn"
+        machine.CourseXmm = 100
+        machine.CourseYmm = 50
+        machine.Fonts.Number = {"1", "2"}
+        machine.Fonts.Name = {"Simplex", "Duplex"}
+        machine.Fonts.Dpd = {False, False}
+        params.Units = "mm"
+        params.AdminMode = True
+        Return New ControlUnitConfigurator(machine, params)
+    End Function
+
+    ''' <summary>
+    ''' A unit on 127.0.0.1 that answers each command line with what Answer returns for it.
+    ''' </summary>
+    Private Class LoopbackUnit
+        Implements IDisposable
+        Private ReadOnly m_Listener As New TcpListener(IPAddress.Loopback, 0)
+        Private ReadOnly m_Answer As Func(Of String, String)
+        Private m_Client As TcpClient
+        Public ReadOnly Received As New List(Of String)
+
+        Public Sub New(ByVal Answer As Func(Of String, String))
+            m_Answer = Answer
+            m_Listener.Start()
+            Dim t As New Thread(AddressOf Serve)
+            t.IsBackground = True
+            t.Start()
+        End Sub
+
+        Public ReadOnly Property Port As Integer
+            Get
+                Return CType(m_Listener.LocalEndpoint, IPEndPoint).Port
+            End Get
+        End Property
+
+        Private Sub Serve()
+            Try
+                m_Client = m_Listener.AcceptTcpClient()
+                Dim stream As NetworkStream = m_Client.GetStream()
+                Dim line As New Text.StringBuilder
+                Dim b As Integer = stream.ReadByte()
+                While b >= 0
+                    If b = 13 OrElse b = 10 Then
+                        If line.Length > 0 Then
+                            Dim command As String = line.ToString()
+                            line.Clear()
+                            SyncLock Received
+                                Received.Add(command)
+                            End SyncLock
+                            Dim reply As String = m_Answer(command)
+                            If reply IsNot Nothing Then
+                                Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(reply)
+                                stream.Write(bytes, 0, bytes.Length)
+                            End If
+                        End If
+                    Else
+                        line.Append(ChrW(b))
+                    End If
+                    b = stream.ReadByte()
+                End While
+            Catch
+            End Try
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Try
+                If m_Client IsNot Nothing Then m_Client.Close()
+            Catch
+            End Try
+            m_Listener.Stop()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The file status the program gives a newly opened file.
+    ''' </summary>
+    Private Shared Function NewStatus() As StructFileStatus
+        Dim status As New StructFileStatus
+        status.iBlockPosition = 0
+        status.Graphics.byteZoom = 1
+        status.Graphics.bDisplayGrid = True
+        Return status
+    End Function
+
+    ''' <summary>
+    ''' The marking file control opened on a file as the program opens it: created for the unit,
+    ''' shown in a form, given the file's tables, in the blocks list.
+    ''' </summary>
+    Private Shared Function OpenFile(ByVal form As Form, ByVal uc As Uc, ByVal params As ApplicationParameters, ByVal blocks As DataTable, ByVal file As DataRow) As MarkingFile.MarkingFile
+        Dim control As New MarkingFile.MarkingFile(uc, params, NewStatus(), uc.tbVariables.Clone(), uc.tbCounters.Clone())
+        control.Dock = DockStyle.Fill
+        form.Controls.Add(control)
+        form.Show()
+        control.LoadData(blocks, file, Nothing)
+        control.GraphicsMode = False
+        Return control
+    End Function
+
+    Private Shared Function FreeText(ByVal text As String) As String
+        Dim data As New Collection
+        data.Add("FreeText" & vbLf & text)
+        Dim result As String = Nothing
+        MethodsProvider.GetStringFromDataCollection(data, result)
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub MarkingFile_BlocksAddedAreSavedForTheUnitAndLoadedBack()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim file As DataRow = uc.tbFilesInformations.NewRow()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "markingfile_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            Using form As New Form
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, uc.tbBlocks.Clone(), file)
+                ' An empty file is shown with one block; a second one is added.
+                Assert.Equal(1, control.NumberOfBlocks)
+                control.AddBlock(BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable))
+                Assert.Equal(2, control.NumberOfBlocks)
+                control.tbMarkingData.Rows(1)("TEXT") = FreeText("AB-12")
+                control.tbMarkingData.Rows(1)("X") = "12.5"
+                uc.ConvertToTextFileFormat(control.dtrFileInformation, control.tbMarkingData, uc.tbCounters.Clone(), uc.tbVariables.Clone(), path, False)
+                form.Close()
+            End Using
+
+            Dim fileBack As DataRow = uc.tbFilesInformations.NewRow()
+            Dim blocksBack As DataTable = uc.tbBlocks.Clone()
+            uc.ConvertToDatabaseFormat(path, fileBack, blocksBack, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+            Using form As New Form
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocksBack, fileBack)
+                Assert.Equal(2, control.NumberOfBlocks)
+                Assert.Equal(FreeText("AB-12"), CStr(control.tbMarkingData.Rows(1)("TEXT")))
+                Assert.Equal(12.5, CDbl(control.tbMarkingData.Rows(1)("X")))
+                form.Close()
+            End Using
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Independent marking hands the file to the unit: its program text (UTF-8 with BOM, in hex)
+    ''' in a "pf" command, then, once the unit has it, the load command for the markings asked.
+    ''' </summary>
+    <Fact>
+    Public Sub IndependentMarking_SendsTheFilesProgramTextThenLoadsIt()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        block("TEXT") = FreeText("AB-12")
+        blocks.Rows.Add(block)
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           If command.StartsWith("pf ") Then Return "pf 1" & vbCr
+                                           If command.StartsWith("ld ") Then Return "ld 1" & vbCr
+                                           Return Nothing
+                                       End Function)
+            Dim port As New Communication.CTCPIP
+            Assert.True(port.open("127.0.0.1", unit.Port, False))
+            uc.m_CommunicationPort = port
+            Using form As New Form
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+                control.IndependentMarking(3)
+                form.Close()
+            End Using
+            port.Close()
+            Assert.Equal(2, unit.Received.Count)
+            Dim send As String = unit.Received(0)
+            Assert.StartsWith("pf """, send)
+            Dim hex As String = send.Substring(send.IndexOf(""" h ") + 4)
+            Assert.StartsWith("EFBBBF", hex)
+            Dim bytes(hex.Length \ 2 - 1) As Byte
+            For i As Integer = 0 To bytes.Length - 1
+                bytes(i) = Convert.ToByte(hex.Substring(i * 2, 2), 16)
+            Next
+            Assert.Contains("""AB-12""", Text.Encoding.UTF8.GetString(bytes, 3, bytes.Length - 3))
+            Assert.StartsWith("ld """, unit.Received(1))
+            Assert.EndsWith(".renrenia"" 3 a", unit.Received(1))
+        End Using
+    End Sub
+
+    Private Shared Sub Mouse(ByVal control As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal p As PointF)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)})
+    End Sub
+
+    ''' <summary>
+    ''' The file's preview draws a line block; its tracker tells from the mouse what a press will
+    ''' do (move the line from its middle, move a point from its end), and a drag from the middle
+    ''' moves every point of the line by the drag.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_LineBlockTrackerDecidesAndMovesTheLine()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        block("BLOCKTYPE") = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
+        block("FIGURETYPE") = "LINE"
+        block("LINES") = "10,10,40,10"
+        block("STATE") = "ON"
+        blocks.Rows.Add(block)
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Assert.NotNull(preview.SelectedBlocksTrackers(0))
+
+            Dim blockData As Object = DirectCast(GetType(MarkingFile.Visualization).GetField("Block", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(preview), Array).GetValue(0)
+            Dim points() As PointF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).PathPoints
+            Dim pixelsPerMm As Single = (points(1).X - points(0).X) / 30
+            Dim middle As New PointF((points(0).X + points(1).X) / 2, points(0).Y)
+
+            Mouse(preview, "OnMouseMove", MouseButtons.None, middle)
+            Assert.Equal(Cursors.SizeAll, preview.Cursor)
+            Mouse(preview, "OnMouseMove", MouseButtons.None, points(1))
+            Assert.Equal(Cursors.SizeNS, preview.Cursor)
+
+            Mouse(preview, "OnMouseDown", MouseButtons.Left, middle)
+            Mouse(preview, "OnMouseUp", MouseButtons.Left, New PointF(middle.X + 10 * pixelsPerMm, middle.Y))
+            Dim lines() As String = CStr(blocks.Rows(0)("LINES")).Split(","c)
+            Assert.Equal(20.0, CDbl(lines(0)), 0)
+            Assert.Equal(10.0, CDbl(lines(1)), 0)
+            Assert.Equal(50.0, CDbl(lines(2)), 0)
+            Assert.Equal(10.0, CDbl(lines(3)), 0)
+            form.Close()
+        End Using
+    End Sub
+
+    Private Shared Function PrivateField(ByVal preview As MarkingFile.Visualization, ByVal name As String) As Object
+        Return GetType(MarkingFile.Visualization).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(preview)
+    End Function
+
+    ''' <summary>
+    ''' The preview writes a text block with the unit's font; its tracker offers the block's height
+    ''' at the top edge, and dragging that edge up doubles the height while the compression keeps
+    ''' the marked length.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_TextBlockHeightDraggedOnItsTracker()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        ' The data folder holds the unit's font 1 (it has the dash) under the name the preview asks for.
+        Dim dataPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "markingfile_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(dataPath, "Fonts", "PO3"))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common", "Fonts", "PO3", "1.PO3"), IO.Path.Combine(dataPath, "Fonts", "PO3", "1.po3"))
+        params.DataPath = dataPath & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        block("TEXT") = FreeText("-")
+        block("FONT") = "1"
+        block("X") = "20"
+        block("Y") = "20"
+        block("HEIGHT") = "5"
+        block("COMPRESSION") = "100"
+        blocks.Rows.Add(block)
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(0)
+            Dim bounds As RectangleF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds()
+            Assert.True(bounds.Width > 0)
+            Dim pixelsPerMm As Single = CSng(PrivateField(preview, "sngPixelConversion"))
+            Dim top As New PointF(bounds.X + bounds.Width / 2, bounds.Top)
+
+            Mouse(preview, "OnMouseMove", MouseButtons.None, top)
+            Assert.Equal(Cursors.SizeNS, preview.Cursor)
+            Mouse(preview, "OnMouseDown", MouseButtons.Left, top)
+            Mouse(preview, "OnMouseUp", MouseButtons.Left, New PointF(top.X, top.Y - 5 * pixelsPerMm))
+            ' The mouse moves in whole pixels, so the new height is 10 mm within a pixel.
+            Dim height As Double = CDbl(blocks.Rows(0)("HEIGHT"))
+            Assert.InRange(height, 10 - 1 / pixelsPerMm, 10 + 1 / pixelsPerMm)
+            Assert.Equal(500.0, height * CDbl(blocks.Rows(0)("COMPRESSION")), 0)
+            form.Close()
+        End Using
+        IO.Directory.Delete(dataPath, True)
+    End Sub
+
+End Class
