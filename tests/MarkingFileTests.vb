@@ -27,66 +27,32 @@ Public Class MarkingFileTests
     End Function
 
     ''' <summary>
-    ''' A unit on 127.0.0.1 that answers each command line with what Answer returns for it.
+    ''' A unit on 127.0.0.1: each command line it receives is kept and answered with Answer's reply.
     ''' </summary>
-    Private Class LoopbackUnit
-        Implements IDisposable
-        Private ReadOnly m_Listener As New TcpListener(IPAddress.Loopback, 0)
-        Private ReadOnly m_Answer As Func(Of String, String)
-        Private m_Client As TcpClient
-        Public ReadOnly Received As New List(Of String)
-
-        Public Sub New(ByVal Answer As Func(Of String, String))
-            m_Answer = Answer
-            m_Listener.Start()
-            Dim t As New Thread(AddressOf Serve)
-            t.IsBackground = True
-            t.Start()
-        End Sub
-
-        Public ReadOnly Property Port As Integer
-            Get
-                Return CType(m_Listener.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        Private Sub Serve()
-            Try
-                m_Client = m_Listener.AcceptTcpClient()
-                Dim stream As NetworkStream = m_Client.GetStream()
-                Dim line As New Text.StringBuilder
-                Dim b As Integer = stream.ReadByte()
-                While b >= 0
-                    If b = 13 OrElse b = 10 Then
-                        If line.Length > 0 Then
-                            Dim command As String = line.ToString()
-                            line.Clear()
-                            SyncLock Received
-                                Received.Add(command)
-                            End SyncLock
-                            Dim reply As String = m_Answer(command)
-                            If reply IsNot Nothing Then
-                                Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(reply)
-                                stream.Write(bytes, 0, bytes.Length)
-                            End If
-                        End If
-                    Else
-                        line.Append(ChrW(b))
-                    End If
-                    b = stream.ReadByte()
-                End While
-            Catch
-            End Try
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Try
-                If m_Client IsNot Nothing Then m_Client.Close()
-            Catch
-            End Try
-            m_Listener.Stop()
-        End Sub
-    End Class
+    Private Shared Function StartUnit(ByVal listener As TcpListener, ByVal received As List(Of String), ByVal Answer As Func(Of String, String)) As Thread
+        listener.Start()
+        Dim t As New Thread(Sub()
+                                Try
+                                    Using client As TcpClient = listener.AcceptTcpClient(), reader As New IO.StreamReader(client.GetStream())
+                                        Dim line As String = reader.ReadLine()
+                                        While line IsNot Nothing
+                                            If line <> "" Then
+                                                SyncLock received
+                                                    received.Add(line)
+                                                End SyncLock
+                                                Dim reply() As Byte = Text.Encoding.UTF8.GetBytes(Answer(line))
+                                                client.GetStream().Write(reply, 0, reply.Length)
+                                            End If
+                                            line = reader.ReadLine()
+                                        End While
+                                    End Using
+                                Catch
+                                End Try
+                            End Sub)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
 
     ''' <summary>
     ''' The file status the program gives a newly opened file.
@@ -168,13 +134,12 @@ Public Class MarkingFileTests
         block("BLOCKPOSITION") = "0"
         block("TEXT") = FreeText("AB-12")
         blocks.Rows.Add(block)
-        Using unit As New LoopbackUnit(Function(command As String) As String
-                                           If command.StartsWith("pf ") Then Return "pf 1" & vbCr
-                                           If command.StartsWith("ld ") Then Return "ld 1" & vbCr
-                                           Return Nothing
-                                       End Function)
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        Dim received As New List(Of String)
+        StartUnit(listener, received, Function(command As String) If(command.StartsWith("pf "), "pf 1", If(command.StartsWith("ld "), "ld 1", "")) & vbCr)
+        Try
             Dim port As New Communication.CTCPIP
-            Assert.True(port.open("127.0.0.1", unit.Port, False))
+            Assert.True(port.open("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port, False))
             uc.m_CommunicationPort = port
             Using form As New Form
                 Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
@@ -182,8 +147,8 @@ Public Class MarkingFileTests
                 form.Close()
             End Using
             port.Close()
-            Assert.Equal(2, unit.Received.Count)
-            Dim send As String = unit.Received(0)
+            Assert.Equal(2, received.Count)
+            Dim send As String = received(0)
             Assert.StartsWith("pf """, send)
             Dim hex As String = send.Substring(send.IndexOf(""" h ") + 4)
             Assert.StartsWith("EFBBBF", hex)
@@ -192,9 +157,11 @@ Public Class MarkingFileTests
                 bytes(i) = Convert.ToByte(hex.Substring(i * 2, 2), 16)
             Next
             Assert.Contains("""AB-12""", Text.Encoding.UTF8.GetString(bytes, 3, bytes.Length - 3))
-            Assert.StartsWith("ld """, unit.Received(1))
-            Assert.EndsWith(".renrenia"" 3 a", unit.Received(1))
-        End Using
+            Assert.StartsWith("ld """, received(1))
+            Assert.EndsWith(".renrenia"" 3 a", received(1))
+        Finally
+            listener.Stop()
+        End Try
     End Sub
 
     Private Shared Sub Mouse(ByVal control As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal p As PointF)
