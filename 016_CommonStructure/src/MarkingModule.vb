@@ -43,6 +43,7 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
+    None = -1
 End Enum
 
 ''' <summary>
