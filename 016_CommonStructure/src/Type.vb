@@ -99,6 +99,11 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
+    MACHINE_MINIMARKPRO
 End Enum
 
 #End Region
@@ -121,6 +126,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
