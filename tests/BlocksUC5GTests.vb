@@ -98,6 +98,7 @@ Public Class BlocksUC5GTests
             details.LoadData(row)
             Assert.Equal(1, Find(Of ComboBox)(details, "cmbFont").SelectedIndex)
             Dim effect As Control = Find(Of Control)(details, "cmbEffect")
+            Assert.NotNull(Find(Of PictureBox)(effect, "pbImage").Image)
             Assert.Same(effect.ContextMenuStrip.Items("mnuMirrored").Image, Find(Of PictureBox)(effect, "pbImage").Image)
             Dim justification As Control = Find(Of Control)(details, "cmbJustification")
             Assert.Same(justification.ContextMenuStrip.Items("mnuCentered").Image, Find(Of PictureBox)(justification, "pbImage").Image)
