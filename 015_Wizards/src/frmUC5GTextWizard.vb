@@ -233,7 +233,7 @@ Public Class frmUC5GTextWizard
         ' generations never get this node. It sits between the day and hour codes when present.
         Select Case m_Uc.m_Machine.CUGeneration
             Case CommonStructure.CUGeneration.UC4G
-                If m_Uc.m_Machine.iVersion >= 6.12 Then
+                If m_Uc.m_Machine.iVersion >= 6.12F Then
                     DateTimeCodeNode.Nodes.Add(DayInMonthCodeNode)
                 End If
             Case CommonStructure.CUGeneration.UC5G
@@ -257,7 +257,7 @@ Public Class frmUC5GTextWizard
         ' AsciiCode is offered only on UC4G from version 6.1. "And" evaluates both conditions,
         ' not just the first.
         If m_Uc.m_Machine.CUGeneration = CommonStructure.CUGeneration.UC4G _
-            And m_Uc.m_Machine.iVersion >= 6.1 Then
+            And m_Uc.m_Machine.iVersion >= 6.1F Then
             tvwDataElements.Nodes.Add(AsciiCodeNode)
         End If
 
