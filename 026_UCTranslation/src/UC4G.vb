@@ -1163,7 +1163,7 @@ Public Class UC4G
         End If
 
         ' Days-in-month codes are read only from version 6.12, and only on the 4G generation.
-        If m_Machine.iVersion >= 6.12 And (m_Machine.CUGeneration = CUGeneration.UC4G) Then
+        If m_Machine.iVersion >= 6.12F And (m_Machine.CUGeneration = CUGeneration.UC4G) Then
             GetDaysinMonthCodesValues(Nothing)
         End If
         m_Machine.sngMaxHeightmm = 80.0
