@@ -55,7 +55,7 @@ Public Class VirtualCUTests
                       Assert.Equal(DialogResult.OK, ChooseFirstAndOk(f))
                       Dim m As Machine = f.Machine
                       Assert.Equal("impact p", m.Name)
-                      Assert.Equal(CUGeneration.V3, m.CUGeneration)
+                      Assert.Equal(CUGeneration.UC5G, m.CUGeneration)
                       Assert.Equal(100.0F, m.CourseX)
                       Assert.Equal(120.0F, m.CourseYmm)
                       Assert.Equal("Pn", m.StylusType)
@@ -92,7 +92,7 @@ Public Class VirtualCUTests
         WithModel(Sub()
                       Dim f As New VirtualCU.frmVirtualMachine(Parameters())
                       Assert.Equal(DialogResult.OK, ChooseFirstAndOk(f))
-                      Assert.Equal(CUGeneration.YAXIS, f.Machine.CUGeneration)
+                      Assert.Equal(CUGeneration.UC5G, f.Machine.CUGeneration)
                       Assert.Equal("Font 1", f.Machine.Fonts.Name(1))
                       Assert.Equal("Logo 6", f.Machine.Logos.Name(5))
                       f.Dispose()

@@ -121,7 +121,7 @@ Public Class frmNoConnections
         With m_Machine
             .Name = MachineName
             .Tete = MachineName
-            .CUGeneration = CUGeneration.V3
+            .CUGeneration = CUGeneration.UC5G
 
             ' A missing travel value gives 0. The same registry value fills both the plain and the
             ' mm fields.

@@ -93,7 +93,7 @@ Public Class frmVirtualMachine
         With m_Machine
             .Name = MachineName
             .Tete = MachineName
-            .CUGeneration = CUGeneration.YAXIS
+            .CUGeneration = CUGeneration.UC5G
             ' A missing XPath or YPath gives 0 travel. The plain and mm fields always get the same
             ' value.
             .CourseX = CType(rKey.GetValue("XPath", 0), Single)

@@ -97,8 +97,6 @@ Public Enum CUGeneration
     CU_RS422
     CUGEN300
     CUGENERATIONXX0
-    V3
-    YAXIS
     OHD
     BSP
     PC
