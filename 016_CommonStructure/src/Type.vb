@@ -97,8 +97,11 @@ Public Enum CUGeneration
     CU_RS422
     CUGEN300
     CUGENERATIONXX0
-    V3
-    YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
+    MACHINE_MINIMARKPRO
 End Enum
 
 #End Region
@@ -121,6 +124,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
