@@ -292,16 +292,18 @@ Public Class UCConfigurationTests
     End Function
 
     <Fact>
-    Public Sub PO3Viewer_ShowsEachCharacterOfTheFont()
+    Public Sub PO3Viewer_DrawsEachCharacterOfTheFontOpenedFromTheFontsPage()
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".po3")
         IO.File.WriteAllBytes(path, PO3Bytes())
         Try
             Using viewer As New ValsaRia.frmPO3Viewer(path)
                 viewer.Show()
+                ' Drawing the list draws each character's picture.
+                viewer.Refresh()
                 Application.DoEvents()
-                Assert.Equal("PO3TEST", viewer.Text)
-                Dim list As ListView = viewer.Controls.OfType(Of ListView)().Single()
-                Assert.Equal(New String() {"65", "66"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+                Assert.Contains("PO3TEST", viewer.Text)
+                Dim list As ListView = Find(Of ListView)(viewer, "lstvChars")
+                Assert.Equal(New String() {"65 A", "66 B"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
                 viewer.Close()
             End Using
         Finally

@@ -101,6 +101,7 @@ Public Enum CUGeneration
     BSP
     PC
     Rainbow
+    MACHINE_MINIMARKPRO
 End Enum
 
 #End Region
