@@ -276,39 +276,6 @@ Public Class UCConfigurationTests
         End Using
     End Sub
 
-    ' PO3 font with characters A (65) and B (66), as in the ValsaRia tests.
-    Private Shared Function PO3Bytes() As Byte()
-        Dim b As New List(Of Byte)({&HBA, &HB, &HAB, 0, 43})
-        Dim name(31) As Byte
-        Text.Encoding.ASCII.GetBytes("PO3TEST").CopyTo(name, 0)
-        b.AddRange(name)
-        b.AddRange({2, 1, 1, 1, 0, 50, 0, 100, 0, 2, 6})
-        b.AddRange({0, 65, 0, 0, 0, 60, 0, 66, 0, 0, 0, 83})
-        b.AddRange({10, 0, 20, 0, 30, 0, 0, 0, 0, 0, 4})
-        b.AddRange({&H35, &H20, &H7A, &HA, &H1E, &H1A, &HA, &H1E, &H7B, &H1, &H16, &H0})
-        b.AddRange({10, 0, 10, 0, 10, &HFF, &HFE, &HFF, &HFD, 0, 2})
-        b.AddRange({&H35, &H55, &H55, &HA})
-        Return b.ToArray()
-    End Function
-
-    <Fact>
-    Public Sub PO3Viewer_ShowsEachCharacterOfTheFont()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".po3")
-        IO.File.WriteAllBytes(path, PO3Bytes())
-        Try
-            Using viewer As New ValsaRia.frmPO3Viewer(path)
-                viewer.Show()
-                Application.DoEvents()
-                Assert.Equal("PO3TEST", viewer.Text)
-                Dim list As ListView = viewer.Controls.OfType(Of ListView)().Single()
-                Assert.Equal(New String() {"65", "66"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
-                viewer.Close()
-            End Using
-        Finally
-            IO.File.Delete(path)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub FileTransfer_PageListsTheUnitsFilesByKind()
         Using unit As New LoopbackUnit(Function(c) If(c = "LS", vbCr & "prog.renrenia" & vbCr & "101.lo3" & vbCr & "102.po3" & vbCr & ">", Nothing))
