@@ -300,17 +300,17 @@ Public Class CConnection
                                 End If
                                 UC(i).m_Machine.Strokes = CStr(CU2Verify.Rows(i).Item("AvailableStrokes")).Split(";")
                                 ' The Id ranges map to generations as follows: -100 and below is
-                                ' MMP, -99 to -1 is UMP, 0 to 99 is CP2, and 100 and up is CP3.
-                                ' For example, -150 gives MMP, -5 gives UMP, 42 gives CP2 and 100
-                                ' gives CP3. The last test always holds when reached.
+                                ' MMP, -99 to -1 is UMP, 0 to 99 is UC4G, and 100 and up is UC5G.
+                                ' For example, -150 gives MMP, -5 gives UMP, 42 gives UC4G and 100
+                                ' gives UC5G. The last test always holds when reached.
                                 If UC(i).m_Machine.Id < -99 Then
                                     UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_MMP
                                 ElseIf UC(i).m_Machine.Id < 0 Then
                                     UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_UMP
                                 ElseIf UC(i).m_Machine.Id < 100 Then
-                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP2
+                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.UC4G
                                 ElseIf UC(i).m_Machine.Id >= 100 Then
-                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP3
+                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G
                                 End If
 
                                 UC(i).SetUnit(CU2Verify.Rows(i).Item("Units"))
@@ -377,9 +377,9 @@ Public Class CConnection
                         ElseIf oMachine.Id < 0 Then
                             oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_UMP
                         ElseIf oMachine.Id < 100 Then
-                            oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP2
+                            oMachine.CUGeneration = CommonStructure.CUGeneration.UC4G
                         ElseIf oMachine.Id >= 100 Then
-                            oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP3
+                            oMachine.CUGeneration = CommonStructure.CUGeneration.UC5G
                         End If
 
 
@@ -444,9 +444,9 @@ Public Class CConnection
                                 ElseIf UC(i).m_Machine.Id < 0 Then
                                     UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_UMP
                                 ElseIf UC(i).m_Machine.Id < 100 Then
-                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP2
+                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.UC4G
                                 ElseIf UC(i).m_Machine.Id >= 100 Then
-                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP3
+                                    UC(i).m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G
                                 End If
                                 UC(i).SetUnit(CU2Verify.Rows(i).Item("Units"))
 
@@ -509,9 +509,9 @@ Public Class CConnection
                         ElseIf oMachine.Id < 0 Then
                             oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_UMP
                         ElseIf oMachine.Id < 100 Then
-                            oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP2
+                            oMachine.CUGeneration = CommonStructure.CUGeneration.UC4G
                         ElseIf oMachine.Id >= 100 Then
-                            oMachine.CUGeneration = CommonStructure.CUGeneration.IM4000_CP3
+                            oMachine.CUGeneration = CommonStructure.CUGeneration.UC5G
                         End If
 
                         UCFactory = New GenericUC(oMachine, UC(i), m_ApplicationParameters)

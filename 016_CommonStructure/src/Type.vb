@@ -99,6 +99,8 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    IM4000_UMP
+    IM4000_MMP
 End Enum
 
 #End Region
@@ -121,6 +123,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    WIFI = 5
 End Enum
 
 
