@@ -99,6 +99,11 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
+    MACHINE_MINIMARKPRO
     IM4000_UMP
     IM4000_MMP
 End Enum
@@ -123,7 +128,8 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
-    WIFI = 5
+    ModemType
+    WIFI
 End Enum
 
 
