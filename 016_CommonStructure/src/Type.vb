@@ -102,6 +102,8 @@ Public Enum CUGeneration
     PC
     Rainbow
     MACHINE_MINIMARKPRO
+    IM4000_UMP
+    IM4000_MMP
 End Enum
 
 #End Region
@@ -125,6 +127,7 @@ Public Enum CommType
     CAN = 3
     Bluetooth = 4
     ModemType
+    WIFI
 End Enum
 
 
