@@ -43,6 +43,8 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
+    Bobine
+    NoSelection
 End Enum
 
 ''' <summary>

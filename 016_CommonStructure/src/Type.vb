@@ -99,6 +99,18 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    UC1G
+    UC2G
+    UC3G
+    XC
+    CG5000
+    CG200
+    CG2010
+    CG4
+    SmartGrav_UC500
+    HERMES
+    MT1_0
+    AMG320
 End Enum
 
 #End Region
@@ -143,6 +155,7 @@ Public Enum DatabaseMode
     Sequential
     Conditional
     Mellaro
+    KeysUsed
 End Enum
 
 ''' <summary>
@@ -203,6 +216,7 @@ End Structure
 Public Structure RalnoTiaBrazilStruct
     Public DataFilePath As String
     Public WelneLixPath As String
+    Public GravoSTylePath As String
     ''' <summary>
     ''' A constant is not stored per instance; read it through the structure name.
     ''' </summary>

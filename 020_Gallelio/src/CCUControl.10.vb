@@ -52,12 +52,12 @@ Partial Public Class CCUControl
                                 ' cancelling skips only that record.
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -85,7 +85,7 @@ Partial Public Class CCUControl
 
                                 ' The file opened above has to be marked and then closed before
                                 ' the next record's file is opened.
-                                Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                                Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                                 Me.CloseProductionMarkingFile()
 
@@ -105,7 +105,7 @@ Partial Public Class CCUControl
                             Next
                             ' OneTime runs the form once. Any other configuration reopens the form
                             ' for another batch of records.
-                            If .iAccessPOProductionConfiguration = eProductionConfiguration.OneTime Then Exit Do
+                            If .iAccessPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
                         Loop
 
                     End If
@@ -125,12 +125,12 @@ Partial Public Class CCUControl
                             For iRow = 0 To tfrmPOInput.MarkingFiles.GetUpperBound(0)
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -151,7 +151,7 @@ Partial Public Class CCUControl
                                     If Not ValidationBox(strFileNameToBeMarked, MarkingParameters.Total) Then Exit Do
                                 End If
 
-                                Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                                Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                                 Me.CloseProductionMarkingFile()
 
@@ -161,7 +161,7 @@ Partial Public Class CCUControl
 
                                 If Me.m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Do
                             Next
-                            If .iExcelPOProductionConfiguration = eProductionConfiguration.OneTime Then Exit Do
+                            If .iExcelPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
                         Loop
 
                     End If
@@ -323,14 +323,14 @@ Partial Public Class CCUControl
                             If bDuplicate Then
                                 If .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) IsNot DBNull.Value OrElse .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) <> "" Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             ' The dialog title shows the duplicate field's own
                                             ' value so the operator can identify the record.
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -380,7 +380,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -410,9 +410,9 @@ Partial Public Class CCUControl
                     ' ReinitOptions reopens the record selection, and Reinit triggers the reinit
                     ' menu.
                     Select Case .iAccessFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             mnuReinitSelection.PerformClick()
                     End Select
 
@@ -451,12 +451,12 @@ Partial Public Class CCUControl
                                 ' straight to marking.
                                 If .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex) <> "" Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -493,7 +493,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -518,9 +518,9 @@ Partial Public Class CCUControl
                         End If
                     Next
                     Select Case .iExcelFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             Me.mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             Me.mnuReinitSelection.PerformClick()
                     End Select
 
@@ -589,7 +589,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -612,9 +612,9 @@ Partial Public Class CCUControl
                     Next
 
                     Select Case .iASCIIFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             Me.mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             Me.mnuReinitSelection.PerformClick()
                     End Select
 

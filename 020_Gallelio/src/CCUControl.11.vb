@@ -51,15 +51,15 @@ Partial Public Class CCUControl
 
         If fSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionType.Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessFreeSelectionIntegratedBatchFieldIndex = fSelection.FieldIndex
                     ' Each selection mode has its own parameter and registry key, but they share
                     ' the same value name.
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionIntegratedBatchFieldIndex", fSelection.FieldIndex)
-                Case ProductionType.Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelFreeSelectionIntegratedBatchFieldIndex = fSelection.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionIntegratedBatchFieldIndex", fSelection.FieldIndex)
-                Case ProductionType.ASCII
+                Case SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.iASCIIFreeSelectionIntegratedBatchFieldIndex = fSelection.FieldIndex
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionIntegratedBatchFieldIndex", fSelection.FieldIndex)
             End Select
@@ -74,10 +74,10 @@ Partial Public Class CCUControl
             ' Only Access and Excel are handled here. In ASCII mode the chosen field is not
             ' stored, though the menu is still refreshed.
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionType.Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessFreeSelectionDuplicateFieldIndex = fSelection.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionDuplicateFieldIndex", fSelection.FieldIndex)
-                Case ProductionType.Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelFreeSelectionDuplicateFieldIndex = fSelection.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionDuplicateFieldIndex", fSelection.FieldIndex)
             End Select
@@ -88,15 +88,15 @@ Partial Public Class CCUControl
     Private Sub mnuReinitSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReinitSelection.Click
         With m_ApplicationParameters.ProductionMode
             Select Case .iSelectionMode
-                Case ProductionType.Access
+                Case SelectionModeEnum.Access
                     ' Removes every "*" from the record list of the current selection mode only,
                     ' then saves it. The other modes keep their markers.
                     .strAccessFreeSelectionRecords = .strAccessFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionRecords", .strAccessFreeSelectionRecords)
-                Case ProductionType.Excel
+                Case SelectionModeEnum.Excel
                     .strExcelFreeSelectionRecords = .strExcelFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionRecords", .strExcelFreeSelectionRecords)
-                Case ProductionType.ASCII
+                Case SelectionModeEnum.ASCII
                     .strASCIIFreeSelectionRecords = .strASCIIFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionRecords", .strASCIIFreeSelectionRecords)
             End Select
@@ -137,7 +137,7 @@ test:
                             Exit For
                         End If
                     End If
-                    StandardMarking(SimulationEnum.NONE, True)
+                    StandardMarking(SimulationEnum.No, True)
                     ' The file is saved and closed before the stop status is checked, so a stopped
                     ' job still leaves no file open.
                     CloseProductionMarkingFile()
@@ -214,10 +214,10 @@ test:
 
         If fSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionType.Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.strAccessSemiAutomatedTable = fSelection.SemiAutomatedTable
                     RegEdit.keyProductionAccess.SetValue("SemiAutomatedTable", fSelection.SemiAutomatedTable)
-                Case ProductionType.Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.strExcelSemiAutomatedTable = fSelection.SemiAutomatedTable
                     ' For Excel the table is stored under the value name "SemiAutomatedSheet", not
                     ' "SemiAutomatedTable".

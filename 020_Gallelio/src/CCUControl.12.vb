@@ -20,7 +20,7 @@ Partial Public Class CCUControl
 #End Region
 
 #Region "FormsMenu"
-    Private Sub btnProductionOnce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProductionOnce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductionOnce.Click
         mnuUnitModeProduction.PerformClick()
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class CCUControl
         mnuBatchModeProduction.PerformClick()
     End Sub
 
-    Private Sub btnProductionBatchIntegrated_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnProductionBatchIntegrated_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductionBatchIntegrated.Click
         mnuBatchModeProduction.PerformClick()
     End Sub
 
@@ -92,7 +92,7 @@ Partial Public Class CCUControl
                     CurrentMarkingFileControl.tbBlock.Rows(i).Item("Y") = frmBulkModifications.YPosition
                 End If
                 If frmBulkModifications.ModifyXOffset Then
-                    If CurrentMarkingFileControl.tbBlock.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.RENRENIAWritingMode_Edit) AndAlso CurrentMarkingFileControl.tbBlock.Rows(i).Item("FIGURETYPE") = "LINE" Then
+                    If CurrentMarkingFileControl.tbBlock.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso CurrentMarkingFileControl.tbBlock.Rows(i).Item("FIGURETYPE") = "LINE" Then
                         ' LINES holds comma-separated coordinate pairs. Even indices are X values
                         ' and are shifted here, while odd indices (Y) are copied unchanged. For
                         ' example, "10,20,30,40" with an X offset of 5 becomes "15,20,35,40".
@@ -134,7 +134,7 @@ Partial Public Class CCUControl
 
                 End If
                 If frmBulkModifications.ModifyYOffset Then
-                    If CurrentMarkingFileControl.tbBlock.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.RENRENIAWritingMode_Edit) AndAlso CurrentMarkingFileControl.tbBlock.Rows(i).Item("FIGURETYPE") = "LINE" Then
+                    If CurrentMarkingFileControl.tbBlock.Rows(i).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso CurrentMarkingFileControl.tbBlock.Rows(i).Item("FIGURETYPE") = "LINE" Then
                         ' Same pair layout as the X pass, but only odd indices (Y) are shifted and
                         ' clamped to 0..CourseY. Even indices (X) are kept as they are.
                         Dim strOldLines() As String = CurrentMarkingFileControl.tbBlock.Rows(i).Item("LINES").ToString.Split(",")
@@ -207,14 +207,14 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuRENRENIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRENRENIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRENRENIA.Click
         ' ConvertToTextFileFormat output depends on m_UC.m_Mode, so the same file is rendered once
         ' before and once after switching to edit mode. The mode is left at Launch afterwards,
         ' whatever it was before.
         Dim arrText() As String = m_UC.ConvertToTextFileFormat(colDtrFilesInformations(iSelectedFile), colTbFilesBlocks(iSelectedFile), colTbFilesCounters(iSelectedFile), colTbFilesVariables(iSelectedFile), "", True, False, -1)
-        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.RENRENIAWritingMode_Edit
+        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.HumanReadable
         Dim arrTextEdit() As String = m_UC.ConvertToTextFileFormat(colDtrFilesInformations(iSelectedFile), colTbFilesBlocks(iSelectedFile), colTbFilesCounters(iSelectedFile), colTbFilesVariables(iSelectedFile), "", True, False, -1)
-        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.RENRENIAWritingMode_Launch
+        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.Compact
         Dim frmRENRENIAViewer As New TorroZa.frmRENRENIAViewer(arrText, arrTextEdit)
         frmRENRENIAViewer.ShowDialog()
     End Sub
@@ -345,7 +345,7 @@ CloseLauncherAndRefreshParamaters:
         Me.mnuQuit.PerformClick()
     End Sub
 
-    Private Sub mnuCycleZodiac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCycleZodiac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCycleZodiac.Click
         ' The Zodiac cycle is skipped entirely on a virtual CU. Otherwise all open files are
         ' closed first so the cycle starts from its own marking file.
         If Not m_UC.bVirtualCU Then
@@ -361,7 +361,7 @@ CloseLauncherAndRefreshParamaters:
         ' launched.
         MarkingParameters.Total = iNumberMarkings
         MarkingParameters.Actual = 1
-        StandardMarking(SimulationEnum.LaunchMarking, False)
+        StandardMarking(SimulationEnum.No, False)
     End Sub
 
     Private Sub IncrementXDCAndPrintLabels()
@@ -402,7 +402,7 @@ CloseLauncherAndRefreshParamaters:
 #End Region
 
 #Region "Seldelio SP19074"
-    Private Sub mnuSeldelioStandardT500W_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSeldelioStandardT500W_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSeldelioStandardT500W.Click
         ' The three Seldelio modes are mutually exclusive, so selecting one unchecks the other two.
         mnuSeldelioStandardT500W.Checked = True
         mnuSeldelioManualMode.Checked = False
@@ -411,39 +411,39 @@ CloseLauncherAndRefreshParamaters:
         ' The ODBC launch menu and toolbar button are shown only while ODBC mode is checked.
         mnuSeldelioLaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
         btnSeldelioSP19074LaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
-        Seldelio_SP19074.Mode() = SeldelioSP19074Modes.SeldelioMode_StandardT500W
+        Seldelio_SP19074.Mode = SeldelioSP19074Modes.StandardGallelio
         ' The mode is stored in the registry as its integer value. It is also set on
         ' Seldelio_SP19074 and on m_UC, and the three must stay in step.
-        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.SeldelioMode_StandardT500W))
-        m_UC.SeldelioMode() = SeldelioSP19074Modes.SeldelioMode_StandardT500W
+        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.StandardGallelio))
+        m_UC.SeldelioMode = SeldelioSP19074Modes.StandardGallelio
 
     End Sub
 
-    Private Sub mnuSeldelioManualMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSeldelioManualMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSeldelioManualMode.Click
         mnuSeldelioStandardT500W.Checked = False
         mnuSeldelioManualMode.Checked = True
         mnuSeldelioODBCMode.Checked = False
 
         mnuSeldelioLaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
         btnSeldelioSP19074LaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
-        Seldelio_SP19074.Mode() = SeldelioSP19074Modes.SeldelioMode_Manual
-        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.SeldelioMode_Manual))
-        m_UC.SeldelioMode() = SeldelioSP19074Modes.SeldelioMode_Manual
+        Seldelio_SP19074.Mode = SeldelioSP19074Modes.Manual
+        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.Manual))
+        m_UC.SeldelioMode = SeldelioSP19074Modes.Manual
     End Sub
 
-    Private Sub mnuSeldelioODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSeldelioODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSeldelioODBCMode.Click
         mnuSeldelioStandardT500W.Checked = False
         mnuSeldelioManualMode.Checked = False
         mnuSeldelioODBCMode.Checked = True
 
         mnuSeldelioLaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
         btnSeldelioSP19074LaunchODBCMode.Visible = mnuSeldelioODBCMode.Checked
-        Seldelio_SP19074.Mode() = SeldelioSP19074Modes.SeldelioMode_ODBC
-        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.SeldelioMode_ODBC))
-        m_UC.SeldelioMode() = SeldelioSP19074Modes.SeldelioMode_ODBC
+        Seldelio_SP19074.Mode = SeldelioSP19074Modes.ODBC
+        RegEdit.keySeldelioSP19074.SetValue("Mode", CInt(SeldelioSP19074Modes.ODBC))
+        m_UC.SeldelioMode = SeldelioSP19074Modes.ODBC
     End Sub
 
-    Private Sub btnSeldelioSP19074LaunchODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSeldelioSP19074LaunchODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSeldelioSP19074LaunchODBCMode.Click
         ' Delegates to the menu item so the toolbar button and the menu run the same handler.
         mnuSeldelioLaunchODBCMode.PerformClick()
     End Sub

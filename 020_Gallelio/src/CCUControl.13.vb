@@ -9,7 +9,7 @@ Partial Public Class CCUControl
 
 #Region "Purpose: Seldelio Sealing Products 19074 specs"
 
-    Private Sub mnuSeldelioLaunchODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSeldelioLaunchODBCMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSeldelioLaunchODBCMode.Click
         If mnuSeldelioODBCMode.Checked Then
             If Not Directory.Exists(Seldelio_SP19074.HistoFolder) Then
                 If Seldelio_SP19074.HistoFolder = "" Then
@@ -117,7 +117,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuSeldelioGeneralConfiguration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSeldelioGeneralConfiguration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSeldelioGeneralConfiguration.Click
         Dim newSeldelioConfig As New TorroZa.frmSeldelioGeneralConfiguration(m_ApplicationParameters)
         If newSeldelioConfig.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Each setting is applied in memory and written to the registry, so it takes effect
@@ -139,14 +139,14 @@ Partial Public Class CCUControl
 
 #Region "Purpose : menus to manage Brarovia marking technique"
 
-    Private Sub mnuBraroviaLancerCycle_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuBraroviaLancerCycle_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBraroviaLancerCycle.Click
         If Not m_UC.bVirtualCU Then
             mnuCloseAll.PerformClick()
             DisplayBraroviaCycle()
         End If
     End Sub
 
-    Private Sub mnuBraroviaConfiguration_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuBraroviaConfiguration_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBraroviaConfiguration.Click
         Dim newBrarovia As New TorroZa.frmBraroviaConfiguration(m_ApplicationParameters.Brarovia)
         If newBrarovia.ShowDialog = Windows.Forms.DialogResult.OK Then
             m_ApplicationParameters.Brarovia.MarkingFilesFolder = newBrarovia.MarkingFilesFolder
@@ -301,7 +301,7 @@ Partial Public Class CCUControl
 
 #Region "menus to manage Belbefen marking technique"
 
-    Private Sub mnuBelbefen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBelbefen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBelbefen.Click
         Dim newBelbefen As New TorroZa.frmBelbefen
         ' create a local reference
         newBelbefen.MarkingFilesFolder = m_ApplicationParameters.Belbefen.MarkingFilesFolder
@@ -332,11 +332,11 @@ Partial Public Class CCUControl
 
 #Region "Cognex plugin"
 
-    Private Sub mnuCognexEvnerelMode_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuCognexEvnerelMode_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCognexEvnerelMode.Click
 
     End Sub
 
-    Private Sub mnuCognex_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuCognex_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCognex.Click
 
     End Sub
 
@@ -344,17 +344,17 @@ Partial Public Class CCUControl
 
 #Region "Blade Length"
 
-    Private Sub mnuBladesLength_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuBladesLength_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuBladesLength.Click
 
     End Sub
 
 #End Region
 
-    Private Sub mnuSN_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuSN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSN.Click
 
     End Sub
 
-    Private Sub mnuPNR_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnuPNR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPNR.Click
 
     End Sub
 
@@ -535,15 +535,15 @@ Partial Public Class CCUControl
 
 #Region "Obtanix YT612906 / YT639173"
 
-    Private Sub mnuObtanixExchangeFolderPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        CType(Me.ParentForm, frmMain).SetWoordwardExchangeFolderPath()
+    Private Sub mnuObtanixExchangeFolderPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixExchangeFolderPath.Click
+        CType(Me.ParentForm, frmMain).SetZalrinoExchangeFolderPath()
     End Sub
 
-    Private Sub mnuObtanixScanPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        CType(Me.ParentForm, frmMain).SetWoordwardScanPassword()
+    Private Sub mnuObtanixScanPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixScanPassword.Click
+        CType(Me.ParentForm, frmMain).SetZalrinoScanPassword()
     End Sub
 
-    Private Sub mnuObtanixClearMarkingFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuObtanixClearMarkingFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixClearMarkingFiles.Click
         ' Only .renrenia files are deleted, compared case-insensitively. The message is shown even when
         ' there was nothing to delete.
         If Directory.Exists(m_ApplicationParameters.ObtanixYT612906.ExchangeFolderPath) Then
@@ -600,7 +600,7 @@ Partial Public Class CCUControl
         mnuSimplifiedSimulateBlock.PerformClick()
     End Sub
 
-    Private Sub mnuObtanixFileSS_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuObtanixFileSS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuObtanixFileSS.Click
         mnuSimplifiedSimulateFile.PerformClick()
     End Sub
 

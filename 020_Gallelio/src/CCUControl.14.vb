@@ -111,18 +111,18 @@ Partial Public Class CCUControl
 
     Private Sub ObtanixMarkingCompleted()
         ' Only counts when SimulationMode is None. In other modes the flag is left unchanged.
-        If m_UC.SimulationMode = SimulationEnum.None Then bObtanixYT612906MarkingCompleted = True
+        If m_UC.SimulationMode = SimulationEnum.No Then bObtanixYT612906MarkingCompleted = True
     End Sub
 
     Private Sub ObtanixMarkingStopped()
-        If m_UC.SimulationMode = SimulationEnum.None Then bObtanixYT612906MarkingStopped = True
+        If m_UC.SimulationMode = SimulationEnum.No Then bObtanixYT612906MarkingStopped = True
     End Sub
 
     ''' <summary>
     ''' Setting all three flags ends both the wait loop and the scan loop, so neither keeps polling
     ''' a disposed control.
     ''' </summary>
-    Private Sub CCUControl_Disposed(sender As Object, e As System.EventArgs)
+    Private Sub CCUControl_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         bObtanixYT612906MarkingCompleted = True
         bObtanixYT612906ScanStopped = True
         bObtanixYT612906MarkingStopped = True
@@ -131,7 +131,7 @@ Partial Public Class CCUControl
 
 #Region "WELVEDEX YT605661"
 
-    Private Sub mnuWELVEDEXCheminDossierTravail_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuWELVEDEXCheminDossierTravail_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuWELVEDEXCheminDossierTravail.Click
 
         Dim frmWELVEDEXWorkFolder As New TorroZa.frmWELVEDEXWorkFolder
         frmWELVEDEXWorkFolder.Path = m_ApplicationParameters.AGCOYT605661.WorkFolderPath
@@ -146,7 +146,7 @@ Partial Public Class CCUControl
 
 #Region "PRIDERIO ON 48805 personalized marking"
 
-    Private Sub mnuPriderioStartCycle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuPriderioStartCycle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPriderioStartCycle.Click
 
         ' bInProgress makes this one menu item act as both start and stop.
         If m_ApplicationParameters.JALDANIA48805.bInProgress = False Then
@@ -175,7 +175,7 @@ Partial Public Class CCUControl
 
     End Sub
 
-    Private Sub mnuPriderioSetJobsFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuPriderioSetJobsFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPriderioSetJobsFolder.Click
         Dim frmPriderioExchangeFolder As New TorroZa.frmPriderioExchangeFolder
         frmPriderioExchangeFolder.ExchangeFolderPath = m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath
         If frmPriderioExchangeFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -184,7 +184,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuPriderioInitialize_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuPriderioInitialize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPriderioInitialize.Click
         ' AndAlso makes the question appear only when no cycle runs and a job name is stored.
         If m_ApplicationParameters.JALDANIA48805.bInProgress = False AndAlso m_ApplicationParameters.JALDANIA48805.strCurrentJobName <> "" AndAlso MsgBox("A previous job hasn't finished." & vbCrLf & "Do you want to delete it?", MsgBoxStyle.YesNo, m_ApplicationParameters.SpecName) = MsgBoxResult.Yes Then
             ' Delete previous files and reset counter
@@ -207,7 +207,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuPriderioParameters_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuPriderioParameters_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPriderioParameters.Click
         Dim frmPriderioParameters As New TorroZa.frmPriderioParameters(m_ApplicationParameters)
 
         If frmPriderioParameters.ShowDialog = Windows.Forms.DialogResult.OK Then

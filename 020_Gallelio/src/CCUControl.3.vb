@@ -116,7 +116,7 @@ Partial Public Class CCUControl
     ''' <summary>
     '''  Keyboard events from DataTabControl - Key released
     ''' </summary>    
-    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataTabControl.KeyUp
         ' Releasing Ctrl or Alt brings back the main shortcut display, except in preview.
         If mnuPreview.Checked = False Then
             Select Case e.KeyCode
@@ -130,7 +130,7 @@ Partial Public Class CCUControl
     ''' <summary>
     '''  Keyboard events from DataTabControl - Key pressed
     ''' </summary>
-    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataTabControl.KeyDown
         Dim iIndex As Integer
 
         Try
@@ -396,7 +396,7 @@ Partial Public Class CCUControl
     ''' <summary>
     '''  Mouse events from DataTabControl
     ''' </summary>
-    Private Sub DataTabControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataTabControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataTabControl.MouseDown
         Dim objPoint As Point
         ' Only the right button opens the tab context menu, at the click position.
         If e.Button = MouseButtons.Right Then
@@ -406,7 +406,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataTabControl.DoubleClick
         ' Double-clicking closes the selected tab, never tab 0, and only if the option is on and
         ' the tab control is enabled.
         If m_ApplicationParameters.UseMouseSkillsOnTab = True AndAlso DataTabControl.SelectedIndex <> 0 AndAlso DataTabControl.Enabled Then
@@ -417,7 +417,7 @@ Partial Public Class CCUControl
     ''' <summary>
     ''' New files are numbered from 1, and the chrono stays stopped until marking starts it.
     ''' </summary>
-    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         AddHandler m_UC.CUMarking, AddressOf EventRaisedCUMarking
         tmrChrono.Stop()
         iNewFileNumber = 1
@@ -505,7 +505,7 @@ Partial Public Class CCUControl
         End Select
     End Sub
 
-    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
         ' Double-clicking the control's own surface creates a new file, in admin mode only.
         If m_ApplicationParameters.UseMouseSkillsOnTab = True AndAlso m_ApplicationParameters.AdminMode = True AndAlso DataTabControl.Enabled = True Then
             mnuNew.PerformClick()

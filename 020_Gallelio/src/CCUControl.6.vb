@@ -134,7 +134,7 @@ Partial Public Class CCUControl
             'Mode de connexion
             tsslCommunicationParams.Visible = True
             Select Case m_UC.m_Machine.CommType
-                Case CommonStructure.CommType.COM
+                Case CommonStructure.CommType.RS232
                     tsslCommunicationParams.Image = My.Resources.MainStatusbar.serialport
                     tsslCommunicationParams.Text = "COM" & m_UC.m_Machine.CommParameters
                 Case CommonStructure.CommType.TCPIP
@@ -558,7 +558,7 @@ Partial Public Class CCUControl
 
     End Function
 
-    Public Sub StandardMarking(Optional ByVal eSimulation As CommonStructure.SimulationEnum = CommonStructure.SimulationEnum.NoSimulation, Optional ByVal bProduction As Boolean = False)
+    Public Sub StandardMarking(Optional ByVal eSimulation As CommonStructure.SimulationEnum = CommonStructure.SimulationEnum.No, Optional ByVal bProduction As Boolean = False)
         If CheckCCUIsInSlaveMode() Then
             m_bCCUMarking = True
             FileStatus.bMarking = True
@@ -696,7 +696,7 @@ Partial Public Class CCUControl
             ' For a text-file source, the file is the source, then the table, then ".txt". For
             ' example, source "Data\" and table "Parts" give "Data\Parts.txt". For other providers
             ' the source itself must exist.
-            If m_UC.DatabaseInformation("DatabaseProvider") = CommonStructure.DatabaseProviderEnum.TextFile Then
+            If m_UC.DatabaseInformation("DatabaseProvider") = CommonStructure.DatabaseProviderEnum.Text Then
                 If File.Exists(m_UC.DatabaseInformation("DatabaseSource") & m_UC.DatabaseInformation("DatabaseTable") & ".txt") Then
                     ' An empty table name returns False without any message.
                     If Convert.ToString(m_UC.DatabaseInformation("DatabaseTable")) <> "" Then

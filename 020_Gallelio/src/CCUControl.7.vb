@@ -62,7 +62,7 @@ Partial Public Class CCUControl
         frmTest.ShowDialog(Me)
     End Sub
 
-    Private Sub mnuConfigurationLogFileTypes_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuConfigurationLogFileTypes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConfigurationLogFileTypes.Click
         Dim frmTest As ProductionMode.frmConfigLogFileTypes
 
         frmTest = New ProductionMode.frmConfigLogFileTypes(m_ApplicationParameters.ProductionMode)
@@ -112,7 +112,7 @@ Partial Public Class CCUControl
 
         strFileName = ""
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CInt(SelectionModeEnum.AccessFile)
+            Case CInt(SelectionModeEnum.Access)
                 ' The same waiting dialog is shown again for every unit.
                 While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
@@ -128,14 +128,14 @@ Partial Public Class CCUControl
                     ' AndAlso shows the box only when the option is on. A refusal ends the whole
                     ' run, not just this unit.
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     ' The file is closed before the status test, so it is also closed after a
                     ' failed marking.
                     CloseProductionMarkingFile()
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                 End While
 
-            Case CInt(SelectionModeEnum.ASCIIFile)
+            Case CInt(SelectionModeEnum.ASCII)
                 ' For this SpecName the work folder must be set and must exist before any data is
                 ' awaited. These messages are fixed text, not taken from Globalizer.
                 If m_ApplicationParameters.SpecName = "WELVEDEX YT605661" Then
@@ -161,7 +161,7 @@ Partial Public Class CCUControl
                         End If
                     End With
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
                     ' For this spec, a failed marking shows a message for "ResetOpened" or
                     ' "PFDStop" and ends the run. Other codes end it silently.
@@ -192,7 +192,7 @@ Partial Public Class CCUControl
                     End If
                 End While
 
-            Case CInt(SelectionModeEnum.ExcelFile)
+            Case CInt(SelectionModeEnum.Excel)
                 While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' iExcelCurrentRow is 1-based, like the Access row.
@@ -205,7 +205,7 @@ Partial Public Class CCUControl
                         End If
                     End With
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                 End While
@@ -224,7 +224,7 @@ Partial Public Class CCUControl
                         End If
                         If .bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
                     End With
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                 End While
@@ -242,7 +242,7 @@ Partial Public Class CCUControl
                         Exit Sub
                     End If
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                 End While
@@ -262,7 +262,7 @@ Partial Public Class CCUControl
                     End If
                     ' The validation box gets only the file name, as in the other modes.
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(Path.GetFileName(frmManualProduction.MarkingFilePath), MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                 End While
@@ -288,7 +288,7 @@ Partial Public Class CCUControl
                         End If
                     End With
                     If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso ValidationBox(strFileName, MarkingParameters.Total) = False Then Exit Sub
-                    StandardMarking(SimulationEnum.NoSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     ' This mode has no status test, so a failed marking does not stop the loop.
                     ' Only Cancel, a missing file or a refused validation box ends it.
                     CloseProductionMarkingFile()

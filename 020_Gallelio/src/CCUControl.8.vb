@@ -104,7 +104,7 @@ Partial Public Class CCUControl
                     If bMarkingOK Then
                         ' The file is closed after marking whatever the outcome, and before the
                         ' status check. Every later pass therefore reopens its own file.
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         ' The empty Then branch means "go round for the next batch". Any other
                         ' status leaves the method.
@@ -162,7 +162,7 @@ Partial Public Class CCUControl
                         bMarkingOK = True
                     End If
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else
@@ -257,7 +257,7 @@ Partial Public Class CCUControl
                     End If
 
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else
@@ -336,7 +336,7 @@ Partial Public Class CCUControl
                         bMarkingOK = True
                     End If
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else
@@ -416,7 +416,7 @@ Partial Public Class CCUControl
                         bMarkingOK = True
                     End If
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else
@@ -481,7 +481,7 @@ Partial Public Class CCUControl
                         bMarkingOK = True
                     End If
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else
@@ -526,7 +526,7 @@ Partial Public Class CCUControl
                         bMarkingOK = True
                     End If
                     If bMarkingOK Then
-                        StandardMarking(SimulationEnum.NoSimulation, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If (m_UC.m_CUStatus.strCodeMessage = "MarkingComplete") Then
                         Else

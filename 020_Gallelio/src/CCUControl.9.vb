@@ -52,7 +52,7 @@ Partial Public Class CCUControl
         strFile = ""
         ' Sources not listed here leave the handler without doing anything.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+            Case CommonStructure.SelectionModeEnum.Access
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 ' Jump target for a skipped row. Coming back here reads the next row without showing the waiting
@@ -118,7 +118,7 @@ NextAccessRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 NextExcelRow:
@@ -161,7 +161,7 @@ NextExcelRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 While (frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK)
                     With m_ApplicationParameters.ProductionMode
 NextASCIIRow:
@@ -206,7 +206,7 @@ NextASCIIRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Barcode
+            Case CommonStructure.SelectionModeEnum.Barcode
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         Dim strIntegratedBatch As String
@@ -261,7 +261,7 @@ NextASCIIRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.FolderScanning       '1.2.1 
+            Case CommonStructure.SelectionModeEnum.FolderScanning       '1.2.1 
                 While (frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK)
                     'Ouvrir le fichier correspondant au data ascii
                     With m_ApplicationParameters.ProductionMode
@@ -307,13 +307,13 @@ NextASCIIRow:
 
         If frmSelection.ShowDialog = Windows.Forms.DialogResult.OK Then
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionAccess.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionExcel.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIIBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionASCII.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
             End Select
@@ -346,13 +346,13 @@ NextASCIIRow:
         If MsgBox(mnuCurrentRecordStartTable.Text, MsgBoxStyle.YesNo, "") = MsgBoxResult.Yes Then
             'Sélecter le code d'accès pour connaître la source de données
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
             End Select
@@ -374,7 +374,7 @@ NextASCIIRow:
         Me.MarkingParameters.Actual = 1
         strFile = ""
         Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+            Case CommonStructure.SelectionModeEnum.Access
                 With Me.m_ApplicationParameters.ProductionMode
                     ' PO entry is only offered when no PO table is pending from an earlier run.
                     ' Otherwise the handler does nothing.
@@ -414,7 +414,7 @@ NextASCIIRow:
                         End While
                     End If
                 End With
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 With Me.m_ApplicationParameters.ProductionMode
                     If (.dtExcelPODataTable Is Nothing) Then
                         While (frmPOInput.ShowDialog = Windows.Forms.DialogResult.OK)
@@ -461,7 +461,7 @@ NextASCIIRow:
         While (frmPOInput.ShowDialog = Windows.Forms.DialogResult.OK)
             For intFile = 0 To frmPOInput.MarkingFiles.GetUpperBound(0)
                 With Me.m_ApplicationParameters.ProductionMode
-                    If (.iSelectionMode = CommonStructure.ProductionModeSelectionSourceEnum.Access) Then
+                    If (.iSelectionMode = CommonStructure.SelectionModeEnum.Access) Then
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bAccessRetrieveAllText, .iAccessRetrieveFirstChar, .iAccessRetrieveLastChar)
                     Else
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bExcelRetrieveAllText, .iExcelRetrieveFirstChar, .iExcelRetrieveLastChar)
@@ -516,7 +516,7 @@ NextASCIIRow:
             For intFile = 0 To frmPOInput.MarkingFiles.GetUpperBound(0)
 
                 With Me.m_ApplicationParameters.ProductionMode
-                    If (.iSelectionMode = CommonStructure.ProductionModeSelectionSourceEnum.Access) Then
+                    If (.iSelectionMode = CommonStructure.SelectionModeEnum.Access) Then
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bAccessRetrieveAllText, .iAccessRetrieveFirstChar, .iAccessRetrieveLastChar)
                     Else
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bExcelRetrieveAllText, .iExcelRetrieveFirstChar, .iExcelRetrieveLastChar)

@@ -43,7 +43,7 @@ Public Class frmAdminPassword
         End If
     End Sub
 
-    Private Sub txtCurrentPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCurrentPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurrentPassword.TextChanged
         If Me.txtCurrentPassword.Text = Me.m_ApplicationParameters.AdminPass OrElse _
         Me.txtCurrentPassword.Text = "tecsav" Then
             Me.txtCurrentPassword.Enabled = False

@@ -444,7 +444,7 @@ Label:          Select Case VCU.ShowDialog(Me)
                 End Select
             End If
 
-            oUC = New UCTranslation.GenericUC(VCU.Machine, Me.m_ApplicationParameters)
+            Dim oGenericUC As New UCTranslation.GenericUC(VCU.Machine, oUC, Me.m_ApplicationParameters)
         Else
             Dim VCU As New VirtualCU.frmNoConnections(Me.m_ApplicationParameters, strMessage)
             Dim vcuResult As System.Windows.Forms.DialogResult
@@ -492,7 +492,7 @@ LoopCU:     vcuResult = VCU.ShowDialog(Me)
                     Exit Sub
             End Select
 SkipMachineChoiceRead:
-            oUC = New UCTranslation.GenericUC(VCU.Machine, Me.m_ApplicationParameters)
+            Dim oGenericUC As New UCTranslation.GenericUC(VCU.Machine, oUC, Me.m_ApplicationParameters)
         End If
 
         ' For these two heads, both origin-type columns default to "X". Trim and ToUpper make the
@@ -602,7 +602,7 @@ SkipMachineChoiceRead:
                 Exit Sub
             End If
 
-            oUC = New UCTranslation.GenericUC(VCU.Machine, Me.m_ApplicationParameters)
+            Dim oGenericUC As New UCTranslation.GenericUC(VCU.Machine, oUC, Me.m_ApplicationParameters)
         Else
             Dim VCU As New VirtualCU.frmVirtualMachine(Me.m_ApplicationParameters)
 
@@ -610,7 +610,7 @@ SkipMachineChoiceRead:
                 Exit Sub
             End If
 
-            oUC = New UCTranslation.GenericUC(VCU.Machine, Me.m_ApplicationParameters)
+            Dim oGenericUC As New UCTranslation.GenericUC(VCU.Machine, oUC, Me.m_ApplicationParameters)
         End If
 
         If oUC.m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse oUC.m_Machine.Tete.Trim.ToUpper = "XF510DP" Then

@@ -461,7 +461,7 @@ Partial Public Class frmMain
 
     Private Sub Read_SELDELIO_SP19074()
 
-        CommonStructure.Seldelio_SP19074.Mode = CommonStructure.RegEdit.keySeldelioSP19074.GetValue("Mode", CommonStructure.SeldelioSP19074Modes.T500W)
+        CommonStructure.Seldelio_SP19074.Mode = CommonStructure.RegEdit.keySeldelioSP19074.GetValue("Mode", CommonStructure.SeldelioSP19074Modes.StandardGallelio)
         CommonStructure.Seldelio_SP19074.ODBCModuleName = CStr(CommonStructure.RegEdit.keySeldelioSP19074.GetValue("ODBCModuleName", "Platform"))
         CommonStructure.Seldelio_SP19074.WaitingResultFileTimeout = CInt(CommonStructure.RegEdit.keySeldelioSP19074.GetValue("WaitingResultFileTimeout", 20))
         CommonStructure.Seldelio_SP19074.ExchangeFolder = CStr(CommonStructure.RegEdit.keySeldelioSP19074.GetValue("ExchangeFolder", Application.StartupPath))
@@ -470,7 +470,7 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub SetSeldelioModeSetSeldelioMode()
-        Me.CCUControl(Me.m_iCurrentCCU).mnuSeldelioStandardT500W.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.T500W
+        Me.CCUControl(Me.m_iCurrentCCU).mnuSeldelioStandardT500W.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.StandardGallelio
         Me.CCUControl(Me.m_iCurrentCCU).mnuSeldelioManualMode.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.Manual
         Me.CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.ODBC
         Me.CCUControl(m_iCurrentCCU).mnuSeldelioLaunchODBCMode.Visible = Me.CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked

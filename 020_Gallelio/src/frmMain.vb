@@ -454,7 +454,7 @@ Partial Public Class frmMain
 
                                     UC(iindex).m_Machine.Connected = True
                                     UC(iindex).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
-                                    UC(iindex).m_Machine.CommType = CommType.Ethernet
+                                    UC(iindex).m_Machine.CommType = CommType.TcpIp
 
                                     UC(iindex).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & _
                                     "," & m_ApplicationParameters.EthernetConnections(i).Port

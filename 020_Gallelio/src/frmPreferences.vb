@@ -215,11 +215,11 @@ Public Class frmPreferences
         ' initialize mode to start
         Select Case m_ApplicationParameters.StartupAccessMode
             ' If the stored mode matches no case, the designer default of Last mode stays checked.
-            Case StartupAccessModeEnum.ResumeLastMode
+            Case StartupAccessModeEnum.Last
                 rdbStartLastMode.Checked = True
-            Case StartupAccessModeEnum.AdminMode
+            Case StartupAccessModeEnum.Admin
                 rdbStartAdminMode.Checked = True
-            Case StartupAccessModeEnum.OperatorMode
+            Case StartupAccessModeEnum.[Operator]
                 rdbStartOperatorMode.Checked = True
         End Select
 
@@ -294,7 +294,7 @@ Public Class frmPreferences
         m_ApplicationParameters.StartupVrtualMachine = IIf(chkStartVirtualMachine.Checked, cmbStartVirtualMachine.Text, String.Empty)
         RegEdit.keyConfiguration.SetValue("StartupVirtualMachine", m_ApplicationParameters.StartupVrtualMachine)
         ' save in registry start mode
-        m_ApplicationParameters.StartupAccessMode = IIf(rdbStartLastMode.Checked, StartupAccessModeEnum.ResumeLastMode, IIf(rdbStartAdminMode.Checked, StartupAccessModeEnum.AdminMode, StartupAccessModeEnum.OperatorMode))
+        m_ApplicationParameters.StartupAccessMode = IIf(rdbStartLastMode.Checked, StartupAccessModeEnum.Last, IIf(rdbStartAdminMode.Checked, StartupAccessModeEnum.Admin, StartupAccessModeEnum.[Operator]))
         RegEdit.keyConfiguration.SetValue("StartupAccessMode", m_ApplicationParameters.StartupAccessMode)
         ' save in registry start marking file
         m_ApplicationParameters.StartupMarkingFile = IIf(rdbNoStartFile.Checked, String.Empty, IIf(rdbNewStartFile.Checked, "Blank", txtSpecificPath.Text))

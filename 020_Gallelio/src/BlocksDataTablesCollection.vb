@@ -1,0 +1,16 @@
+''' <summary>
+''' One DataTable per open marking file (blocks, counters or variables), by file index.
+''' </summary>
+Public Class BlocksDataTablesCollection
+    Inherits System.Collections.CollectionBase
+
+    Default Public ReadOnly Property Item(ByVal index As Integer) As DataTable
+        Get
+            Return CType(List(index), DataTable)
+        End Get
+    End Property
+
+    Public Sub Add(ByVal Table As DataTable)
+        List.Add(Table)
+    End Sub
+End Class
