@@ -43,8 +43,8 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
-    None = -1
     Bobine
+    None = -1
 End Enum
 
 ''' <summary>

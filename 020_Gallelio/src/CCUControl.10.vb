@@ -30,7 +30,7 @@ Partial Public Class CCUControl
 
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-            Case ProductionMode.eSelectionModeTypes.Access
+            Case CommonStructure.SelectionModeEnum.Access
 
                 With m_ApplicationParameters.ProductionMode
                     ' This path runs only while no PO table is pending. Once rows remain after a
@@ -114,7 +114,7 @@ Partial Public Class CCUControl
 
             ' Same sequence as the Access branch, using the Excel duplicate, retrieval and
             ' configuration settings.
-            Case ProductionMode.eSelectionModeTypes.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
 
                 With m_ApplicationParameters.ProductionMode
                     If .dtExcelPODataTable Is Nothing Then
@@ -182,10 +182,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("POFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("POFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -203,10 +203,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOIntegratedBatchFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("POIntegratedBatchFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOIntegratedBatchFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("POIntegratedBatchFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -223,10 +223,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPODuplicateFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("PODuplicateFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPODuplicateFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("PODuplicateFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -280,7 +280,7 @@ Partial Public Class CCUControl
         With m_ApplicationParameters.ProductionMode
 
             Select Case .iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Dim dtAccessDatatable As New DataTable
 
 
@@ -416,7 +416,7 @@ Partial Public Class CCUControl
                             mnuReinitSelection.PerformClick()
                     End Select
 
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Dim dtExcelDatatable As New DataTable
 
                     ' In an Excel OLE DB query, a worksheet is addressed as [name$].
@@ -525,7 +525,7 @@ Partial Public Class CCUControl
                     End Select
 
 
-                Case ProductionMode.eSelectionModeTypes.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
 
                     Dim iLine As Integer = 0
                     Dim strASCIIData() As String
@@ -639,13 +639,13 @@ Partial Public Class CCUControl
 
         If frmSelectionrecords.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.strAccessFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionAccess.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.strExcelFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionExcel.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
-                Case ProductionMode.eSelectionModeTypes.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.strASCIIFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionASCII.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
             End Select

@@ -82,13 +82,13 @@ Partial Public Class CCUControl
                         Dim frmResume As New frmResumeProduction(False)
                         frmResume.ShowDialog()
                         Select Case frmResume.ResumeMode
-                            Case ResumeProductionEnum.InputedBatchNeverEnded
+                            Case ResumeProductionEnum.CurrentPosition
                                 ' Only the remainder is marked. Example: batch 100 with 40 already
                                 ' done gives Total = 60. BeginAgain would give 100.
                                 MarkingParameters.Total = (m_ApplicationParameters.ProductionMode.iInputsInputedBatch - m_ApplicationParameters.ProductionMode.iInputsInputedBatchCurrentValue)
-                            Case ResumeProductionEnum.BeginAgain
+                            Case ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = m_ApplicationParameters.ProductionMode.iInputsInputedBatch
-                            Case ResumeProductionEnum.CancelResume
+                            Case ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit Sub
                         End Select
@@ -145,11 +145,11 @@ Partial Public Class CCUControl
                         Dim frmResume As New frmResumeProduction(False)
                         frmResume.ShowDialog()
                         Select Case frmResume.ResumeMode
-                            Case ResumeProductionEnum.InputedBatchNeverEnded
+                            Case ResumeProductionEnum.CurrentPosition
                                 MarkingParameters.Total = (m_ApplicationParameters.ProductionMode.iManualInputedBatch - m_ApplicationParameters.ProductionMode.iManualInputedBatchCurrentValue)
-                            Case ResumeProductionEnum.BeginAgain
+                            Case ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = m_ApplicationParameters.ProductionMode.iManualInputedBatch
-                            Case ResumeProductionEnum.CancelResume
+                            Case ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit Sub
                         End Select
@@ -219,13 +219,13 @@ Partial Public Class CCUControl
                             frmResume.ShowDialog()
 
                             Select Case frmResume.ResumeMode
-                                Case ResumeProductionEnum.InputedBatchNeverEnded
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = AccessConfiguration.iAccessInputedBatch - AccessConfiguration.iAccessInputedBatchCurrentValue
-                                Case ResumeProductionEnum.BeginAgain
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = AccessConfiguration.iAccessInputedBatch
                                 ' Treats the unfinished row as done: advances one row and clears
                                 ' both batch counters, so the next row starts as a fresh batch.
-                                Case ResumeProductionEnum.ValidateCurrentLine
+                                Case ResumeProductionEnum.GoToNextRecord
                                     AccessConfiguration.iAccessCurrentRow += 1
                                     ' Each change is written to the registry as soon as it is
                                     ' made, so a restart starts at the new row with zeroed
@@ -239,7 +239,7 @@ Partial Public Class CCUControl
                                     ' Do opens the next row's file.
                                     CloseProductionMarkingFile()
                                     Continue Do
-                                Case ResumeProductionEnum.CancelResume
+                                Case ResumeProductionEnum.StopProduction
                                     CloseProductionMarkingFile()
                                     Exit Sub
                             End Select
@@ -308,11 +308,11 @@ Partial Public Class CCUControl
                             frmResume.ShowDialog()
 
                             Select Case frmResume.ResumeMode
-                                Case ResumeProductionEnum.InputedBatchNeverEnded
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = ExcelConfiguration.iExcelInputedBatch - ExcelConfiguration.iExcelInputedBatchCurrentValue
-                                Case ResumeProductionEnum.BeginAgain
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = ExcelConfiguration.iExcelInputedBatch
-                                Case ResumeProductionEnum.ValidateCurrentLine
+                                Case ResumeProductionEnum.GoToNextRecord
                                     ExcelConfiguration.iExcelCurrentRow += 1
                                     RegEdit.keyProductionExcel.SetValue("CurrentRow", ExcelConfiguration.iExcelCurrentRow)
                                     ExcelConfiguration.iExcelInputedBatchCurrentValue = 0
@@ -321,7 +321,7 @@ Partial Public Class CCUControl
                                     RegEdit.keyProductionExcel.SetValue("InputedBatch", ExcelConfiguration.iExcelInputedBatch)
                                     CloseProductionMarkingFile()
                                     Continue Do
-                                Case ResumeProductionEnum.CancelResume
+                                Case ResumeProductionEnum.StopProduction
                                     CloseProductionMarkingFile()
                                     Exit Sub
                             End Select
@@ -388,11 +388,11 @@ Partial Public Class CCUControl
                             frmResume.ShowDialog()
 
                             Select Case frmResume.ResumeMode
-                                Case ResumeProductionEnum.InputedBatchNeverEnded
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = ASCIIConfiguration.iASCIIInputedBatch - ASCIIConfiguration.iASCIIInputedBatchCurrentValue
-                                Case ResumeProductionEnum.BeginAgain
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = ASCIIConfiguration.iASCIIInputedBatch
-                                Case ResumeProductionEnum.ValidateCurrentLine
+                                Case ResumeProductionEnum.GoToNextRecord
                                     ASCIIConfiguration.iASCIICurrentRow += 1
                                     RegEdit.keyProductionASCII.SetValue("CurrentRow", ASCIIConfiguration.iASCIICurrentRow)
                                     ASCIIConfiguration.iASCIIInputedBatchCurrentValue = 0
@@ -401,7 +401,7 @@ Partial Public Class CCUControl
                                     RegEdit.keyProductionASCII.SetValue("InputedBatch", ASCIIConfiguration.iASCIIInputedBatch)
                                     CloseProductionMarkingFile()
                                     Continue Do
-                                Case ResumeProductionEnum.CancelResume
+                                Case ResumeProductionEnum.StopProduction
                                     CloseProductionMarkingFile()
                                     Exit Sub
                             End Select
@@ -465,11 +465,11 @@ Partial Public Class CCUControl
                         Dim frmResume As New frmResumeProduction(False)
                         frmResume.ShowDialog()
                         Select Case frmResume.ResumeMode
-                            Case ResumeProductionEnum.InputedBatchNeverEnded
+                            Case ResumeProductionEnum.CurrentPosition
                                 MarkingParameters.Total = BarcodeConfiguration.iBarcodeInputedBatch - BarcodeConfiguration.iBarcodeInputedBatchCurrentValue
-                            Case ResumeProductionEnum.BeginAgain
+                            Case ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = BarcodeConfiguration.iBarcodeInputedBatch
-                            Case ResumeProductionEnum.CancelResume
+                            Case ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit Sub
                         End Select

@@ -76,18 +76,18 @@ NextAccessRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     ' Resuming marks only what is left of the row's batch. A batch
                                     ' field of 50 with 20 stored as done gives a Total of 30. The
                                     ' field is an Object, so the subtraction is late-bound and the
                                     ' result is converted afterwards.
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).ItemArray(.iAccessBatchFieldIndex) - .iAccessIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).ItemArray(.iAccessBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     ' Skipping moves to the next row and writes both the row and
                                     ' the reset progress to the registry before jumping back. A
                                     ' restart from here on also begins at the new row, with no
@@ -135,14 +135,14 @@ NextExcelRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(.iExcelBatchFieldIndex) - .iExcelIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(.iExcelBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iExcelCurrentRow += 1
                                     CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", CType(.iExcelCurrentRow, Integer))
                                     .iExcelIntegratedBatchCurrentValue = 0
@@ -180,14 +180,14 @@ NextASCIIRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     Me.MarkingParameters.Total = CType(.strASCIIData(.iASCIIBatchFieldIndex) - .iASCIIIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.strASCIIData(.iASCIIBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iASCIICurrentRow += 1
                                     CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", CType(.iASCIICurrentRow, Integer))
                                     .iASCIIIntegratedBatchCurrentValue = 0
@@ -240,13 +240,13 @@ NextASCIIRow:
                             frmResume = New ProductionMode.frmResumeProduction(False)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     ' Same rule as the table sources: a scanned batch of 100 with
                                     ' 40 stored as done leaves 60.
                                     Me.MarkingParameters.Total = iIntegratedBatch - .iBarcodeIntegratedBatchCurrentValue
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = iIntegratedBatch
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit Sub
                             End Select
