@@ -79,7 +79,7 @@ Partial Public Class CCUControl
             End Select
 
             For Each i As Integer In Blocks
-                If frmBulkModifications.Font Then
+                If frmBulkModifications.ModifyFont Then
                     CurrentMarkingFileControl.tbBlock.Rows(i).Item("FONT") = frmBulkModifications.Font
                 End If
                 If frmBulkModifications.ModifyHeight Then

@@ -14,6 +14,8 @@ Partial Public Class CCUControl
         Globalizer = New NorteDor.CGlobalize()
 
         InitializeComponent()
+        ' Tab 0 holds the machine's parameters; each file tab sits at its file index plus one.
+        DataTabControl.TabPages.Add(New TabPage(Globalizer.GetString("Settings")))
 
         colTbFilesBlocks = New BlocksDataTablesCollection
         colTbFilesBlocksSave = New BlocksDataTablesCollection

@@ -238,7 +238,7 @@ Partial Public Class frmMain
         Thread.CurrentThread.CurrentCulture.NumberFormat.CurrencyDecimalSeparator = "."
         Thread.CurrentThread.CurrentCulture.NumberFormat.CurrencyGroupSeparator = ","
         Select Case m_ApplicationParameters.SoftwareName
-            Case "Gallelio" : m_ApplicationParameters.DataPath = Registry.LocalMachine.OpenSubKey("SOFTWARE", False).OpenSubKey("Microsoft", False).OpenSubKey("Windows", False).OpenSubKey("CurrentVersion", False).GetValue("CommonFilesDir") & "\Qualavik\Common\"
+            Case "Gallelio" : m_ApplicationParameters.DataPath = Database.CDatabase.CommonFilesDir & "\Qualavik\Common\"
         End Select
         ' This overrides the common-files path with the user's AppData folder. That applies to
         ' OldT500WVersion 2.03 and 2.11, and to the two named specs at 2.01.

@@ -129,7 +129,9 @@ Partial Public Class frmMain
 
                 ' The loop only exits once an "OP" subkey is found, so Operators is always rebuilt
                 ' from a key list that includes "OP".
-                If Array.IndexOf(keyNames, "OP") <> -1 Then Exit While ' OP est visiblement toujours le login de l'admin
+                ' Registry key names are compared without case, as the registry itself does (Mono's
+                ' registry hands the names back in lower case).
+                If Array.Exists(keyNames, Function(strName) String.Compare(strName, "OP", True) = 0) Then Exit While ' OP est visiblement toujours le login de l'admin
             End If
             ' This is reached when there are no operator subkeys or none is named "OP". "OP" is
             ' created with a default password and the loop reads the whole list again.
