@@ -12,9 +12,13 @@ Public Class frmExchangeFolderPath
 
     Public Sub New()
         txtPath = New System.Windows.Forms.TextBox
+        txtPath.Name = "txtPath"
         btnBrowse = New System.Windows.Forms.Button
+        btnBrowse.Name = "btnBrowse"
         btnOK = New System.Windows.Forms.Button
+        btnOK.Name = "btnOK"
         btnCancel = New System.Windows.Forms.Button
+        btnCancel.Name = "btnCancel"
         txtPath.SetBounds(12, 12, 330, 20)
         btnBrowse.SetBounds(348, 10, 30, 23)
         btnBrowse.Text = "..."

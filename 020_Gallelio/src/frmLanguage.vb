@@ -8,12 +8,15 @@ Public Class frmLanguage
     Friend WithEvents cmbLanguage As System.Windows.Forms.ComboBox
     Friend WithEvents btnOK As System.Windows.Forms.Button
 
-    ' The languages of the Language menu (CCUControl), by culture name.
-    Private ReadOnly strCultures() As String = {"fr", "en", "de", "es", "it", "da", "ro", "cs", "pl", "ru", "tr", "pt-BR", "ja", "zh-CN", "ko"}
+    ' The languages of the Language menu (CCUControl), with the LCIDs its GetCultureLCID gives.
+    Private ReadOnly iLCIDs() As Integer = {1036, 2057, 1031, 1034, 1040, 1030, 1048, 1029, 1045, 1049, 1055, 1046, 1041, 2052, 1042}
+    Private ReadOnly strCultures() As String = {"fr-FR", "en-GB", "de-DE", "es-ES", "it-IT", "da-DK", "ro-RO", "cs-CZ", "pl-PL", "ru-RU", "tr-TR", "pt-BR", "ja-JP", "zh-CN", "ko-KR"}
 
     Public Sub New()
         cmbLanguage = New System.Windows.Forms.ComboBox
+        cmbLanguage.Name = "cmbLanguage"
         btnOK = New System.Windows.Forms.Button
+        btnOK.Name = "btnOK"
         cmbLanguage.DropDownStyle = ComboBoxStyle.DropDownList
         cmbLanguage.SetBounds(12, 12, 220, 21)
         btnOK.SetBounds(157, 45, 75, 23)
@@ -33,7 +36,7 @@ Public Class frmLanguage
 
     Public ReadOnly Property LCID() As Integer
         Get
-            Return New Globalization.CultureInfo(strCultures(cmbLanguage.SelectedIndex)).LCID
+            Return iLCIDs(cmbLanguage.SelectedIndex)
         End Get
     End Property
 

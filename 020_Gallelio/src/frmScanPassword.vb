@@ -15,10 +15,15 @@ Public Class frmScanPassword
 
     Public Sub New()
         txtCurrentPassword = New System.Windows.Forms.TextBox
+        txtCurrentPassword.Name = "txtCurrentPassword"
         txtNewPassword = New System.Windows.Forms.TextBox
+        txtNewPassword.Name = "txtNewPassword"
         txtConfirmPassword = New System.Windows.Forms.TextBox
+        txtConfirmPassword.Name = "txtConfirmPassword"
         btnOK = New System.Windows.Forms.Button
+        btnOK.Name = "btnOK"
         btnCancel = New System.Windows.Forms.Button
+        btnCancel.Name = "btnCancel"
         Dim i As Integer = 0
         For Each txt As TextBox In New TextBox() {txtCurrentPassword, txtNewPassword, txtConfirmPassword}
             txt.PasswordChar = "*"c

@@ -1,0 +1,130 @@
+Imports CommonStructure
+Imports Microsoft.Win32
+Imports Xunit
+
+<Collection("Registry")>
+Public Class GallelioTests
+    ' The program keeps its settings under HKCU\Software\Dalretix\Gallelio and reads the fonts and
+    ' logos of its virtual machines from the user's AppData folder, where an installation puts
+    ' them: the test puts there the files shipped with the virtual machines (014).
+    Private Shared ReadOnly strCompanyPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Dalretix")
+    Private Shared ReadOnly strPassFile As String = Application.StartupPath & "\ps.ps"
+
+    ''' <summary>
+    ''' Starts the program as its Main does (frmMain created and shown) on a first start with no
+    ''' connection configured. onDialog gets each modal dialog the start opens, from a timer
+    ''' that runs inside the dialog's loop.
+    ''' </summary>
+    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain))
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
+        If iLanguage <> 0 Then Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Configuration").SetValue("Language", iLanguage)
+        Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
+        CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
+        Dim bNewPassFile As Boolean = Not IO.File.Exists(strPassFile)
+        If Not bNewPassFile Then IO.File.Move(strPassFile, strPassFile & ".keep")
+
+        Dim handled As New List(Of Form)
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If f.Modal AndAlso Not handled.Contains(f) Then
+                                         handled.Add(f)
+                                         onDialog(f)
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim uiCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
+        Dim main As New Gallelio.frmMain
+        Try
+            tmr.Start()
+            main.Show()
+            tmr.Stop()
+            Application.DoEvents()
+            test(main)
+        Finally
+            tmr.Dispose()
+            Try
+                ' Closing a shown form disposes it.
+                main.Close()
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = culture
+                Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
+                Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
+                If bNewData Then IO.Directory.Delete(strCompanyPath, True)
+                IO.File.Delete(strPassFile)
+                If Not bNewPassFile Then IO.File.Move(strPassFile & ".keep", strPassFile)
+            End Try
+        End Try
+    End Sub
+
+    Private Shared Sub CopyFolder(ByVal strFrom As String, ByVal strTo As String)
+        IO.Directory.CreateDirectory(strTo)
+        For Each strFile As String In IO.Directory.GetFiles(strFrom)
+            IO.File.Copy(strFile, IO.Path.Combine(strTo, IO.Path.GetFileName(strFile)), True)
+        Next
+        For Each strDir As String In IO.Directory.GetDirectories(strFrom)
+            CopyFolder(strDir, IO.Path.Combine(strTo, IO.Path.GetFileName(strDir)))
+        Next
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal f As Control, ByVal name As String) As T
+        Return DirectCast(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ' The no-connection dialog: first virtual machine, OK.
+    Private Shared Sub ChooseFirstVirtualMachine(ByVal f As Form)
+        Find(Of ListView)(f, "lvVirtualMachines").Items(0).Selected = True
+        Find(Of Button)(f, "btnOk").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Start_WithoutConnection_OffersVirtualMachinesAndOpensTheChosenOneInItsTab()
+        Dim dialogs As New List(Of String)
+        FirstStart(2057,
+                   Sub(f)
+                       dialogs.Add(f.GetType.Name)
+                       ChooseFirstVirtualMachine(f)
+                   End Sub,
+                   Sub(main)
+                       Assert.Equal(New String() {"frmNoConnections"}, dialogs.ToArray)
+                       Assert.True(main.Visible)
+                       Assert.StartsWith("Gallelio v", main.Text)
+
+                       ' One control for the chosen machine, built offline as the unit it stands for.
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       Assert.IsType(Of UCTranslation.ControlUnitConfigurator)(ccu.m_UC)
+                       Assert.False(ccu.CUProperties.Connected)
+                       Assert.False(String.IsNullOrEmpty(ccu.CUProperties.Name))
+                       Assert.Equal(1, Find(Of TabControl)(ccu, "DataTabControl").TabCount)
+
+                       ' The first start seeds the OP operator and the admin password file.
+                       Assert.Equal("OP", Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Operators\OP").GetValue("Password"))
+                       Dim strStored As String = IO.File.ReadAllText(strPassFile).Trim
+                       Assert.Equal("12345", TFDongle.clsEncryption.DecryptString128Bit(strStored, "tech.sav"))
+                       Assert.Equal("12345", ccu.ApplicationParameters.AdminPass)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Start_WithNoLanguageStored_AsksOnceAndStoresTheChosenCulture()
+        Dim dialogs As New List(Of String)
+        FirstStart(0,
+                   Sub(f)
+                       dialogs.Add(f.GetType.Name)
+                       If TypeOf f Is Gallelio.frmLanguage Then
+                           ' The list follows the Language menu: fr, en, de ...
+                           Find(Of ComboBox)(f, "cmbLanguage").SelectedIndex = 2
+                           Find(Of Button)(f, "btnOK").PerformClick()
+                       Else
+                           ChooseFirstVirtualMachine(f)
+                       End If
+                   End Sub,
+                   Sub(main)
+                       Assert.Equal(New String() {"frmLanguage", "frmNoConnections"}, dialogs.ToArray)
+                       Assert.Equal(1031, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
+                       Assert.Equal(1031, Threading.Thread.CurrentThread.CurrentUICulture.LCID)
+                   End Sub)
+    End Sub
+End Class
