@@ -63,8 +63,7 @@ Partial Public Class CCUControl
 
     ''' <summary>
     ''' Shows the production entries that the current selection mode offers: orders (PO) for
-    ''' Access and Excel, free selection for the three data files, marking files for manual
-    ''' selection.
+    ''' Access and Excel, free selection for the three data files.
     ''' </summary>
     Private Sub RefreshProductionMenu()
         Dim iMode As Integer = m_ApplicationParameters.ProductionMode.iSelectionMode
@@ -89,13 +88,6 @@ Partial Public Class CCUControl
         mnuSelectionFreeSelectionDuplicate.Visible = bDatabase
         mnuReinitSelection.Visible = bDataFile
         mnuSeparatorFreeSelectionProduction.Visible = bDataFile
-
-        mnuProductionMarkingFiles.Visible = iMode = SelectionModeEnum.Manual
-        mnuSelectionMarkingFiles.Visible = iMode = SelectionModeEnum.Manual
-        mnuAutomaticallyReinitSelection.Visible = iMode = SelectionModeEnum.Manual
-        mnuSeparatorProductionByMarkingFiles.Visible = iMode = SelectionModeEnum.Manual
-
-        mnuSemiAutomatedProduction.Enabled = bDataFile OrElse iMode = SelectionModeEnum.Manual
     End Sub
 
     ' open file specified in start parameters
