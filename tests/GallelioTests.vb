@@ -12,16 +12,17 @@ Public Class GallelioTests
 
     ''' <summary>
     ''' Starts the program as its Main does (frmMain created and shown) on a first start with no
-    ''' connection configured. onDialog gets each modal dialog the start opens, from a timer
-    ''' that runs inside the dialog's loop.
+    ''' connection configured (an admin password file may be there already). onDialog gets each
+    ''' modal dialog the start opens, from a timer that runs inside the dialog's loop.
     ''' </summary>
-    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain))
+    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain), Optional ByVal strStoredAdminPassword As String = Nothing)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
         If iLanguage <> 0 Then Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Configuration").SetValue("Language", iLanguage)
         Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
         Dim bNewPassFile As Boolean = Not IO.File.Exists(strPassFile)
         If Not bNewPassFile Then IO.File.Move(strPassFile, strPassFile & ".keep")
+        If strStoredAdminPassword IsNot Nothing Then IO.File.WriteAllText(strPassFile, TFDongle.clsEncryption.EncryptString128Bit(strStoredAdminPassword, "tech.sav"))
 
         Dim handled As New List(Of Form)
         Dim tmr As New Timer With {.Interval = 100}
@@ -47,7 +48,7 @@ Public Class GallelioTests
             tmr.Dispose()
             Try
                 ' Closing a shown form disposes it.
-                main.Close()
+                If Not main.IsDisposed Then main.Close()
             Finally
                 Threading.Thread.CurrentThread.CurrentCulture = culture
                 Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
@@ -126,5 +127,16 @@ Public Class GallelioTests
                        Assert.Equal(1031, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
                        Assert.Equal(1031, Threading.Thread.CurrentThread.CurrentUICulture.LCID)
                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Start_ReadsTheStoredAdminPassword_AndClosingStoresTheAccessMode()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       Assert.Equal("Secret 7", ccu.ApplicationParameters.AdminPass)
+                       main.Close()
+                       Assert.Equal("True", Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("LastAccessAdmin"))
+                   End Sub, "Secret 7")
     End Sub
 End Class
