@@ -99,6 +99,11 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
+    MACHINE_MINIMARKPRO
     UC1G
     UC2G
     UC3G
@@ -133,6 +138,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
