@@ -74,6 +74,21 @@ Public Class GallelioTests
         Return DirectCast(f.Controls.Find(name, True)(0), T)
     End Function
 
+    ' An item of the control's main menu, by name.
+    Private Shared Function MenuItem(ByVal ccu As Gallelio.CCUControl, ByVal name As String) As ToolStripItem
+        Dim pending As New Stack(Of ToolStripItem)(Find(Of MenuStrip)(ccu, "msMainMenu").Items.Cast(Of ToolStripItem))
+        While pending.Count > 0
+            Dim item As ToolStripItem = pending.Pop
+            If item.Name = name Then Return item
+            If TypeOf item Is ToolStripDropDownItem Then
+                For Each child As ToolStripItem In DirectCast(item, ToolStripDropDownItem).DropDownItems
+                    pending.Push(child)
+                Next
+            End If
+        End While
+        Return Nothing
+    End Function
+
     ' The no-connection dialog: first virtual machine, OK.
     Private Shared Sub ChooseFirstVirtualMachine(ByVal f As Form)
         Find(Of ListView)(f, "lvVirtualMachines").Items(0).Selected = True
@@ -126,16 +141,23 @@ Public Class GallelioTests
                        Assert.Equal(New String() {"frmLanguage", "frmNoConnections"}, dialogs.ToArray)
                        Assert.Equal(1031, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
                        Assert.Equal(1031, Threading.Thread.CurrentThread.CurrentUICulture.LCID)
+
+                       ' The Language menu changes it again and stores the menu's culture.
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       MenuItem(ccu, "mnuItalien").PerformClick()
+                       Assert.Equal(1040, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
+                       Assert.Equal("it", Threading.Thread.CurrentThread.CurrentUICulture.Name)
                    End Sub)
     End Sub
 
     <Fact>
-    Public Sub Start_ReadsTheStoredAdminPassword_AndClosingStoresTheAccessMode()
+    Public Sub Start_ReadsTheStoredAdminPassword_AndQuitStoresTheAccessMode()
         FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
                    Sub(main)
                        Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
                        Assert.Equal("Secret 7", ccu.ApplicationParameters.AdminPass)
-                       main.Close()
+                       MenuItem(ccu, "mnuQuit").PerformClick()
+                       Assert.True(main.IsDisposed)
                        Assert.Equal("True", Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("LastAccessAdmin"))
                    End Sub, "Secret 7")
     End Sub
