@@ -259,9 +259,7 @@ Public Class GenericUC
                 UCType = New UC201(Machine)
             Case CommonStructure.CUGeneration.UC4G
                 UCType = New UC4G(Machine)
-            ' The virtual machines of the connection dialogs (V3, YAXIS) are offline copies of the
-            ' units the "st" detection builds as ControlUnitConfigurator.
-            Case CommonStructure.CUGeneration.UC5G, CommonStructure.CUGeneration.V3, CommonStructure.CUGeneration.YAXIS
+            Case CommonStructure.CUGeneration.UC5G
                 UCType = New ControlUnitConfigurator(Machine, oApplicationParameters)
         End Select
     End Sub
