@@ -30,8 +30,8 @@ Public Class frmPO3Viewer
         For Each Character As CCharacterPO3 In CurrentFont.Characters
             Dim bmp As New Bitmap(imglstChars.ImageSize.Width, imglstChars.ImageSize.Height)
             CurrentFont.GetImage(bmp, Character.Unicode_or_ASCII_code)
+            ' The list keeps the picture itself until it is drawn, so it is not disposed here.
             imglstChars.Images.Add(bmp)
-            bmp.Dispose()
             lstvChars.Items.Add(Character.Unicode_or_ASCII_code & " " & ChrW(Character.Unicode_or_ASCII_code), imglstChars.Images.Count - 1)
         Next
         Me.Cursor = Cursors.Default
