@@ -102,6 +102,8 @@ Public Enum CUGeneration
     PC
     Rainbow
     MACHINE_MINIMARKPRO
+    IM4000_UMP
+    IM4000_MMP
     UC1G
     UC2G
     UC3G
@@ -137,6 +139,7 @@ Public Enum CommType
     CAN = 3
     Bluetooth = 4
     ModemType
+    WIFI
 End Enum
 
 
