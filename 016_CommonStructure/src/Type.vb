@@ -104,6 +104,18 @@ Public Enum CUGeneration
     MACHINE_MINIMARKPRO
     IM4000_UMP
     IM4000_MMP
+    UC1G
+    UC2G
+    UC3G
+    XC
+    CG5000
+    CG200
+    CG2010
+    CG4
+    SmartGrav_UC500
+    HERMES
+    MT1_0
+    AMG320
 End Enum
 
 #End Region
@@ -150,6 +162,7 @@ Public Enum DatabaseMode
     Sequential
     Conditional
     Mellaro
+    KeysUsed
 End Enum
 
 ''' <summary>
@@ -210,6 +223,7 @@ End Structure
 Public Structure RalnoTiaBrazilStruct
     Public DataFilePath As String
     Public WelneLixPath As String
+    Public GravoSTylePath As String
     ''' <summary>
     ''' A constant is not stored per instance; read it through the structure name.
     ''' </summary>

@@ -30,7 +30,7 @@ Partial Public Class CCUControl
 
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-            Case ProductionMode.eSelectionModeTypes.Access
+            Case CommonStructure.SelectionModeEnum.Access
 
                 With m_ApplicationParameters.ProductionMode
                     ' This path runs only while no PO table is pending. Once rows remain after a
@@ -52,12 +52,12 @@ Partial Public Class CCUControl
                                 ' cancelling skips only that record.
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -85,7 +85,7 @@ Partial Public Class CCUControl
 
                                 ' The file opened above has to be marked and then closed before
                                 ' the next record's file is opened.
-                                Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                                Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                                 Me.CloseProductionMarkingFile()
 
@@ -105,7 +105,7 @@ Partial Public Class CCUControl
                             Next
                             ' OneTime runs the form once. Any other configuration reopens the form
                             ' for another batch of records.
-                            If .iAccessPOProductionConfiguration = eProductionConfiguration.OneTime Then Exit Do
+                            If .iAccessPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
                         Loop
 
                     End If
@@ -114,7 +114,7 @@ Partial Public Class CCUControl
 
             ' Same sequence as the Access branch, using the Excel duplicate, retrieval and
             ' configuration settings.
-            Case ProductionMode.eSelectionModeTypes.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
 
                 With m_ApplicationParameters.ProductionMode
                     If .dtExcelPODataTable Is Nothing Then
@@ -125,12 +125,12 @@ Partial Public Class CCUControl
                             For iRow = 0 To tfrmPOInput.MarkingFiles.GetUpperBound(0)
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -151,7 +151,7 @@ Partial Public Class CCUControl
                                     If Not ValidationBox(strFileNameToBeMarked, MarkingParameters.Total) Then Exit Do
                                 End If
 
-                                Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                                Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                                 Me.CloseProductionMarkingFile()
 
@@ -161,7 +161,7 @@ Partial Public Class CCUControl
 
                                 If Me.m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Do
                             Next
-                            If .iExcelPOProductionConfiguration = eProductionConfiguration.OneTime Then Exit Do
+                            If .iExcelPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
                         Loop
 
                     End If
@@ -182,10 +182,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("POFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("POFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -203,10 +203,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOIntegratedBatchFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("POIntegratedBatchFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOIntegratedBatchFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("POIntegratedBatchFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -223,10 +223,10 @@ Partial Public Class CCUControl
 
         If frmFieldSelection.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPODuplicateFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionAccess.SetValue("PODuplicateFieldIndex", frmFieldSelection.FieldIndex)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPODuplicateFieldIndex = frmFieldSelection.FieldIndex
                     keyProductionExcel.SetValue("PODuplicateFieldIndex", frmFieldSelection.FieldIndex)
             End Select
@@ -280,7 +280,7 @@ Partial Public Class CCUControl
         With m_ApplicationParameters.ProductionMode
 
             Select Case .iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Dim dtAccessDatatable As New DataTable
 
 
@@ -323,14 +323,14 @@ Partial Public Class CCUControl
                             If bDuplicate Then
                                 If .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) IsNot DBNull.Value OrElse .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) <> "" Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             ' The dialog title shows the duplicate field's own
                                             ' value so the operator can identify the record.
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -380,7 +380,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -410,13 +410,13 @@ Partial Public Class CCUControl
                     ' ReinitOptions reopens the record selection, and Reinit triggers the reinit
                     ' menu.
                     Select Case .iAccessFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             mnuReinitSelection.PerformClick()
                     End Select
 
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Dim dtExcelDatatable As New DataTable
 
                     ' In an Excel OLE DB query, a worksheet is addressed as [name$].
@@ -451,12 +451,12 @@ Partial Public Class CCUControl
                                 ' straight to marking.
                                 If .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex) <> "" Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
-                                        Case CommonStructure.eDuplicateConfirmation.NoMarkingAndNoPrompt
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
-                                        Case CommonStructure.eDuplicateConfirmation.MarkingAfterPasswordAndConfirmation
+                                        Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, .strFreeSelectionData(.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No _
                                                 Then Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
@@ -493,7 +493,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -518,14 +518,14 @@ Partial Public Class CCUControl
                         End If
                     Next
                     Select Case .iExcelFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             Me.mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             Me.mnuReinitSelection.PerformClick()
                     End Select
 
 
-                Case ProductionMode.eSelectionModeTypes.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
 
                     Dim iLine As Integer = 0
                     Dim strASCIIData() As String
@@ -589,7 +589,7 @@ Partial Public Class CCUControl
                                 End If
                             End If
 
-                            Me.StandardMarking(CommonStructure.SimulationEnum.CUSimulation, True)
+                            Me.StandardMarking(CommonStructure.SimulationEnum.No, True)
 
                             Me.CloseProductionMarkingFile()
 
@@ -612,9 +612,9 @@ Partial Public Class CCUControl
                     Next
 
                     Select Case .iASCIIFreeSelectionProductionConfiguration
-                        Case CommonStructure.eFreeSelectionConfiguration.ReinitOptions
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                             Me.mnuSelectionRecords.PerformClick()
-                        Case CommonStructure.eFreeSelectionConfiguration.Reinit
+                        Case CommonStructure.ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                             Me.mnuReinitSelection.PerformClick()
                     End Select
 
@@ -639,13 +639,13 @@ Partial Public Class CCUControl
 
         If frmSelectionrecords.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case ProductionMode.eSelectionModeTypes.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.strAccessFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionAccess.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
-                Case ProductionMode.eSelectionModeTypes.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.strExcelFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionExcel.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
-                Case ProductionMode.eSelectionModeTypes.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.strASCIIFreeSelectionRecords = frmSelectionrecords.Records
                     keyProductionASCII.SetValue("FreeSelectionRecords", frmSelectionrecords.Records)
             End Select

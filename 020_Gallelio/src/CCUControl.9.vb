@@ -52,7 +52,7 @@ Partial Public Class CCUControl
         strFile = ""
         ' Sources not listed here leave the handler without doing anything.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+            Case CommonStructure.SelectionModeEnum.Access
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 ' Jump target for a skipped row. Coming back here reads the next row without showing the waiting
@@ -76,18 +76,18 @@ NextAccessRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     ' Resuming marks only what is left of the row's batch. A batch
                                     ' field of 50 with 20 stored as done gives a Total of 30. The
                                     ' field is an Object, so the subtraction is late-bound and the
                                     ' result is converted afterwards.
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).ItemArray(.iAccessBatchFieldIndex) - .iAccessIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).ItemArray(.iAccessBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     ' Skipping moves to the next row and writes both the row and
                                     ' the reset progress to the registry before jumping back. A
                                     ' restart from here on also begins at the new row, with no
@@ -118,7 +118,7 @@ NextAccessRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 NextExcelRow:
@@ -135,14 +135,14 @@ NextExcelRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(.iExcelBatchFieldIndex) - .iExcelIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(.iExcelBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iExcelCurrentRow += 1
                                     CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", CType(.iExcelCurrentRow, Integer))
                                     .iExcelIntegratedBatchCurrentValue = 0
@@ -161,7 +161,7 @@ NextExcelRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 While (frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK)
                     With m_ApplicationParameters.ProductionMode
 NextASCIIRow:
@@ -180,14 +180,14 @@ NextASCIIRow:
                             frmResume = New ProductionMode.frmResumeProduction(True)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit While
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     Me.MarkingParameters.Total = CType(.strASCIIData(.iASCIIBatchFieldIndex) - .iASCIIIntegratedBatchCurrentValue, Integer)
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = CType(.strASCIIData(.iASCIIBatchFieldIndex), Integer)
-                                Case CommonStructure.ResumeProductionEnum.SkipStartTable
+                                Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iASCIICurrentRow += 1
                                     CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", CType(.iASCIICurrentRow, Integer))
                                     .iASCIIIntegratedBatchCurrentValue = 0
@@ -206,7 +206,7 @@ NextASCIIRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Barcode
+            Case CommonStructure.SelectionModeEnum.Barcode
                 While frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         Dim strIntegratedBatch As String
@@ -240,13 +240,13 @@ NextASCIIRow:
                             frmResume = New ProductionMode.frmResumeProduction(False)
                             frmResume.ShowDialog()
                             Select Case frmResume.ResumeMode
-                                Case CommonStructure.ResumeProductionEnum.Continue
+                                Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                     ' Same rule as the table sources: a scanned batch of 100 with
                                     ' 40 stored as done leaves 60.
                                     Me.MarkingParameters.Total = iIntegratedBatch - .iBarcodeIntegratedBatchCurrentValue
-                                Case CommonStructure.ResumeProductionEnum.NewStart
+                                Case CommonStructure.ResumeProductionEnum.FirstElement
                                     Me.MarkingParameters.Total = iIntegratedBatch
-                                Case CommonStructure.ResumeProductionEnum.Canceled
+                                Case CommonStructure.ResumeProductionEnum.StopProduction
                                     Me.CloseProductionMarkingFile()
                                     Exit Sub
                             End Select
@@ -261,7 +261,7 @@ NextASCIIRow:
                         End If
                     End With
                 End While
-            Case CommonStructure.ProductionModeSelectionSourceEnum.FolderScanning       '1.2.1 
+            Case CommonStructure.SelectionModeEnum.FolderScanning       '1.2.1 
                 While (frmWaitData.ShowDialog = Windows.Forms.DialogResult.OK)
                     'Ouvrir le fichier correspondant au data ascii
                     With m_ApplicationParameters.ProductionMode
@@ -307,13 +307,13 @@ NextASCIIRow:
 
         If frmSelection.ShowDialog = Windows.Forms.DialogResult.OK Then
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionAccess.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionExcel.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIIBatchFieldIndex = frmSelection.FieldIndex
                     CommonStructure.RegEdit.keyProductionASCII.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
             End Select
@@ -346,13 +346,13 @@ NextASCIIRow:
         If MsgBox(mnuCurrentRecordStartTable.Text, MsgBoxStyle.YesNo, "") = MsgBoxResult.Yes Then
             'Sélecter le code d'accès pour connaître la source de données
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+                Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+                Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
-                Case CommonStructure.ProductionModeSelectionSourceEnum.ASCII
+                Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1  '1.2.1
                     CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
             End Select
@@ -374,7 +374,7 @@ NextASCIIRow:
         Me.MarkingParameters.Actual = 1
         strFile = ""
         Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Access
+            Case CommonStructure.SelectionModeEnum.Access
                 With Me.m_ApplicationParameters.ProductionMode
                     ' PO entry is only offered when no PO table is pending from an earlier run.
                     ' Otherwise the handler does nothing.
@@ -414,7 +414,7 @@ NextASCIIRow:
                         End While
                     End If
                 End With
-            Case CommonStructure.ProductionModeSelectionSourceEnum.Excel
+            Case CommonStructure.SelectionModeEnum.Excel
                 With Me.m_ApplicationParameters.ProductionMode
                     If (.dtExcelPODataTable Is Nothing) Then
                         While (frmPOInput.ShowDialog = Windows.Forms.DialogResult.OK)
@@ -461,7 +461,7 @@ NextASCIIRow:
         While (frmPOInput.ShowDialog = Windows.Forms.DialogResult.OK)
             For intFile = 0 To frmPOInput.MarkingFiles.GetUpperBound(0)
                 With Me.m_ApplicationParameters.ProductionMode
-                    If (.iSelectionMode = CommonStructure.ProductionModeSelectionSourceEnum.Access) Then
+                    If (.iSelectionMode = CommonStructure.SelectionModeEnum.Access) Then
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bAccessRetrieveAllText, .iAccessRetrieveFirstChar, .iAccessRetrieveLastChar)
                     Else
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bExcelRetrieveAllText, .iExcelRetrieveFirstChar, .iExcelRetrieveLastChar)
@@ -516,7 +516,7 @@ NextASCIIRow:
             For intFile = 0 To frmPOInput.MarkingFiles.GetUpperBound(0)
 
                 With Me.m_ApplicationParameters.ProductionMode
-                    If (.iSelectionMode = CommonStructure.ProductionModeSelectionSourceEnum.Access) Then
+                    If (.iSelectionMode = CommonStructure.SelectionModeEnum.Access) Then
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bAccessRetrieveAllText, .iAccessRetrieveFirstChar, .iAccessRetrieveLastChar)
                     Else
                         strFile = Me.GetProductionMarkingFileName(frmPOInput.MarkingFiles(intFile), .bExcelRetrieveAllText, .iExcelRetrieveFirstChar, .iExcelRetrieveLastChar)
