@@ -20,8 +20,7 @@ Public Class GallelioTests
         If iLanguage <> 0 Then Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Configuration").SetValue("Language", iLanguage)
         Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
-        Dim bNewPassFile As Boolean = Not IO.File.Exists(strPassFile)
-        If Not bNewPassFile Then IO.File.Move(strPassFile, strPassFile & ".keep")
+        IO.File.Delete(strPassFile)
         If strStoredAdminPassword IsNot Nothing Then IO.File.WriteAllText(strPassFile, TFDongle.clsEncryption.EncryptString128Bit(strStoredAdminPassword, "tech.sav"))
 
         Dim handled As New List(Of Form)
@@ -55,7 +54,6 @@ Public Class GallelioTests
                 Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
                 If bNewData Then IO.Directory.Delete(strCompanyPath, True)
                 IO.File.Delete(strPassFile)
-                If Not bNewPassFile Then IO.File.Move(strPassFile & ".keep", strPassFile)
             End Try
         End Try
     End Sub
