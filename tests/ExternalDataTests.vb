@@ -37,11 +37,13 @@ Public Class ExternalDataTests
     ''' </summary>
     Private Shared Sub AnswerBox(ByVal strText As String, ByVal strButton As String)
         Dim timer As New Timer With {.Interval = 50}
+        Dim dtEnd As Date = Now.AddSeconds(5)
         AddHandler timer.Tick,
             Sub()
+                If Now > dtEnd Then timer.Stop()
                 For Each f As Form In Application.OpenForms
                     Dim button As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = strButton)
-                    If button IsNot Nothing Then
+                    If f.Modal AndAlso button IsNot Nothing Then
                         timer.Stop()
                         For Each txt As TextBox In f.Controls.OfType(Of TextBox)
                             txt.Text = strText
