@@ -193,6 +193,7 @@ Public Class BlocksUC5GTests
         Dim uc As Uc = NewUnit(params)
         Dim row As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
         row("TEXT") = "FreeText" & vbLf & "A1" & Chr(12)
+        row("CELLSIZE") = "0.5"
         Using form As New Form
             Dim preview As New DataMatrixBlockPreviewParameters(BLOCKTYPE.QRCODE(RENRENIAWritingMode.HumanReadable))
             preview.UC = uc

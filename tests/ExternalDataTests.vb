@@ -159,7 +159,7 @@ Public Class ExternalDataTests
                          tbRead.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & r(1)).OrderBy(Function(s) s).ToArray())
         Finally
             If oPrevious Is Nothing Then keyVersion.DeleteValue("CommonFilesDir") Else keyVersion.SetValue("CommonFilesDir", oPrevious)
-            If bNewKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft")
+            If bNewKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft", False)
             If IO.Directory.Exists(strRoot) Then IO.Directory.Delete(strRoot, True)
         End Try
     End Sub

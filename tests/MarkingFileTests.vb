@@ -74,8 +74,16 @@ Public Class MarkingFileTests
         control.Dock = DockStyle.Fill
         form.Controls.Add(control)
         form.Show()
+        ' Under Mono a TrackBar raises ValueChanged when its handle is made (Windows doesn't), so
+        ' each block details panel reports a change before the file has its blocks: those out of
+        ' range errors are the runtime's, not the program's.
+        UIExceptions.Caught.RemoveAll(Function(ex) TypeOf ex Is ArgumentOutOfRangeException AndAlso ex.StackTrace.Contains("TrackBar.OnHandleCreated"))
         control.LoadData(blocks, file, Nothing)
         control.GraphicsMode = False
+        ' Out of graphics mode the file's preview is in no form, so closing the form leaves it
+        ' undisposed and its toolbar timer ticking on this thread into later tests' dialogs:
+        ' it goes with the form.
+        AddHandler form.Disposed, Sub() control.FileGraphics.Dispose()
         Return control
     End Function
 

@@ -36,18 +36,20 @@ Public Class ZenvaRixTests
         Dim toolbar As ToolStrip = DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip)
         Assert.NotNull(toolbar.Items("btnOpen").Image)
         ' The dongle check tells that the key is missing; once that is acknowledged, editing is off.
+        ' The check runs in the form's own thread, which pumps its messages and sets the toolbar
+        ' from there: this thread only waits meanwhile, so the two never draw at once (Mono's
+        ' drawing isn't made for that and fails or crashes the test host).
         Dim message As Form = Nothing
         For i As Integer = 1 To 100
-            Application.DoEvents()
             Threading.Thread.Sleep(50)
             message = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f)
             If message IsNot Nothing Then Exit For
         Next
         Assert.Equal("Dongle", message.Text)
         message.Invoke(New MethodInvoker(AddressOf message.Close))
-        For i As Integer = 1 To 20
-            Application.DoEvents()
+        For i As Integer = 1 To 100
             Threading.Thread.Sleep(50)
+            If Not toolbar.Items("btnSave").Enabled Then Exit For
         Next
         Assert.False(toolbar.Items("btnSave").Enabled)
         Assert.True(toolbar.Items("btnOpen").Enabled)
