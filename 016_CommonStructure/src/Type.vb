@@ -99,6 +99,13 @@ Public Enum CUGeneration
     CUGENERATIONXX0
     V3
     YAXIS
+    UC5
+    UC10SC
+    UC20
+    CU2
+    CU4
+    CU4MultiHeads
+    CU7
 End Enum
 
 #End Region
@@ -202,7 +209,7 @@ End Structure
 
 Public Structure RalnoTiaBrazilStruct
     Public DataFilePath As String
-    Public WelneLixPath As String
+    Public GravoSTylePath As String
     ''' <summary>
     ''' A constant is not stored per instance; read it through the structure name.
     ''' </summary>

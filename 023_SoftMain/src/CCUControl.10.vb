@@ -97,7 +97,7 @@ Partial Public Class CCUControl
                     End If
 
                     'Start marking
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     ' The file is closed before the status is tested, so it is closed whether
                     ' marking succeeded or not.
                     CloseProductionMarkingFile()
@@ -136,7 +136,7 @@ Partial Public Class CCUControl
                         End If
                     End If
 
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
 
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
@@ -184,7 +184,7 @@ Partial Public Class CCUControl
                         End If
                     End If
 
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
 
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
@@ -243,7 +243,7 @@ Partial Public Class CCUControl
 
                     End If
 
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
 
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
@@ -275,7 +275,7 @@ Partial Public Class CCUControl
                         End If
                     End If
 
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
 
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
@@ -311,7 +311,7 @@ Partial Public Class CCUControl
                     End If
 
                     ' Marquage
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     CloseProductionMarkingFile()
 
                     If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
@@ -351,7 +351,7 @@ Partial Public Class CCUControl
                         If ValidationBox(produit, MarkingParameters.Total) = False Then Exit Sub
                     End If
 
-                    StandardMarking(SimulationEnum.NotSimulation, True)
+                    StandardMarking(SimulationEnum.No, True)
                     ' This mode does not test the marking status. The loop keeps going after a
                     ' failed marking, until the dialog is not confirmed or one of the checks above
                     ' returns.

@@ -35,12 +35,12 @@ Partial Public Class CCUControl
         ' new batch size or a resume choice, optionally validate, mark, then close the file. Only
         ' a "MarkingComplete" status lets a branch loop back for the next item.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_ACCESS
+            Case CommonStructure.SelectionModeEnum.Access
                 ' Each OK from the waiting form supplies one data item; any other result ends the
                 ' run.
                 While frmWaitingDataForm.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
-' This label is the jump target for RESUME_FROM_NEXT_MARKING, which re-enters here without showing
+' This label is the jump target for GoToNextRecord, which re-enters here without showing
 ' the waiting form again.
 NextAccessMarking:
                         ' The current row counter is 1-based, hence the - 1 to index the DataTable
@@ -70,27 +70,27 @@ NextAccessMarking:
                             MarkingParameters.Total = frmBatchForm.NumberOfMarkings
                         Else
                             ' The row-based sources pass True here and are the only ones that
-                            ' handle RESUME_FROM_NEXT_MARKING.
+                            ' handle GoToNextRecord.
                             frmResumeProductionForm = New frmResumeProduction(True)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     ' Leaving the While also ends the routine, since nothing
                                     ' follows the Select.
                                     Exit While
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     ' Only the markings still left are run. For example, a batch
                                     ' of 100 with 40 already done gives a Total of 60.
                                     MarkingParameters.Total = .iAccessInputedBatch - .iAccessInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iAccessInputedBatch
                                 ' Moving on skips the rest of the interrupted batch. The counters
                                 ' are cleared and saved, the file is closed, and the jump back
                                 ' then opens the next row's file. Because the current value is now
                                 ' 0, a new batch size is asked for.
-                                Case ResumeProductionEnum.RESUME_FROM_NEXT_MARKING
+                                Case ResumeProductionEnum.GoToNextRecord
                                     .iAccessCurrentRow += 1
                                     RegEdit.keyProductionAccess.SetValue("CurrentRow", .iAccessCurrentRow)
                                     .iAccessInputedBatchCurrentValue = 0
@@ -113,7 +113,7 @@ NextAccessMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
@@ -122,7 +122,7 @@ NextAccessMarking:
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_EXCEL
+            Case CommonStructure.SelectionModeEnum.Excel
                 While frmWaitingDataForm.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 NextExcelMarking:
@@ -149,15 +149,15 @@ NextExcelMarking:
                             frmResumeProductionForm = New frmResumeProduction(True)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     Exit While
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = .iExcelInputedBatch - .iExcelInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iExcelInputedBatch
-                                Case ResumeProductionEnum.RESUME_FROM_NEXT_MARKING
+                                Case ResumeProductionEnum.GoToNextRecord
                                     .iExcelCurrentRow += 1
                                     RegEdit.keyProductionExcel.SetValue("CurrentRow", .iExcelCurrentRow)
                                     .iExcelInputedBatchCurrentValue = 0
@@ -177,14 +177,14 @@ NextExcelMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_ASCII
+            Case CommonStructure.SelectionModeEnum.ASCII
                 While frmWaitingDataForm.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
 NextASCIIMarking:
@@ -211,18 +211,18 @@ NextASCIIMarking:
                             frmResumeProductionForm = New frmResumeProduction(True)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     Exit While
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = .iASCIIInputedBatch - .iASCIIInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iASCIIInputedBatch
                                 ' The row counter is advanced and saved here, but the name is read
                                 ' again from strASCIIData at the label. Any change to the file
                                 ' name therefore depends on that array.
-                                Case ResumeProductionEnum.RESUME_FROM_NEXT_MARKING
+                                Case ResumeProductionEnum.GoToNextRecord
                                     .iASCIICurrentRow += 1
                                     RegEdit.keyProductionASCII.SetValue("CurrentRow", .iASCIICurrentRow)
                                     .iASCIIInputedBatchCurrentValue = 0
@@ -242,14 +242,14 @@ NextASCIIMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_BARCODE
+            Case CommonStructure.SelectionModeEnum.Barcode
                 While frmWaitingDataForm.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' The barcode read by the waiting form is the source of the marking file
@@ -272,16 +272,16 @@ NextASCIIMarking:
                             RegEdit.keyProductionBarcode.SetValue("InputedBatch", frmBatchForm.NumberOfMarkings)
                             MarkingParameters.Total = frmBatchForm.NumberOfMarkings
                         Else
-                            ' Built with False; this branch handles no RESUME_FROM_NEXT_MARKING
+                            ' Built with False; this branch handles no GoToNextRecord
                             ' case.
                             frmResumeProductionForm = New frmResumeProduction(False)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = .iBarcodeInputedBatch - .iBarcodeInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iBarcodeInputedBatch
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     Exit While
@@ -295,14 +295,14 @@ NextASCIIMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_INPUTS
+            Case CommonStructure.SelectionModeEnum.Inputs
                 With frmWaitingDataForm
                     ' The inputs waiting form is given the UC once, before the loop, so it can
                     ' work with the controller while waiting.
@@ -333,11 +333,11 @@ NextASCIIMarking:
                             frmResumeProductionForm = New frmResumeProduction(False)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = .iInputsInputedBatch - .iInputsInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iInputsInputedBatch
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     Exit While
@@ -350,14 +350,14 @@ NextASCIIMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_MANUAL
+            Case CommonStructure.SelectionModeEnum.Manual
                 ' The manual form is given the ProductionMode settings and is reused on every
                 ' pass.
                 Dim frmManualAutomatedProductionForm As New frmManualAutomatedProduction(m_ApplicationParameters.ProductionMode, False)
@@ -385,11 +385,11 @@ NextASCIIMarking:
                             frmResumeProductionForm = New frmResumeProduction(False)
                             frmResumeProductionForm.ShowDialog()
                             Select Case frmResumeProductionForm.ResumeMode
-                                Case ResumeProductionEnum.RESUME_FROM_THIS_MARKING
+                                Case ResumeProductionEnum.CurrentPosition
                                     MarkingParameters.Total = .iManualInputedBatch - .iManualInputedBatchCurrentValue
-                                Case ResumeProductionEnum.RESUME_FROM_THE_BEGINING
+                                Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iManualInputedBatch
-                                Case ResumeProductionEnum.RESUME_PREVIOUS_PRODUCTION
+                                Case ResumeProductionEnum.StopProduction
                                     'close Marking file
                                     CloseProductionMarkingFile()
                                     Exit While
@@ -404,14 +404,14 @@ NextASCIIMarking:
                             End If
                         End If
 
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
 
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub
                     End With
                 End While
-            Case CommonStructure.ProductionModeEnum.PRODUCTION_FOLDER_ASCII_SCANNING
+            Case CommonStructure.SelectionModeEnum.FolderScanning
                 While frmWaitingDataForm.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' The file name is a field of the scanned data plus ".renrenia". This mode
@@ -438,7 +438,7 @@ NextASCIIMarking:
                                 Exit Sub
                             End If
                         End If
-                        StandardMarking(SimulationEnum.SIMULATION_OFF, True)
+                        StandardMarking(SimulationEnum.No, True)
                         'close Marking file
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Sub

@@ -48,7 +48,7 @@ Partial Public Class CCUControl
 
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-            Case SelectionModeEnum.iAccess
+            Case SelectionModeEnum.Access
 
                 Dim AccessParameters As ProductionModeConfiguration
 
@@ -85,18 +85,18 @@ NextAccessRecord:
                         frmResume.ShowDialog()
 
                         Select Case frmResume.ResumeMode
-                            Case CommonStructure.ResumeProductionEnum.RepeatMarking
+                            Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit While
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplementary
+                            Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                 ' A complementary run marks only what is left. For example, a
                                 ' batch field of 50 with 20 already counted gives a Total of 30.
                                 MarkingParameters.Total = AccessParameters.dtMarkingDataTable.Rows(AccessParameters.iAccessCurrentRow - 1).ItemArray.GetValue(AccessParameters.iAccessBatchFieldIndex) - AccessParameters.iAccessIntegratedBatchCurrentValue
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplete
+                            Case CommonStructure.ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = AccessParameters.dtMarkingDataTable.Rows(AccessParameters.iAccessCurrentRow - 1).ItemArray.GetValue(AccessParameters.iAccessBatchFieldIndex)
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingNext
+                            Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                 ' Increment current row
                                 AccessParameters.iAccessCurrentRow = AccessParameters.iAccessCurrentRow + 1
                                 ' The new row and the zeroed counter go to the registry before
@@ -137,7 +137,7 @@ NextAccessRecord:
 
                 End While
 
-            Case SelectionModeEnum.iExcel
+            Case SelectionModeEnum.Excel
 
                 Dim ExcelParameters As ProductionModeConfiguration
 
@@ -168,18 +168,18 @@ NextExcelRecord:
                         frmResume.ShowDialog()
 
                         Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
-                            Case CommonStructure.ResumeProductionEnum.RepeatMarking
+                            Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit While
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplementary
+                            Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                 ' For example, a batch field of 50 with 20 already counted gives a
                                 ' Total of 30.
                                 MarkingParameters.Total = ExcelParameters.dtMarkingDataTable.Rows(ExcelParameters.iExcelCurrentRow - 1).ItemArray.GetValue(ExcelParameters.iExcelBatchFieldIndex) - ExcelParameters.iExcelIntegratedBatchCurrentValue
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplete
+                            Case CommonStructure.ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = ExcelParameters.dtMarkingDataTable.Rows(ExcelParameters.iExcelCurrentRow - 1).ItemArray.GetValue(ExcelParameters.iExcelBatchFieldIndex)
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingNext
+                            Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                 ' Increment current row
                                 ExcelParameters.iExcelCurrentRow = ExcelParameters.iExcelCurrentRow + 1
                                 ' The advanced row and the zeroed counter are saved before the
@@ -211,7 +211,7 @@ NextExcelRecord:
 
                 End While
 
-            Case SelectionModeEnum.iASCII
+            Case SelectionModeEnum.ASCII
 
                 Dim ASCIIParameters As ProductionModeConfiguration
 
@@ -243,19 +243,19 @@ NextASCIIRecord:
                         frmResume.ShowDialog()
 
                         Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
-                            Case CommonStructure.ResumeProductionEnum.RepeatMarking
+                            Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit While
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplementary
+                            Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                 ' For example, a field of "50" with 20 already counted gives a
                                 ' Total of 30.
                                 MarkingParameters.Total = ASCIIParameters.strASCIIData(ASCIIParameters.iASCIIBatchFieldIndex) - ASCIIParameters.iASCIIIntegratedBatchCurrentValue
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplete
+                            Case CommonStructure.ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = CType(ASCIIParameters.strASCIIData(ASCIIParameters.iASCIIBatchFieldIndex), Integer)
 
-                            Case CommonStructure.ResumeProductionEnum.MarkingNext
+                            Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                 ' Increment current row
                                 ASCIIParameters.iASCIICurrentRow = ASCIIParameters.iASCIICurrentRow + 1
                                 ' The row and the counter are saved before jumping back, so a
@@ -287,7 +287,7 @@ NextASCIIRecord:
 
                 End While
 
-            Case SelectionModeEnum.iBarcode
+            Case SelectionModeEnum.Barcode
 
                 Dim BarcodeParameters As ProductionModeConfiguration
                 Dim sCtrlBatchBarcode As String
@@ -333,13 +333,13 @@ NextASCIIRecord:
                         frmResume.ShowDialog()
 
                         Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplementary
+                            Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                 ' For example, a barcode batch of 10 with 4 already counted leaves
                                 ' a Total of 6.
                                 MarkingParameters.Total = iCtrlBarcode - BarcodeParameters.iBarcodeIntegratedBatchCurrentValue
-                            Case CommonStructure.ResumeProductionEnum.MarkingComplete
+                            Case CommonStructure.ResumeProductionEnum.FirstElement
                                 MarkingParameters.Total = iCtrlBarcode
-                            Case CommonStructure.ResumeProductionEnum.RepeatMarking
+                            Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit Sub
                         End Select
@@ -360,7 +360,7 @@ NextASCIIRecord:
                 End While
 
 
-            Case SelectionModeEnum.iFolderScanning
+            Case SelectionModeEnum.FolderScanning
 
                 While frmProduction.ShowDialog = Windows.Forms.DialogResult.OK
 
@@ -417,17 +417,17 @@ NextASCIIRecord:
 
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-                Case SelectionModeEnum.iAccess
+                Case SelectionModeEnum.Access
 
                     m_ApplicationParameters.ProductionMode.iAccessBatchFieldIndex = frmForm.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("BatchFieldIndex", frmForm.FieldIndex)
 
-                Case SelectionModeEnum.iExcel
+                Case SelectionModeEnum.Excel
 
                     m_ApplicationParameters.ProductionMode.iExcelBatchFieldIndex = frmForm.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("BatchFieldIndex", frmForm.FieldIndex)
 
-                Case SelectionModeEnum.iASCII
+                Case SelectionModeEnum.ASCII
 
                     m_ApplicationParameters.ProductionMode.iASCIIBatchFieldIndex = frmForm.FieldIndex
                     RegEdit.keyProductionASCII.SetValue("BatchFieldIndex", frmForm.FieldIndex)
@@ -467,15 +467,15 @@ NextASCIIRecord:
         ' data row, since rows are read at CurrentRow - 1.
         If MsgBox(mnuCurrentRecordStartTable.Text, MsgBoxStyle.YesNo, "") = MsgBoxResult.Yes Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case SelectionModeEnum.iAccess
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1
                     RegEdit.keyProduction.SetValue("CurrentRow", 1)
 
-                Case SelectionModeEnum.iExcel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1
                     RegEdit.keyProduction.SetValue("CurrentRow", 1)
 
-                Case SelectionModeEnum.iASCII
+                Case SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1
                     RegEdit.keyProduction.SetValue("CurrentRow", 1)
 
@@ -499,7 +499,7 @@ NextASCIIRecord:
         strMarkingFile = ""
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-            Case CommonStructure.SelectionModeEnum.iAccess
+            Case CommonStructure.SelectionModeEnum.Access
 
                 Dim AccessParameters As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode
 
@@ -556,7 +556,7 @@ NextASCIIRecord:
 
                 AccessParameters = Nothing
 
-            Case CommonStructure.SelectionModeEnum.iExcel
+            Case CommonStructure.SelectionModeEnum.Excel
 
                 Dim ExcelParameters As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode
 
@@ -625,7 +625,7 @@ NextASCIIRecord:
 
                 Dim CurrentProductionMode As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode
 
-                If CurrentProductionMode.iSelectionMode = SelectionModeEnum.iAccess Then
+                If CurrentProductionMode.iSelectionMode = SelectionModeEnum.Access Then
 
 
                     strMarkingFile = GetProductionMarkingFileName(frmPOInput.MarkingFiles(iCount), CurrentProductionMode.bAccessRetrieveAllText, CurrentProductionMode.iAccessRetrieveFirstChar, CurrentProductionMode.iAccessRetrieveLastChar)
@@ -697,7 +697,7 @@ NextASCIIRecord:
 
                 Dim CurrentProductionMode As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode
 
-                If CurrentProductionMode.iSelectionMode = SelectionModeEnum.iAccess Then
+                If CurrentProductionMode.iSelectionMode = SelectionModeEnum.Access Then
 
 
                     strMarkingFile = GetProductionMarkingFileName(frmPOInput.MarkingFiles(iCount), CurrentProductionMode.bAccessRetrieveAllText, CurrentProductionMode.iAccessRetrieveFirstChar, CurrentProductionMode.iAccessRetrieveLastChar)

@@ -95,7 +95,7 @@ Partial Public Class CCUControl
                                     End If
                                 End If
 
-                                StandardMarking(SimulationEnum.Production, True)
+                                StandardMarking(SimulationEnum.No, True)
 
                                 ' The file is closed before the status check, so it also closes
                                 ' after an incomplete marking.
@@ -176,7 +176,7 @@ Partial Public Class CCUControl
                                         Exit Sub
                                     End If
                                 End If
-                                StandardMarking(SimulationEnum.Production, True)
+                                StandardMarking(SimulationEnum.No, True)
 
                                 CloseProductionMarkingFile()
 

@@ -134,7 +134,7 @@ Partial Public Class CCUControl
                                 Exit Sub
                             End If
                         End If
-                        StandardMarking(SimulationEnum.REAL, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         ' The file is closed before the status is checked, so it is closed whether
                         ' or not the marking completed.
@@ -246,7 +246,7 @@ Partial Public Class CCUControl
                                 Exit Sub
                             End If
                         End If
-                        StandardMarking(SimulationEnum.REAL, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
                             Exit Sub
@@ -325,7 +325,7 @@ Partial Public Class CCUControl
                                 Exit Sub
                             End If
                         End If
-                        StandardMarking(SimulationEnum.REAL, True)
+                        StandardMarking(SimulationEnum.No, True)
                         CloseProductionMarkingFile()
                         If m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then
                             Exit Sub
@@ -464,7 +464,7 @@ Partial Public Class CCUControl
                                     Exit Sub
                                 End If
                             End If
-                            StandardMarking(SimulationEnum.REAL, True)
+                            StandardMarking(SimulationEnum.No, True)
                             CloseProductionMarkingFile()
                             ' Only an acknowledged stop leaves the current file unmarked and ends
                             ' the run. Any other status still counts the file as done.

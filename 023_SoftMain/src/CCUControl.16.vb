@@ -322,7 +322,7 @@ Partial Public Class CCUControl
                 ' The X offset is added to the current position rather than replacing it, unlike
                 ' the X position above.
                 If frm.ModifyXOffset Then
-                    If CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.RENRENIA) AndAlso _
+                    If CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso _
                         CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("FIGURETYPE") = "LINE" Then
                         ' LINES holds a flat comma list of alternating X,Y coordinates, so even
                         ' indexes are X values. For example, "10,20,30,40" with XOffset 5 becomes
@@ -365,7 +365,7 @@ Partial Public Class CCUControl
                 If frm.ModifyYOffset Then
                     ' LINE figures move point by point; every other block type moves through its
                     ' single Y field.
-                    If CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.RENRENIA) AndAlso _
+                    If CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("BLOCKTYPE") = BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable) AndAlso _
                         CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("FIGURETYPE") = "LINE" Then
                         ' Odd indexes of the LINES list are Y values. Each shifted Y is clamped to
                         ' the range 0..CourseY, and the X values are copied unchanged.
@@ -461,7 +461,7 @@ Partial Public Class CCUControl
                                                                         -1)
         ' This switch must come after the first conversion, otherwise both listings would be in
         ' RENRENIA.
-        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.RENRENIA
+        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.Compact
 
         Dim renrenia_txt As String() = m_UC.ConvertToTextFileFormat(
                                                                         colDtrFilesInformations(iSelectedFile),
@@ -475,7 +475,7 @@ Partial Public Class CCUControl
 
         ' m_Mode is always left at TEXT afterwards, whatever it was on entry, because later
         ' conversions read this shared mode.
-        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.TEXT
+        m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.HumanReadable
 
 
         Dim frm As New TorroZa.frmRENRENIAViewer(m_arTextFileFormat, _

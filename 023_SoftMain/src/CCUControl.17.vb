@@ -187,7 +187,7 @@ Partial Public Class CCUControl : Inherits UserControl
         MarkingParameters.Total = iNumberMarkings
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.NoSimulation, False)
+        StandardMarking(SimulationEnum.No, False)
 
     End Sub
 

@@ -415,13 +415,13 @@ Partial Public Class CCUControl
     Private Sub ObtanixMarkingCompleted()
         ' Completion is ignored in simulation modes, so simulated marking never ends the wait and
         ' never deletes the file.
-        If Me.m_UC.SimulationMode = SimulationEnum.NoSimulation Then
+        If Me.m_UC.SimulationMode = SimulationEnum.No Then
             Me.bObtanixYT612906MarkingCompleted = True
         End If
     End Sub
 
     Private Sub ObtanixMarkingStopped()
-        If Me.m_UC.SimulationMode = SimulationEnum.NoSimulation Then
+        If Me.m_UC.SimulationMode = SimulationEnum.No Then
             Me.bObtanixYT612906MarkingStopped = True
         End If
     End Sub

@@ -289,13 +289,13 @@ Partial Public Class CCUControl
 
         ' open file filter
         Select Case m_UC.m_Machine.CUGeneration
-            ' The dialog starts on the first filter entry, so Cn21x and Cn26x default to *.200
-            ' and CnFor491 defaults to *.201.
-            Case CUGeneration.Cn21x, CUGeneration.Cn26x
+            ' The dialog starts on the first filter entry, so UC200 defaults to *.200
+            ' and UC201 defaults to *.201.
+            Case CUGeneration.UC200
                 OpenFileDialog.Filter = "(*.200)|*.200|(*.201)|*.201|(*.renrenia)|*.renrenia"
-            Case CUGeneration.CnFor491
+            Case CUGeneration.UC201
                 OpenFileDialog.Filter = "(*.201)|*.201|(*.200)|*.200|(*.renrenia)|*.renrenia"
-            Case CUGeneration.Cn395
+            Case CUGeneration.UC4G
                 If m_ApplicationParameters.SpecName = "BRARITIA YT731256" Then
                     OpenFileDialog.Filter = "(*.200)|*.200|(*.renrenia)|*.renrenia"
                 Else
@@ -595,7 +595,7 @@ Partial Public Class CCUControl
             ' Save the file
 
             ' set the simulation mode to convert the file well
-            m_UC.SimulationMode = SimulationEnum.None
+            m_UC.SimulationMode = SimulationEnum.No
 
             ' For SELDELIO, the blocks table of the current control replaces the stored one, so
             ' its marking dates are saved with the file.
@@ -650,7 +650,7 @@ Partial Public Class CCUControl
         MarkingParameters.Actual = 1
 
 
-        StandardMarking(SimulationEnum.None, False)
+        StandardMarking(SimulationEnum.No, False)
 
     End Sub
 
@@ -677,7 +677,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = CInt(bResult)
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.None, False)
+        StandardMarking(SimulationEnum.No, False)
 
 
     End Sub
@@ -692,7 +692,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = -1 ' infinite marking
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.None, False)
+        StandardMarking(SimulationEnum.No, False)
 
     End Sub
 
@@ -1012,7 +1012,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = 1 ' one marking
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.Complete, False)
+        StandardMarking(SimulationEnum.File, False)
 
     End Sub
 
@@ -1041,7 +1041,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = 1 ' one marking
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.WithDelayBlock, False)
+        StandardMarking(SimulationEnum.BlockWithDelay, False)
 
     End Sub
 
@@ -1056,7 +1056,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = 1 ' one marking
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.WithDelayFile, False)
+        StandardMarking(SimulationEnum.FileWithDelay, False)
 
     End Sub
 
@@ -1071,7 +1071,7 @@ Partial Public Class CCUControl
         MarkingParameters.Total = 1 ' one marking
         MarkingParameters.Actual = 1
 
-        StandardMarking(SimulationEnum.Simplified, False)
+        StandardMarking(SimulationEnum.BlockSimplified, False)
 
     End Sub
 

@@ -47,7 +47,7 @@ Partial Public Class CCUControl
         ' Simulation always runs as a single item, 1 of 1.
         MarkingParameters.Total = 1
         MarkingParameters.Actual = 1
-        StandardMarking(CommonStructure.SimulationEnum.OPT_Simpl_Simul, False)
+        StandardMarking(CommonStructure.SimulationEnum.FileSimplified, False)
     End Sub
 
     Private Sub mnuMarkingDataInput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuMarkingDataInput.Click
@@ -231,7 +231,7 @@ Partial Public Class CCUControl
         Dim zMove As Single
         Dim strBlockType As String
         ' Blocks other than DMC keep this counter-clockwise default rotation.
-        Dim strRotation As String = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.OldFormat)
+        Dim strRotation As String = Trigo.COUNTERCLOCKWISE(RENRENIAWritingMode.Compact)
         Dim bDMC As Boolean = False
         Dim bZ As Boolean = False
 
@@ -244,24 +244,24 @@ Partial Public Class CCUControl
         ' Only new-format block type names are matched. Any other type ends the command without a
         ' prompt.
         Select Case strBlockType
-            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.NewFormat), BLOCKTYPE.CODE2D(RENRENIAWritingMode.NewFormat), BLOCKTYPE.FIGURE(RENRENIAWritingMode.NewFormat)
+            Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                 XCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("X")
                 YCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("Y")
                 Angle = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("ANGLE")
-            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.NewFormat)
+            Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                 XCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("X")
                 YCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("Y")
                 Angle = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("ANGLE")
                 ' For circular blocks the radius travels in the ymove argument.
                 ymove = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("RADIUS")
-            Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.NewFormat)
+            Case BLOCKTYPE.ZAXIS(RENRENIAWritingMode.HumanReadable)
                 ' Without a Z axis name the command ends before any prompt.
                 If m_UC.m_Machine.AxeZName = "" Then Exit Sub
                 bZ = True
                 ' A Z block also writes DMCANGLE back when the machine has a DMC name.
                 bDMC = m_UC.m_Machine.DMCName <> ""
                 ZCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("ZMOVE")
-            Case BLOCKTYPE.DMC(RENRENIAWritingMode.NewFormat)
+            Case BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable)
                 If m_UC.m_Machine.DMCName = "" Then Exit Sub
                 bDMC = True
                 XCoord = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("X")
@@ -273,7 +273,7 @@ Partial Public Class CCUControl
         End Select
 
         If MsgBox(Globalizer.GetString("MoveStylusAsking"), MsgBoxStyle.YesNo, Globalizer.GetString("F3")) = MsgBoxResult.Yes Then
-            If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.NewFormat) Then MsgBox(Globalizer.GetString("StylusMovementCircularBlockWarning"), MsgBoxStyle.Information, Globalizer.GetString("Warning"))
+            If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then MsgBox(Globalizer.GetString("StylusMovementCircularBlockWarning"), MsgBoxStyle.Information, Globalizer.GetString("Warning"))
 
             ' Only the exact value "mm" picks the metric form. Any other unit value, including
             ' empty, uses the inches form.

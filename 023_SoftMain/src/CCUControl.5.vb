@@ -178,7 +178,7 @@ Partial Public Class CCUControl
 
                         Case Keys.P
                             If m_ApplicationParameters.AdminMode Then
-                                If m_UC.m_Machine.CUGeneration = CUGeneration.vVirtual Then
+                                If m_UC.m_Machine.CUGeneration = CUGeneration.YAXIS Then
                                     mnuPause.PerformClick()
                                 End If
                             End If
@@ -212,7 +212,7 @@ Partial Public Class CCUControl
 
                         Case Keys.D
                             'Debug file
-                            If m_UC.m_Machine.Connected AndAlso m_ApplicationParameters.SoftwareVersion >= 2.1 Then
+                            If m_UC.m_Machine.Connected AndAlso m_ApplicationParameters.OldT500WVersion >= 2.1 Then
                                 If m_UC.m_CommunicationPort.ConfigureDebugFile() Then
                                 Else
                                 End If
@@ -239,7 +239,7 @@ Partial Public Class CCUControl
                             Select Case m_UC.m_Machine.CUGeneration
                                 ' These generations use MarkingFileControl. vVirtual below uses
                                 ' CurrentMarkingFileControl.
-                                Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+                                Case CUGeneration.V3, CUGeneration.UC5G, CUGeneration.UC4G
                                     Select Case e.KeyCode
                                         Case Keys.F3
                                             ' The next block control is selected first. The
@@ -315,7 +315,7 @@ Partial Public Class CCUControl
                                             MarkingFileControl.SelectNext()
 
                                     End Select
-                                Case CUGeneration.vVirtual
+                                Case CUGeneration.YAXIS
 
                                     Select Case e.KeyCode
 
@@ -487,7 +487,7 @@ Partial Public Class CCUControl
     ' Keyboard events (detection of the key code and analysing them)
     Public Sub CCUControl_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+            Case CUGeneration.V3, CUGeneration.UC5G, CUGeneration.UC4G
 
                 Select Case e.KeyCode
                     Case Keys.ShiftKey, Keys.ControlKey, Keys.Menu
@@ -498,7 +498,7 @@ Partial Public Class CCUControl
                 End Select
 
 
-            Case CUGeneration.vVirtual
+            Case CUGeneration.YAXIS
                 Select Case e.KeyCode
                     Case Keys.Alt
                         'prevent from launching several times the shortcuts when the key is depressed
@@ -523,7 +523,7 @@ Partial Public Class CCUControl
         End If
 
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+            Case CUGeneration.V3, CUGeneration.UC5G, CUGeneration.UC4G
                 Select Case e.KeyCode
                     Case Keys.ControlKey
                         ' Holding a key repeats KeyDown. Keeping the last modifier in
@@ -559,7 +559,7 @@ Partial Public Class CCUControl
                     Case Else
                 End Select
 
-            Case CUGeneration.vVirtual
+            Case CUGeneration.YAXIS
 
                 Select Case e.KeyCode
                     ' Keys.Enter and Keys.Return have the same value.
@@ -593,9 +593,9 @@ Partial Public Class CCUControl
 
     Private Sub GetAvailableLanguages()
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima
+            Case CUGeneration.V3, CUGeneration.UC5G
 
-            Case CUGeneration.Ultima4G
+            Case CUGeneration.UC4G
                 'Get languages on UC4G
                 For index As Integer = 0 To 3
 
@@ -604,7 +604,7 @@ Partial Public Class CCUControl
                 'Check the current language
                 mnuLng(m_UC.m_Machine.ActualUC4GLanguageIndex).Checked = True
 
-            Case CUGeneration.vVirtual
+            Case CUGeneration.YAXIS
 
         End Select
 

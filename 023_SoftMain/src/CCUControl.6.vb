@@ -76,10 +76,10 @@ Partial Public Class CCUControl
             ' culture unchanged.
             If strLanguage = "" Then
                 Select Case m_UC.m_Machine.CUGeneration
-                    Case CUGeneration.CU4G, CUGeneration.CU2G, CUGeneration.CU3G
+                    Case CUGeneration.UC4G, CUGeneration.UC200, CUGeneration.UC201
                         ' True lets the user's regional overrides apply to the new UI culture.
                         Thread.CurrentThread.CurrentUICulture = New CultureInfo(Thread.CurrentThread.CurrentCulture.LCID, True) 'Suite à revoir
-                    Case CUGeneration.CU5G
+                    Case CUGeneration.UC5G
                         ' The machine language list is indexed by ActualUC4GLanguageIndex, so that
                         ' index must be within the list.
                         Thread.CurrentThread.CurrentUICulture = New CultureInfo(GetCulture(m_UC.m_Machine.Languages(m_UC.m_Machine.ActualUC4GLanguageIndex)))
@@ -232,7 +232,7 @@ Partial Public Class CCUControl
         ' Fixed text, identical in every language.
         mnuOldMarkingFileConversion.Text = ".200/.201 => RENRENIA"
         ' The label depends only on SoftwareVersion and is not translated.
-        mnuLogoEditor.Text = IIf(m_ApplicationParameters.SoftwareVersion >= 2.1, "LO3 Converter", "LOGO_Editor")
+        mnuLogoEditor.Text = IIf(m_ApplicationParameters.OldT500WVersion >= 2.1, "LO3 Converter", "LOGO_Editor")
         mnuPO3Viewer.Text = Globalizer.GetString("mnuPO3Viewer")
         mnuAbout.Text = Globalizer.GetString("mnuAbout")
         mnuSystemInformations.Text = Globalizer.GetString("mnuSystemInformations")
@@ -276,7 +276,7 @@ Partial Public Class CCUControl
 
         ' The About tab is refilled only for a virtual CU above version 2.03. The first control of
         ' tab 0 must then be a UCAbout, or the cast throws InvalidCastException.
-        If m_UC.bVirtualCU AndAlso m_ApplicationParameters.SoftwareVersion > 2.03 Then
+        If m_UC.bVirtualCU AndAlso m_ApplicationParameters.OldT500WVersion > 2.03 Then
             CType(DataTabControl.TabPages(0).Controls(0), UCConfiguration.UCAbout).FillInterface()
         End If
         ' The loop starts at 1, so with a single tab page it does not run. Each pass casts the Tag

@@ -157,7 +157,7 @@ Partial Public Class CCUControl
             mnuPreview.Enabled = (iSelectedFile <> -1) AndAlso (Not m_UC.m_Machine.AutonomousModeActive)
 
             ' For example, SoftwareVersion 2.0 hides RENRENIA and 2.1 shows it.
-            mnuRENRENIA.Visible = (m_ApplicationParameters.SoftwareVersion >= 2.1)
+            mnuRENRENIA.Visible = (m_ApplicationParameters.OldT500WVersion >= 2.1)
             mnuRENRENIA.Enabled = (iSelectedFile <> -1)
 
             mnuDataFilePath.Enabled = m_ApplicationParameters.AdminMode
@@ -380,12 +380,12 @@ Partial Public Class CCUControl
             If m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" Then ' Obtanix - Animation
                 btnDatabase.Visible = m_ApplicationParameters.AdminMode
                 ' For example, SoftwareVersion 1.46 hides the log button and 1.47 shows it.
-                btnLog.Visible = (m_ApplicationParameters.SoftwareVersion > 1.46) AndAlso m_ApplicationParameters.AdminMode
+                btnLog.Visible = (m_ApplicationParameters.OldT500WVersion > 1.46) AndAlso m_ApplicationParameters.AdminMode
                 btnPreferences.Visible = m_ApplicationParameters.AdminMode
                 btnConnectionTest.Visible = m_ApplicationParameters.AdminMode
             Else
                 btnDatabase.Visible = True
-                btnLog.Visible = (m_ApplicationParameters.SoftwareVersion > 1.46)
+                btnLog.Visible = (m_ApplicationParameters.OldT500WVersion > 1.46)
                 btnPreferences.Visible = True
                 btnConnectionTest.Visible = True
             End If

@@ -80,20 +80,20 @@ Partial Public Class CCUControl
             Me.tsslCommunicationParams.Visible = True
 
             Select Case Me.m_UC.m_Machine.CommType
-                Case CommType.SERIALPORT
+                Case CommType.RS232
                     Me.tsslCommunicationParams.Image = My.Resources.MainStatusbar.serialport
                     ' For serial links, CommParameters holds the port number, which is appended to
                     ' "COM".
                     Me.tsslCommunicationParams.Text = "COM" & Me.m_UC.m_Machine.CommParameters
-                Case CommType.ETHERNET
+                Case CommType.TcpIp
                     Me.tsslCommunicationParams.Image = My.Resources.MainStatusbar.ethernet
                     Me.tsslCommunicationParams.Text = Me.m_UC.m_Machine.CommParameters
             End Select
 
             ' Required minimum CPU version depends on the software version: 5.09 for software 2.01
             ' and below, 5.12 above that.
-            If (Me.m_ApplicationParameters.SoftwareVersion <= 2.01 AndAlso Me.m_UC.m_Machine.iVersion < 5.09F) _
-            OrElse (Me.m_ApplicationParameters.SoftwareVersion > 2.01 AndAlso Me.m_UC.m_Machine.iVersion < 5.12F) Then
+            If (Me.m_ApplicationParameters.OldT500WVersion <= 2.01 AndAlso Me.m_UC.m_Machine.iVersion < 5.09F) _
+            OrElse (Me.m_ApplicationParameters.OldT500WVersion > 2.01 AndAlso Me.m_UC.m_Machine.iVersion < 5.12F) Then
                 'ReserveDataFlash Function
                 If Me.m_UC.m_Machine.iVersion = 0 Then
                     Me.tsslCPUVersion.ToolTipText = Globalizer.GetString("CUResetDefault")
@@ -117,7 +117,7 @@ Partial Public Class CCUControl
             Me.DataTabControl.TabPages(0).BackColor = System.Drawing.Color.Gray
             ' Software above 2.03 shows the about control on the welcome tab; older versions show
             ' a large label with the machine name.
-            If Me.m_ApplicationParameters.SoftwareVersion > 2.03 Then
+            If Me.m_ApplicationParameters.OldT500WVersion > 2.03 Then
                 Me.DataTabControl.TabPages(0).Controls.Add(New UCConfiguration.UCAbout(Me.m_UC, Me.m_ApplicationParameters))
             Else
                 Dim objMachineLbl As New Label
@@ -429,7 +429,7 @@ Partial Public Class CCUControl
         Return True
     End Function
 
-    Public Sub StandardMarking(Optional ByVal eSimulation As SimulationEnum = SimulationEnum.niProduction, Optional ByVal bProduction As Boolean = False)
+    Public Sub StandardMarking(Optional ByVal eSimulation As SimulationEnum = SimulationEnum.No, Optional ByVal bProduction As Boolean = False)
 
         If Not CheckCCUIsInSlaveMode() Then Exit Sub
 
@@ -579,7 +579,7 @@ Partial Public Class CCUControl
 
         'Charger les informations de la database
         If m_UC.LoadDatabaseInformations(colDtrFilesInformations(iSelectedFile)("DatabaseProfile")) Then
-            If m_UC.DatabaseInformation("DatabaseProvider") = DatabaseProviderEnum.TEXTFILE Then
+            If m_UC.DatabaseInformation("DatabaseProvider") = DatabaseProviderEnum.Text Then
 
                 ' For text-file databases the source is a folder prefix joined to the table name
                 ' plus ".txt"; for other providers the source is the file itself.
@@ -589,7 +589,7 @@ Partial Public Class CCUControl
                     ' keys-used table is loaded only in single-key mode.
                     If Convert.ToString(Me.m_UC.DatabaseInformation("DatabaseTable")) <> "" Then
 
-                        If m_UC.DatabaseInformation("DatabaseMode") = DatabaseMode.SINGLE_KEY_MODE Then
+                        If m_UC.DatabaseInformation("DatabaseMode") = DatabaseMode.Conditional Then
 
                             'initialisation des keys utilisées
                             tbKeysUsed.Clear()
@@ -613,7 +613,7 @@ Partial Public Class CCUControl
                 If IO.File.Exists(m_UC.DatabaseInformation("DatabaseSource")) Then
                     If Convert.ToString(Me.m_UC.DatabaseInformation("DatabaseTable")) <> "" Then
 
-                        If m_UC.DatabaseInformation("DatabaseMode") = DatabaseMode.SINGLE_KEY_MODE Then
+                        If m_UC.DatabaseInformation("DatabaseMode") = DatabaseMode.Conditional Then
 
                             'initialisation des keys utilisées
                             tbKeysUsed.Clear()

@@ -103,7 +103,7 @@ Public Class frm200ToRENRENIA
                     Loop While ChangeName
                 End If
 
-                m_UC5G.m_Mode = RENRENIAWritingMode.Normal
+                m_UC5G.m_Mode = RENRENIAWritingMode.Compact
                 ErrorsToReturn = m_UC5G.ConvertToTextFileFormat(MyDataRowFiles, MyTableBlocks, MyTableCounters, MyTableVariables, String.Concat(MyFolderSelectionDialog.SelectedPath, "\", FileName, ".renrenia"), False, False, -1)
                 ' Nothing means the file converted without errors.
                 If ErrorsToReturn IsNot Nothing Then

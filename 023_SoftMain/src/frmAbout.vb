@@ -22,7 +22,7 @@ Partial Public Class frmAbout
 
         ' Fixed format shows two decimals, so version 2 becomes "Version 2.00", with " beta" added
         ' when flagged.
-        lblSoftwareVersion.Text = "Version " & Format(pApplicationParams.SoftwareVersion, "Fixed") & IIf(pApplicationParams.bBetaVersion, " beta", "")
+        lblSoftwareVersion.Text = "Version " & Format(pApplicationParams.OldT500WVersion, "Fixed") & IIf(pApplicationParams.bBetaVersion, " beta", "")
 
         lblCopyright.Text &= Now.Year.ToString
         lblCopyright.ForeColor = Color.Gray

@@ -301,11 +301,11 @@ RefreshList:
             If Not Me.CCUControl(m_iCurrentCCU) Is Nothing Then
                 If m_ApplicationParameters.bBetaVersion Then
                     ' Format "Fixed" gives two decimals, so version 2.1 shows as "v2.10".
-                    strTitle = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.SoftwareVersion, "Fixed") _
+                    strTitle = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.OldT500WVersion, "Fixed") _
                         & " beta " & m_ApplicationParameters.SpecName.ToUpper _
                         & " [" & m_ApplicationParameters.ConnectedUserName & "] - " & Me.CCUControl(m_iCurrentCCU).m_UC.m_Machine.Name
                 Else
-                    strTitle = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.SoftwareVersion, "Fixed") _
+                    strTitle = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.OldT500WVersion, "Fixed") _
                         & " " & m_ApplicationParameters.SpecName.ToUpper _
                         & " [" & m_ApplicationParameters.ConnectedUserName & "] - " & Me.CCUControl(m_iCurrentCCU).m_UC.m_Machine.Name
                 End If
@@ -349,7 +349,7 @@ RefreshList:
     Private Sub ForceVirtualCUChoice(Optional ByVal bRetry As Boolean = True, Optional ByVal strMessage As String = "")
         Dim objUC As UCTranslation.Uc
 
-        If m_ApplicationParameters.SoftwareVersion <= 2.03 Then
+        If m_ApplicationParameters.OldT500WVersion <= 2.03 Then
             Dim frmSoft As New VirtualCU.frmMachine(Me.m_ApplicationParameters, bRetry)
             Dim ts As UCTranslation.GenericUC
             frmSoft.Message = strMessage
@@ -480,7 +480,7 @@ TheEnd:
 
     Public Sub AddVirtualCU()
         Dim objUC As UCTranslation.Uc
-        If m_ApplicationParameters.SoftwareVersion < 2.1 Then
+        If m_ApplicationParameters.OldT500WVersion < 2.1 Then
             Dim frmSoft As New VirtualCU.frmMachine(Me.m_ApplicationParameters, False)
             Dim ts As UCTranslation.GenericUC
             frmSoft.Message = ""

@@ -36,29 +36,29 @@ Partial Public Class frmMain
         End Select
 
         If VMaint Then
-            m_ApplicationParameters.SoftwareVersion = 2.01
+            m_ApplicationParameters.OldT500WVersion = 2.01
         Else
             Select Case m_ApplicationParameters.SpecName
                 Case "ZALNOLIA MARKSN"
-                    m_ApplicationParameters.SoftwareVersion = 2.03
+                    m_ApplicationParameters.OldT500WVersion = 2.03
                 Case Else
-                    m_ApplicationParameters.SoftwareVersion = 3.01
+                    m_ApplicationParameters.OldT500WVersion = 3.01
             End Select
         End If
 
-        m_ApplicationParameters.bBetaVersion = IIf(m_ApplicationParameters.SoftwareVersion <= 3.01, False, True)
+        m_ApplicationParameters.bBetaVersion = IIf(m_ApplicationParameters.OldT500WVersion <= 3.01, False, True)
         m_ApplicationParameters.NewBlockTextInput = IIf(m_ApplicationParameters.SpecName = "GALTATO D13186", False, True)
         m_ApplicationParameters.RightToLeftWritingLanguage = False
 
         m_ApplicationParameters.AutomaticallyLaunchMarking = (m_ApplicationParameters.SpecName = "EDL Impacts")
         m_ApplicationParameters.MarkingDataInputAvalaible = True
 
-        m_ApplicationParameters.SaveOnlyOnModifications = (m_ApplicationParameters.SoftwareVersion > 2.0 OrElse m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" OrElse m_ApplicationParameters.SpecName = "WELVEDEX YT605661")
+        m_ApplicationParameters.SaveOnlyOnModifications = (m_ApplicationParameters.OldT500WVersion > 2.0 OrElse m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" OrElse m_ApplicationParameters.SpecName = "WELVEDEX YT605661")
 
         'Splashscreen
-        Me.Text = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.SoftwareVersion, "Fixed")
+        Me.Text = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.OldT500WVersion, "Fixed")
         Dim frmSplash As New frmSplashScreen
-        frmSplash.lblSoftwareNameVersion.Text = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.SoftwareVersion, "Fixed") & IIf(m_ApplicationParameters.bBetaVersion, " beta", "")
+        frmSplash.lblSoftwareNameVersion.Text = m_ApplicationParameters.SoftwareName & " v" & Format(m_ApplicationParameters.OldT500WVersion, "Fixed") & IIf(m_ApplicationParameters.bBetaVersion, " beta", "")
 
         Select Case m_ApplicationParameters.SoftwareName
             Case "T500W"
@@ -79,7 +79,7 @@ Partial Public Class frmMain
             Case "TABW8", "IXVITOR Preview Logos"
                 m_ApplicationParameters.DemoMode = False
             Case Else
-                If m_ApplicationParameters.SoftwareVersion < 3 Then
+                If m_ApplicationParameters.OldT500WVersion < 3 Then
                     'Pour compatibilite lancer sans dongle On force le mode demo
                     m_ApplicationParameters.DemoMode = True
 
@@ -203,7 +203,7 @@ Partial Public Class frmMain
         ReadOperatorAccess()
         ReadDatabaseProfiles()
         ReadRecentFiles()
-        If m_ApplicationParameters.SoftwareVersion > 1.46 Then
+        If m_ApplicationParameters.OldT500WVersion > 1.46 Then
             ReadLogFileConfiguration()
         End If
         ReadProductionModeConfiguration()
@@ -235,7 +235,7 @@ Partial Public Class frmMain
 
         End Select
 
-        If m_ApplicationParameters.SoftwareVersion > 2.01 OrElse m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" OrElse m_ApplicationParameters.SpecName = "YT509170 / YT641978" Then
+        If m_ApplicationParameters.OldT500WVersion > 2.01 OrElse m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" OrElse m_ApplicationParameters.SpecName = "YT509170 / YT641978" Then
             m_ApplicationParameters.DataPath = Application.StartupPath & "\Common\"
         End If
 
@@ -380,9 +380,9 @@ Partial Public Class frmMain
         bClosing = True
 
         If m_ApplicationParameters.SpecName = "SELDELIO YT439537" Then
-            WriteSeldelioModeIni(CType(IIf(CCUControl(m_iCurrentCCU).mnuSeldelioManualMode.Checked, CommonStructure.Seldelio_YT439537.SeldelioMode.SELDELIO_MANUAL_MODE, _
-                                             IIf(CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked, CommonStructure.Seldelio_YT439537.SeldelioMode.SELDELIO_DATABASE_MODE, _
-                                                 CommonStructure.Seldelio_YT439537.SeldelioMode.SELDELIO_FOLDERSCANNING_MODE)), CommonStructure.Seldelio_YT439537.SeldelioMode))
+            WriteSeldelioModeIni(CType(IIf(CCUControl(m_iCurrentCCU).mnuSeldelioManualMode.Checked, CommonStructure.Seldelio_YT439537.SeldelioMode.Manual, _
+                                             IIf(CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked, CommonStructure.Seldelio_YT439537.SeldelioMode.ODBC, _
+                                                 CommonStructure.Seldelio_YT439537.SeldelioMode.StandardT500W)), CommonStructure.Seldelio_YT439537.SeldelioMode))
         End If
 
 

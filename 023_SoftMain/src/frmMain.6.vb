@@ -40,7 +40,7 @@ Partial Public Class frmMain
             ' IIf is a function, so both branches are always evaluated and the registry value
             ' is read even when the hard-coded spec name matches. The result comes back as
             ' Object and is converted on assignment.
-            m_ApplicationParameters.ProductionMode.iSelectionMode = IIf(m_ApplicationParameters.SpecName = "WELVEDEX YT605661", CommonStructure.SelectionModeEnum.Autonum, CommonStructure.RegEdit.keyProduction.GetValue("SelectionMode", 5))
+            m_ApplicationParameters.ProductionMode.iSelectionMode = IIf(m_ApplicationParameters.SpecName = "WELVEDEX YT605661", CommonStructure.SelectionModeEnum.ASCII, CommonStructure.RegEdit.keyProduction.GetValue("SelectionMode", 5))
             m_ApplicationParameters.ProductionMode.strMarkingFilesFolder = CommonStructure.RegEdit.keyProduction.GetValue("MarkingFilesFolder", "C:\")
             m_ApplicationParameters.ProductionMode.bAutomaticallyLaunchOpenedMarkingFile = CommonStructure.RegEdit.keyProduction.GetValue("AutomaticallyLaunchOpenedMarkingFile", IIf(m_ApplicationParameters.SpecName = "WELVEDEX YT605661", True, False))
             m_ApplicationParameters.ProductionMode.bAutomaticallySaveMarkingFileOnClosing = CommonStructure.RegEdit.keyProduction.GetValue("AutomaticallySaveMarkingFileOnClosing", False)

@@ -536,7 +536,7 @@ Partial Public Class frmMain
             ' An empty file gives 0 here, and a non-numeric line throws. A number matching no mode
             ' leaves all three mode items unchecked.
             nSeldelioMode = CType(CInt(frSeldelioModeFile.ReadLine), CommonStructure.Seldelio_YT439537.SeldelioMode)
-            CCUControl(m_iCurrentCCU).mnuSeldelioStandardT500W.Checked = (nSeldelioMode = CommonStructure.Seldelio_YT439537.SeldelioMode.Standard)
+            CCUControl(m_iCurrentCCU).mnuSeldelioStandardT500W.Checked = (nSeldelioMode = CommonStructure.Seldelio_YT439537.SeldelioMode.StandardT500W)
             CCUControl(m_iCurrentCCU).mnuSeldelioManualMode.Checked = (nSeldelioMode = CommonStructure.Seldelio_YT439537.SeldelioMode.Manual)
             CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked = (nSeldelioMode = CommonStructure.Seldelio_YT439537.SeldelioMode.ODBC)
             CCUControl(m_iCurrentCCU).SeldelioMode = nSeldelioMode

@@ -318,7 +318,7 @@ Partial Public Class frmMain
                                 UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
                                 UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.Technifor
+                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
                             UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
@@ -387,7 +387,7 @@ Partial Public Class frmMain
                             UC(UCLanguage).m_Machine.Connected = True
 
                             UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
-                            UC(UCLanguage).m_Machine.CommType = CommType.Ethernet
+                            UC(UCLanguage).m_Machine.CommType = CommType.TcpIp
                             ' Stored as "ip,port".
                             UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & CStr(m_ApplicationParameters.EthernetConnections(i).Port)
 
@@ -397,7 +397,7 @@ Partial Public Class frmMain
                                 UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
                                 UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.Technifor
+                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
                             UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
