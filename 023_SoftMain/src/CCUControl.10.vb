@@ -332,7 +332,7 @@ Partial Public Class CCUControl
                     With m_ApplicationParameters.ProductionMode
                         ' The marking file name is the selected field value with ".renrenia" appended.
                         ' For example, the value P100 gives P100.renrenia.
-                        produit = .strFolderScanningASCIIData.Item(.iFolderASCIIMarkingFileNameFieldIndex) & ".renrenia"
+                        produit = .strFolderScanningASCIIData(.iFolderASCIIMarkingFileNameFieldIndex) & ".renrenia"
 
                         If File.Exists(.strMarkingFilesFolder & "\" & produit) Then
                             OpenSpecificStartFile(.strMarkingFilesFolder & "\" & produit)

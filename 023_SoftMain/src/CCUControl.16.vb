@@ -260,7 +260,7 @@ Partial Public Class CCUControl
                     For i As Integer = 0 To CurrentMarkingFileControl.tbBlock.Rows.Count - 1
                         arBlocks.Add(i)
                     Next
-                Case MarkingFile.frmBulkModifications.ModificationsOnEnum.Current
+                Case MarkingFile.frmBulkModifications.ModificationsOnEnum.Selected
                     ' iBlockPosition is used directly as a row index, so it is 0-based.
                     arBlocks.Add(CurrentMarkingFileControl.FileStatus.iBlockPosition)
                 Case MarkingFile.frmBulkModifications.ModificationsOnEnum.Range
@@ -302,9 +302,9 @@ Partial Public Class CCUControl
             Dim iRowIndex As Integer
             For Each iRowIndex In arBlocks
                 'MODIFY THE WHOLE FILE BECAUSE THE OLD LABELS CAN BE RETAINED
-                If frm.Font <> CommonDialogItems.DefinedFonts.None Then
-                    ' Font is written only when a real font was picked; None leaves each block's
-                    ' font unchanged.
+                If frm.ModifyFont Then
+                    ' Font is written only when its box is ticked; otherwise each block keeps its
+                    ' font.
                     CurrentMarkingFileControl.tbBlock.Rows(iRowIndex).Item("FONT") = frm.Font
                 End If
                 If frm.ModifyHeight Then

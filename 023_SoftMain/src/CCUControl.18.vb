@@ -263,11 +263,11 @@ Partial Public Class CCUControl
 
     Private Sub mnuObtanixExchangeFolderPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixExchangeFolderPath.Click
         ' DirectCast throws if the control is not hosted on frmMain.
-        DirectCast(Me.ParentForm, SoftMain.frmMain).SetWoordwardExchangeFolderPath()
+        DirectCast(Me.ParentForm, SoftMain.frmMain).SetZalrinoExchangeFolderPath()
     End Sub
 
     Private Sub mnuObtanixScanPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixScanPassword.Click
-        DirectCast(Me.ParentForm, SoftMain.frmMain).SetWoordwardScanPassword()
+        DirectCast(Me.ParentForm, SoftMain.frmMain).SetZalrinoScanPassword()
     End Sub
 
     Private Sub mnuObtanixClearMarkingFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixClearMarkingFiles.Click

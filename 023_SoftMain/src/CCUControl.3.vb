@@ -348,7 +348,7 @@ Partial Public Class CCUControl
                     tbTempVariables = m_UC.tbVariables.Copy
                     If m_ApplicationParameters.SpecName = "BRARITIA YT731256" Then
                         UC_1.Cn21xSp = True
-                        UC_1.bSpeBRARITIABusAnnonay = True
+                        UC_1.Cn21xSp = True
                     End If
                     UC_1.ConvertToDatabaseFormat(OpenedFileName, TmpDataRow, tbTempBlocks, tbTempCounters, tbTempVariables)
 

@@ -224,9 +224,9 @@ Partial Public Class CCUControl
         btnObtanixGlobalSimul.Visible = mnuObtanix.Visible AndAlso Not m_ApplicationParameters.AdminMode
         btnObtanixGlobalSimul.Enabled = (iSelectedFile <> -1)
         btnObtanixGlobalSimul.ToolTipText = "Global simulation"
-        btnWoordwardSimplifiedSimul.Visible = mnuObtanix.Visible AndAlso Not m_ApplicationParameters.AdminMode
-        btnWoordwardSimplifiedSimul.Enabled = (iSelectedFile <> -1)
-        btnWoordwardSimplifiedSimul.ToolTipText = "Simplified simulation"
+        btnZalrinoSimplifiedSimul.Visible = mnuObtanix.Visible AndAlso Not m_ApplicationParameters.AdminMode
+        btnZalrinoSimplifiedSimul.Enabled = (iSelectedFile <> -1)
+        btnZalrinoSimplifiedSimul.ToolTipText = "Simplified simulation"
 
         tssObtanix2.Visible = mnuObtanix.Visible AndAlso Not m_ApplicationParameters.AdminMode
         ' Obtanix - Animation end

@@ -39,4 +39,12 @@ Partial Public Class CCUControl
         Public Actual As Integer
         Public bSimulation As Boolean
     End Structure
+
+    ''' <summary>
+    ''' Image shown on the tab of the file being marked.
+    ''' </summary>
+    Public Enum MarkingFaceEnum
+        Marking
+        Paused
+    End Enum
 End Class

@@ -143,4 +143,58 @@ Partial Public Class CCUControl
 
 #End Region
 
+#Region "Construction"
+
+    ''' <summary>
+    ''' One control per machine: oUC drives the machine, tab 0 is its welcome page and the
+    ''' marking files open in the tabs after it.
+    ''' </summary>
+    Public Sub New(ByVal oUC As UCTranslation.Uc, ByVal oApplicationParameters As CommonStructure.ApplicationParameters, ByVal oMainForm As frmMain)
+        MyBase.New()
+        InitializeComponent()
+
+        m_UC = oUC
+        m_ApplicationParameters = oApplicationParameters
+        Globalizer = New NorteDor.CGlobalize
+        Resources = New System.Resources.ResourceManager("NorteDor.T500WStrings", System.Reflection.Assembly.Load("NorteDor"))
+        MyDataBase = New Database.CDatabase(Database.CDatabase.DatabaseConnections(""))
+
+        colTbFilesBlocks = New BlocksDataTablesCollection
+        colTbFilesBlocksSave = New BlocksDataTablesCollection
+        colTbFilesCounters = New BlocksDataTablesCollection
+        colTbFilesVariables = New BlocksDataTablesCollection
+        colDtrFilesInformations = New FilesInformationsDataRowsCollection
+        iSelectedFile = -1
+
+        DataTabControl.TabPages.Add(m_UC.m_Machine.Name)
+    End Sub
+
+    ''' <summary>
+    ''' The marking file control of the selected tab (its Tag), or Nothing on the welcome tab.
+    ''' </summary>
+    Public ReadOnly Property CurrentMarkingFileControl() As MarkingFile.MarkingFile
+        Get
+            If DataTabControl.SelectedTab Is Nothing Then Return Nothing
+            Return TryCast(DataTabControl.SelectedTab.Tag, MarkingFile.MarkingFile)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Production needs a connected machine that is not marking, outside demo mode. The
+    ''' semi-automated (PO and free selection) and integrated batch modes read records from a
+    ''' table, so they need the Access or Excel selection mode.
+    ''' </summary>
+    Public Sub RefreshProductionMenu()
+        Dim bProduction As Boolean = m_UC.m_Machine.Connected AndAlso Not m_bCCUMarking AndAlso Not m_ApplicationParameters.DemoMode
+        Dim bTable As Boolean = (m_ApplicationParameters.ProductionMode.iSelectionMode = SelectionModeEnum.Access) OrElse (m_ApplicationParameters.ProductionMode.iSelectionMode = SelectionModeEnum.Excel)
+
+        mnuUnitModeProduction.Enabled = bProduction
+        mnuBatchModeProduction.Enabled = bProduction
+        mnuProductionIntegratedBatch.Enabled = bProduction AndAlso bTable
+        mnuSemiAutomatedProduction.Enabled = bProduction AndAlso bTable
+        mnuProductionMarkingFiles.Enabled = bProduction AndAlso (m_ApplicationParameters.ProductionMode.strMarkingFilesPathList IsNot Nothing AndAlso m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.Length <> 0 AndAlso m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(0) <> "")
+    End Sub
+
+#End Region
+
 End Class

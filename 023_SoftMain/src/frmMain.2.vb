@@ -47,7 +47,7 @@ Partial Public Class frmMain
             bPasswordForOperators = False
             If Not bShowInterface Then
                 Select Case m_ApplicationParameters.StartupAccessMode
-                    Case TorroZa.EmptyPasswordStartingConfiguration.Last
+                    Case CommonStructure.StartupAccessModeEnum.Last
                         If Not m_ApplicationParameters.AccessParameters.LastAccessAdmin Then
                             m_ApplicationParameters.AdminMode = False
                             If m_ApplicationParameters.AccessParameters.PasswordForOperators Then
@@ -63,9 +63,9 @@ Partial Public Class frmMain
                         Else
                             m_ApplicationParameters.AdminMode = True
                         End If
-                    Case TorroZa.EmptyPasswordStartingConfiguration.Admin
+                    Case CommonStructure.StartupAccessModeEnum.Admin
                         m_ApplicationParameters.AdminMode = True
-                    Case TorroZa.EmptyPasswordStartingConfiguration.Operateur
+                    Case CommonStructure.StartupAccessModeEnum.[Operator]
                         m_ApplicationParameters.AdminMode = False
                         If m_ApplicationParameters.AccessParameters.PasswordForOperators Then
                             bShowInterface = True

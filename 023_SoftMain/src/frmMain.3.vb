@@ -221,7 +221,7 @@ Partial Public Class frmMain
 
     Public Sub AdminPasswordSetting()
 
-        Dim fAdminPassword As New frmAdminPassword(m_ApplicationParameters)
+        Dim fAdminPassword As New TorroZa.frmAdminPassword(m_ApplicationParameters)
 
         ' The password is reread only when the dialog is confirmed with OK.
         If fAdminPassword.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then

@@ -432,6 +432,36 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Creates the four PS5000 entries when missing. Existing entries are never changed or deleted.
     ''' </summary>
+    ''' <summary>
+    ''' Registers the XF, SV and MR machines that are not yet in the machines key, with their
+    ''' travel (mm), stylus kind (EM) and the fonts and logos they mark.
+    ''' </summary>
+    Private Sub GetTechniforMachines()
+        Dim keyMachine As RegistryKey
+        Dim Machines() As String = CommonStructure.RegEdit.keyMachines.GetSubKeyNames
+        Dim TechniforMachines(,) As Object = { _
+            {"XF510Cm", 50, 20, True, "0,1,2,3,4,5,6,7,8,9,10", "6"}, {"XF510Cp", 50, 20, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, _
+            {"XF510Cr", 40, 50, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, {"XF510Dm", 200, 80, True, "0,1,2,3,4,5,6,7,8,9,10", "6"}, _
+            {"XF510Dp", 200, 80, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, {"XF510Dr", 160, 50, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, _
+            {"XF510Sm", 100, 80, True, "0,1,2,3,4,5,6,7,8,9,10", "6"}, {"XF510Sp", 100, 80, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, _
+            {"XF510Sr", 80, 50, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, {"XF530m", 200, 50, True, "0,1,2,3,4,5,6,7,8,9,10", "6"}, _
+            {"XF530p", 200, 50, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, {"SV510", 120, 40, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, _
+            {"XF500m", 100, 120, True, "1,3,8,9,10", "6"}, {"XF500p", 100, 120, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, _
+            {"XF520Cp", 50, 20, False, "0,1,2,3,4,5,6,7,8,9,10", "0,1,3,6"}, {"XF520Cm", 50, 20, True, "1,3,8,9,10", "6"}, _
+            {"XF500Zm", 100, 120, True, "1,3,8,9,10", "6"}, {"MR7000", 100, 120, True, "1,3,8,9,10", "6"}}
+
+        For i As Integer = 0 To TechniforMachines.GetUpperBound(0)
+            If Array.IndexOf(Machines, TechniforMachines(i, 0)) = -1 Then
+                keyMachine = CommonStructure.RegEdit.keyMachines.CreateSubKey(CStr(TechniforMachines(i, 0)))
+                keyMachine.SetValue("XPath", TechniforMachines(i, 1))
+                keyMachine.SetValue("YPath", TechniforMachines(i, 2))
+                keyMachine.SetValue("EM", TechniforMachines(i, 3))
+                keyMachine.SetValue("Fonts", TechniforMachines(i, 4))
+                keyMachine.SetValue("Logos", TechniforMachines(i, 5))
+            End If
+        Next
+    End Sub
+
     Private Sub GetBelnovelMachines()
         Dim keyMachine As RegistryKey
         Dim Machines() As String
@@ -564,7 +594,7 @@ Partial Public Class frmMain
     ''' see it. CCUControl must not be Nothing here.
     ''' </summary>
     Public Sub SetZalrinoExchangeFolderPath()
-        Dim frm As New frmExchangeFolderPath
+        Dim frm As New TorroZa.frmPriderioExchangeFolder
 
         frm.Path = m_ApplicationParameters.ObtanixYT612906.ExchangeFolderPath
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then

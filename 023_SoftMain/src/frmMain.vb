@@ -292,7 +292,9 @@ Partial Public Class frmMain
 
 
                         '1ere partie
-                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UC(UCLanguage), m_ApplicationParameters, "mm", "", 100)
+                        Dim UCFound As UCTranslation.UnitController = Nothing
+                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
+                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
 
 
                         ' UC(UCLanguage) is read back after the translation object is built. A
@@ -377,7 +379,9 @@ Partial Public Class frmMain
 
 
                         '1ere partie
-                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UC(UCLanguage), m_ApplicationParameters, "mm", "", 100)
+                        Dim UCFound As UCTranslation.UnitController = Nothing
+                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
+                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
 
 
                         If Not UC(UCLanguage) Is Nothing AndAlso Not UC(UCLanguage).m_Machine.ResetDefault Then

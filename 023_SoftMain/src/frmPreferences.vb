@@ -189,11 +189,11 @@ Public Class frmPreferences
         ' The list holds the subkey names of the machines key, and Sorted is set on this combo, so
         ' the order is alphabetical.
         cmbStartVirtualMachine.Items.AddRange(CommonStructure.RegEdit.keyMachines.GetSubKeyNames)
-        chkStartVirtualMachine.Checked = (m_ApplicationParameters.StartupVrtualMachine <> String.Empty AndAlso cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) <> ComboBox.NoMatches)
+        chkStartVirtualMachine.Checked = (m_ApplicationParameters.StartupVrtualMachine <> String.Empty AndAlso cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) <> ListBox.NoMatches)
         ' The saved machine counts only if it is non-empty and still a subkey. Otherwise the box
         ' is unchecked and the first name in sorted order is shown. Index 0 needs at least one
         ' machine subkey.
-        If m_ApplicationParameters.StartupVrtualMachine = String.Empty OrElse cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) = ComboBox.NoMatches Then
+        If m_ApplicationParameters.StartupVrtualMachine = String.Empty OrElse cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) = ListBox.NoMatches Then
             cmbStartVirtualMachine.SelectedIndex = 0
         Else
             cmbStartVirtualMachine.SelectedItem = m_ApplicationParameters.StartupVrtualMachine
