@@ -97,8 +97,11 @@ Public Enum CUGeneration
     CU_RS422
     CUGEN300
     CUGENERATIONXX0
-    V3
-    YAXIS
+    OHD
+    BSP
+    PC
+    Rainbow
+    MACHINE_MINIMARKPRO
     UC5
     UC10SC
     UC20
@@ -106,6 +109,7 @@ Public Enum CUGeneration
     CU4
     CU4MultiHeads
     CU7
+    vVirtual
 End Enum
 
 #End Region
@@ -128,6 +132,7 @@ Public Enum CommType
     USB = 2
     CAN = 3
     Bluetooth = 4
+    ModemType
 End Enum
 
 
