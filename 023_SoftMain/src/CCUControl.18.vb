@@ -426,7 +426,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub CCUControl_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Setting all three flags lets both wait loops in StartExchangeFolderScan exit.
         Me.bObtanixYT612906MarkingCompleted = True
         Me.bObtanixYT612906ScanStopped = True

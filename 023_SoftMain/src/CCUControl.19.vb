@@ -353,7 +353,7 @@ Partial Public Class CCUControl
         mnuMivazaStopperCycle.Visible = False
     End Sub
 
-    Private Sub mnuMivazaDossierFichiersPesees_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMivazaDossierFichiersPesees_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMivazaDossierFichiersPesees.Click
         'Configuration
         Dim frmConfigDossier As New TorroZa.frmMivazaDossierFichiersPesees
         frmConfigDossier.DossierFichiersPesees = m_ApplicationParameters.SNECMAYT686110.strDossierFichierPesee
@@ -366,7 +366,7 @@ Partial Public Class CCUControl
     ''' <summary>
     ''' The setup goes on only when the login does not leave admin mode on.
     ''' </summary>
-    Private Sub mnuSetupTeldatixProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSetupTeldatixProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetupTeldatixProcess.Click
         mnuLogin.PerformClick()
         If Not m_ApplicationParameters.AdminMode Then
             mnuCloseAll.PerformClick()
@@ -385,7 +385,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub btnTablet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTablet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTablet.Click
         ' Tablet mode is only offered with a real controller. Confirmation is asked only when more
         ' than one tab is open, but all files are closed either way.
         If Not m_UC.bVirtualCU Then

@@ -330,7 +330,7 @@ Partial Public Class CCUControl
 
 #Region "CHRONO Starting-Editing-Stopping"    'Chrono Handling -------------------------------------------------------------------'
 
-    Private Sub tmrChrono_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tmrChrono_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrChrono.Tick
         ChronoTick += 1
         ' Each tick adds one. The count is divided by 10 and then by 1.0634, so 100 ticks show
         ' "9.404 s". Ticks keep counting while the label is hidden.
@@ -340,7 +340,7 @@ Partial Public Class CCUControl
 
 #Region "Blinking buttons control "
 
-    Private Sub tmrBlink_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tmrBlink_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrBlink.Tick
 
     End Sub
 #End Region
@@ -349,7 +349,7 @@ Partial Public Class CCUControl
 
 #Region "Drag & Drop file opening control"
 
-    Private Sub DataTabControl_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub DataTabControl_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataTabControl.DragEnter
         'test if object dragged is a file
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             For Each sFiles As String In e.Data.GetData(DataFormats.FileDrop)
@@ -364,7 +364,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub DataTabControl_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataTabControl.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             For Each sFile As String In e.Data.GetData(DataFormats.FileDrop)
                 ' Every dropped path is opened. The extension is not checked again here.
@@ -377,7 +377,7 @@ Partial Public Class CCUControl
 
 #Region "Changing file page"
 
-    Private Sub DataTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataTabControl.SelectedIndexChanged
         ' This handler can run before m_UC is assigned, so it does nothing until then.
         If m_UC Is Nothing Then Exit Sub
         ' The page is recorded before any file switch so that the status can later be stored on

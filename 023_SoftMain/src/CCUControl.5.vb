@@ -62,8 +62,8 @@ Partial Public Class CCUControl
                 End If
 
                 ' The label-printing handler is attached only for these two exact spec names.
-                If (m_ApplicationParameters.SpecName = "ZALVIVO") OrElse (m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710") Then
-                    AddHandler MarkingFileControl.ZALVIVO_IncrementXDCPrintLabel, AddressOf IncrementXDCAndPrintLabels
+                If (m_ApplicationParameters.SpecName = "ZODIAC") OrElse (m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710") Then
+                    AddHandler MarkingFileControl.ZODIAC_IncrementXDCPrintLabel, AddressOf IncrementXDCAndPrintLabels
                 End If
 
                 MarkingFileControl.Dock = DockStyle.Fill
@@ -126,7 +126,7 @@ Partial Public Class CCUControl
     End Sub
 
     'Find the shortcut when insertion through DUT of a scanner
-    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DataTabControl.KeyUp
         If Not mnuPreview.Checked Then
             Select Case e.KeyCode
                 Case Keys.Alt, Keys.ControlKey, Keys.Menu
@@ -139,7 +139,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataTabControl.KeyDown
         Dim objResponse As MsgBoxResult
         Try
             With e
@@ -465,7 +465,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataTabControl.DoubleClick
 
         ' Double-click never closes tab 0.
         If m_ApplicationParameters.UseMouseSkillsOnTab AndAlso DataTabControl.SelectedIndex <> 0 AndAlso DataTabControl.Enabled Then
@@ -474,7 +474,7 @@ Partial Public Class CCUControl
 
     End Sub
     'EVENTS RELATIVES AU UC
-    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Ajout d'un eventHandler sur le marquage du CU
         AddHandler m_UC.CUMarking, AddressOf EventRaisedCUMarking
         'initialisation du chrono de référence
@@ -579,7 +579,7 @@ Partial Public Class CCUControl
 
     End Sub
 
-    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
         ' Double-click creates a new file only in admin mode with the tab control enabled.
         If m_ApplicationParameters.UseMouseSkillsOnTab AndAlso m_ApplicationParameters.AdminMode AndAlso DataTabControl.Enabled Then
             mnuNew.PerformClick()

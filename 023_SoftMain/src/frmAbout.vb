@@ -12,9 +12,9 @@ Partial Public Class frmAbout
 
         ' FromFile throws if the image is missing from the startup folder.
         If pApplicationParams.SoftwareName = "T500W" Then
-            pbLogo.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\splashscreen_qualavik.jpg")
+            pbLogo.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_qualavik.jpg"))
         Else
-            pbLogo.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\splashscreen_velsatra.jpg")
+            pbLogo.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_velsatra.jpg"))
         End If
         lblSoftwareName.Text = IIf(pApplicationParams.SoftwareName = "T500W", "QUALAVIK", "VELSATRA") & " " & pApplicationParams.SoftwareName
 

@@ -63,13 +63,13 @@ Partial Public Class frmMain
         Select Case m_ApplicationParameters.SoftwareName
             Case "T500W"
                 m_ApplicationParameters.MainColor = Color.FromArgb(45, 85, 150)
-                frmSplash.pbSplash.Image = Image.FromFile(Application.StartupPath & "\splashscreen_technifor.jpg")
+                frmSplash.pbSplash.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_technifor.jpg"))
             Case "PW05"
                 m_ApplicationParameters.MainColor = Color.FromArgb(0, 140, 170)
-                frmSplash.pbSplash.Image = Image.FromFile(Application.StartupPath & "\splashscreen_velsatra.jpg")
+                frmSplash.pbSplash.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_velsatra.jpg"))
             Case "G5000W"
                 m_ApplicationParameters.MainColor = Color.FromArgb(220, 40, 30)
-                frmSplash.pbSplash.Image = Image.FromFile(Application.StartupPath & "\splashscreen_belnovel.jpg")
+                frmSplash.pbSplash.Image = Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_belnovel.jpg"))
         End Select
         frmSplash.Show()
 

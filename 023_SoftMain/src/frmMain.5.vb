@@ -126,8 +126,8 @@ Partial Public Class frmMain
                     ' A missing Password value gives an empty string.
                     m_ApplicationParameters.Operators(i).Password = skOp.GetValue("Password", "")
                 Next
-                ' Array.IndexOf compares with String.Equals, which is case-sensitive.
-                Dim bOpFound As Boolean = Not (Array.IndexOf(sOpKeyName, "OP") = -1)
+                ' Registry key names are case-insensitive (Mono's registry hands them back in lower case).
+                Dim bOpFound As Boolean = sOpKeyName.Contains("OP", StringComparer.OrdinalIgnoreCase)
                 If bOpFound Then
                     Exit While
                 End If
