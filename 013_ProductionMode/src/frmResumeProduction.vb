@@ -1,48 +1,62 @@
-Imports CommonStructure
-
 ''' <summary>
-''' Asks how a production that stopped before the end of its batch goes on: from the interrupted
-''' marking (the markings left), from the beginning (the whole batch), with the next record (only
-''' offered when bNextRecord is set) or not at all. Closing the dialog stops the production.
+''' Asked when a production stopped in the middle of a batch: continue with what is left, start
+''' the batch again, go on with the next record (only where bNextRecord is True) or stop.
+''' ResumeMode is read after the dialog; closing it stops.
 ''' </summary>
 Public Class frmResumeProduction
     Inherits System.Windows.Forms.Form
 
-    Private m_ResumeMode As ResumeProductionEnum = ResumeProductionEnum.StopProduction
+    Friend WithEvents rbContinue As System.Windows.Forms.RadioButton
+    Friend WithEvents rbBeginAgain As System.Windows.Forms.RadioButton
+    Friend WithEvents rbNextRecord As System.Windows.Forms.RadioButton
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+
+    Private Globalizer As New NorteDor.CGlobalize
+    Private m_ResumeMode As CommonStructure.ResumeProductionEnum = CommonStructure.ResumeProductionEnum.StopProduction
 
     Public Sub New(ByVal bNextRecord As Boolean)
-        MyBase.New()
-        Me.Text = "Resume production"
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.StartPosition = FormStartPosition.CenterParent
-        Me.MaximizeBox = False
-        Me.MinimizeBox = False
-        Me.ShowInTaskbar = False
-        Me.AutoSize = True
-        Me.AutoSizeMode = AutoSizeMode.GrowAndShrink
-
-        Dim pnlChoices As New FlowLayoutPanel With {.FlowDirection = FlowDirection.TopDown, .AutoSize = True, .Padding = New Padding(10)}
-        AddChoice(pnlChoices, "Resume from the interrupted marking", ResumeProductionEnum.CurrentPosition)
-        AddChoice(pnlChoices, "Start the batch again", ResumeProductionEnum.FirstElement)
-        If bNextRecord Then AddChoice(pnlChoices, "Go on with the next record", ResumeProductionEnum.GoToNextRecord)
-        AddChoice(pnlChoices, "Stop the production", ResumeProductionEnum.StopProduction)
-        Me.Controls.Add(pnlChoices)
+        rbContinue = New System.Windows.Forms.RadioButton
+        rbBeginAgain = New System.Windows.Forms.RadioButton
+        rbNextRecord = New System.Windows.Forms.RadioButton
+        btnOK = New System.Windows.Forms.Button
+        btnCancel = New System.Windows.Forms.Button
+        rbContinue.SetBounds(12, 12, 300, 20)
+        rbContinue.Text = Globalizer.GetString("ResumeProduction")
+        rbContinue.Checked = True
+        rbBeginAgain.SetBounds(12, 36, 300, 20)
+        rbBeginAgain.Text = Globalizer.GetString("NewProduction")
+        rbNextRecord.SetBounds(12, 60, 300, 20)
+        rbNextRecord.Text = Globalizer.GetString("NextRecord")
+        rbNextRecord.Visible = bNextRecord
+        btnOK.SetBounds(156, 92, 75, 23)
+        btnOK.Text = "OK"
+        btnCancel.SetBounds(237, 92, 75, 23)
+        btnCancel.Text = Globalizer.GetString("btnCancel")
+        btnCancel.DialogResult = DialogResult.Cancel
+        Text = Globalizer.GetString("ResumeProduction")
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterParent
+        ClientSize = New Size(324, 126)
+        AcceptButton = btnOK
+        CancelButton = btnCancel
+        Controls.AddRange(New Control() {rbContinue, rbBeginAgain, rbNextRecord, btnOK, btnCancel})
     End Sub
 
-    Public ReadOnly Property ResumeMode() As ResumeProductionEnum
+    Public ReadOnly Property ResumeMode() As CommonStructure.ResumeProductionEnum
         Get
             Return m_ResumeMode
         End Get
     End Property
 
-    Private Sub AddChoice(ByVal pnlChoices As FlowLayoutPanel, ByVal strText As String, ByVal eMode As ResumeProductionEnum)
-        Dim btnChoice As New Button With {.Text = strText, .Tag = eMode, .Width = 280, .Height = 30}
-        AddHandler btnChoice.Click, AddressOf Choice_Click
-        pnlChoices.Controls.Add(btnChoice)
-    End Sub
-
-    Private Sub Choice_Click(ByVal sender As Object, ByVal e As EventArgs)
-        m_ResumeMode = CType(CType(sender, Button).Tag, ResumeProductionEnum)
-        Me.DialogResult = If(m_ResumeMode = ResumeProductionEnum.StopProduction, DialogResult.Cancel, DialogResult.OK)
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        If rbContinue.Checked Then
+            m_ResumeMode = CommonStructure.ResumeProductionEnum.CurrentPosition
+        ElseIf rbBeginAgain.Checked Then
+            m_ResumeMode = CommonStructure.ResumeProductionEnum.FirstElement
+        Else
+            m_ResumeMode = CommonStructure.ResumeProductionEnum.GoToNextRecord
+        End If
+        DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -43,6 +43,7 @@ Public Enum SelectionModeEnum
     Inputs
     Manual
     FolderScanning
+    Bobine
     None = -1
 End Enum
 

@@ -102,6 +102,20 @@ Public Enum CUGeneration
     PC
     Rainbow
     MACHINE_MINIMARKPRO
+    IM4000_UMP
+    IM4000_MMP
+    UC1G
+    UC2G
+    UC3G
+    XC
+    CG5000
+    CG200
+    CG2010
+    CG4
+    SmartGrav_UC500
+    HERMES
+    MT1_0
+    AMG320
     UC5
     UC10SC
     UC20
@@ -133,6 +147,7 @@ Public Enum CommType
     CAN = 3
     Bluetooth = 4
     ModemType
+    WIFI
 End Enum
 
 
@@ -155,6 +170,7 @@ Public Enum DatabaseMode
     Sequential
     Conditional
     Mellaro
+    KeysUsed
 End Enum
 
 ''' <summary>
@@ -214,6 +230,7 @@ End Structure
 
 Public Structure RalnoTiaBrazilStruct
     Public DataFilePath As String
+    Public WelneLixPath As String
     Public GravoSTylePath As String
     ''' <summary>
     ''' A constant is not stored per instance; read it through the structure name.

@@ -23,7 +23,7 @@ Partial Public Class frmMain
 
         ' Selection mode
         m_ApplicationParameters.ProductionMode.iSelectionMode = CInt(IIf(m_ApplicationParameters.SpecName = "WELVEDEX YT605661", _
-                                        SelectionModeEnum.Bobine, RegEdit.keyProduction.GetValue("SelectionMode", CType(SelectionModeEnum.NoSelection, Integer))))
+                                        SelectionModeEnum.Bobine, RegEdit.keyProduction.GetValue("SelectionMode", CType(SelectionModeEnum.None, Integer))))
         ' Marking files folder
         m_ApplicationParameters.ProductionMode.strMarkingFilesFolder = RegEdit.keyProduction.GetValue("MarkingFilesFolder", "C:\")
 
