@@ -242,7 +242,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuGravoStylePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGravoStylePath.Click
+    Private Sub mnuGravoStylePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLanveroStylePath.Click
         Dim frm = New frmLaserStylePath()
         frm.LaserStylePath = Me.m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then

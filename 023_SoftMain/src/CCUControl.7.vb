@@ -161,7 +161,7 @@ Partial Public Class CCUControl
             mnuRENRENIA.Enabled = (iSelectedFile <> -1)
 
             mnuDataFilePath.Enabled = m_ApplicationParameters.AdminMode
-            mnuGravoStylePath.Enabled = m_ApplicationParameters.AdminMode
+            mnuLanveroStylePath.Enabled = m_ApplicationParameters.AdminMode
 
             mnuCurrentSelectionMode.Enabled = m_ApplicationParameters.AdminMode
             ' Selection mode configuration is disabled for the WELVEDEX variant, even for an

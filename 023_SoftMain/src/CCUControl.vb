@@ -167,6 +167,8 @@ Partial Public Class CCUControl
         iSelectedFile = -1
 
         DataTabControl.TabPages.Add(m_UC.m_Machine.Name)
+        ' The welcome page shows the machine's connection state from the start.
+        ConnectionStateDisplaying()
     End Sub
 
     ''' <summary>

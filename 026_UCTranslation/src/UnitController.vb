@@ -247,10 +247,12 @@ Partial Public MustInherit Class UnitController
 
         ' A value of -1 means no profile with this name has been found yet.
         Dim iProfileIndex As Integer = -1
-        ' If no profile matches the requested name, the search runs again with "Default".
+        ' If no profile matches the requested name, the search runs again with "Default". Profiles are
+        ' registry keys, whose names match whatever their case (Mono's registry hands them back in
+        ' lower case).
         Do
             For i As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
-                If m_ApplicationParameters.DatabaseProfiles(i).Name = strProfile Then
+                If String.Equals(m_ApplicationParameters.DatabaseProfiles(i).Name, strProfile, StringComparison.OrdinalIgnoreCase) Then
                     iProfileIndex = i
                     Exit For
                 End If
