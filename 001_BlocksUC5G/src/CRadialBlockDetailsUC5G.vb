@@ -112,6 +112,7 @@ Partial Public Class CRadialBlockDetailsUC5G
             tbStrength.TickFrequency = 25
         Else
             tbStrength.Maximum = 4
+            tbStrength.Value = tbStrength.Maximum ' else Mono keeps the designer's 50 and clamps it with a ValueChanged when the handle is made
             tbStrength.TickFrequency = 1
         End If
 

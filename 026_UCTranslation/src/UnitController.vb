@@ -250,7 +250,9 @@ Partial Public MustInherit Class UnitController
         ' If no profile matches the requested name, the search runs again with "Default".
         Do
             For i As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
-                If m_ApplicationParameters.DatabaseProfiles(i).Name = strProfile Then
+                ' Profile names are registry key names, compared without case as the registry
+                ' does (Mono's registry hands them back in lower case, "default").
+                If String.Compare(m_ApplicationParameters.DatabaseProfiles(i).Name, strProfile, True) = 0 Then
                     iProfileIndex = i
                     Exit For
                 End If
