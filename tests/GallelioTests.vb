@@ -161,4 +161,72 @@ Public Class GallelioTests
                        Assert.Equal("True", Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("LastAccessAdmin"))
                    End Sub, "Secret 7")
     End Sub
+
+    ' The file dialog the program shows (Mono's: a modal form), answered with a path.
+    Private Shared Sub AnswerFileDialog(ByVal f As Form, ByVal strPath As String)
+        Dim controls As New Stack(Of Control)(f.Controls.Cast(Of Control))
+        While controls.Count > 0
+            Dim c As Control = controls.Pop
+            If TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = strPath
+            For Each child As Control In c.Controls
+                controls.Push(child)
+            Next
+        End While
+        DirectCast(f.AcceptButton, Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub MarkingFile_NewWithABlockAdded_IsSavedClosedAndOpenedAgain()
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Dim dialogs As New List(Of String)
+        Try
+            FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                       Sub(main)
+                           Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                           Dim tabs As TabControl = Find(Of TabControl)(ccu, "DataTabControl")
+                           ' The file dialogs (and any other modal form, closed and named) are answered
+                           ' from a timer running inside their loop.
+                           Dim tmr As New Timer With {.Interval = 100}
+                           AddHandler tmr.Tick, Sub()
+                                                    For Each f As Form In Application.OpenForms
+                                                        If f.Modal Then
+                                                            dialogs.Add(f.GetType.Name)
+                                                            If f.AcceptButton IsNot Nothing Then AnswerFileDialog(f, strPath) Else f.Close()
+                                                            Exit For
+                                                        End If
+                                                    Next
+                                                End Sub
+                           tmr.Start()
+                           Try
+                               MenuItem(ccu, "mnuNew").PerformClick()
+                               Dim file As MarkingFile.MarkingFile = DirectCast(tabs.SelectedTab.Tag, MarkingFile.MarkingFile)
+                               Assert.Equal(1, file.NumberOfBlocks)
+                               MenuItem(ccu, "mnuAddBlock").PerformClick()
+                               Assert.Equal(2, file.NumberOfBlocks)
+                               Dim text As New Collection
+                               text.Add("FreeText" & vbLf & "AB-12")
+                               Dim strText As String = Nothing
+                               MethodsProvider.GetStringFromDataCollection(text, strText)
+                               file.tbMarkingData.Rows(1)("TEXT") = strText
+
+                               MenuItem(ccu, "mnuSave").PerformClick()
+                               Assert.True(IO.File.Exists(strPath))
+                               Assert.Equal(IO.Path.GetFileNameWithoutExtension(strPath), tabs.SelectedTab.Text)
+                               MenuItem(ccu, "mnuClose").PerformClick()
+                               Assert.Equal(1, tabs.TabCount)
+
+                               MenuItem(ccu, "mnuOpen").PerformClick()
+                               Assert.Equal(2, tabs.TabCount)
+                               file = DirectCast(tabs.SelectedTab.Tag, MarkingFile.MarkingFile)
+                               Assert.Equal(2, file.NumberOfBlocks)
+                               Assert.Equal(strText, CStr(file.tbMarkingData.Rows(1)("TEXT")))
+                               Assert.Equal(2, dialogs.Count)
+                           Finally
+                               tmr.Dispose()
+                           End Try
+                       End Sub)
+        Finally
+            IO.File.Delete(strPath)
+        End Try
+    End Sub
 End Class
