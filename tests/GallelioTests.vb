@@ -180,7 +180,12 @@ Public Class GallelioTests
         Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")
         Dim dialogs As New List(Of String)
         Try
-            FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+            ' A pneumatic machine, whose strength goes by steps of 25, as the first one the dialog shows.
+            FirstStart(2057,
+                       Sub(f)
+                           Find(Of ListView)(f, "lvVirtualMachines").Items.Cast(Of ListViewItem).First(Function(item) item.Text = "xf530p").Selected = True
+                           Find(Of Button)(f, "btnOk").PerformClick()
+                       End Sub,
                        Sub(main)
                            Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
                            Dim tabs As TabControl = Find(Of TabControl)(ccu, "DataTabControl")
