@@ -247,12 +247,12 @@ Partial Public MustInherit Class UnitController
 
         ' A value of -1 means no profile with this name has been found yet.
         Dim iProfileIndex As Integer = -1
-        ' If no profile matches the requested name, the search runs again with "Default". Profiles are
-        ' registry keys, whose names match whatever their case (Mono's registry hands them back in
-        ' lower case).
+        ' If no profile matches the requested name, the search runs again with "Default".
         Do
             For i As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
-                If String.Equals(m_ApplicationParameters.DatabaseProfiles(i).Name, strProfile, StringComparison.OrdinalIgnoreCase) Then
+                ' Profile names are registry key names, compared without case as the registry
+                ' does (Mono's registry hands them back in lower case, "default").
+                If String.Compare(m_ApplicationParameters.DatabaseProfiles(i).Name, strProfile, True) = 0 Then
                     iProfileIndex = i
                     Exit For
                 End If
