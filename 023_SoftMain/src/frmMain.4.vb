@@ -228,10 +228,10 @@ Partial Public Class frmMain
         'Get Application Dir
         Select Case m_ApplicationParameters.SoftwareName
             Case "PW05"
-                m_ApplicationParameters.DataPath = Registry.LocalMachine.OpenSubKey("SOFTWARE", False).OpenSubKey("Microsoft", False).OpenSubKey("Windows", False).OpenSubKey("CurrentVersion", False).GetValue("CommonFilesDir") & "\Velsatra\Common\"
+                m_ApplicationParameters.DataPath = Database.CDatabase.CommonFilesDir & "\Velsatra\Common\"
 
             Case "T500W"
-                m_ApplicationParameters.DataPath = Registry.LocalMachine.OpenSubKey("SOFTWARE", False).OpenSubKey("Microsoft", False).OpenSubKey("Windows", False).OpenSubKey("CurrentVersion", False).GetValue("CommonFilesDir") & "\Technifor\Common\"
+                m_ApplicationParameters.DataPath = Database.CDatabase.CommonFilesDir & "\Technifor\Common\"
 
         End Select
 
