@@ -358,6 +358,9 @@ Partial Public Class CCUControl
             colTbFilesVariables.RemoveAt(iSelectedFile)
             colTbFilesCounters.RemoveAt(iSelectedFile)
 
+            ' Focus leaves the page first: Mono's TabControl, asked for its selected tab while a
+            ' focused page is taken out, reads past its last page.
+            DataTabControl.Focus()
             DataTabControl.TabPages(iSelectedFile + 1).Dispose()
         End If
 
