@@ -116,6 +116,14 @@ Public Enum CUGeneration
     HERMES
     MT1_0
     AMG320
+    UC5
+    UC10SC
+    UC20
+    CU2
+    CU4
+    CU4MultiHeads
+    CU7
+    vVirtual
 End Enum
 
 #End Region

@@ -242,7 +242,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub mnuGravoStylePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGravoStylePath.Click
+    Private Sub mnuGravoStylePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLanveroStylePath.Click
         Dim frm = New frmLaserStylePath()
         frm.LaserStylePath = Me.m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -263,11 +263,11 @@ Partial Public Class CCUControl
 
     Private Sub mnuObtanixExchangeFolderPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixExchangeFolderPath.Click
         ' DirectCast throws if the control is not hosted on frmMain.
-        DirectCast(Me.ParentForm, SoftMain.frmMain).SetWoordwardExchangeFolderPath()
+        DirectCast(Me.ParentForm, SoftMain.frmMain).SetZalrinoExchangeFolderPath()
     End Sub
 
     Private Sub mnuObtanixScanPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixScanPassword.Click
-        DirectCast(Me.ParentForm, SoftMain.frmMain).SetWoordwardScanPassword()
+        DirectCast(Me.ParentForm, SoftMain.frmMain).SetZalrinoScanPassword()
     End Sub
 
     Private Sub mnuObtanixClearMarkingFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuObtanixClearMarkingFiles.Click
@@ -415,18 +415,18 @@ Partial Public Class CCUControl
     Private Sub ObtanixMarkingCompleted()
         ' Completion is ignored in simulation modes, so simulated marking never ends the wait and
         ' never deletes the file.
-        If Me.m_UC.SimulationMode = SimulationEnum.NoSimulation Then
+        If Me.m_UC.SimulationMode = SimulationEnum.No Then
             Me.bObtanixYT612906MarkingCompleted = True
         End If
     End Sub
 
     Private Sub ObtanixMarkingStopped()
-        If Me.m_UC.SimulationMode = SimulationEnum.NoSimulation Then
+        If Me.m_UC.SimulationMode = SimulationEnum.No Then
             Me.bObtanixYT612906MarkingStopped = True
         End If
     End Sub
 
-    Private Sub CCUControl_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         ' Setting all three flags lets both wait loops in StartExchangeFolderScan exit.
         Me.bObtanixYT612906MarkingCompleted = True
         Me.bObtanixYT612906ScanStopped = True

@@ -62,8 +62,8 @@ Partial Public Class CCUControl
                 End If
 
                 ' The label-printing handler is attached only for these two exact spec names.
-                If (m_ApplicationParameters.SpecName = "ZALVIVO") OrElse (m_ApplicationParameters.SpecName = "ZALVIVO ESPAGNE YT479710") Then
-                    AddHandler MarkingFileControl.ZALVIVO_IncrementXDCPrintLabel, AddressOf IncrementXDCAndPrintLabels
+                If (m_ApplicationParameters.SpecName = "ZODIAC") OrElse (m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710") Then
+                    AddHandler MarkingFileControl.ZODIAC_IncrementXDCPrintLabel, AddressOf IncrementXDCAndPrintLabels
                 End If
 
                 MarkingFileControl.Dock = DockStyle.Fill
@@ -126,7 +126,7 @@ Partial Public Class CCUControl
     End Sub
 
     'Find the shortcut when insertion through DUT of a scanner
-    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub DataTabControl_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DataTabControl.KeyUp
         If Not mnuPreview.Checked Then
             Select Case e.KeyCode
                 Case Keys.Alt, Keys.ControlKey, Keys.Menu
@@ -139,7 +139,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataTabControl.KeyDown
         Dim objResponse As MsgBoxResult
         Try
             With e
@@ -212,7 +212,7 @@ Partial Public Class CCUControl
 
                         Case Keys.D
                             'Debug file
-                            If m_UC.m_Machine.Connected AndAlso m_ApplicationParameters.SoftwareVersion >= 2.1 Then
+                            If m_UC.m_Machine.Connected AndAlso m_ApplicationParameters.OldT500WVersion >= 2.1 Then
                                 If m_UC.m_CommunicationPort.ConfigureDebugFile() Then
                                 Else
                                 End If
@@ -239,7 +239,7 @@ Partial Public Class CCUControl
                             Select Case m_UC.m_Machine.CUGeneration
                                 ' These generations use MarkingFileControl. vVirtual below uses
                                 ' CurrentMarkingFileControl.
-                                Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+                                Case CUGeneration.UC5G, CUGeneration.UC4G
                                     Select Case e.KeyCode
                                         Case Keys.F3
                                             ' The next block control is selected first. The
@@ -465,7 +465,7 @@ Partial Public Class CCUControl
         End If
     End Sub
 
-    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataTabControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataTabControl.DoubleClick
 
         ' Double-click never closes tab 0.
         If m_ApplicationParameters.UseMouseSkillsOnTab AndAlso DataTabControl.SelectedIndex <> 0 AndAlso DataTabControl.Enabled Then
@@ -474,7 +474,7 @@ Partial Public Class CCUControl
 
     End Sub
     'EVENTS RELATIVES AU UC
-    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Ajout d'un eventHandler sur le marquage du CU
         AddHandler m_UC.CUMarking, AddressOf EventRaisedCUMarking
         'initialisation du chrono de référence
@@ -487,7 +487,7 @@ Partial Public Class CCUControl
     ' Keyboard events (detection of the key code and analysing them)
     Public Sub CCUControl_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+            Case CUGeneration.UC5G, CUGeneration.UC4G
 
                 Select Case e.KeyCode
                     Case Keys.ShiftKey, Keys.ControlKey, Keys.Menu
@@ -523,7 +523,7 @@ Partial Public Class CCUControl
         End If
 
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima, CUGeneration.Ultima4G
+            Case CUGeneration.UC5G, CUGeneration.UC4G
                 Select Case e.KeyCode
                     Case Keys.ControlKey
                         ' Holding a key repeats KeyDown. Keeping the last modifier in
@@ -579,7 +579,7 @@ Partial Public Class CCUControl
 
     End Sub
 
-    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CCUControl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
         ' Double-click creates a new file only in admin mode with the tab control enabled.
         If m_ApplicationParameters.UseMouseSkillsOnTab AndAlso m_ApplicationParameters.AdminMode AndAlso DataTabControl.Enabled Then
             mnuNew.PerformClick()
@@ -593,9 +593,9 @@ Partial Public Class CCUControl
 
     Private Sub GetAvailableLanguages()
         Select Case m_UC.m_Machine.CUGeneration
-            Case CUGeneration.Virtual, CUGeneration.Ultima
+            Case CUGeneration.UC5G
 
-            Case CUGeneration.Ultima4G
+            Case CUGeneration.UC4G
                 'Get languages on UC4G
                 For index As Integer = 0 To 3
 

@@ -12,9 +12,9 @@ Partial Public Class frmAbout
 
         ' FromFile throws if the image is missing from the startup folder.
         If pApplicationParams.SoftwareName = "T500W" Then
-            pbLogo.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\splashscreen_qualavik.jpg")
+            pbLogo.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_qualavik.jpg"))
         Else
-            pbLogo.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\splashscreen_velsatra.jpg")
+            pbLogo.Image = System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "splashscreen_velsatra.jpg"))
         End If
         lblSoftwareName.Text = IIf(pApplicationParams.SoftwareName = "T500W", "QUALAVIK", "VELSATRA") & " " & pApplicationParams.SoftwareName
 
@@ -22,7 +22,7 @@ Partial Public Class frmAbout
 
         ' Fixed format shows two decimals, so version 2 becomes "Version 2.00", with " beta" added
         ' when flagged.
-        lblSoftwareVersion.Text = "Version " & Format(pApplicationParams.SoftwareVersion, "Fixed") & IIf(pApplicationParams.bBetaVersion, " beta", "")
+        lblSoftwareVersion.Text = "Version " & Format(pApplicationParams.OldT500WVersion, "Fixed") & IIf(pApplicationParams.bBetaVersion, " beta", "")
 
         lblCopyright.Text &= Now.Year.ToString
         lblCopyright.ForeColor = Color.Gray

@@ -292,7 +292,9 @@ Partial Public Class frmMain
 
 
                         '1ere partie
-                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UC(UCLanguage), m_ApplicationParameters, "mm", "", 100)
+                        Dim UCFound As UCTranslation.UnitController = Nothing
+                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
+                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
 
 
                         ' UC(UCLanguage) is read back after the translation object is built. A
@@ -318,7 +320,7 @@ Partial Public Class frmMain
                                 UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
                                 UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.Technifor
+                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
                             UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
@@ -377,7 +379,9 @@ Partial Public Class frmMain
 
 
                         '1ere partie
-                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UC(UCLanguage), m_ApplicationParameters, "mm", "", 100)
+                        Dim UCFound As UCTranslation.UnitController = Nothing
+                        Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
+                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
 
 
                         If Not UC(UCLanguage) Is Nothing AndAlso Not UC(UCLanguage).m_Machine.ResetDefault Then
@@ -387,7 +391,7 @@ Partial Public Class frmMain
                             UC(UCLanguage).m_Machine.Connected = True
 
                             UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
-                            UC(UCLanguage).m_Machine.CommType = CommType.Ethernet
+                            UC(UCLanguage).m_Machine.CommType = CommType.TcpIp
                             ' Stored as "ip,port".
                             UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & CStr(m_ApplicationParameters.EthernetConnections(i).Port)
 
@@ -397,7 +401,7 @@ Partial Public Class frmMain
                                 UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
                                 UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.Technifor
+                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
                             UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
