@@ -154,7 +154,7 @@ Public Class UsersManagementTests
             Assert.Equal(New Object() {"Paul", "pw", "Operator"}, tb.Rows(0).ItemArray)
         Finally
             If oPrevious Is Nothing Then keyVersion.DeleteValue("CommonFilesDir") Else keyVersion.SetValue("CommonFilesDir", oPrevious)
-            If bNewKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft")
+            If bNewKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft", False)
             If IO.Directory.Exists(strRoot) Then IO.Directory.Delete(strRoot, True)
         End Try
     End Sub
