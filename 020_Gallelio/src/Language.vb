@@ -23,7 +23,7 @@ Partial Public Class CCUControl
             Case "it"
                 Return 1040
             Case "es"
-                Return 1034
+                Return 3082
             Case "de"
                 Return 1031
             Case "da"

@@ -9,7 +9,7 @@ Public Class frmLanguage
     Friend WithEvents btnOK As System.Windows.Forms.Button
 
     ' The languages of the Language menu (CCUControl), with the LCIDs its GetCultureLCID gives.
-    Private ReadOnly iLCIDs() As Integer = {1036, 2057, 1031, 1034, 1040, 1030, 1048, 1029, 1045, 1049, 1055, 1046, 1041, 2052, 1042}
+    Private ReadOnly iLCIDs() As Integer = {1036, 2057, 1031, 3082, 1040, 1030, 1048, 1029, 1045, 1049, 1055, 1046, 1041, 2052, 1042}
     Private ReadOnly strCultures() As String = {"fr-FR", "en-GB", "de-DE", "es-ES", "it-IT", "da-DK", "ro-RO", "cs-CZ", "pl-PL", "ru-RU", "tr-TR", "pt-BR", "ja-JP", "zh-CN", "ko-KR"}
 
     Public Sub New()

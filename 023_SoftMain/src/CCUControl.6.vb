@@ -29,7 +29,7 @@ Partial Public Class CCUControl
             Case "it"
                 Return (&H410)
             Case "es"
-                Return (&H40A)
+                Return (&HC0A)
             Case "de"
                 Return (&H407)
             Case "da"

@@ -10,7 +10,7 @@ Public MustInherit Class Uc
     ''' the same order.
     ''' </summary>
     Public ReadOnly strLanguages() As String = {"FR  - Français", "EN  - English", "DE  - Deutsch", "ES  - Español", "IT  - Italiano", "DA  - Dansk", "RO  - Român", "PL  - Polska", "CZ  - Čeština", "RU  - Русский", "TU  - Türkçe", "US  - American", "BR  - Brasileira", "JA  - 日本語", "CN  - 中文", "KO  - 한국어"}
-    Public ReadOnly strLanguagesLCID() As Integer = {&H40C, &H809, &H407, &H40A, &H410, &H406, &H418, &H415, &H405, &H419, &H41F, &H409, &H416, &H411, &H804, &H412}
+    Public ReadOnly strLanguagesLCID() As Integer = {&H40C, &H809, &H407, &HC0A, &H410, &H406, &H418, &H415, &H405, &H419, &H41F, &H409, &H416, &H411, &H804, &H412}
 End Class
 
 ''' <summary>
