@@ -139,12 +139,17 @@ Public Class GallelioTests
                        Assert.Equal(New String() {"frmLanguage", "frmNoConnections"}, dialogs.ToArray)
                        Assert.Equal(1031, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
                        Assert.Equal(1031, Threading.Thread.CurrentThread.CurrentUICulture.LCID)
-
-                       ' The Language menu changes it again and stores the menu's culture.
                        Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
-                       MenuItem(ccu, "mnuItalien").PerformClick()
-                       Assert.Equal(1040, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
-                       Assert.Equal("it", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+                       Assert.Equal("Datei", MenuItem(ccu, "mnuFile").Text)
+
+                       ' The Language menu changes it again, stores the menu's culture and reads
+                       ' the texts again from that culture's table (fr-FR at the next start).
+                       MenuItem(ccu, "mnuFrancais").PerformClick()
+                       Assert.Equal(1036, Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("Language"))
+                       Assert.Equal("fr", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+                       Assert.Equal("Fichier", MenuItem(ccu, "mnuFile").Text)
+                       MenuItem(ccu, "mnuAnglais").PerformClick()
+                       Assert.Equal("File", MenuItem(ccu, "mnuFile").Text)
                    End Sub)
     End Sub
 
