@@ -33,9 +33,10 @@ Public Class ExternalDataTests
 
     ''' <summary>
     ''' Answers the next box the program opens (InputBox, MsgBox) as a user would: types strText
-    ''' in its text box, if any, and clicks the button strButton.
+    ''' in its text box, if any, and clicks the button strButton. Disposing the timer it hands back
+    ''' stops it.
     ''' </summary>
-    Private Shared Sub AnswerBox(ByVal strText As String, ByVal strButton As String)
+    Private Shared Function AnswerBox(ByVal strText As String, ByVal strButton As String) As Timer
         Dim timer As New Timer With {.Interval = 50}
         Dim dtEnd As Date = Now.AddSeconds(5)
         AddHandler timer.Tick,
@@ -54,7 +55,8 @@ Public Class ExternalDataTests
                 Next
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     ''' <summary> Profiles as the program reads them from the registry at start (frmMain). </summary>
     Private Sub AddProfile(ByVal profile As DatabaseProfileStruct)
@@ -94,6 +96,20 @@ Public Class ExternalDataTests
             Assert.Null(RegEdit.keyDatabaseProfiles.OpenSubKey("line1"))
             Assert.Equal(New String() {"line2"}, form.DatabaseProfiles.Select(Function(p) p.Name).ToArray())
             Assert.Equal("line2", cmbProfile.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseProfile_Default_IsNotOfferedForDeletion()
+        ' Mono's registry hands the "Default" profile back as "default".
+        AddProfile(New DatabaseProfileStruct With {.Name = "default", .SequentialMode = True})
+        AddProfile(New DatabaseProfileStruct With {.Name = "line1", .SequentialMode = True})
+
+        Using form As New frmDatabase(m_Parameters, Nothing), answerer As Timer = AnswerBox(Nothing, "Yes")
+            form.Show()
+            Find(Of ComboBox)(form, "cmbProfile").Text = "default"
+            Find(Of Button)(form, "btnDeleteProfile").PerformClick()
+            Assert.NotNull(RegEdit.keyDatabaseProfiles.OpenSubKey("default"))
         End Using
     End Sub
 

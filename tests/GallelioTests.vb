@@ -15,9 +15,11 @@ Public Class GallelioTests
     ''' connection configured (an admin password file may be there already). onDialog gets each
     ''' modal dialog the start opens, from a timer that runs inside the dialog's loop.
     ''' </summary>
-    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain), Optional ByVal strStoredAdminPassword As String = Nothing)
+    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain), Optional ByVal strStoredAdminPassword As String = Nothing, Optional ByVal saved As Action(Of RegistryKey) = Nothing)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
         If iLanguage <> 0 Then Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Configuration").SetValue("Language", iLanguage)
+        ' Settings an earlier session saved, under the program's key.
+        If saved IsNot Nothing Then saved(Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio"))
         Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
         IO.File.Delete(strPassFile)
@@ -86,6 +88,15 @@ Public Class GallelioTests
         End While
         Return Nothing
     End Function
+
+    ' Clicks the menu item, pressing the button strButton on each modal box it opens.
+    Private Shared Sub ClickAnswering(ByVal item As ToolStripItem, ByVal strButton As String)
+        Using tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).SelectMany(Function(f) f.Controls.OfType(Of Button)).FirstOrDefault(Function(b) b.Text = strButton)?.PerformClick()
+            tmr.Start()
+            item.PerformClick()
+        End Using
+    End Sub
 
     ' The no-connection dialog: first virtual machine, OK.
     Private Shared Sub ChooseFirstVirtualMachine(ByVal f As Form)
@@ -158,6 +169,52 @@ Public Class GallelioTests
                        Assert.True(main.IsDisposed)
                        Assert.Equal("True", Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Configuration").GetValue("LastAccessAdmin"))
                    End Sub, "Secret 7")
+    End Sub
+
+    <Fact>
+    Public Sub CurrentRecordStartTable_ResetsTheRowTheNextStartReads()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       ClickAnswering(MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuCurrentRecordStartTable"), "Yes")
+                       Assert.Equal(1, CInt(Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Production\ASCII").GetValue("CurrentRow")))
+                   End Sub, saved:=Sub(key)
+                                       key.CreateSubKey("Production").SetValue("SelectionMode", CInt(SelectionModeEnum.ASCII))
+                                       key.CreateSubKey("Production\ASCII").SetValue("CurrentRow", 7)
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Start_AutomaticReinitSaved_IsOnForTheProductionByMarkingFiles()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       ' The production by marking files reads the menu item's check.
+                       Assert.True(DirectCast(MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuAutomaticallyReinitSelection"), ToolStripMenuItem).Checked)
+                   End Sub, saved:=Sub(key) key.CreateSubKey("Production\Manual").SetValue("ReinitMarkingFilesSelection", True))
+    End Sub
+
+    <Fact>
+    Public Sub Login_PreselectsTheUserOfTheSession()
+        Dim preselected As New List(Of String)
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       ' The admin session's login form: the operator OP logs in; the operator's: cancelled.
+                       Using tmr As New Timer With {.Interval = 100}
+                           AddHandler tmr.Tick, Sub()
+                                                    Dim login As Form = Application.OpenForms.OfType(Of UsersManagement.frmLoginV2).FirstOrDefault
+                                                    If login Is Nothing OrElse Not login.Visible Then Return
+                                                    Dim users As ComboBox = Find(Of ComboBox)(login, "cmbUsers")
+                                                    preselected.Add(users.Text)
+                                                    users.SelectedIndex = 1
+                                                    Find(Of Button)(login, If(preselected.Count = 1, "btnOk", "btnCancel")).PerformClick()
+                                                End Sub
+                           tmr.Start()
+                           Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                           MenuItem(ccu, "mnuLogin").PerformClick()
+                           Assert.False(ccu.ApplicationParameters.AdminMode)
+                           MenuItem(ccu, "mnuLogin").PerformClick()
+                       End Using
+                   End Sub)
+        Assert.Equal(New String() {"Admin", "OP"}, preselected.ToArray, StringComparer.OrdinalIgnoreCase)
     End Sub
 
     ' The file dialog the program shows (Mono's: a modal form), answered with a path.

@@ -845,8 +845,9 @@ Public Class frmDatabase
 
     Private Sub btnDeleteProfile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteProfile.Click
 
-        ' The profile named "Default" can never be deleted.
-        If (cmbProfile.Text <> "Default") Then
+        ' The profile named "Default" can never be deleted, whatever its case (Mono's registry
+        ' hands the key names back in lower case, "default").
+        If String.Compare(cmbProfile.Text, "Default", True) <> 0 Then
 
             If MsgBox(Globalizer.GetString("DeleteDatabaseProfile"), MsgBoxStyle.YesNo, cmbProfile.Text) = MsgBoxResult.Yes Then
 

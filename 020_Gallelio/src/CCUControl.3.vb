@@ -415,12 +415,14 @@ Partial Public Class CCUControl
     End Sub
 
     ''' <summary>
-    ''' New files are numbered from 1, and the chrono stays stopped until marking starts it.
+    ''' New files are numbered from 1, the chrono stays stopped until marking starts it, and the
+    ''' automatic reinit option shows its saved value (the production by marking files reads the check).
     ''' </summary>
     Private Sub CCUControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         AddHandler m_UC.CUMarking, AddressOf EventRaisedCUMarking
         tmrChrono.Stop()
         iNewFileNumber = 1
+        mnuAutomaticallyReinitSelection.Checked = m_ApplicationParameters.ProductionMode.bReinitMarkingFilesSelection
     End Sub
 
     'Shortcuts

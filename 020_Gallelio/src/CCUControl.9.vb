@@ -348,13 +348,13 @@ NextASCIIRow:
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionAccess.SetValue("CurrentRow", CType(1, Integer))
                 Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", CType(1, Integer))
                 Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProduction.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", CType(1, Integer))
             End Select
         End If
 

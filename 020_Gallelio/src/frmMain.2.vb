@@ -78,8 +78,8 @@ Partial Public Class frmMain
 
 LoginLoop:
             If bShowInterface Then
-                ' DefaultUser is 1 to preselect the admin and 0 to preselect an operator.
-                LoginForm.DefaultUser = IIf(m_ApplicationParameters.AdminMode, 1, 0)
+                ' DefaultUser is the login list's index: 0 preselects the admin, 1 the first operator.
+                LoginForm.DefaultUser = IIf(m_ApplicationParameters.AdminMode, 0, 1)
                 LoginForm.ShowDialog(Me)
                 If LoginForm.DialogResult <> DialogResult.OK Then
                     ' A forced login reopens the dialog until it returns OK. A switch-user cancel

@@ -469,15 +469,15 @@ NextASCIIRecord:
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1
-                    RegEdit.keyProduction.SetValue("CurrentRow", 1)
+                    RegEdit.keyProductionAccess.SetValue("CurrentRow", 1)
 
                 Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1
-                    RegEdit.keyProduction.SetValue("CurrentRow", 1)
+                    RegEdit.keyProductionExcel.SetValue("CurrentRow", 1)
 
                 Case SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1
-                    RegEdit.keyProduction.SetValue("CurrentRow", 1)
+                    RegEdit.keyProductionASCII.SetValue("CurrentRow", 1)
 
             End Select
         End If

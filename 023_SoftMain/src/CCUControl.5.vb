@@ -481,6 +481,7 @@ Partial Public Class CCUControl
         tmrChrono.Stop()
         ' Numbering of new files starts at 1.
         iNewFileNumber = 1
+        mnuAutomaticallyReinitSelection.Checked = m_ApplicationParameters.ProductionMode.bReinitMarkingFilesSelection
     End Sub
 
 

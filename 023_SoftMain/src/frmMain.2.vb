@@ -83,8 +83,8 @@ Partial Public Class frmMain
             ' When operators must log in, cancelling reopens the dialog. Otherwise cancelling
             ' leaves Login with the user and title unchanged.
             Do While bShowInterface
-                ' 1 preselects the admin account, 0 an operator.
-                objLogin.DefaultUser = IIf(m_ApplicationParameters.AdminMode, 1, 0)
+                ' The login list's index: 0 preselects the admin account, 1 the first operator.
+                objLogin.DefaultUser = IIf(m_ApplicationParameters.AdminMode, 0, 1)
                 objLogin.ShowDialog(Me)
                 If objLogin.DialogResult <> Windows.Forms.DialogResult.OK Then
                     If bPasswordForOperators Then
