@@ -236,11 +236,8 @@ Public Class MarkingFileTests
         Dim params As New ApplicationParameters
         params.OldT500WVersion = 3
         Dim uc As Uc = NewUnit(params)
-        ' The data folder holds the unit's font 1 (it has the dash) under the name the preview asks for.
-        Dim dataPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "markingfile_" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(IO.Path.Combine(dataPath, "Fonts", "PO3"))
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common", "Fonts", "PO3", "1.PO3"), IO.Path.Combine(dataPath, "Fonts", "PO3", "1.po3"))
-        params.DataPath = dataPath & "\"
+        ' The data folder is the virtual machines' shipped one.
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
         Dim blocks As DataTable = uc.tbBlocks.Clone()
         Dim block As DataRow = blocks.NewRow()
         block("BLOCKPOSITION") = "0"
@@ -272,7 +269,51 @@ Public Class MarkingFileTests
             Assert.Equal(500.0, height * CDbl(blocks.Rows(0)("COMPRESSION")), 0)
             form.Close()
         End Using
-        IO.Directory.Delete(dataPath, True)
+    End Sub
+
+    ''' <summary>
+    ''' The file's preview writes the texts of a linear and a circular block with the virtual
+    ''' machine's shipped font: the text pen's dark strokes stand inside each block's outline.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_DrawsTheTextsOfLinearAndCircularBlocks()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        For Each row As String() In {New String() {BLOCKTYPE.LINEAR(), "5", "10"}, New String() {BLOCKTYPE.CIRCULAR(), "60", "25"}}
+            Dim block As DataRow = blocks.NewRow()
+            block("BLOCKPOSITION") = blocks.Rows.Count.ToString()
+            block("BLOCKTYPE") = row(0)
+            block("TEXT") = FreeText("Ab")
+            block("FONT") = "1"
+            block("X") = row(1)
+            block("Y") = row(2)
+            block("HEIGHT") = "5"
+            block("RADIUS") = "15"
+            blocks.Rows.Add(block)
+        Next
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Using picture As New Bitmap(preview.Width, preview.Height)
+                preview.DrawToBitmap(picture, New Rectangle(0, 0, preview.Width, preview.Height))
+                For Each blockData As Object In DirectCast(PrivateField(preview, "Block"), Array)
+                    Dim bounds As Rectangle = Rectangle.Round(DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds())
+                    Dim dark As Integer = 0
+                    For x As Integer = bounds.Left To bounds.Right - 1
+                        For y As Integer = bounds.Top To bounds.Bottom - 1
+                            If picture.GetPixel(x, y).GetBrightness() < 0.3 Then dark += 1
+                        Next
+                    Next
+                    Assert.True(dark > 20, "dark pixels in " & bounds.ToString() & ": " & dark)
+                Next
+            End Using
+            form.Close()
+        End Using
     End Sub
 
 End Class

@@ -64,7 +64,7 @@ Partial Public Class Visualization
 
                             Case CommonStructure.CUGeneration.UC5G
 
-                                sFontFilename = m_ApplicationParameters.DataPath & "Fonts\PO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("FONT")) & ".po3"
+                                sFontFilename = m_ApplicationParameters.DataPath & "Fonts\PO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("FONT")) & ".PO3"
 
                         End Select
 
