@@ -166,7 +166,7 @@ Partial Public Class Visualization
 
                     If System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("FIGURETYPE")) = CommonStructure.FIGURETYPE.LOGO Then
 
-                        Dim sLogoFilename As String = m_ApplicationParameters.DataPath & "Logos\LO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("LOGO")) & ".LO3"
+                        Dim sLogoFilename As String = m_ApplicationParameters.DataPath & "Logos\LO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("LOGO")) & ".lo3"
 
                         logoExist = System.IO.File.Exists(sLogoFilename)
 
