@@ -12,6 +12,7 @@ Partial Public Class CCUControl
         m_UC = UC
         m_ApplicationParameters = ApplicationParameters
         Globalizer = New NorteDor.CGlobalize()
+        Resources = New System.Resources.ResourceManager("NorteDor.T500WStrings", System.Reflection.Assembly.Load("NorteDor"))
 
         InitializeComponent()
         ' Tab 0 holds the machine's parameters; each file tab sits at its file index plus one.

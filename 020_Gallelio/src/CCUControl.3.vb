@@ -396,7 +396,7 @@ Partial Public Class CCUControl
     ''' <summary>
     '''  Mouse events from DataTabControl
     ''' </summary>
-    Private Sub DataTabControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataTabControl.MouseDown
+    Private Sub DataTabControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim objPoint As Point
         ' Only the right button opens the tab context menu, at the click position.
         If e.Button = MouseButtons.Right Then
