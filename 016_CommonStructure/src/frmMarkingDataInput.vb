@@ -12,7 +12,7 @@ Public Class frmMarkingDataInput
         "Title", "LogoPath", "LastMarkingFileUsed"}
     Private dgvValues As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersVisible = False}
 
-    Public Sub New(ByVal oApplicationParameters As CommonStructure.ApplicationParameters, ByVal strSerie As String, ByVal oCCUControl As CCUControl)
+    Public Sub New(ByVal oApplicationParameters As CommonStructure.ApplicationParameters, ByVal strSerie As String, ByVal oCCUControl As System.Windows.Forms.UserControl)
         MyBase.New()
         Me.Text = "Marking data input " & strSerie
         Me.StartPosition = FormStartPosition.CenterParent
