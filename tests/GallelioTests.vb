@@ -232,4 +232,139 @@ Public Class GallelioTests
             IO.File.Delete(strPath)
         End Try
     End Sub
+
+    ' Runs click with a timer that hands each modal form it opens, once, to answer (from inside
+    ' the form's loop); gives back their type names.
+    Private Shared Function Dialogs(ByVal click As Action, ByVal answer As Action(Of Form)) As String()
+        Dim handled As New List(Of Form)
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso Not handled.Contains(o))
+                                 If f Is Nothing Then Exit Sub
+                                 handled.Add(f)
+                                 answer(f)
+                             End Sub
+        tmr.Start()
+        Try
+            click()
+        Finally
+            tmr.Dispose()
+        End Try
+        Return handled.Select(Function(f) f.GetType.Name).ToArray
+    End Function
+
+    ' The machine's control with a new file open (one block, unmodified).
+    Private Shared Function WithNewFile(ByVal main As Gallelio.frmMain) As Gallelio.CCUControl
+        Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+        MenuItem(ccu, "mnuNew").PerformClick()
+        Return ccu
+    End Function
+
+    <Fact>
+    Public Sub Preview_OpensTheGraphicViewOfTheFilesBlocks()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = WithNewFile(main)
+                       Find(Of ToolStrip)(ccu, "tsMainToolbar").Items("btnPreview").PerformClick()
+                       ' The view lists the blocks as it draws them.
+                       Application.DoEvents()
+                       Dim file As MarkingFile.MarkingFile = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile)
+                       Assert.True(file.GraphicsMode)
+                       Assert.Equal(1, Find(Of ListBox)(file.FileGraphics, "lbBlocks").Items.Count)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkingDataInput_StoresAValueThatTheProgramReadsBack()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       ' The item needs a connected machine; the virtual one isn't.
+                       Dim item As ToolStripItem = MenuItem(ccu, "mnuMarkingDataInput")
+                       item.Enabled = True
+                       Assert.Equal({"frmMarkingDataInput"}, Dialogs(AddressOf item.PerformClick,
+                           Sub(f)
+                               Dim grid As DataGridView = f.Controls.OfType(Of DataGridView).Single
+                               grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "Title").Cells(1).Value = "Line 4"
+                               f.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                           End Sub))
+                       Assert.Equal("Line 4", ccu.ApplicationParameters.MarkingDataInput.strTitle)
+                   End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("mnuOldMarkingFileConversion", "frm200ToRENRENIA")>
+    <InlineData("mnuPO3Viewer", "frmPO3Viewer")>
+    <InlineData("mnuAbout", "frmAbout")>
+    Public Sub MenuItem_OpensItsDialog(ByVal strItem As String, ByVal strForm As String)
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       Assert.Equal({strForm}, Dialogs(AddressOf MenuItem(ccu, strItem).PerformClick, Sub(f) f.Close()))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LogoEditor_OpensTheConverter_WhoseDongleCheckStaysInForce()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       Dim strMessage As String = Nothing
+                       Assert.Equal({"frmEditLogo"}, Dialogs(AddressOf MenuItem(ccu, "mnuLogoEditor").PerformClick,
+                           Sub(f)
+                               ' The check shows its message from the editor's own thread: this one
+                               ' only waits meanwhile (see ZenvaRixTests).
+                               Dim message As Form = Nothing
+                               For i As Integer = 1 To 100
+                                   Threading.Thread.Sleep(50)
+                                   message = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Text = "Dongle")
+                                   If message IsNot Nothing Then Exit For
+                               Next
+                               strMessage = message.Text
+                               message.Invoke(New MethodInvoker(AddressOf message.Close))
+                               f.Close()
+                           End Sub))
+                       Assert.Equal("Dongle", strMessage)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub F3_OnAConnectedMachine_AsksWhetherToMoveTheStylus()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = WithNewFile(main)
+                       ' The virtual machine stands for a connected one (moving the stylus would need the unit).
+                       ccu.m_UC.m_Machine.Connected = True
+                       ' F3 is the coordinates setting item's shortcut: the form's key processing finds it.
+                       Dim processCmdKey As Reflection.MethodInfo = GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                       Dim msg As Message = Message.Create(main.Handle, &H100, New IntPtr(Keys.F3), IntPtr.Zero)
+                       Dim strTitle As String = Nothing
+                       Assert.Equal({"MessageBoxForm"}, Dialogs(Sub() processCmdKey.Invoke(main, New Object() {msg, Keys.F3}),
+                           Sub(f)
+                               strTitle = f.Text
+                               f.Controls.OfType(Of Button).Single(Function(b) b.Text = "No").PerformClick()
+                           End Sub))
+                       Assert.Equal(MenuItem(ccu, "mnuCoordinatesSetting").Text, strTitle)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShortcutsButton_ShowsTheShortcuts()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Find(Of ToolStrip)(WithNewFile(main), "tsMainToolbar").Items("btnShortcuts").PerformClick()
+                       Dim shortcuts As Form = Application.OpenForms.OfType(Of Gallelio.frmShortcuts).Single
+                       shortcuts.Close()
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickOnTheTabs_LeavesTheProgramRunning()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim tabs As TabControl = Find(Of TabControl)(main, "DataTabControl")
+                       GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, New Object() {New MouseEventArgs(MouseButtons.Right, 1, 20, 5, 0)})
+                       Assert.True(main.Visible)
+                   End Sub)
+    End Sub
 End Class
