@@ -130,6 +130,25 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Insert block bottom puts the new block just after the selected one and keeps the blocks
+    ''' numbered in order, so that a paste after it finds its place.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertBlockOnBottom_KeepsTheBlocksNumberedForAPaste()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Using form As New Form
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, uc.tbBlocks.Clone(), uc.tbFilesInformations.NewRow())
+            control.AddBlock(BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable))
+            control.RefreshFileDisplay(0)
+            control.InsertBlockOnBottom()
+            control.PasteBlock(control.tbMarkingData.Rows(0).ItemArray, True)
+            Assert.Equal({0, 1, 2, 3}, control.tbMarkingData.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("BLOCKPOSITION"))))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Independent marking hands the file to the unit: its program text (UTF-8 with BOM, in hex)
     ''' in a "pf" command, then, once the unit has it, the load command for the markings asked.
     ''' </summary>

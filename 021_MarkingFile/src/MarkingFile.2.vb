@@ -439,7 +439,7 @@ Partial Public Class MarkingFile
             End If
 
             'ReOrdonne le nouveau numéro des blocs
-            For i = tbBlock.Rows.Count - 1 To m_FileStatus.iBlockPosition Step -1
+            For i = tbBlock.Rows.Count - 1 To m_FileStatus.iBlockPosition + 1 Step -1
                 tbBlock.Rows(i).Item("BLOCKPOSITION") += 1
             Next
 
