@@ -232,4 +232,36 @@ Public Class GallelioTests
             IO.File.Delete(strPath)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BulkModifications_OnARangeThatMatchesNoBlock_ChangesNothing()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       MenuItem(ccu, "mnuNew").PerformClick()
+                       Dim file As MarkingFile.MarkingFile = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile)
+                       Dim strHeight As String = CStr(file.tbMarkingData.Rows(0)("HEIGHT"))
+                       ' The dialog, answered from a timer inside its loop: a new height for block 5
+                       ' of this one-block file.
+                       Dim tmr As New Timer With {.Interval = 100}
+                       AddHandler tmr.Tick, Sub()
+                                                Dim f As Form = Application.OpenForms.OfType(Of MarkingFile.frmBulkModifications).FirstOrDefault
+                                                If f Is Nothing Then Exit Sub
+                                                tmr.Stop()
+                                                Find(Of RadioButton)(f, "rdbBlockRange").Checked = True
+                                                Find(Of TextBox)(f, "txtRange").Text = "5"
+                                                Find(Of CheckBox)(f, "chkHeight").Checked = True
+                                                Find(Of Button)(f, "btnOk").PerformClick()
+                                            End Sub
+                       tmr.Start()
+                       Try
+                           MenuItem(ccu, "mnuBulkModifications").PerformClick()
+                       Finally
+                           tmr.Dispose()
+                       End Try
+                       Assert.Equal(strHeight, CStr(file.tbMarkingData.Rows(0)("HEIGHT")))
+                       ' The new file's block left as saved, so that the end asks for no save.
+                       file.tbMarkingData.AcceptChanges()
+                   End Sub)
+    End Sub
 End Class

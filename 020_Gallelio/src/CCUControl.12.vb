@@ -201,7 +201,7 @@ Partial Public Class CCUControl
             Next
             ' Redisplays at the first modified block, or at the current position when no block
             ' matched.
-            CurrentMarkingFileControl.RefreshFileDisplay(IIf(Blocks.Count > 0, Blocks(0), CurrentMarkingFileControl.FileStatus.iBlockPosition))
+            CurrentMarkingFileControl.RefreshFileDisplay(If(Blocks.Count > 0, Blocks(0), CurrentMarkingFileControl.FileStatus.iBlockPosition))
             FileModified()
             RefreshPreviewAfterModificationsOnBlock()
         End If
