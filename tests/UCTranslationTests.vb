@@ -170,6 +170,38 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A 16 * 16 DataMatrix block 4 high (the editor keeps the cell size, 4 / 16) comes back from the
+    ''' 5G unit's program text as it was saved.
+    ''' </summary>
+    <Fact>
+    Public Sub UC5G_DatamatrixBlockSavedAndReadBackWithItsSize()
+        Dim uc As New UC5G
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        block("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+        block("CODETYPE") = CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
+        block("DATAMATRIXDIMENSIONS") = Array.IndexOf(uc.strDatamatrixDimensions, "16 * 16").ToString
+        block("CELLSIZE") = "0.25"
+        blocks.Rows.Add(block)
+
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone(), path, False)
+            Dim blocksBack As DataTable = uc.tbBlocks.Clone()
+            uc.ConvertToDatabaseFormat(path, uc.tbFilesInformations.NewRow(), blocksBack, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+
+            Dim back As DataRow = blocksBack.Rows(0)
+            Assert.Equal(BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable), CStr(back("BLOCKTYPE")))
+            Assert.Equal(CODETYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), CStr(back("CODETYPE")))
+            Assert.Equal("16 * 16", uc.strDatamatrixDimensions(CInt(back("DATAMATRIXDIMENSIONS"))))
+            Assert.Equal(0.25, CDbl(back("CELLSIZE")))
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Runs the unlock exchange against a unit that sends challenge and answers reply to every
     ''' WK line, and gives back the WK lines it received.
     ''' </summary>

@@ -88,7 +88,6 @@ Public Enum CUGeneration
     UC4G = 2
     UC5G = 3
     UC6G = 4
-    NDynamix
     SmartCoder4
     SmartCoder4_ASCII
     CUOMR

@@ -38,10 +38,10 @@ Partial Public MustInherit Class UnitController
                     Case CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         sTemp = CommonStructure.BLOCKTYPE.CIRCULAR(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     Case CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        ' On NDynamix a 2D code becomes a CODE2D block plus a CODETYPE, both
+                        ' On the 5G unit a 2D code becomes a CODE2D block plus a CODETYPE, both
                         ' written to fixed column names. Exit Sub then skips the final write,
                         ' so strColumnDestination is ignored on this path.
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("CODETYPE") = CommonStructure.CODETYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
@@ -49,7 +49,7 @@ Partial Public MustInherit Class UnitController
                             sTemp = CommonStructure.BLOCKTYPE.DATAMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
                     Case CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("CODETYPE") = CommonStructure.CODETYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
@@ -57,7 +57,7 @@ Partial Public MustInherit Class UnitController
                             sTemp = CommonStructure.BLOCKTYPE.QRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
                     Case CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("CODETYPE") = CommonStructure.CODETYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
@@ -65,7 +65,7 @@ Partial Public MustInherit Class UnitController
                             sTemp = CommonStructure.BLOCKTYPE.MQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
                     Case CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("CODETYPE") = CommonStructure.CODETYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
@@ -73,7 +73,7 @@ Partial Public MustInherit Class UnitController
                             sTemp = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         End If
                     Case CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.CODE2D(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
@@ -87,11 +87,11 @@ Partial Public MustInherit Class UnitController
                     Case CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                         sTemp = CommonStructure.BLOCKTYPE.DMC(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     ' LOGO is matched against the FIGURETYPE table, not BLOCKTYPE. On either
-                    ' generation the block becomes FIGURE with FIGURETYPE LOGO. Only NDynamix
+                    ' generation the block becomes FIGURE with FIGURETYPE LOGO. Only the 5G unit
                     ' exits early; the other path stores FIGURE through strColumnDestination
                     ' at the end.
                     Case CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.Compact), CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.HumanReadable)
-                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.NDynamix Then
+                        If m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G Then
                             dtr("BLOCKTYPE") = CommonStructure.BLOCKTYPE.FIGURE(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             dtr("FIGURETYPE") = CommonStructure.FIGURETYPE.LOGO(CommonStructure.RENRENIAWritingMode.HumanReadable)
                             Exit Sub
