@@ -223,7 +223,12 @@ Public Class GallelioTests
                                file = DirectCast(tabs.SelectedTab.Tag, MarkingFile.MarkingFile)
                                Assert.Equal(2, file.NumberOfBlocks)
                                Assert.Equal(strText, CStr(file.tbMarkingData.Rows(1)("TEXT")))
-                               Assert.Equal(2, dialogs.Count)
+
+                               ' The file already open, opened again or from Recently open, is the same tab.
+                               MenuItem(ccu, "mnuOpen").PerformClick()
+                               DirectCast(MenuItem(ccu, "mnuRecentlyOpened"), ToolStripMenuItem).DropDownItems(0).PerformClick()
+                               Assert.Equal(2, tabs.TabCount)
+                               Assert.Equal(3, dialogs.Count)
                            Finally
                                tmr.Dispose()
                            End Try

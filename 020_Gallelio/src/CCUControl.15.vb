@@ -100,7 +100,7 @@ Partial Public Class CCUControl
 
         ' Test if CCU has already oppenned the file
         For i = 1 To DataTabControl.TabCount - 1
-            If DataTabControl.TabPages(i).ToolTipText = SpecificStartFilePath Then
+            If DataTabControl.TabPages(i).ToolTipText.Replace("/", "\") = SpecificStartFilePath.Replace("/", "\") Then
                 ' select the existing tab page
                 DataTabControl.SelectedTab = DataTabControl.TabPages(i)
                 ' quit the function

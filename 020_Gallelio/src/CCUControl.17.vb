@@ -207,10 +207,10 @@ Partial Public Class CCUControl
             ' Test if CCU has already oppenned the file
             NbTotalFilesOpened = DataTabControl.TabCount - 1 'Nombre de fichiers ouverts 
             ' The loop starts at 1 because tab 0 is not a marking file. A file counts as
-            ' already open only if a tab's ToolTipText matches the chosen path string exactly,
+            ' already open only if a tab's ToolTipText matches the chosen path, with "\" and "/" alike,
             ' and then no second copy is loaded.
             For i = 1 To NbTotalFilesOpened
-                If DataTabControl.TabPages(i).ToolTipText = OpenedFileName Then
+                If DataTabControl.TabPages(i).ToolTipText.Replace("/", "\") = OpenedFileName.Replace("/", "\") Then
                     ' select the existing tab page
                     DataTabControl.SelectedTab = DataTabControl.TabPages(i)
                     ' quit the function
