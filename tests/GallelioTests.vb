@@ -285,7 +285,12 @@ Public Class GallelioTests
                                file = DirectCast(tabs.SelectedTab.Tag, MarkingFile.MarkingFile)
                                Assert.Equal(2, file.NumberOfBlocks)
                                Assert.Equal(strText, CStr(file.tbMarkingData.Rows(1)("TEXT")))
-                               Assert.Equal(2, dialogs.Count)
+
+                               ' The file already open, opened again or from Recently open, is the same tab.
+                               MenuItem(ccu, "mnuOpen").PerformClick()
+                               DirectCast(MenuItem(ccu, "mnuRecentlyOpened"), ToolStripMenuItem).DropDownItems(0).PerformClick()
+                               Assert.Equal(2, tabs.TabCount)
+                               Assert.Equal(3, dialogs.Count)
                            Finally
                                tmr.Dispose()
                            End Try
@@ -427,6 +432,38 @@ Public Class GallelioTests
                        Dim tabs As TabControl = Find(Of TabControl)(main, "DataTabControl")
                        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, New Object() {New MouseEventArgs(MouseButtons.Right, 1, 20, 5, 0)})
                        Assert.True(main.Visible)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BulkModifications_OnARangeThatMatchesNoBlock_ChangesNothing()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       MenuItem(ccu, "mnuNew").PerformClick()
+                       Dim file As MarkingFile.MarkingFile = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile)
+                       Dim strHeight As String = CStr(file.tbMarkingData.Rows(0)("HEIGHT"))
+                       ' The dialog, answered from a timer inside its loop: a new height for block 5
+                       ' of this one-block file.
+                       Dim tmr As New Timer With {.Interval = 100}
+                       AddHandler tmr.Tick, Sub()
+                                                Dim f As Form = Application.OpenForms.OfType(Of MarkingFile.frmBulkModifications).FirstOrDefault
+                                                If f Is Nothing Then Exit Sub
+                                                tmr.Stop()
+                                                Find(Of RadioButton)(f, "rdbBlockRange").Checked = True
+                                                Find(Of TextBox)(f, "txtRange").Text = "5"
+                                                Find(Of CheckBox)(f, "chkHeight").Checked = True
+                                                Find(Of Button)(f, "btnOk").PerformClick()
+                                            End Sub
+                       tmr.Start()
+                       Try
+                           MenuItem(ccu, "mnuBulkModifications").PerformClick()
+                       Finally
+                           tmr.Dispose()
+                       End Try
+                       Assert.Equal(strHeight, CStr(file.tbMarkingData.Rows(0)("HEIGHT")))
+                       ' The new file's block left as saved, so that the end asks for no save.
+                       file.tbMarkingData.AcceptChanges()
                    End Sub)
     End Sub
 End Class
