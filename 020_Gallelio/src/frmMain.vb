@@ -328,7 +328,7 @@ Partial Public Class frmMain
 
                     End If
 
-                    UC(iindex).m_Machine.CUGeneration = CUGeneration.XC
+                    UC(iindex).m_Machine.CUGeneration = CUGeneration.UC5G
 
                     UC(iindex).SetUnit(m_ApplicationParameters.Units)
 
@@ -403,7 +403,7 @@ Partial Public Class frmMain
                                     UC(iindex).m_Machine.EM = CBool(SubKey.GetValue("EM", False))
                                 End If
 
-                                UC(iindex).m_Machine.CUGeneration = CUGeneration.XC
+                                UC(iindex).m_Machine.CUGeneration = CUGeneration.UC5G
 
                                 UC(iindex).SetUnit(m_ApplicationParameters.Units)
 
@@ -468,7 +468,7 @@ Partial Public Class frmMain
                                         UC(iindex).m_Machine.StylusType = CStr(SubKey.GetValue("Stylus", "Pn"))
                                     End If
 
-                                    UC(iindex).m_Machine.CUGeneration = CUGeneration.XC
+                                    UC(iindex).m_Machine.CUGeneration = CUGeneration.UC5G
 
                                     UC(iindex).SetUnit(m_ApplicationParameters.Units)
 

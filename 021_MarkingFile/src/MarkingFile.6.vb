@@ -41,9 +41,10 @@ Partial Class MarkingFile
 
         m_ApplicationParameters = ApplicationParameters
 
-        ' Only MiniMarkPro control units take this path, and they leave at the Exit Sub below.
-        ' Every other generation uses the SendFileAndManageMarking loop at the end.
-        If m_Uc.m_Machine.CUGeneration = CUGeneration.MACHINE_MINIMARKPRO Then
+        ' Only 5G units take this path (the program is sent with pf, loaded with ld), and they
+        ' leave at the Exit Sub below. Every other generation uses the SendFileAndManageMarking
+        ' loop at the end.
+        If m_Uc.m_Machine.CUGeneration = CUGeneration.UC5G Then
             m_Uc.SimulationMode = eSimulationMode
             ' Per-session state is cleared so that a stop request or database key left from an
             ' earlier session does not affect this one.
