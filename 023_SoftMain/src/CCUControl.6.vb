@@ -81,9 +81,9 @@ Partial Public Class CCUControl
                         Thread.CurrentThread.CurrentUICulture = New CultureInfo(Thread.CurrentThread.CurrentCulture.LCID, True) 'Suite à revoir
                     Case CUGeneration.UC5G
                         ' The machine language list is indexed by ActualUC4GLanguageIndex, so that
-                        ' index must be within the list. A virtual machine (a 5G unit too) has no
+                        ' index must be within the list. A 5G unit, virtual or connected, reads no
                         ' language list and keeps the UI culture, as other generations do.
-                        If Not m_UC.bVirtualCU Then Thread.CurrentThread.CurrentUICulture = New CultureInfo(GetCulture(m_UC.m_Machine.Languages(m_UC.m_Machine.ActualUC4GLanguageIndex)))
+                        If m_UC.m_Machine.Languages IsNot Nothing Then Thread.CurrentThread.CurrentUICulture = New CultureInfo(GetCulture(m_UC.m_Machine.Languages(m_UC.m_Machine.ActualUC4GLanguageIndex)))
                 End Select
             Else
                 ' An unknown culture name makes CultureInfo throw here, before the parameter and
