@@ -15,9 +15,16 @@ Public Class GallelioTests
     ''' connection configured (an admin password file may be there already). onDialog gets each
     ''' modal dialog the start opens, from a timer that runs inside the dialog's loop.
     ''' </summary>
-    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain), Optional ByVal strStoredAdminPassword As String = Nothing)
+    Private Shared Sub FirstStart(ByVal iLanguage As Integer, ByVal onDialog As Action(Of Form), ByVal test As Action(Of Gallelio.frmMain), Optional ByVal strStoredAdminPassword As String = Nothing, Optional ByVal iUnitPort As Integer = 0)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
         If iLanguage <> 0 Then Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Configuration").SetValue("Language", iLanguage)
+        ' An Ethernet connection to a unit on 127.0.0.1, as the connection wizard stores it.
+        If iUnitPort <> 0 Then
+            Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Dalretix\Gallelio\Connections\Ethernet\Unit")
+            key.SetValue("Active", True)
+            key.SetValue("IP", "127.0.0.1")
+            key.SetValue("Port", iUnitPort.ToString)
+        End If
         Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
         IO.File.Delete(strPassFile)
@@ -231,5 +238,99 @@ Public Class GallelioTests
         Finally
             IO.File.Delete(strPath)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program connected to the stand-in unit (stubs/ControlUnit) on a free port of
+    ''' 127.0.0.1, its markings shortened; dialogs are noted and closed.
+    ''' </summary>
+    Private Shared Sub ConnectedStart(ByVal test As Action(Of Gallelio.CCUControl, ControlUnit.ControlUnitServer, List(Of String)))
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.MarkingTime = 300
+            ' A unit holds its fonts: the ones shipped with the virtual machines.
+            unit.Hold(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common", "Fonts", "PO3"))
+            unit.Start()
+            Dim dialogs As New List(Of String)
+            FirstStart(2057, Sub(f)
+                                 dialogs.Add(f.Text)
+                                 f.Close()
+                             End Sub,
+                       Sub(main) test(main.Controls.OfType(Of Gallelio.CCUControl).Single, unit, dialogs), iUnitPort:=unit.Port)
+        End Using
+    End Sub
+
+    ' The commands the unit received that begin with strStart.
+    Private Shared Function Sent(ByVal unit As ControlUnit.ControlUnitServer, ByVal strStart As String) As List(Of String)
+        SyncLock unit.Received
+            Return unit.Received.Where(Function(c) c.StartsWith(strStart)).ToList
+        End SyncLock
+    End Function
+
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ' As an operator does, from a timer that runs inside the program's own loops: presses the
+    ' button (by name or text) that press names for an open form, when it is enabled.
+    Private Shared Function Operate(ByVal press As Func(Of Form, String)) As Timer
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                     Dim strButton As String = press(f)
+                                     If strButton Is Nothing Then Continue For
+                                     Dim btn As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Name = strButton OrElse b.Text = strButton)
+                                     If btn IsNot Nothing AndAlso btn.Enabled Then btn.PerformClick()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Return tmr
+    End Function
+
+    ' Go in the marking progress window, each time it is offered.
+    Private Shared Function PressGo(ByVal f As Form) As String
+        Return If(TypeOf f Is MarkingFile.frmMarkingProgress, "btnGo", Nothing)
+    End Function
+
+    <Fact>
+    Public Sub Start_WithTheUnitOnEthernet_OpensItsTabConnected_AndTestConnectionFindsItAgain()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           Assert.Empty(dialogs)
+                           Assert.IsType(Of UCTranslation.ControlUnitConfigurator)(ccu.m_UC)
+                           Assert.True(ccu.CUProperties.Connected)
+                           Assert.False(ccu.m_UC.bVirtualCU)
+                           Assert.Equal("CU5G-0001", ccu.CUProperties.Serie)
+                           Assert.Equal("127.0.0.1," & unit.Port, ccu.CUProperties.CommParameters)
+                           Assert.Equal({"st", "st", "gi *", "ls", "op"}, unit.Received.ToArray)
+
+                           Dim main As Form = ccu.ParentForm
+                           MenuItem(ccu, "mnuConnectionTest").PerformClick()
+                           Assert.Equal(2, Sent(unit, "gi *").Count)
+                           Dim again As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                           Assert.NotSame(ccu, again)
+                           Assert.True(again.CUProperties.Connected)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkNTimes_SendsTheFileThenLoadsAndMarksItOnEachGo()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           MenuItem(ccu, "mnuNew").PerformClick()
+                           ' The number asked is 2; then Go is pressed for each marking.
+                           Using tmr As Timer = Operate(Function(f)
+                                                           If f.Modal AndAlso f.Text = "Number of markings" Then
+                                                               AllControls(f).OfType(Of TextBox).Single.Text = "2"
+                                                               Return "OK"
+                                                           End If
+                                                           Return PressGo(f)
+                                                       End Function)
+                               MenuItem(ccu, "mnuMarkNTimes").PerformClick()
+                           End Using
+                           Assert.Equal(2, Sent(unit, "pf ""_temp.renrenia"" h EFBBBF").Count)
+                           Assert.Equal({"ld ""_temp.renrenia"" 1 n", "ld ""_temp.renrenia"" 1 n"}, Sent(unit, "ld").ToArray)
+                           Assert.Equal(2, Sent(unit, "go").Count)
+                           Assert.Equal("MarkingComplete", ccu.m_UC.m_CUStatus.strCodeMessage)
+                           Assert.StartsWith("RENRENIA", Text.Encoding.UTF8.GetString(unit.Files("_temp.renrenia")).TrimStart(ChrW(&HFEFF)))
+                           Assert.False(Application.OpenForms.OfType(Of MarkingFile.frmMarkingProgress).Any)
+                       End Sub)
     End Sub
 End Class
