@@ -333,4 +333,52 @@ Public Class GallelioTests
                            Assert.False(Application.OpenForms.OfType(Of MarkingFile.frmMarkingProgress).Any)
                        End Sub)
     End Sub
+
+    <Fact>
+    Public Sub MarkInfinite_GoThenStop_StopsTheUnitsMarkingAndAcknowledges()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           ' A marking long enough to be stopped in its course.
+                           unit.MarkingTime = 5000
+                           MenuItem(ccu, "mnuNew").PerformClick()
+                           Using tmr As Timer = Operate(Function(f)
+                                                           If TypeOf f IsNot MarkingFile.frmMarkingProgress Then Return Nothing
+                                                           Return If(Sent(unit, "go").Count = 0, "btnGo", "btnStop")
+                                                       End Function)
+                               MenuItem(ccu, "mnuMarkInfinite").PerformClick()
+                           End Using
+                           Assert.Equal({"go"}, Sent(unit, "go").ToArray)
+                           Assert.Equal({"am"}, Sent(unit, "am").ToArray)
+                           Assert.Contains("AD", unit.Received)
+                           Assert.Equal("MarkingStopAcquited", ccu.m_UC.m_CUStatus.strCodeMessage)
+                           Assert.False(Application.OpenForms.OfType(Of MarkingFile.frmMarkingProgress).Any)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Simulations_LoadTheFileInTheirModes()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           MenuItem(ccu, "mnuNew").PerformClick()
+                           Using tmr As Timer = Operate(AddressOf PressGo)
+                               For Each strItem As String In {"mnuSimulateBlock", "mnuSimulationWithDelayFile", "mnuSimplifiedSimulateBlock"}
+                                   MenuItem(ccu, strItem).PerformClick()
+                                   Assert.Equal("MarkingComplete", ccu.m_UC.m_CUStatus.strCodeMessage)
+                               Next
+                           End Using
+                           Assert.Equal({"ld ""_temp.renrenia"" 1 s", "ld ""_temp.renrenia"" 1 sp", "ld ""_temp.renrenia"" 1 ss"}, Sent(unit, "ld").ToArray)
+                           Assert.Equal(3, Sent(unit, "go").Count)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Origins_SendTheUnitBackToEachOrigin()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           ' A unit with a DMC and a Z axis shows their origin buttons too.
+                           Assert.True(Find(Of ToolStrip)(ccu, "tsMainToolbar").Items("btnZAxisOrigin").Visible)
+                           For Each strItem As String In {"mnuXYOrigin", "mnuDMCOrigin", "mnuZAxisOrigin"}
+                               MenuItem(ccu, strItem).PerformClick()
+                           Next
+                           Assert.Equal({"OG X", "OG D", "OG Z"}, Sent(unit, "OG").ToArray)
+                           Assert.Empty(dialogs)
+                       End Sub)
+    End Sub
 End Class

@@ -1,6 +1,4 @@
 Imports System.Globalization
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Threading
 Imports CommonStructure
 Imports UCConfiguration
@@ -10,85 +8,25 @@ Imports Xunit
 Public Class UCConfigurationTests
 
     ''' <summary>
-    ''' A 5G unit on 127.0.0.1: answers each command line with what Answer returns for it (or the
-    ''' bare prompt when that is Nothing), and keeps the lines received.
+    ''' The stand-in 5G unit (stubs/ControlUnit) on a free port of 127.0.0.1.
     ''' </summary>
-    Private Class LoopbackUnit
-        Implements IDisposable
-        Private ReadOnly m_Listener As New TcpListener(IPAddress.Loopback, 0)
-        Private ReadOnly m_Answer As Func(Of String, String)
-        Private m_Client As TcpClient
-        Public ReadOnly Received As New List(Of String)
+    Private Shared Function StartUnit() As ControlUnit.ControlUnitServer
+        Dim unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+        unit.Start()
+        Return unit
+    End Function
 
-        Public Sub New(ByVal Answer As Func(Of String, String))
-            m_Answer = Answer
-            m_Listener.Start()
-            Dim t As New Thread(AddressOf Serve)
-            t.IsBackground = True
-            t.Start()
-        End Sub
-
-        Public ReadOnly Property Port As Integer
-            Get
-                Return CType(m_Listener.LocalEndpoint, IPEndPoint).Port
-            End Get
-        End Property
-
-        Private Function Reply(ByVal command As String) As String
-            Select Case command
-                Case "st" : Return "ST 0 0" & vbCr & ">"
-                Case "gi *" : Return "sn: 4711" & vbCr & "vsoftware: V3.10" & vbCr & "head: M1" & vbCr & ">"
-            End Select
-            Dim answer As String = m_Answer(command)
-            If answer Is Nothing Then Return ">"
-            Return answer
-        End Function
-
-        Private Sub Serve()
-            Try
-                m_Client = m_Listener.AcceptTcpClient()
-                Dim stream As NetworkStream = m_Client.GetStream()
-                Dim line As New Text.StringBuilder
-                Dim b As Integer = stream.ReadByte()
-                While b >= 0
-                    If b = 13 OrElse b = 10 Then
-                        If line.Length > 0 Then
-                            Dim command As String = line.ToString()
-                            line.Clear()
-                            SyncLock Received
-                                Received.Add(command)
-                            End SyncLock
-                            Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(Reply(command))
-                            stream.Write(bytes, 0, bytes.Length)
-                        End If
-                    Else
-                        line.Append(ChrW(b))
-                    End If
-                    b = stream.ReadByte()
-                End While
-            Catch
-            End Try
-        End Sub
-
-        Public Function ReceivedStartingWith(ByVal prefix As String) As List(Of String)
-            SyncLock Received
-                Return Received.Where(Function(c) c.StartsWith(prefix)).ToList()
-            End SyncLock
-        End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Try
-                If m_Client IsNot Nothing Then m_Client.Close()
-            Catch
-            End Try
-            m_Listener.Stop()
-        End Sub
-    End Class
+    ' The commands the unit received that begin with strStart.
+    Private Shared Function Sent(ByVal unit As ControlUnit.ControlUnitServer, ByVal strStart As String) As List(Of String)
+        SyncLock unit.Received
+            Return unit.Received.Where(Function(c) c.StartsWith(strStart)).ToList()
+        End SyncLock
+    End Function
 
     ''' <summary>
     ''' Connects to the unit and identifies it as the program does, giving the 5G controller.
     ''' </summary>
-    Private Shared Function Connect(ByVal unit As LoopbackUnit, ByRef params As ApplicationParameters) As Uc
+    Private Shared Function Connect(ByVal unit As ControlUnit.ControlUnitServer, ByRef params As ApplicationParameters) As Uc
         Dim port As New Communication.CTCPIP
         Assert.True(port.open("127.0.0.1", unit.Port, False))
         Dim uc As Uc = Nothing
@@ -102,22 +40,10 @@ Public Class UCConfigurationTests
     End Function
 
     ''' <summary>
-    ''' The unit's file as its "GF ... H" answer: every character as two hex digits.
+    ''' A file of the unit, its lines ended with CR LF.
     ''' </summary>
-    Private Shared Function Hex(ByVal ParamArray lines() As String) As String
-        Dim sb As New Text.StringBuilder
-        For Each b As Byte In Text.Encoding.ASCII.GetBytes(String.Join(vbCrLf, lines) & vbCrLf)
-            sb.AppendFormat("{0:X2}", b)
-        Next
-        Return sb.ToString()
-    End Function
-
-    Private Shared Function Unhex(ByVal hexText As String) As String
-        Dim sb As New Text.StringBuilder
-        For i As Integer = 0 To hexText.Length - 2 Step 2
-            sb.Append(ChrW(Convert.ToInt32(hexText.Substring(i, 2), 16)))
-        Next
-        Return sb.ToString()
+    Private Shared Function Lines(ByVal ParamArray strLines() As String) As Byte()
+        Return Text.Encoding.ASCII.GetBytes(String.Join(vbCrLf, strLines) & vbCrLf)
     End Function
 
     Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
@@ -134,29 +60,26 @@ Public Class UCConfigurationTests
     End Function
 
     <Fact>
-    Public Sub Variables_PageShowsTheUnitsVariablesAndSendsBackOnlyTheEditedOne()
-        Dim answer As String = "VG"
-        For i As Integer = 0 To 9
-            answer &= vbCr & i & "=A" & i
-        Next
-        Using unit As New LoopbackUnit(Function(c) If(c = "VG *", answer & vbCr & ">", Nothing))
+    Public Sub Variables_PageSendsOnlyTheEditedVariable_AndShowsItOnReopening()
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
             Dim params As ApplicationParameters = Nothing
             Dim uc As Uc = Connect(unit, params)
+            Dim Boxes = Function(f As Form) Find(Of Control)(f, "tlpVariableValue").Controls.OfType(Of TextBox)().ToList()
             Using f As Form = Host(New UCVariablesConfiguration(uc, params))
-                Dim values As Control = Find(Of Control)(f, "tlpVariableValue")
-                Dim boxes As List(Of TextBox) = values.Controls.OfType(Of TextBox)().ToList()
-                Assert.Equal(10, boxes.Count)
-                Assert.Equal("A0", boxes(0).Text)
-                Assert.Equal("A9", boxes(9).Text)
-
+                Assert.Equal(10, Boxes(f).Count)
                 Dim apply As Button = Find(Of Button)(f, "btnApply")
                 Assert.False(apply.Enabled)
-                boxes(2).Text = "XY"
+                Boxes(f)(2).Text = "XY"
                 Assert.True(apply.Enabled)
                 apply.PerformClick()
 
-                Assert.Equal(New String() {"VS 2 ""XY"""}, unit.ReceivedStartingWith("VS").ToArray())
+                Assert.Equal(New String() {"VS 2 ""XY"""}, Sent(unit, "VS").ToArray())
                 Assert.False(apply.Enabled)
+                f.Close()
+            End Using
+            Using f As Form = Host(New UCVariablesConfiguration(uc, params))
+                Assert.Equal("XY", Boxes(f)(2).Text)
+                Assert.Equal("", Boxes(f)(1).Text)
                 f.Close()
             End Using
             uc.m_CommunicationPort.Close()
@@ -164,9 +87,9 @@ Public Class UCConfigurationTests
     End Sub
 
     <Fact>
-    Public Sub Shifts_PageReadsTheShiftFileAndWritesItBackWithTheEdits()
-        Dim file As String = Hex("!TEAMS", "T0D0(A,6,14.30,1)", "T1D0(B,14.31,22,1)", "X0(keep)")
-        Using unit As New LoopbackUnit(Function(c) If(c = "GF ""variables.conf"" H", file & vbCr & ">", Nothing))
+    Public Sub Shifts_PageReadsTheShiftFileAndWritesItBackWithTheEdits_ShownOnReopening()
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            unit.Files("variables.conf") = Lines("!TEAMS", "T0D0(A,6,14.30,1)", "T1D0(B,14.31,22,1)", "X0(keep)")
             Dim params As ApplicationParameters = Nothing
             Dim uc As Uc = Connect(unit, params)
             Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
@@ -187,9 +110,9 @@ Public Class UCConfigurationTests
                     code0.Text = "Z"
                     Find(Of Button)(f, "btnApply").PerformClick()
 
-                    Dim sent As List(Of String) = unit.ReceivedStartingWith("PF ""variables.conf"" H EFBBBF")
-                    Assert.Single(sent)
-                    Dim text As String = Unhex(sent(0).Substring("PF ""variables.conf"" H EFBBBF".Length))
+                    Assert.Single(Sent(unit, "PF ""variables.conf"" H EFBBBF"))
+                    ' The unit keeps the file as sent, its byte order mark first.
+                    Dim text As String = System.Text.Encoding.UTF8.GetString(unit.Files("variables.conf")).TrimStart(ChrW(&HFEFF))
                     Dim lines() As String = text.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
                     Assert.Equal("!TEAMS", lines(0))
                     Assert.Equal("T0D0(Z,6,14.30,1)", lines(1))
@@ -197,6 +120,10 @@ Public Class UCConfigurationTests
                     Assert.Equal("T2D0(,0,0,0)", lines(3))
                     Assert.Equal("T4D6(,0,0,0)", lines(35))
                     Assert.Equal("X0(keep)", lines(36))
+                    f.Close()
+                End Using
+                Using f As Form = Host(New UCShiftsCodesConfiguration(uc, params))
+                    Assert.Equal("Z", CType(Find(Of TableLayoutPanel)(f, "tlpSunday").GetControlFromPosition(3, 0), TextBox).Text)
                     f.Close()
                 End Using
             Finally
@@ -207,13 +134,50 @@ Public Class UCConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub DateHourAndOutputs_PagesSetTheUnit_AndShowItOnReopening()
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            Dim set1 As New Date(2030, 5, 6, 7, 8, 9)
+            Using f As Form = Host(New UCDateHourConfiguration(uc, params))
+                ' The unit's clock is shown as it reads it.
+                Assert.InRange(Find(Of DateTimePicker)(f, "dtpCCU").Value, Now.AddMinutes(-1), Now.AddMinutes(1))
+                Find(Of Button)(f, "btnManual").PerformClick()
+                Find(Of DateTimePicker)(f, "dtpManualDate").Value = set1
+                Find(Of DateTimePicker)(f, "dtpManualHour").Value = set1
+                Find(Of Button)(f, "btnOK").PerformClick()
+                f.Close()
+            End Using
+            Assert.Equal({"SI date:06/05/2030", "SI time:07:08:09"}, Sent(unit, "SI").ToArray())
+            Using f As Form = Host(New UCDateHourConfiguration(uc, params))
+                Assert.InRange(Find(Of DateTimePicker)(f, "dtpCCU").Value, set1, set1.AddMinutes(1))
+                f.Close()
+            End Using
+
+            ' Outputs: the lamps O3 to O0 from the left; O3 switched on.
+            Dim Lamps = Function(f As Form) Find(Of GroupBox)(f, "gbOutputs").Controls.OfType(Of Button)().ToList()
+            Using f As Form = Host(New UCIOConfiguration(uc, params))
+                Assert.True(Lamps(f).All(Function(b) CInt(b.Tag) = 0))
+                Lamps(f)(0).PerformClick()
+                f.Close()
+            End Using
+            Assert.Equal({"SO 15 8 0"}, Sent(unit, "SO").ToArray())
+            Using f As Form = Host(New UCIOConfiguration(uc, params))
+                Assert.Equal({1, 0, 0, 0}, Lamps(f).Select(Function(b) CInt(b.Tag)).ToArray())
+                f.Close()
+            End Using
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Counters_PageListsTheUnitsCounters()
         Dim fields As New List(Of String)
         For i As Integer = 0 To 18
             fields.Add(CStr(i + 1))
         Next
-        Dim file As String = Hex("!COUNTERS", "K0(" & String.Join(",", fields) & ")", "K1(" & String.Join(",", fields) & ")", "C1(N)")
-        Using unit As New LoopbackUnit(Function(c) If(c.ToUpper = "GF ""VARIABLES.CONF"" H", file & vbCr & ">", Nothing))
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            unit.Files("variables.conf") = Lines("!COUNTERS", "K0(" & String.Join(",", fields) & ")", "K1(" & String.Join(",", fields) & ")", "C1(N)")
             Dim params As ApplicationParameters = Nothing
             Dim uc As Uc = Connect(unit, params)
             Using f As Form = Host(New UCCountersConfiguration(uc, params))
@@ -232,8 +196,8 @@ Public Class UCConfigurationTests
 
     <Fact>
     Public Sub DateCodes_PageShowsEachKindOfCodeOnItsTab()
-        Dim file As String = Hex("!CODES", "D0(LU)", "D1(MA)", "J1(01)", "M1(JA)", "M2(FE)", "Y1(X)", "H1(H0)")
-        Using unit As New LoopbackUnit(Function(c) If(c = "GF ""variables.conf"" H", file & vbCr & ">", Nothing))
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            unit.Files("variables.conf") = Lines("!CODES", "D0(LU)", "D1(MA)", "J1(01)", "M1(JA)", "M2(FE)", "Y1(X)", "H1(H0)")
             Dim params As ApplicationParameters = Nothing
             Dim uc As Uc = Connect(unit, params)
             Using f As Form = Host(New UCDateCodesConfiguration(uc, params))
@@ -278,9 +242,12 @@ Public Class UCConfigurationTests
 
     <Fact>
     Public Sub FileTransfer_PageListsTheUnitsFilesByKind()
-        Using unit As New LoopbackUnit(Function(c) If(c = "LS", vbCr & "prog.renrenia" & vbCr & "101.lo3" & vbCr & "102.po3" & vbCr & ">", Nothing))
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
             Dim params As ApplicationParameters = Nothing
             Dim uc As Uc = Connect(unit, params)
+            For Each strName As String In {"prog.renrenia", "101.lo3", "102.po3"}
+                unit.Files(strName) = Lines(strName)
+            Next
             params.AdminMode = True
             Using f As Form = Host(New UCFileTransfer(uc, params))
                 Assert.Equal(New Object() {"prog.renrenia"}, Find(Of CheckedListBox)(f, "chklbCCUMarkingFile").Items.Cast(Of Object)().ToArray())
