@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 Imports CommonStructure
 Imports UCTranslation
 Imports Xunit
@@ -24,34 +21,6 @@ Public Class MarkingFileTests
         params.Units = "mm"
         params.AdminMode = True
         Return New ControlUnitConfigurator(machine, params)
-    End Function
-
-    ''' <summary>
-    ''' A unit on 127.0.0.1: each command line it receives is kept and answered with Answer's reply.
-    ''' </summary>
-    Private Shared Function StartUnit(ByVal listener As TcpListener, ByVal received As List(Of String), ByVal Answer As Func(Of String, String)) As Thread
-        listener.Start()
-        Dim t As New Thread(Sub()
-                                Try
-                                    Using client As TcpClient = listener.AcceptTcpClient(), reader As New IO.StreamReader(client.GetStream())
-                                        Dim line As String = reader.ReadLine()
-                                        While line IsNot Nothing
-                                            If line <> "" Then
-                                                SyncLock received
-                                                    received.Add(line)
-                                                End SyncLock
-                                                Dim reply() As Byte = Text.Encoding.UTF8.GetBytes(Answer(line))
-                                                client.GetStream().Write(reply, 0, reply.Length)
-                                            End If
-                                            line = reader.ReadLine()
-                                        End While
-                                    End Using
-                                Catch
-                                End Try
-                            End Sub)
-        t.IsBackground = True
-        t.Start()
-        Return t
     End Function
 
     ''' <summary>
@@ -130,8 +99,8 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
-    ''' Independent marking hands the file to the unit: its program text (UTF-8 with BOM, in hex)
-    ''' in a "pf" command, then, once the unit has it, the load command for the markings asked.
+    ''' Independent marking hands the file to the unit: its program text (UTF-8 with BOM) in a "pf"
+    ''' command, then, once the unit has it, the load command for the markings asked.
     ''' </summary>
     <Fact>
     Public Sub IndependentMarking_SendsTheFilesProgramTextThenLoadsIt()
@@ -142,12 +111,10 @@ Public Class MarkingFileTests
         block("BLOCKPOSITION") = "0"
         block("TEXT") = FreeText("AB-12")
         blocks.Rows.Add(block)
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        Dim received As New List(Of String)
-        StartUnit(listener, received, Function(command As String) If(command.StartsWith("pf "), "pf 1", If(command.StartsWith("ld "), "ld 1", "")) & vbCr)
-        Try
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.Start()
             Dim port As New Communication.CTCPIP
-            Assert.True(port.open("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port, False))
+            Assert.True(port.open("127.0.0.1", unit.Port, False))
             uc.m_CommunicationPort = port
             Using form As New Form
                 Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
@@ -155,21 +122,13 @@ Public Class MarkingFileTests
                 form.Close()
             End Using
             port.Close()
-            Assert.Equal(2, received.Count)
-            Dim send As String = received(0)
-            Assert.StartsWith("pf """, send)
-            Dim hex As String = send.Substring(send.IndexOf(""" h ") + 4)
-            Assert.StartsWith("EFBBBF", hex)
-            Dim bytes(hex.Length \ 2 - 1) As Byte
-            For i As Integer = 0 To bytes.Length - 1
-                bytes(i) = Convert.ToByte(hex.Substring(i * 2, 2), 16)
-            Next
+            Assert.Equal(2, unit.Received.Count)
+            Assert.StartsWith("pf ""_temp.renrenia"" h EFBBBF", unit.Received(0))
+            Dim bytes() As Byte = unit.Files("_temp.renrenia")
+            Assert.Equal(New Byte() {&HEF, &HBB, &HBF}, bytes.Take(3).ToArray())
             Assert.Contains("""AB-12""", Text.Encoding.UTF8.GetString(bytes, 3, bytes.Length - 3))
-            Assert.StartsWith("ld """, received(1))
-            Assert.EndsWith(".renrenia"" 3 a", received(1))
-        Finally
-            listener.Stop()
-        End Try
+            Assert.Equal("ld ""_temp.renrenia"" 3 a", unit.Received(1))
+        End Using
     End Sub
 
     Private Shared Sub Mouse(ByVal control As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal p As PointF)
