@@ -12,10 +12,19 @@ Public Class SoftMainTests
     ' Answers the start's dialogs as a user would: the first virtual machine when no machine is
     ' connected, the first language when none was chosen yet.
     Private Shared m_Unexpected As New List(Of String)
+    ' A test's own answers, tried first: the button (by name or text) to press on a form.
+    Private Shared m_Operator As Func(Of Form, String)
 
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms
-            If TypeOf f Is VirtualCU.frmNoConnections AndAlso f.Visible Then
+            Dim strButton As String = If(m_Operator Is Nothing, Nothing, m_Operator(f))
+            If strButton IsNot Nothing Then
+                Dim btn As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Name = strButton OrElse b.Text = strButton)
+                If btn IsNot Nothing AndAlso btn.Enabled Then
+                    btn.PerformClick()
+                    Exit For
+                End If
+            ElseIf TypeOf f Is VirtualCU.frmNoConnections AndAlso f.Visible Then
                 Dim list As ListView = DirectCast(f.Controls.Find("lvVirtualMachines", True)(0), ListView)
                 list.Items(0).Selected = True
                 DirectCast(f.Controls.Find("btnOk", True)(0), Button).PerformClick()
@@ -32,9 +41,14 @@ Public Class SoftMainTests
         Next
     End Sub
 
+    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
     ' Runs the start, hands the shown main form to the test, then closes it and clears what the
-    ' start wrote.
-    Private Shared Sub WithStartedProgram(ByVal test As Action(Of SoftMain.frmMain))
+    ' start wrote. With a unit's port, an Ethernet connection to it on 127.0.0.1 is stored first,
+    ' as the connection wizard stores it.
+    Private Shared Sub WithStartedProgram(ByVal test As Action(Of SoftMain.frmMain), Optional ByVal iUnitPort As Integer = 0)
         Dim strCommon As String = IO.Path.Combine(IO.Path.GetTempPath(), "softmain_" & Guid.NewGuid().ToString("N"))
         Dim bNewMicrosoftKey As Boolean = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft") Is Nothing
         Dim keyVersion As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion")
@@ -56,6 +70,14 @@ Public Class SoftMainTests
         Dim bNewData As Boolean = Not IO.Directory.Exists(strData)
         If bNewSplash Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "splashscreen_velsatra.jpg"), strSplash)
         If bNewData Then My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), strData)
+
+        Const strUnitKey As String = "Software\Velsatra\PW05 v2.xx\Connections\Ethernet\Unit"
+        If iUnitPort <> 0 Then
+            Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(strUnitKey)
+            key.SetValue("Active", True)
+            key.SetValue("IP", "127.0.0.1")
+            key.SetValue("Port", iUnitPort.ToString)
+        End If
 
         m_Unexpected.Clear()
         Dim tmrAnswer As New Timer With {.Interval = 200}
@@ -82,6 +104,8 @@ Public Class SoftMainTests
             Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
             If oPrevious Is Nothing Then keyVersion.DeleteValue("CommonFilesDir") Else keyVersion.SetValue("CommonFilesDir", oPrevious)
             If bNewMicrosoftKey Then Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft", False)
+            Registry.CurrentUser.DeleteSubKeyTree(strUnitKey, False)
+            m_Operator = Nothing
             If bNewCompanyKey Then Registry.CurrentUser.DeleteSubKeyTree("Software\Velsatra", False)
             If IO.Directory.Exists(strCommon) Then IO.Directory.Delete(strCommon, True)
             If bNewSplash Then IO.File.Delete(strSplash)
@@ -115,5 +139,67 @@ Public Class SoftMainTests
                                ' The operator OP is seeded with its password.
                                Assert.Equal("OP", CommonStructure.RegEdit.keyOperators.OpenSubKey("OP").GetValue("Password"))
                            End Sub)
+    End Sub
+
+    ' The start with the stand-in unit (stubs/ControlUnit) on a free port of 127.0.0.1, holding
+    ' the virtual machines' fonts as its own, its markings shortened.
+    Private Shared Sub WithConnectedProgram(ByVal test As Action(Of SoftMain.CCUControl, ControlUnit.ControlUnitServer))
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.MarkingTime = 300
+            unit.Hold(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common", "Fonts", "PO3"))
+            unit.Start()
+            WithStartedProgram(Sub(frm) test(MachineControl(frm), unit), unit.Port)
+        End Using
+    End Sub
+
+    ' An item of the control's menus, by name.
+    Private Shared Function MenuItem(ByVal ccu As SoftMain.CCUControl, ByVal strName As String) As ToolStripItem
+        Dim Items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripItem)) = Nothing
+        Items = Function(c) c.Cast(Of ToolStripItem).SelectMany(Function(i) {i}.Concat(If(TypeOf i Is ToolStripDropDownItem, Items(DirectCast(i, ToolStripDropDownItem).DropDownItems), {})))
+        Return AllControls(ccu).OfType(Of MenuStrip).SelectMany(Function(m) Items(m.Items)).First(Function(i) i.Name = strName)
+    End Function
+
+    <Fact>
+    Public Sub Start_WithTheUnitOnEthernet_OpensItsTabConnected_AndMarksOnceOnGo()
+        WithConnectedProgram(Sub(ccu, unit)
+                                 Assert.IsType(Of UCTranslation.ControlUnitConfigurator)(ccu.m_UC)
+                                 Assert.True(ccu.CUProperties.Connected)
+                                 Assert.False(ccu.m_UC.bVirtualCU)
+                                 Assert.Equal("CU5G-0001", ccu.CUProperties.Serie)
+                                 Assert.Equal("unit", Tabs(ccu).TabPages(0).Text.ToLower)
+
+                                 MenuItem(ccu, "mnuNew").PerformClick()
+                                 m_Operator = Function(f) If(TypeOf f Is MarkingFile.frmMarkingProgress, "btnGo", Nothing)
+                                 MenuItem(ccu, "mnuMarkOnce").PerformClick()
+                                 Assert.Equal("MarkingComplete", ccu.m_UC.m_CUStatus.strCodeMessage)
+                                 Assert.Equal({"ld ""_temp.renrenia"" 1 n"}, unit.Received.Where(Function(c) c.StartsWith("ld")).ToArray)
+                                 Assert.Equal({"go"}, unit.Received.Where(Function(c) c.StartsWith("go")).ToArray)
+                             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CoordinatesSetting_MovesTheHeadAndTakesItsPositionForTheBlock()
+        WithConnectedProgram(Sub(ccu, unit)
+                                 MenuItem(ccu, "mnuNew").PerformClick()
+                                 ' Yes to moving the head; there, X 12 and Y 7, Move, then OK.
+                                 m_Operator = Function(f)
+                                                  If TypeOf f Is MarkingFile.frmUC5GStylusMovement Then
+                                                      If unit.Received.Contains("MV A 12 7 U 50") Then Return "btnOk"
+                                                      DirectCast(f.Controls.Find("nupX", True)(0), NumericUpDown).Value = 12
+                                                      DirectCast(f.Controls.Find("nupY", True)(0), NumericUpDown).Value = 7
+                                                      Return "btnMove"
+                                                  End If
+                                                  Return If(f.Modal AndAlso AllControls(f).Any(Function(c) c.Text = "Yes"), "Yes", Nothing)
+                                              End Function
+                                 MenuItem(ccu, "mnuCoordinatesSetting").PerformClick()
+                                 Assert.Contains("MV A 12 7 U 50", unit.Received)
+                                 Assert.Contains("OG X", unit.Received)
+                                 Dim block As DataRow = ccu.CurrentMarkingFileControl.tbMarkingData.Rows(0)
+                                 Assert.Equal(12.0, CDbl(block("X")))
+                                 Assert.Equal(7.0, CDbl(block("Y")))
+                                 ' The file, modified, is closed unsaved.
+                                 m_Operator = Function(f) If(f.Modal, "No", Nothing)
+                                 MenuItem(ccu, "mnuClose").PerformClick()
+                             End Sub)
     End Sub
 End Class
