@@ -381,4 +381,36 @@ Public Class GallelioTests
                            Assert.Empty(dialogs)
                        End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ProductionByInputs_MarksTheFileOfTheUnitsInputs_UntilStopped()
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Try
+            ConnectedStart(Sub(ccu, unit, dialogs)
+                               ' The unit's inputs are all off: code 0 is the job's file.
+                               Dim uc As UCTranslation.Uc = ccu.m_UC
+                               uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), IO.Path.Combine(strFolder, "job.renrenia"), False)
+                               With ccu.ApplicationParameters.ProductionMode
+                                   .iSelectionMode = SelectionModeEnum.Inputs
+                                   .iFirstCodingInput = 0
+                                   .iLastCodingInput = 0
+                                   .strInputsAssociations = {"job.renrenia", "*****"}
+                                   .strMarkingFilesFolder = strFolder
+                                   .bDisplayValidationBoxInAutomatedProduction = False
+                               End With
+                               ' Go for the first marking, Stop when the next is loaded.
+                               Using tmr As Timer = Operate(Function(f) If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing))
+                                   MenuItem(ccu, "mnuUnitModeProduction").PerformClick()
+                               End Using
+                               Assert.Equal(2, Sent(unit, "gi i").Count)
+                               Assert.Equal(2, Sent(unit, "ld ""_temp.renrenia"" 1 n").Count)
+                               Assert.Equal({"go"}, Sent(unit, "go").ToArray)
+                               Assert.Equal({"am"}, Sent(unit, "am").ToArray)
+                               Assert.Equal(1, Find(Of TabControl)(ccu, "DataTabControl").TabCount)
+                           End Sub)
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
 End Class
