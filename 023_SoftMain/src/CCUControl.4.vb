@@ -131,7 +131,7 @@ Partial Public Class CCUControl
 #Region "Menu Tools"
 
     Private Sub mnuConvertFiles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOldMarkingFileConversion.Click
-        Dim OldMarkingFileConversion As New frm200ToRENRENIA(m_ApplicationParameters.SavingFolder)
+        Dim OldMarkingFileConversion As New UCConfiguration.frm200ToRENRENIA(m_ApplicationParameters.SavingFolder)
         OldMarkingFileConversion.ShowDialog(Me)
     End Sub
 

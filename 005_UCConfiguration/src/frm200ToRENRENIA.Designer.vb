@@ -52,7 +52,7 @@ Partial Class frm200ToRENRENIA
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = My.Resources.MainToolbar.open2
+        Me.PictureBox1.Image = Global.UCConfiguration.Images.folder
         Me.PictureBox1.Location = New System.Drawing.Point(12, 12)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(50, 50)
