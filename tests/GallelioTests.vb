@@ -403,26 +403,6 @@ Public Class GallelioTests
     End Sub
 
     <Fact>
-    Public Sub F3_OnAConnectedMachine_AsksWhetherToMoveTheStylus()
-        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
-                   Sub(main)
-                       Dim ccu As Gallelio.CCUControl = WithNewFile(main)
-                       ' The virtual machine stands for a connected one (moving the stylus would need the unit).
-                       ccu.m_UC.m_Machine.Connected = True
-                       ' F3 is the coordinates setting item's shortcut: the form's key processing finds it.
-                       Dim processCmdKey As Reflection.MethodInfo = GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                       Dim msg As Message = Message.Create(main.Handle, &H100, New IntPtr(Keys.F3), IntPtr.Zero)
-                       Dim strTitle As String = Nothing
-                       Assert.Equal({"MessageBoxForm"}, Dialogs(Sub() processCmdKey.Invoke(main, New Object() {msg, Keys.F3}),
-                           Sub(f)
-                               strTitle = f.Text
-                               f.Controls.OfType(Of Button).Single(Function(b) b.Text = "No").PerformClick()
-                           End Sub))
-                       Assert.Equal(MenuItem(ccu, "mnuCoordinatesSetting").Text, strTitle)
-                   End Sub)
-    End Sub
-
-    <Fact>
     Public Sub ShortcutsButton_ShowsTheShortcuts()
         FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
                    Sub(main)
@@ -613,6 +593,31 @@ Public Class GallelioTests
                            Next
                            Assert.Equal({"OG X", "OG D", "OG Z"}, Sent(unit, "OG").ToArray)
                            Assert.Empty(dialogs)
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub F3_OnTheUnit_MovesTheStylusAndTakesItsPositionForTheBlock()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           MenuItem(ccu, "mnuNew").PerformClick()
+                           ' Yes to moving the stylus; there, X 12 and Y 7, Move, then OK.
+                           Using tmr As Timer = Operate(Function(f)
+                                                           If TypeOf f IsNot MarkingFile.frmUC5GStylusMovement Then Return If(f.Modal, "Yes", Nothing)
+                                                           If Sent(unit, "MV A 12 7").Count > 0 Then Return "btnOk"
+                                                           Find(Of NumericUpDown)(f, "nupX").Value = 12
+                                                           Find(Of NumericUpDown)(f, "nupY").Value = 7
+                                                           Return "btnMove"
+                                                       End Function)
+                               ' F3 is the coordinates setting item's shortcut: the form's key processing finds it.
+                               Dim processCmdKey As Reflection.MethodInfo = GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                               processCmdKey.Invoke(ccu.ParentForm, New Object() {Message.Create(ccu.ParentForm.Handle, &H100, New IntPtr(Keys.F3), IntPtr.Zero), Keys.F3})
+                           End Using
+                           Dim block As DataRow = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile).tbMarkingData.Rows(0)
+                           Dim xy() As Double = {CDbl(block("X")), CDbl(block("Y"))}
+                           ' The block left as saved, so that the end asks for no save.
+                           block.Table.AcceptChanges()
+                           Assert.Contains("MV A 12 7 U 50", unit.Received)
+                           Assert.Equal({12.0, 7.0}, xy)
                        End Sub)
     End Sub
 
