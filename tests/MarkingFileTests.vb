@@ -251,16 +251,17 @@ Public Class MarkingFileTests
 
     ''' <summary>
     ''' The file's preview writes the texts of a linear and a circular block with the virtual
-    ''' machine's shipped font: the text pen's dark strokes stand inside each block's outline.
+    ''' machine's shipped font, and a logo block's shipped logo: the text pen's dark strokes stand
+    ''' inside each block's outline.
     ''' </summary>
     <Fact>
-    Public Sub Preview_DrawsTheTextsOfLinearAndCircularBlocks()
+    Public Sub Preview_DrawsTheTextsOfLinearAndCircularBlocksAndALogo()
         Dim params As New ApplicationParameters
         params.OldT500WVersion = 3
         Dim uc As Uc = NewUnit(params)
         params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
         Dim blocks As DataTable = uc.tbBlocks.Clone()
-        For Each row As String() In {New String() {BLOCKTYPE.LINEAR(), "5", "10"}, New String() {BLOCKTYPE.CIRCULAR(), "60", "25"}}
+        For Each row As String() In {New String() {BLOCKTYPE.LINEAR(), "5", "10"}, New String() {BLOCKTYPE.CIRCULAR(), "60", "25"}, New String() {BLOCKTYPE.FIGURE(), "30", "10"}}
             Dim block As DataRow = blocks.NewRow()
             block("BLOCKPOSITION") = blocks.Rows.Count.ToString()
             block("BLOCKTYPE") = row(0)
@@ -270,6 +271,8 @@ Public Class MarkingFileTests
             block("Y") = row(2)
             block("HEIGHT") = "5"
             block("RADIUS") = "15"
+            block("FIGURETYPE") = FIGURETYPE.LOGO()
+            block("LOGO") = "1"
             blocks.Rows.Add(block)
         Next
         Using form As New Form
