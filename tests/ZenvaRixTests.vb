@@ -36,21 +36,27 @@ Public Class ZenvaRixTests
         Dim toolbar As ToolStrip = DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip)
         Assert.NotNull(toolbar.Items("btnOpen").Image)
         ' The dongle check tells that the key is missing; once that is acknowledged, editing is off.
-        ' The check runs in the form's own thread, which pumps its messages and sets the toolbar
-        ' from there: this thread only waits meanwhile, so the two never draw at once (Mono's
-        ' drawing isn't made for that and fails or crashes the test host).
+        ' Its thread leaves the message and the toolbar to this, the interface's thread (under Mono
+        ' a second thread's message loop takes the X events this one waits for).
         Dim message As Form = Nothing
+        Dim bOnThisThread As Boolean
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               message = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f)
+                               If message Is Nothing Then Exit Sub
+                               t.Stop()
+                               bOnThisThread = Not message.InvokeRequired
+                               message.BeginInvoke(New MethodInvoker(AddressOf message.Close))
+                           End Sub
+        t.Start()
         For i As Integer = 1 To 100
-            Threading.Thread.Sleep(50)
-            message = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f)
-            If message IsNot Nothing Then Exit For
-        Next
-        Assert.Equal("Dongle", message.Text)
-        message.Invoke(New MethodInvoker(AddressOf message.Close))
-        For i As Integer = 1 To 100
+            Application.DoEvents()
             Threading.Thread.Sleep(50)
             If Not toolbar.Items("btnSave").Enabled Then Exit For
         Next
+        t.Dispose()
+        Assert.Equal("Dongle", message.Text)
+        Assert.True(bOnThisThread)
         Assert.False(toolbar.Items("btnSave").Enabled)
         Assert.True(toolbar.Items("btnOpen").Enabled)
         f.Close()

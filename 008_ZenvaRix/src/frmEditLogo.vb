@@ -549,10 +549,11 @@ Public Class frmEditLogo
 #Region "CONTINUOUS DONGLE VALIDATION"
     Private Sub ReadDongleLO3EditorContinuous()
         While True 'Infinite loop
-            System.Windows.Forms.Application.DoEvents()
-
             Dim bDonglePresent As Boolean = KeyVerifLO3Editor.ReadConfig()
 
+            ' The message and the interface are left to the interface thread: under Mono a second thread's message loop takes
+            ' the X events that thread waits for. (Mono's Invoke would run them here while Load is still running.)
+            Me.EndInvoke(Me.BeginInvoke(New MethodInvoker(Sub()
             If bDonglePresent = False AndAlso DongleMessageShow = False Then
                 MsgBox(Globalizer.GetString("DongleNotPresent"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Dongle")
                 DongleMessageShow = True
@@ -577,7 +578,7 @@ Public Class frmEditLogo
             End If
 
             ManageInterfaceAccess(bDonglePresent)
-
+            End Sub)))
         End While
     End Sub
 
