@@ -100,13 +100,11 @@ Public Enum CUGeneration
     BSP
     PC
     Rainbow
-    MACHINE_MINIMARKPRO
     IM4000_UMP
     IM4000_MMP
     UC1G
     UC2G
     UC3G
-    XC
     CG5000
     CG200
     CG2010
