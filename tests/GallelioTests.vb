@@ -32,28 +32,14 @@ Public Class GallelioTests
         IO.File.Delete(strPassFile)
         If strStoredAdminPassword IsNot Nothing Then IO.File.WriteAllText(strPassFile, TFDongle.clsEncryption.EncryptString128Bit(strStoredAdminPassword, "tech.sav"))
 
-        Dim handled As New List(Of Form)
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms
-                                     If f.Modal AndAlso Not handled.Contains(f) Then
-                                         handled.Add(f)
-                                         onDialog(f)
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim uiCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
         Dim main As New Gallelio.frmMain
         Try
-            tmr.Start()
-            main.Show()
-            tmr.Stop()
+            Dialogs(AddressOf main.Show, onDialog)
             Application.DoEvents()
             test(main)
         Finally
-            tmr.Dispose()
             Try
                 ' Closing a shown form disposes it.
                 If Not main.IsDisposed Then main.Close()
@@ -95,15 +81,6 @@ Public Class GallelioTests
         End While
         Return Nothing
     End Function
-
-    ' Clicks the menu item, pressing the button strButton on each modal box it opens.
-    Private Shared Sub ClickAnswering(ByVal item As ToolStripItem, ByVal strButton As String)
-        Using tmr As New Timer With {.Interval = 100}
-            AddHandler tmr.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).SelectMany(Function(f) f.Controls.OfType(Of Button)).FirstOrDefault(Function(b) b.Text = strButton)?.PerformClick()
-            tmr.Start()
-            item.PerformClick()
-        End Using
-    End Sub
 
     ' The no-connection dialog: first virtual machine, OK.
     Private Shared Sub ChooseFirstVirtualMachine(ByVal f As Form)
@@ -187,7 +164,9 @@ Public Class GallelioTests
     Public Sub CurrentRecordStartTable_ResetsTheRowTheNextStartReads()
         FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
                    Sub(main)
-                       ClickAnswering(MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuCurrentRecordStartTable"), "Yes")
+                       Using tmr As Timer = Operate(Function(f) If(f.Modal, "Yes", Nothing))
+                           MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuCurrentRecordStartTable").PerformClick()
+                       End Using
                        Assert.Equal(1, CInt(Registry.CurrentUser.OpenSubKey("Software\Dalretix\Gallelio\Production\ASCII").GetValue("CurrentRow")))
                    End Sub, saved:=Sub(key)
                                        key.CreateSubKey("Production").SetValue("SelectionMode", CInt(SelectionModeEnum.ASCII))
@@ -432,22 +411,14 @@ Public Class GallelioTests
                        Dim strHeight As String = CStr(file.tbMarkingData.Rows(0)("HEIGHT"))
                        ' The dialog, answered from a timer inside its loop: a new height for block 5
                        ' of this one-block file.
-                       Dim tmr As New Timer With {.Interval = 100}
-                       AddHandler tmr.Tick, Sub()
-                                                Dim f As Form = Application.OpenForms.OfType(Of MarkingFile.frmBulkModifications).FirstOrDefault
-                                                If f Is Nothing Then Exit Sub
-                                                tmr.Stop()
-                                                Find(Of RadioButton)(f, "rdbBlockRange").Checked = True
-                                                Find(Of TextBox)(f, "txtRange").Text = "5"
-                                                Find(Of CheckBox)(f, "chkHeight").Checked = True
-                                                Find(Of Button)(f, "btnOk").PerformClick()
-                                            End Sub
-                       tmr.Start()
-                       Try
-                           MenuItem(ccu, "mnuBulkModifications").PerformClick()
-                       Finally
-                           tmr.Dispose()
-                       End Try
+                       Dialogs(Sub() MenuItem(ccu, "mnuBulkModifications").PerformClick(),
+                               Sub(f)
+                                   If Not TypeOf f Is MarkingFile.frmBulkModifications Then Exit Sub
+                                   Find(Of RadioButton)(f, "rdbBlockRange").Checked = True
+                                   Find(Of TextBox)(f, "txtRange").Text = "5"
+                                   Find(Of CheckBox)(f, "chkHeight").Checked = True
+                                   Find(Of Button)(f, "btnOk").PerformClick()
+                               End Sub)
                        Assert.Equal(strHeight, CStr(file.tbMarkingData.Rows(0)("HEIGHT")))
                        ' The new file's block left as saved, so that the end asks for no save.
                        file.tbMarkingData.AcceptChanges()
