@@ -29,7 +29,7 @@ Public Class GallelioTests
         End If
         Dim bNewData As Boolean = Not IO.Directory.Exists(strCompanyPath)
         CopyFolder(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), IO.Path.Combine(strCompanyPath, "Gallelio"))
-        IO.File.Delete(strPassFile)
+        Dim folder As New ProgramFolder
         If strStoredAdminPassword IsNot Nothing Then IO.File.WriteAllText(strPassFile, TFDongle.clsEncryption.EncryptString128Bit(strStoredAdminPassword, "tech.sav"))
 
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
@@ -48,7 +48,7 @@ Public Class GallelioTests
                 Threading.Thread.CurrentThread.CurrentUICulture = uiCulture
                 Registry.CurrentUser.DeleteSubKeyTree("Software\Dalretix", False)
                 If bNewData Then IO.Directory.Delete(strCompanyPath, True)
-                IO.File.Delete(strPassFile)
+                folder.Dispose()
             End Try
         End Try
     End Sub

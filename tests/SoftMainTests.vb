@@ -57,19 +57,7 @@ Public Class SoftMainTests
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Dim uiCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentUICulture
         keyVersion.SetValue("CommonFilesDir", strCommon)
-        ' The start reads its splash image and the virtual machines' fonts (Common) from, and
-        ' writes the admin password file ps.ps to, the folder of the running executable (the test
-        ' host here): what it lacks there is copied from the program's output for the test and
-        ' removed afterwards; a password file already there is set aside and put back.
-        Dim strSplash As String = IO.Path.Combine(Application.StartupPath, "splashscreen_velsatra.jpg")
-        Dim strPassFile As String = IO.Path.Combine(Application.StartupPath, "ps.ps")
-        Dim strData As String = IO.Path.Combine(Application.StartupPath, "Common")
-        Dim bNewSplash As Boolean = Not IO.File.Exists(strSplash)
-        Dim strOldPass As String = If(IO.File.Exists(strPassFile), IO.File.ReadAllText(strPassFile), Nothing)
-        If strOldPass IsNot Nothing Then IO.File.Delete(strPassFile)
-        Dim bNewData As Boolean = Not IO.Directory.Exists(strData)
-        If bNewSplash Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "splashscreen_velsatra.jpg"), strSplash)
-        If bNewData Then My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common"), strData)
+        Dim folder As New ProgramFolder
 
         Const strUnitKey As String = "Software\Velsatra\PW05 v2.xx\Connections\Ethernet\Unit"
         If iUnitPort <> 0 Then
@@ -108,9 +96,7 @@ Public Class SoftMainTests
             m_Operator = Nothing
             If bNewCompanyKey Then Registry.CurrentUser.DeleteSubKeyTree("Software\Velsatra", False)
             If IO.Directory.Exists(strCommon) Then IO.Directory.Delete(strCommon, True)
-            If bNewSplash Then IO.File.Delete(strSplash)
-            If strOldPass IsNot Nothing Then IO.File.WriteAllText(strPassFile, strOldPass) Else IO.File.Delete(strPassFile)
-            If bNewData Then IO.Directory.Delete(strData, True)
+            folder.Dispose()
         End Try
     End Sub
 
