@@ -88,14 +88,14 @@ Public Class ExternalDataTests
             Assert.True(Find(Of RadioButton)(form, "rdbSequential").Checked)
             Assert.Empty(Find(Of ListBox)(form, "lstbDoubleKey").Items)
 
-            ' (The first one: Mono's combo box, unlike Windows', reports the selection lost when
-            ' the selected item is removed, and the screen then reads past the shortened list.)
-            cmbProfile.SelectedIndex = 0
+            ' The last one: Mono's combo box reports the selection lost when the selected item is
+            ' removed, and the screen reloads the profile it had selected.
             AnswerBox(Nothing, "Yes")
             Find(Of Button)(form, "btnDeleteProfile").PerformClick()
-            Assert.Null(RegEdit.keyDatabaseProfiles.OpenSubKey("line1"))
-            Assert.Equal(New String() {"line2"}, form.DatabaseProfiles.Select(Function(p) p.Name).ToArray())
-            Assert.Equal("line2", cmbProfile.Text)
+            Assert.Null(RegEdit.keyDatabaseProfiles.OpenSubKey("line2"))
+            Assert.Equal(New String() {"line1"}, form.DatabaseProfiles.Select(Function(p) p.Name).ToArray())
+            Assert.Equal(New Object() {"line1"}, cmbProfile.Items.Cast(Of Object).ToArray())
+            Assert.Equal("line1", cmbProfile.Text)
         End Using
     End Sub
 

@@ -851,19 +851,21 @@ Public Class frmDatabase
 
             If MsgBox(Globalizer.GetString("DeleteDatabaseProfile"), MsgBoxStyle.YesNo, cmbProfile.Text) = MsgBoxResult.Yes Then
 
+                ' The registry deletion uses cmbProfile.Text, so it must run before RemoveAt
+                ' changes the selection.
+                'Deletes the profile from the registry
+                CommonStructure.RegEdit.keyDatabaseProfiles.DeleteSubKeyTree(cmbProfile.Text)
+                ' Mono's RemoveAt reports the selection lost, and the selection handler reloads
+                ' profile iProfileIndex, so the array is shortened only after it.
+                'Removes the profile from the combobox
+                cmbProfile.Items.RemoveAt(cmbProfile.SelectedIndex)
                 'Deletes the profile from the structure array
                 For i As Integer = iProfileIndex To (m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0) - 1)
                     ' Later profiles shift down one slot. With 4 profiles and index 1 deleted,
                     ' slots 2 and 3 move to 1 and 2 and the upper bound drops from 3 to 2.
                     m_ApplicationParameters.DatabaseProfiles(i) = m_ApplicationParameters.DatabaseProfiles(i + 1)
                 Next
-                ' The registry deletion below uses cmbProfile.Text, so it must run before RemoveAt
-                ' changes the selection.
                 ReDim Preserve m_ApplicationParameters.DatabaseProfiles(m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0) - 1)
-                'Deletes the profile from the registry
-                CommonStructure.RegEdit.keyDatabaseProfiles.DeleteSubKeyTree(cmbProfile.Text)
-                'Removes the profile from the combobox
-                cmbProfile.Items.RemoveAt(cmbProfile.SelectedIndex)
                 ' This reloads the first profile, which also resets iProfileIndex.
                 cmbProfile.SelectedIndex = 0
             End If
