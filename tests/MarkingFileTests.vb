@@ -297,4 +297,46 @@ Public Class MarkingFileTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' File properties › file variables, opened from the file's properties: Apply writes the box
+    ''' into the file's variables and closes the page; Cancel closes it without writing.
+    ''' </summary>
+    <Fact>
+    Public Sub FileVariables_ApplySavesAndClosesThePage_CancelClosesIt()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        params.DatabaseProfiles = {}
+        Dim file As DataRow = uc.tbFilesInformations.NewRow()
+        file("DatabaseProfile") = ""
+        Dim variables As DataTable = uc.tbVariables.Copy
+        Dim stuck As New List(Of String)
+        Using props As New MarkingFile.frmUC5GFileParameters(uc, params, file, variables, uc.tbCounters.Copy)
+            props.Show()
+            For Each strButton As String In {"btnApply", "btnCancel"}
+                Dim ticks As Integer = 0
+                Using tmr As New Timer With {.Interval = 100}
+                    AddHandler tmr.Tick, Sub()
+                                             Dim page As Form = Application.OpenForms.OfType(Of MarkingFile.frmFileVariablesParameters).FirstOrDefault(Function(f) f.Visible)
+                                             If page Is Nothing Then Exit Sub
+                                             ticks += 1
+                                             If ticks = 1 Then
+                                                 page.Controls.Find("tlpVariableValue", True)(0).Controls(0).Text = strButton
+                                                 DirectCast(page.Controls.Find(strButton, True)(0), Button).PerformClick()
+                                             ElseIf ticks = 20 Then
+                                                 ' Still open 2 s after the click: freed, so that the test fails rather than hangs.
+                                                 stuck.Add(strButton)
+                                                 page.Enabled = True
+                                                 page.Close()
+                                             End If
+                                         End Sub
+                    tmr.Start()
+                    DirectCast(props.Controls.Find("btnFileVariables", True)(0), Button).PerformClick()
+                End Using
+            Next
+            props.Close()
+        End Using
+        Assert.Empty(stuck)
+        Assert.Equal("btnApply", variables.Rows(0)(1))
+    End Sub
+
 End Class

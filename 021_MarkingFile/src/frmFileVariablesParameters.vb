@@ -107,8 +107,6 @@ Public Class frmFileVariablesParameters
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
-        ' Disabled so no further clicks arrive while saving and closing.
-        Me.Enabled = False
         SaveValues()
         Dim index As Integer
         For index = 0 To 4
@@ -118,7 +116,6 @@ Public Class frmFileVariablesParameters
     End Sub
 
     Private Sub btnAnnuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        Me.Enabled = False
         LoadValues()
         Dim index As Integer
         For index = 0 To 4
