@@ -286,6 +286,30 @@ Public Class GallelioTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SaveAs_Cancelled_WritesNothing_AndSaveStillWritesWithoutAsking()
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                       Sub(main)
+                           Dim ccu As Gallelio.CCUControl = WithNewFile(main)
+                           Dim tab As TabPage = Find(Of TabControl)(ccu, "DataTabControl").SelectedTab
+                           Dialogs(Sub() MenuItem(ccu, "mnuSave").PerformClick(), Sub(f) AnswerFileDialog(f, strPath))
+                           Dim strSaved As String = IO.File.ReadAllText(strPath)
+                           MenuItem(ccu, "mnuAddBlock").PerformClick()
+                           Assert.EndsWith("*", tab.Text)
+                           Assert.Single(Dialogs(Sub() MenuItem(ccu, "mnuSaveAs").PerformClick(), Sub(f) f.Close()))
+                           Assert.Equal(strSaved, IO.File.ReadAllText(strPath))
+                           Assert.EndsWith("*", tab.Text)
+                           ' Save writes to the file's path without asking.
+                           Assert.Empty(Dialogs(Sub() MenuItem(ccu, "mnuSave").PerformClick(), Sub(f) f.Close()))
+                           Assert.NotEqual(strSaved, IO.File.ReadAllText(strPath))
+                       End Sub)
+        Finally
+            IO.File.Delete(strPath)
+        End Try
+    End Sub
+
     ' Runs click with a timer that hands each modal form it opens, once, to answer (from inside
     ' the form's loop); gives back their type names.
     Private Shared Function Dialogs(ByVal click As Action, ByVal answer As Action(Of Form)) As String()

@@ -587,6 +587,9 @@ Partial Public Class CCUControl
                 ' raise the event to change the saving file menu activation
 
                 RaiseEvent MarkingFileSave(FileName)
+            Else
+                ' a cancelled dialog saves nothing
+                FileName = ""
             End If
         End If
 
