@@ -208,6 +208,22 @@ Public Class GallelioTests
         Assert.Equal(New String() {"Admin", "OP"}, preselected.ToArray, StringComparer.OrdinalIgnoreCase)
     End Sub
 
+    <Fact>
+    Public Sub Login_Twice_KeepsOneSpaceBeforeTheUserInTheTitle()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       For i As Integer = 1 To 2
+                           Dialogs(Sub() MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuLogin").PerformClick(),
+                                   Sub(f)
+                                       Find(Of ComboBox)(f, "cmbUsers").SelectedIndex = 1
+                                       Find(Of Button)(f, "btnOk").PerformClick()
+                                   End Sub)
+                       Next
+                       Assert.EndsWith(" [OP]", main.Text, StringComparison.OrdinalIgnoreCase)
+                       Assert.DoesNotContain("  ", main.Text)
+                   End Sub)
+    End Sub
+
     ' The file dialog the program shows (Mono's: a modal form), answered with a path.
     Private Shared Sub AnswerFileDialog(ByVal f As Form, ByVal strPath As String)
         Dim controls As New Stack(Of Control)(f.Controls.Cast(Of Control))

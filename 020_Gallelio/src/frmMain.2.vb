@@ -101,11 +101,11 @@ LoginLoop:
 SkipLogin:
         RefreshParametersTreeView()
 
-        ' Everything from the first "[" onward is removed so that repeated logins do not stack
-        ' user suffixes in the title.
+        ' Everything from the first "[" onward, and the blanks before it, is removed so that
+        ' repeated logins do not stack user suffixes or spaces in the title.
         iStartIndex = Me.Text.IndexOf("[")
         If iStartIndex <> -1 Then
-            Me.Text = Me.Text.Remove(iStartIndex, (Me.Text.Length - iStartIndex))
+            Me.Text = Me.Text.Remove(iStartIndex, (Me.Text.Length - iStartIndex)).TrimEnd()
         End If
 
         Me.Text &= " [" & m_ApplicationParameters.ConnectedUserName & "]"

@@ -108,12 +108,12 @@ Partial Public Class frmMain
 ' Reached without the dialog, so LastAccessAdmin keeps its stored value.
 ActionsDone:
         RefreshParametersTreeView()
-        ' Everything from the first "[" to the end is cut before the user is added. "App [A] - M -
-        ' f" becomes "App [B]", so the machine and file stay out of the title until RefreshTitle
-        ' runs.
+        ' Everything from the first "[" to the end, and the blanks before it, is cut before the
+        ' user is added. "App [A] - M - f" becomes "App [B]", so the machine and file stay out of
+        ' the title until RefreshTitle runs.
         Dim indexOfAdmin As Integer = Me.Text.IndexOf("[")
         If Not (indexOfAdmin = -1) Then
-            Me.Text = Me.Text.Remove(indexOfAdmin, Me.Text.Length - indexOfAdmin)
+            Me.Text = Me.Text.Remove(indexOfAdmin, Me.Text.Length - indexOfAdmin).TrimEnd()
         End If
         Me.Text = String.Concat(Me.Text, " [", m_ApplicationParameters.ConnectedUserName, "]")
     End Sub
