@@ -208,6 +208,22 @@ Public Class GallelioTests
         Assert.Equal(New String() {"Admin", "OP"}, preselected.ToArray, StringComparer.OrdinalIgnoreCase)
     End Sub
 
+    <Fact>
+    Public Sub Login_Twice_KeepsOneSpaceBeforeTheUserInTheTitle()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       For i As Integer = 1 To 2
+                           Dialogs(Sub() MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuLogin").PerformClick(),
+                                   Sub(f)
+                                       Find(Of ComboBox)(f, "cmbUsers").SelectedIndex = 1
+                                       Find(Of Button)(f, "btnOk").PerformClick()
+                                   End Sub)
+                       Next
+                       Assert.EndsWith(" [OP]", main.Text, StringComparison.OrdinalIgnoreCase)
+                       Assert.DoesNotContain("  ", main.Text)
+                   End Sub)
+    End Sub
+
     ' The file dialog the program shows (Mono's: a modal form), answered with a path.
     Private Shared Sub AnswerFileDialog(ByVal f As Form, ByVal strPath As String)
         Dim controls As New Stack(Of Control)(f.Controls.Cast(Of Control))
@@ -280,6 +296,30 @@ Public Class GallelioTests
                            Finally
                                tmr.Dispose()
                            End Try
+                       End Sub)
+        Finally
+            IO.File.Delete(strPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveAs_Cancelled_WritesNothing_AndSaveStillWritesWithoutAsking()
+        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                       Sub(main)
+                           Dim ccu As Gallelio.CCUControl = WithNewFile(main)
+                           Dim tab As TabPage = Find(Of TabControl)(ccu, "DataTabControl").SelectedTab
+                           Dialogs(Sub() MenuItem(ccu, "mnuSave").PerformClick(), Sub(f) AnswerFileDialog(f, strPath))
+                           Dim strSaved As String = IO.File.ReadAllText(strPath)
+                           MenuItem(ccu, "mnuAddBlock").PerformClick()
+                           Assert.EndsWith("*", tab.Text)
+                           Assert.Single(Dialogs(Sub() MenuItem(ccu, "mnuSaveAs").PerformClick(), Sub(f) f.Close()))
+                           Assert.Equal(strSaved, IO.File.ReadAllText(strPath))
+                           Assert.EndsWith("*", tab.Text)
+                           ' Save writes to the file's path without asking.
+                           Assert.Empty(Dialogs(Sub() MenuItem(ccu, "mnuSave").PerformClick(), Sub(f) f.Close()))
+                           Assert.NotEqual(strSaved, IO.File.ReadAllText(strPath))
                        End Sub)
         Finally
             IO.File.Delete(strPath)
