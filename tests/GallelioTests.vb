@@ -623,4 +623,29 @@ Public Class GallelioTests
             IO.Directory.Delete(strFolder, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ProductionByMarkingFiles_AfterTheAutomatedRun_LeavesItsCurrentRow()
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Try
+            ConnectedStart(Sub(ccu, unit, dialogs)
+                               Dim uc As UCTranslation.Uc = ccu.m_UC
+                               uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), strFile, False)
+                               ' The automated run (text file source) stopped at row 4.
+                               With ccu.ApplicationParameters.ProductionMode
+                                   .iSelectionMode = SelectionModeEnum.ASCII
+                                   .iASCIICurrentRow = 4
+                                   .strMarkingFilesPathList = {strFile}
+                               End With
+                               ' Go for the file, OK to the end of the list.
+                               Using tmr As Timer = Operate(Function(f) If(PressGo(f), If(f.Modal, "OK", Nothing)))
+                                   MenuItem(ccu, "mnuProductionMarkingFiles").PerformClick()
+                               End Using
+                               Assert.Equal(1, Sent(unit, "go").Count)
+                               Assert.Equal(4, ccu.ApplicationParameters.ProductionMode.iASCIICurrentRow)
+                           End Sub)
+        Finally
+            IO.File.Delete(strFile)
+        End Try
+    End Sub
 End Class

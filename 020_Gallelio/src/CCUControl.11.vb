@@ -110,6 +110,7 @@ Partial Public Class CCUControl
     ''' been marked, so a run that was stopped resumes at the first file without that flag.
     ''' </summary>
     Private Sub mnuProductionMarkingFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProductionMarkingFiles.Click
+        SetProductionFlags(False, True, False)
         If m_ApplicationParameters.ProductionMode.strMarkingFilesPathList Is Nothing Then Exit Sub
 
 test:

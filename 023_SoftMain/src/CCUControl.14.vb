@@ -446,6 +446,7 @@ Partial Public Class CCUControl
     Private Sub mnuProductionMarkingFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuProductionMarkingFiles.Click
         Dim i, j As Integer
 
+        SetProductionFlags(False, True, False)
         If m_ApplicationParameters.ProductionMode.strMarkingFilesPathList IsNot Nothing Then
             Do
                 For i = 0 To m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.GetUpperBound(0)
