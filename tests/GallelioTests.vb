@@ -648,4 +648,40 @@ Public Class GallelioTests
             IO.File.Delete(strFile)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BatchProduction_NumberOfMarkingsClosedOnTheNextPass_MarksNothingMore()
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Try
+            ConnectedStart(Sub(ccu, unit, dialogs)
+                               Dim uc As UCTranslation.Uc = ccu.m_UC
+                               uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), IO.Path.Combine(strFolder, "job.renrenia"), False)
+                               With ccu.ApplicationParameters.ProductionMode
+                                   .iSelectionMode = SelectionModeEnum.Inputs
+                                   .iFirstCodingInput = 0
+                                   .iLastCodingInput = 0
+                                   .strInputsAssociations = {"job.renrenia", "*****"}
+                                   .strMarkingFilesFolder = strFolder
+                                   .bDisplayValidationBoxInAutomatedProduction = False
+                               End With
+                               ' OK to the number on the first pass, Go; the number's window closed on the
+                               ' next pass (a marking loaded after it is stopped).
+                               Using tmr As Timer = Operate(Function(f)
+                                                               If TypeOf f Is ProductionMode.frmBatch AndAlso f.Visible Then
+                                                                   If Sent(unit, "go").Count = 0 Then Return "btnOk"
+                                                                   f.Close()
+                                                               End If
+                                                               Return If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing)
+                                                           End Function)
+                                   MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                               End Using
+                               Assert.Equal(2, Sent(unit, "gi i").Count)
+                               Assert.Equal(1, Sent(unit, "ld").Count)
+                               Assert.Equal(1, Sent(unit, "go").Count)
+                           End Sub)
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
 End Class

@@ -42,6 +42,12 @@ Public Class frmBatch
         nudNumberOfMarkings.Select(0, nudNumberOfMarkings.Value.ToString().Length)
     End Sub
 
+    Private Sub frmBatch_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        ' Mono's ShowDialog keeps the last result: shown again and closed by its box, the form
+        ' would give back the OK of the pass before.
+        If Me.Visible Then Me.DialogResult = System.Windows.Forms.DialogResult.None
+    End Sub
+
     Private Sub nudNumberOfMarkings_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
         Handles Me.KeyDown, nudNumberOfMarkings.KeyDown
         ' Enter from the form or the spin box confirms like OK.
