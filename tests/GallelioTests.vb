@@ -208,6 +208,29 @@ Public Class GallelioTests
         Assert.Equal(New String() {"Admin", "OP"}, preselected.ToArray, StringComparer.OrdinalIgnoreCase)
     End Sub
 
+    <Fact>
+    Public Sub AdminPassword_AfterItsMessage_TheDialogIsDisposedOnceClosed()
+        ' Under Mono a dialog owns the message boxes it showed: left undisposed, its finalizer lays
+        ' it out on the finalizer thread, where GDI+ fails and the process ends.
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim dialog As Form = Nothing
+                       Dialogs(AddressOf MenuItem(main.Controls.OfType(Of Gallelio.CCUControl).Single, "mnuAdminPassword").PerformClick,
+                               Sub(f)
+                                   ' A wrong password; its message is closed, then the dialog.
+                                   If TypeOf f Is Gallelio.frmAdminPassword Then
+                                       dialog = f
+                                       Find(Of TextBox)(f, "txtCurrentPassword").Text = "wrong"
+                                       f.BeginInvoke(New MethodInvoker(AddressOf Find(Of Button)(f, "btnOk").PerformClick))
+                                   Else
+                                       f.Close()
+                                       dialog.Close()
+                                   End If
+                               End Sub)
+                       Assert.True(dialog.IsDisposed)
+                   End Sub)
+    End Sub
+
     ' The file dialog the program shows (Mono's: a modal form), answered with a path.
     Private Shared Sub AnswerFileDialog(ByVal f As Form, ByVal strPath As String)
         Dim controls As New Stack(Of Control)(f.Controls.Cast(Of Control))

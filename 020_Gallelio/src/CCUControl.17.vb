@@ -739,6 +739,7 @@ Partial Public Class CCUControl
         Dim frmFileParameters As New MarkingFile.frmUC5GFileParameters(m_UC, m_ApplicationParameters, colDtrFilesInformations(iSelectedFile), colTbFilesVariables(iSelectedFile), colTbFilesCounters(iSelectedFile))
         frmFileParameters.ShowDialog(Me)
         m_UC.LoadDatabaseInformations(frmFileParameters.DatabaseProfile)
+        frmFileParameters.Dispose()
         CurrentMarkingFileControl.RefreshCurrentBlockFileSpeed()
         FileModified()
 

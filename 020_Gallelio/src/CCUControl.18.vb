@@ -60,11 +60,13 @@ Partial Public Class CCUControl
     Private Sub mnuLogoEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuLogoEditor.Click
         Dim FrmEditLogo As New ZenvaRix.frmEditLogo(False)
         FrmEditLogo.ShowDialog()
+        FrmEditLogo.Dispose()
     End Sub
 
     Private Sub mnuConvertFiles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOldMarkingFileConversion.Click
         Dim OldMarkingFileConversion As New UCConfiguration.frm200ToRENRENIA(m_ApplicationParameters.SavingFolder)
         OldMarkingFileConversion.ShowDialog(Me)
+        OldMarkingFileConversion.Dispose()
     End Sub
 
     Private Sub mnuPO3Viewer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPO3Viewer.Click

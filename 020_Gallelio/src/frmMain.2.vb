@@ -87,6 +87,7 @@ LoginLoop:
                     If bForcedTimeOut Then
                         GoTo LoginLoop
                     Else
+                        LoginForm.Dispose()
                         Exit Sub
                     End If
                 End If
@@ -95,6 +96,7 @@ LoginLoop:
             m_ApplicationParameters.AccessParameters.LastAccessAdmin = LoginForm.AdminMode
             m_ApplicationParameters.AdminMode = LoginForm.AdminMode
             m_ApplicationParameters.ConnectedUserName = LoginForm.UserName
+            LoginForm.Dispose()
 
         End If
 
@@ -489,10 +491,12 @@ LoopCU:     vcuResult = VCU.ShowDialog(Me)
                     GoTo LoopCU
 
                 Case Else
+                    VCU.Dispose()
                     Exit Sub
             End Select
 SkipMachineChoiceRead:
             Dim oGenericUC As New UCTranslation.GenericUC(VCU.Machine, oUC, Me.m_ApplicationParameters)
+            VCU.Dispose()
         End If
 
         ' For these two heads, both origin-type columns default to "X". Trim and ToUpper make the
@@ -585,6 +589,7 @@ SkipMachineChoiceRead:
                 End If
             End If
         End If
+        ConnectionWizard.Dispose()
 
     End Sub
 

@@ -165,6 +165,7 @@ Partial Public Class frmMain
             'Update administrator password
             ReadPass()
         End If
+        oAdminSettingDialog.Dispose()
     End Sub
 
     Public Sub OperatorsList()
@@ -175,6 +176,7 @@ Partial Public Class frmMain
 
         m_ApplicationParameters.Operators = _fusersManagement.Operators
         m_ApplicationParameters.AccessParameters.PasswordForOperators = _fusersManagement.PasswordForOperators
+        _fusersManagement.Dispose()
     End Sub
 
     Public Sub OperatorModeSetting()
@@ -186,6 +188,7 @@ Partial Public Class frmMain
             'Update operator access mode
             m_ApplicationParameters.OperatorAccess = oAdminSettingDialog.OperatorAccess
         End If
+        oAdminSettingDialog.Dispose()
     End Sub
 
 #End Region

@@ -211,6 +211,7 @@ Partial Public Class frmMain
                 m_ApplicationParameters.Language = lCurrentLCID
                 RegEdit.keyConfiguration.SetValue("Language", lCurrentLCID)
             End If
+            LanguageForm.Dispose()
             Thread.CurrentThread.CurrentUICulture = New CultureInfo(lCurrentLCID, True)
             Thread.CurrentThread.CurrentCulture = New CultureInfo(lCurrentLCID, True)
             Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator = "."

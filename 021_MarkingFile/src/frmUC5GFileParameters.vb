@@ -92,11 +92,13 @@ Public Class frmUC5GFileParameters
     Private Sub btnMarkingHead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMarkingHead.Click
         Dim frm As New frmMarkingHeadFileParameters(m_uc, m_dtrFile, m_ApplicationParameters)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub btnDMC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDMC.Click
         Dim frm As New frmDMCFileParameters(m_uc, m_SoftwareName, m_dtrFile)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub frmUC5GFileParameters_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -106,16 +108,19 @@ Public Class frmUC5GFileParameters
     Private Sub btnFileVariables_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileVariables.Click
         Dim frm As New frmFileVariablesParameters(m_uc, m_dtrFile, m_dtFileVariables, m_ApplicationParameters)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub btnFileCounters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileCounters.Click
         Dim frm As New frmFileCountersParameters(m_uc, m_dtrFile, m_dtFileCounters, "fr")
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub btnZAxis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZAxis.Click
         Dim frm As New frmZFileParameters(m_uc, m_SoftwareName, m_dtrFile)
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 
     Private Sub cmbDatabaseProfile_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDatabaseProfile.SelectedIndexChanged
