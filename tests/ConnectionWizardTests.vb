@@ -55,13 +55,17 @@ Public Class ConnectionWizardTests
     Public Sub Ethernet_AddedAndModified_InRegistryWhereProgramReadsIt()
         Using form As New frmConnectionWizard(m_Parameters)
             form.Show()
+            Dim dialog As Form = Nothing
             Answer(Of frmAddEthernetConnexion)(Sub(f)
+                                                   dialog = f
                                                    Find(Of TextBox)(f, "txtMachineName").Text = "Line1"
                                                    Find(Of TextBox)(f, "txtIPAddress").Text = "127.0.0.1"
                                                    Find(Of TextBox)(f, "txtPort").Text = "55556"
                                                    Find(Of CheckBox)(f, "chkActive").Checked = False
                                                End Sub)
             Find(Of Button)(form, "btnAddEthernet").PerformClick()
+            ' Disposed once closed: left to the finalizer thread, its Dispose lays it out there.
+            Assert.True(dialog.IsDisposed)
 
             Dim key As RegistryKey = RegEdit.keyEthernet.OpenSubKey("Line1")
             Assert.Equal("127.0.0.1", key.GetValue("IP"))

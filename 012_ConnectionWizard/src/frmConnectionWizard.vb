@@ -158,6 +158,7 @@ Public Class frmConnectionWizard
         ' are kept. Nothing is added until the name is unique or the dialog is cancelled.
         Do
             If frmAddRS232Connexion.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+                frmAddRS232Connexion.Dispose()
                 Exit Sub
             Else
                 If MachineNameAlreadyUsed.Contains(frmAddRS232Connexion.MachineName) Then
@@ -197,6 +198,7 @@ Public Class frmConnectionWizard
         m_ApplicationParameters.RS232Connections(i).Parity = frmAddRS232Connexion.Parity
         m_ApplicationParameters.RS232Connections(i).DataBits = frmAddRS232Connexion.DataBits
         m_ApplicationParameters.RS232Connections(i).StopBits = frmAddRS232Connexion.StopBits
+        frmAddRS232Connexion.Dispose()
 
         ' For this one SpecName value the connection is written to rs.conf in the startup folder
         ' instead of the registry.
@@ -295,6 +297,7 @@ Public Class frmConnectionWizard
             ' effect in both.
             FillConnections()
         End If
+        frmAddRS232Connexion.Dispose()
 
         ' With the selection cleared, another Modify click exits until a new node is chosen.
         tvwRS232.SelectedNode = Nothing
@@ -359,6 +362,7 @@ Public Class frmConnectionWizard
 
         Do
             If frmAddEthernetConnexion.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then
+                frmAddEthernetConnexion.Dispose()
                 Exit Sub
             Else
                 ' A False result shows the dialog again with the entries kept.
@@ -367,6 +371,7 @@ Public Class frmConnectionWizard
                 End If
             End If
         Loop
+        frmAddEthernetConnexion.Dispose()
 
     End Sub
 
@@ -469,6 +474,7 @@ Public Class frmConnectionWizard
 
             FillConnections()
         End If
+        frmAddEthernetConnexion.Dispose()
 
         ' With the selection cleared, another Modify click exits until a new node is chosen.
         tvwEthernet.SelectedNode = Nothing

@@ -133,6 +133,7 @@ Partial Public Class CCUControl
     Private Sub mnuConvertFiles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOldMarkingFileConversion.Click
         Dim OldMarkingFileConversion As New UCConfiguration.frm200ToRENRENIA(m_ApplicationParameters.SavingFolder)
         OldMarkingFileConversion.ShowDialog(Me)
+        OldMarkingFileConversion.Dispose()
     End Sub
 
 #End Region

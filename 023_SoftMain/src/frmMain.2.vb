@@ -464,6 +464,7 @@ TheEnd:
         ' The connection lists are copied back however the wizard was closed.
         m_ApplicationParameters.RS232Connections = frmConnectionWizard.RS232Connections
         m_ApplicationParameters.EthernetConnections = frmConnectionWizard.EthernetConnections
+        frmConnectionWizard.Dispose()
 
         ' With no units there is nothing to update or test.
         If Me.CCUControl Is Nothing Then Exit Sub
