@@ -132,8 +132,12 @@ Public Class ProductionModeTests
         Dim form As New frmWaitingData(params)
         ' Inputs 1 and 3 on: bit 0 and bit 2 of the code.
         form.UC = New InputsUnit With {.Inputs = {"1", "1", "0", "1", "1"}}
+        Dim iClosedOn As Integer
+        AddHandler form.FormClosed, Sub() iClosedOn = Threading.Thread.CurrentThread.ManagedThreadId
         Assert.Equal(DialogResult.OK, ShowWaiting(form))
         Assert.Equal("five.renrenia", form.MarkingFile)
+        ' Closed by the thread that owns the form, not by the worker that read the inputs.
+        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, iClosedOn)
     End Sub
 
     <Fact>

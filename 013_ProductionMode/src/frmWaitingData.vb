@@ -41,6 +41,8 @@ Public Class frmWaitingData
 
     Private bExit As Boolean = False
 
+    Private m_UIContext As SynchronizationContext
+
 #End Region
 
 #Region "Properties"
@@ -98,6 +100,8 @@ Public Class frmWaitingData
     Private Sub frmWaitingData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         SetInterfaceLanguage()
+
+        m_UIContext = SynchronizationContext.Current
 
         Me.Text = Globalizer.GetString("ReadingMarkingFileName")
 
@@ -188,8 +192,6 @@ Public Class frmWaitingData
 
                 Next i
 
-                Me.DialogResult = Windows.Forms.DialogResult.OK
-
                 CloseWindow()
 
                 Exit While
@@ -257,8 +259,6 @@ Public Class frmWaitingData
                     Next j
 
                 Next i
-
-                Me.DialogResult = Windows.Forms.DialogResult.OK
 
                 CloseWindow()
 
@@ -346,8 +346,6 @@ Public Class frmWaitingData
                     ' The line is split on one character. "A;B;C" with ';' gives three fields.
                     m_ProductionModeConfig.strASCIIData = strLine.Split(m_ProductionModeConfig.cASCIISeparator)
 
-                    Me.DialogResult = Windows.Forms.DialogResult.OK
-
                     CloseWindow()
 
                     Exit Sub
@@ -399,8 +397,6 @@ Public Class frmWaitingData
 
             mRS232.Close()
 
-            Me.DialogResult = Windows.Forms.DialogResult.OK
-
             CloseWindow()
 
         End If
@@ -451,8 +447,6 @@ Public Class frmWaitingData
         Loop While (m_ProductionModeConfig.strInputsAssociations(iTotalValue) = "*****")
 
         strMarkingFile = m_ProductionModeConfig.strInputsAssociations(iTotalValue)
-
-        Me.DialogResult = Windows.Forms.DialogResult.OK
 
         CloseWindow()
 
@@ -555,8 +549,6 @@ Public Class frmWaitingData
 
                 m_ProductionModeConfig.strFolderScanningASCIIData = strLine.Split(m_ProductionModeConfig.cFolderASCIISeparator)
 
-                Me.DialogResult = Windows.Forms.DialogResult.OK
-
                 CloseWindow()
 
             Else
@@ -586,11 +578,9 @@ Public Class frmWaitingData
 
 #Region "Process stopped by user handler"
     Private Sub CloseWindow()
-        ' Close runs only on the thread that owns the form. Form.Close must not be called from
-        ' another thread.
-        If Me.InvokeRequired = False Then
-            Me.Close()
-        End If
+        ' The worker threads end the dialog with OK on the thread that owns the form (through its
+        ' context, which outlives the dialog's window when Stop closed it first).
+        m_UIContext.Post(Sub(state) Me.DialogResult = Windows.Forms.DialogResult.OK, Nothing)
     End Sub
 
     Private Sub btnStopProductionMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStopProductionMode.Click
