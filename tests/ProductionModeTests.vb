@@ -114,7 +114,9 @@ Public Class ProductionModeTests
     Private Class InputsUnit
         Inherits UCTranslation.ControlUnitConfigurator
         Public Inputs() As String
+        Public iReadOn As Integer
         Public Overrides Sub GetInputsValues(ByRef strInputsValues() As String)
+            iReadOn = Threading.Thread.CurrentThread.ManagedThreadId
             strInputsValues = Inputs
         End Sub
     End Class
@@ -131,13 +133,15 @@ Public Class ProductionModeTests
         End With
         Dim form As New frmWaitingData(params)
         ' Inputs 1 and 3 on: bit 0 and bit 2 of the code.
-        form.UC = New InputsUnit With {.Inputs = {"1", "1", "0", "1", "1"}}
+        Dim unit As New InputsUnit With {.Inputs = {"1", "1", "0", "1", "1"}}
+        form.UC = unit
         Dim iClosedOn As Integer
         AddHandler form.FormClosed, Sub() iClosedOn = Threading.Thread.CurrentThread.ManagedThreadId
         Assert.Equal(DialogResult.OK, ShowWaiting(form))
         Assert.Equal("five.renrenia", form.MarkingFile)
-        ' Closed by the thread that owns the form, not by the worker that read the inputs.
-        Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, iClosedOn)
+        ' Read (its wait pumps messages) and closed by the thread that owns the form, not by the worker.
+        Dim iUI As Integer = Threading.Thread.CurrentThread.ManagedThreadId
+        Assert.Equal({iUI, iUI}, {unit.iReadOn, iClosedOn})
     End Sub
 
     <Fact>

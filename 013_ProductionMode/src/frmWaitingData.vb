@@ -424,7 +424,9 @@ Public Class frmWaitingData
 
         Do
 
-            m_UC.GetInputsValues(strInputsValues)
+            ' The read pumps the interface's messages while it waits for the unit's answer, so it
+            ' runs on the thread that owns the forms.
+            m_UIContext.Send(Sub(state) m_UC.GetInputsValues(strInputsValues), Nothing)
 
             i = 0
             iTotalValue = 0
