@@ -655,13 +655,13 @@ Public Class GallelioTests
                        End Sub)
     End Sub
 
-    <Fact>
-    Public Sub ProductionByInputs_MarksTheFileOfTheUnitsInputs_UntilStopped()
+    ' Connected to the unit for production by its inputs, which are all off: code 0 is the job's
+    ' file, made in a folder of its own for the test.
+    Private Shared Sub InputsProduction(ByVal test As Action(Of Gallelio.CCUControl, ControlUnit.ControlUnitServer))
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(strFolder)
         Try
             ConnectedStart(Sub(ccu, unit, dialogs)
-                               ' The unit's inputs are all off: code 0 is the job's file.
                                Dim uc As UCTranslation.Uc = ccu.m_UC
                                uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), IO.Path.Combine(strFolder, "job.renrenia"), False)
                                With ccu.ApplicationParameters.ProductionMode
@@ -672,19 +672,26 @@ Public Class GallelioTests
                                    .strMarkingFilesFolder = strFolder
                                    .bDisplayValidationBoxInAutomatedProduction = False
                                End With
-                               ' Go for the first marking, Stop when the next is loaded.
-                               Using tmr As Timer = Operate(Function(f) If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing))
-                                   MenuItem(ccu, "mnuUnitModeProduction").PerformClick()
-                               End Using
-                               Assert.Equal(2, Sent(unit, "gi i").Count)
-                               Assert.Equal(2, Sent(unit, "ld ""_temp.renrenia"" 1 n").Count)
-                               Assert.Equal({"go"}, Sent(unit, "go").ToArray)
-                               Assert.Equal({"am"}, Sent(unit, "am").ToArray)
-                               Assert.Equal(1, Find(Of TabControl)(ccu, "DataTabControl").TabCount)
+                               test(ccu, unit)
                            End Sub)
         Finally
             IO.Directory.Delete(strFolder, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProductionByInputs_MarksTheFileOfTheUnitsInputs_UntilStopped()
+        InputsProduction(Sub(ccu, unit)
+                             ' Go for the first marking, Stop when the next is loaded.
+                             Using tmr As Timer = Operate(Function(f) If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing))
+                                 MenuItem(ccu, "mnuUnitModeProduction").PerformClick()
+                             End Using
+                             Assert.Equal(2, Sent(unit, "gi i").Count)
+                             Assert.Equal(2, Sent(unit, "ld ""_temp.renrenia"" 1 n").Count)
+                             Assert.Equal({"go"}, Sent(unit, "go").ToArray)
+                             Assert.Equal({"am"}, Sent(unit, "am").ToArray)
+                             Assert.Equal(1, Find(Of TabControl)(ccu, "DataTabControl").TabCount)
+                         End Sub)
     End Sub
 
     <Fact>
@@ -714,37 +721,21 @@ Public Class GallelioTests
 
     <Fact>
     Public Sub BatchProduction_NumberOfMarkingsClosedOnTheNextPass_MarksNothingMore()
-        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(strFolder)
-        Try
-            ConnectedStart(Sub(ccu, unit, dialogs)
-                               Dim uc As UCTranslation.Uc = ccu.m_UC
-                               uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), IO.Path.Combine(strFolder, "job.renrenia"), False)
-                               With ccu.ApplicationParameters.ProductionMode
-                                   .iSelectionMode = SelectionModeEnum.Inputs
-                                   .iFirstCodingInput = 0
-                                   .iLastCodingInput = 0
-                                   .strInputsAssociations = {"job.renrenia", "*****"}
-                                   .strMarkingFilesFolder = strFolder
-                                   .bDisplayValidationBoxInAutomatedProduction = False
-                               End With
-                               ' OK to the number on the first pass, Go; the number's window closed on the
-                               ' next pass (a marking loaded after it is stopped).
-                               Using tmr As Timer = Operate(Function(f)
-                                                               If TypeOf f Is ProductionMode.frmBatch AndAlso f.Visible Then
-                                                                   If Sent(unit, "go").Count = 0 Then Return "btnOk"
-                                                                   f.Close()
-                                                               End If
-                                                               Return If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing)
-                                                           End Function)
-                                   MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
-                               End Using
-                               Assert.Equal(2, Sent(unit, "gi i").Count)
-                               Assert.Equal(1, Sent(unit, "ld").Count)
-                               Assert.Equal(1, Sent(unit, "go").Count)
-                           End Sub)
-        Finally
-            IO.Directory.Delete(strFolder, True)
-        End Try
+        InputsProduction(Sub(ccu, unit)
+                             ' OK to the number on the first pass, Go; the number's window closed on the
+                             ' next pass (a marking loaded after it is stopped).
+                             Using tmr As Timer = Operate(Function(f)
+                                                             If TypeOf f Is ProductionMode.frmBatch AndAlso f.Visible Then
+                                                                 If Sent(unit, "go").Count = 0 Then Return "btnOk"
+                                                                 f.Close()
+                                                             End If
+                                                             Return If(TypeOf f Is MarkingFile.frmMarkingProgress, If(Sent(unit, "ld").Count < 2, "btnGo", "btnStop"), Nothing)
+                                                         End Function)
+                                 MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                             End Using
+                             Assert.Equal(2, Sent(unit, "gi i").Count)
+                             Assert.Equal(1, Sent(unit, "ld").Count)
+                             Assert.Equal(1, Sent(unit, "go").Count)
+                         End Sub)
     End Sub
 End Class
