@@ -349,6 +349,29 @@ Public Class GallelioTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Close_And_Quit_SaveCancelled_KeepTheModifiedFileOpen()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = WithNewFile(main)
+                       Dim tab As TabPage = Find(Of TabControl)(ccu, "DataTabControl").SelectedTab
+                       MenuItem(ccu, "mnuAddBlock").PerformClick()
+                       ' "Save modifications": Yes (or No), then the save dialog cancelled.
+                       Dim strAnswer As String = "Yes"
+                       Dim answer As Action(Of Form) = Sub(f) If f.GetType.Name = "MessageBoxForm" Then f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick() Else f.Close()
+                       For Each strItem As String In {"mnuClose", "mnuQuit"}
+                           Assert.Equal({"MessageBoxForm", "DialogForm"}, Dialogs(AddressOf MenuItem(ccu, strItem).PerformClick, answer))
+                           Assert.False(main.IsDisposed)
+                           Assert.False(tab.IsDisposed)
+                           Assert.EndsWith("*", tab.Text)
+                       Next
+                       ' No closes it without saving.
+                       strAnswer = "No"
+                       Assert.Equal({"MessageBoxForm"}, Dialogs(AddressOf MenuItem(ccu, "mnuClose").PerformClick, answer))
+                       Assert.True(tab.IsDisposed)
+                   End Sub)
+    End Sub
+
     ' Runs click with a timer that hands each modal form it opens, once, to answer (from inside
     ' the form's loop); gives back their type names.
     Private Shared Function Dialogs(ByVal click As Action, ByVal answer As Action(Of Form)) As String()

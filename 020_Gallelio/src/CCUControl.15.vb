@@ -269,8 +269,8 @@ Partial Public Class CCUControl
             End If
         End If
 
-        ' The result is True in every case, including a cancelled dialog.
-        Return True
+        ' A cancelled dialog saved nothing: False keeps a closing file open.
+        Return FileName <> ""
     End Function
 
     ''' <summary>
