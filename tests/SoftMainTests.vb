@@ -188,4 +188,21 @@ Public Class SoftMainTests
                                  MenuItem(ccu, "mnuClose").PerformClick()
                              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Close_YesToSaving_ThenCancelInTheSaveDialog_KeepsTheModifiedFileOpen()
+        WithStartedProgram(Sub(frm)
+                               Dim ccu As SoftMain.CCUControl = MachineControl(frm)
+                               MenuItem(ccu, "mnuNew").PerformClick()
+                               MenuItem(ccu, "mnuAddBlock").PerformClick()
+                               ' Yes to saving the modifications, then Cancel in the save dialog.
+                               m_Operator = Function(f) If(f.Modal, If(AllControls(f).Any(Function(c) c.Text = "Yes"), "Yes", "Cancel"), Nothing)
+                               MenuItem(ccu, "mnuClose").PerformClick()
+                               Assert.Equal(2, Tabs(ccu).TabCount)
+                               Assert.EndsWith("*", Tabs(ccu).SelectedTab.Text)
+                               Assert.Equal(2, ccu.CurrentMarkingFileControl.NumberOfBlocks)
+                               m_Operator = Function(f) If(f.Modal, "No", Nothing)
+                               MenuItem(ccu, "mnuClose").PerformClick()
+                           End Sub)
+    End Sub
 End Class

@@ -631,8 +631,8 @@ Partial Public Class CCUControl
             End If
         End If
 
-        ' The result is True in every case, including a cancelled dialog.
-        Return True
+        ' A cancelled dialog leaves FileName empty: False, so the file is not closed unsaved.
+        Return FileName <> ""
     End Function
 
 
