@@ -115,8 +115,10 @@ Public Class ProductionModeTests
         Inherits UCTranslation.ControlUnitConfigurator
         Public Inputs() As String
         Public iReadOn As Integer
+        Public iReads As Integer
         Public Overrides Sub GetInputsValues(ByRef strInputsValues() As String)
             iReadOn = Threading.Thread.CurrentThread.ManagedThreadId
+            iReads += 1
             strInputsValues = Inputs
         End Sub
     End Class
@@ -142,6 +144,37 @@ Public Class ProductionModeTests
         ' Read (its wait pumps messages) and closed by the thread that owns the form, not by the worker.
         Dim iUI As Integer = Threading.Thread.CurrentThread.ManagedThreadId
         Assert.Equal({iUI, iUI}, {unit.iReadOn, iClosedOn})
+    End Sub
+
+    <Fact>
+    Public Sub WaitingData_StopEndsTheReadingOfTheInputs()
+        Dim params As New ApplicationParameters
+        params.ProductionMode = New ProductionModeConfiguration
+        With params.ProductionMode
+            .iSelectionMode = SelectionModeEnum.Inputs
+            .iFirstCodingInput = 1
+            .iLastCodingInput = 1
+            .strInputsAssociations = {"*****", "*****"}
+        End With
+        Dim form As New frmWaitingData(params)
+        Dim unit As New InputsUnit With {.Inputs = {"0", "0"}}
+        form.UC = unit
+        Dim tmrStop As New Timer With {.Interval = 200}
+        AddHandler tmrStop.Tick, Sub() Find(Of Button)(form, "btnStopProductionMode").PerformClick()
+        tmrStop.Start()
+        Assert.Equal(DialogResult.Cancel, ShowWaiting(form))
+        tmrStop.Dispose()
+        ' A read under way when Stop came may end; after it the unit is read no more.
+        Dim Pump As Func(Of Integer) = Function()
+                                           Dim dtEnd As Date = Now.AddMilliseconds(300)
+                                           While Now < dtEnd
+                                               Application.DoEvents()
+                                           End While
+                                           Return unit.iReads
+                                       End Function
+        Dim iReads As Integer = Pump()
+        Assert.True(iReads > 0)
+        Assert.Equal(iReads, Pump())
     End Sub
 
     <Fact>

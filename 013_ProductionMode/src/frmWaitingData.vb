@@ -156,7 +156,7 @@ Public Class frmWaitingData
 
         MyDataAdapter = New OleDbDataAdapter
 
-        While (True)
+        While (bExit = False)
 
             ' A fresh table each pass so rows from an earlier attempt are not kept.
             m_ProductionModeConfig.dtMarkingDataTable = New DataTable
@@ -223,7 +223,7 @@ Public Class frmWaitingData
 
         MyDataAdapter = New OleDbDataAdapter
 
-        While (True)
+        While (bExit = False)
 
             m_ProductionModeConfig.dtMarkingDataTable = New DataTable
 
@@ -295,7 +295,7 @@ Public Class frmWaitingData
         Dim strLine As String
         Dim strFiles As String()
 
-        While (True)
+        While (bExit = False)
 
             iNbData = 0
 
@@ -446,7 +446,9 @@ Public Class frmWaitingData
 
             Next iInputNumber
 
-        Loop While (m_ProductionModeConfig.strInputsAssociations(iTotalValue) = "*****")
+        Loop While (m_ProductionModeConfig.strInputsAssociations(iTotalValue) = "*****" And bExit = False)
+
+        If bExit = True Then Exit Sub
 
         strMarkingFile = m_ProductionModeConfig.strInputsAssociations(iTotalValue)
 
@@ -586,11 +588,8 @@ Public Class frmWaitingData
     End Sub
 
     Private Sub btnStopProductionMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStopProductionMode.Click
-        ' bExit is checked only by the barcode and folder loops, so only those modes set it.
-        If (m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.BARCODE OrElse _
-            m_ProductionModeConfig.iSelectionMode = CommonStructure.SelectionModeEnum.FolderScanning) Then
-            bExit = True
-        End If
+        ' Every mode's worker loop ends once bExit is set.
+        bExit = True
 
         ' close the dialog as cancel
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
