@@ -115,8 +115,10 @@ Public Class ProductionModeTests
         Inherits UCTranslation.ControlUnitConfigurator
         Public Inputs() As String
         Public iReadOn As Integer
+        Public OnRead As Action
         Public Overrides Sub GetInputsValues(ByRef strInputsValues() As String)
             iReadOn = Threading.Thread.CurrentThread.ManagedThreadId
+            If OnRead IsNot Nothing Then OnRead()
             strInputsValues = Inputs
         End Sub
     End Class
@@ -142,6 +144,35 @@ Public Class ProductionModeTests
         ' Read (its wait pumps messages) and closed by the thread that owns the form, not by the worker.
         Dim iUI As Integer = Threading.Thread.CurrentThread.ManagedThreadId
         Assert.Equal({iUI, iUI}, {unit.iReadOn, iClosedOn})
+    End Sub
+
+    <Fact>
+    Public Sub ResetProductionData_InputsThenWaitFindsNoFileForAnyCode()
+        Dim params As New ApplicationParameters
+        params.ProductionMode = New ProductionModeConfiguration
+        With params.ProductionMode
+            .iSelectionMode = SelectionModeEnum.Inputs
+            .iFirstCodingInput = 1
+            .iLastCodingInput = 2
+            .strInputsAssociations = {"zero.renrenia", "one.renrenia", "two.renrenia", "three.renrenia"}
+        End With
+        Using reset As New frmResetProductionData(params.ProductionMode)
+            reset.Show()
+            Find(Of CheckBox)(reset, "chkDeleteInputsData").Checked = True
+            Find(Of Button)(reset, "btnOk").PerformClick()
+        End Using
+        ' Inputs 0 to 3 on: code 15, the last of the reset range. It has no file, so the wait reads
+        ' again until one is given to it.
+        Dim iReads As Integer
+        Dim unit As New InputsUnit With {.Inputs = {"1", "1", "1", "1"}}
+        unit.OnRead = Sub()
+                          iReads += 1
+                          If iReads = 3 Then params.ProductionMode.strInputsAssociations(15) = "late.renrenia"
+                      End Sub
+        Dim form As New frmWaitingData(params)
+        form.UC = unit
+        Assert.Equal(DialogResult.OK, ShowWaiting(form))
+        Assert.Equal({"late.renrenia", "3"}, {form.MarkingFile, iReads.ToString})
     End Sub
 
     <Fact>

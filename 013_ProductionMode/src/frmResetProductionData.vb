@@ -155,7 +155,9 @@ Public Class frmResetProductionData
             m_ProductionModeConfig.iLastCodingInput = 3
             m_ProductionModeConfig.iInputsInputedBatchCurrentValue = 0
             m_ProductionModeConfig.iInputsInputedBatch = 0
-            m_ProductionModeConfig.strInputsAssociations = Nothing
+            ' As the start builds it with no registry values: "*****" (no file) for each of the
+            ' 2^(Last - First + 1) codes of the coding inputs.
+            m_ProductionModeConfig.strInputsAssociations = Enumerable.Repeat("*****", CInt(Math.Pow(2, m_ProductionModeConfig.iLastCodingInput - m_ProductionModeConfig.iFirstCodingInput + 1))).ToArray()
         End If
 
         If chkDeleteManualData.Checked = True Then
