@@ -125,16 +125,16 @@ Public Class ProductionModeTests
         End Sub
     End Class
 
+    ''' <summary> Inputs selection mode on the coding inputs iFirst to iLast, with these files. </summary>
+    Private Shared Function InputsMode(ByVal iFirst As Integer, ByVal iLast As Integer, ByVal strFiles() As String) As ApplicationParameters
+        Dim params As New ApplicationParameters
+        params.ProductionMode = New ProductionModeConfiguration With {.iSelectionMode = SelectionModeEnum.Inputs, .iFirstCodingInput = iFirst, .iLastCodingInput = iLast, .strInputsAssociations = strFiles}
+        Return params
+    End Function
+
     <Fact>
     Public Sub WaitingData_InputsModeHandsBackTheFileOfTheBinaryInputCode()
-        Dim params As New ApplicationParameters
-        params.ProductionMode = New ProductionModeConfiguration
-        With params.ProductionMode
-            .iSelectionMode = SelectionModeEnum.Inputs
-            .iFirstCodingInput = 1
-            .iLastCodingInput = 3
-            .strInputsAssociations = {"*****", "*****", "*****", "*****", "*****", "five.renrenia", "*****", "*****"}
-        End With
+        Dim params As ApplicationParameters = InputsMode(1, 3, {"*****", "*****", "*****", "*****", "*****", "five.renrenia", "*****", "*****"})
         Dim form As New frmWaitingData(params)
         ' Inputs 1 and 3 on: bit 0 and bit 2 of the code.
         Dim unit As New InputsUnit With {.Inputs = {"1", "1", "0", "1", "1"}}
@@ -150,14 +150,7 @@ Public Class ProductionModeTests
 
     <Fact>
     Public Sub WaitingData_StopEndsTheReadingOfTheInputs()
-        Dim params As New ApplicationParameters
-        params.ProductionMode = New ProductionModeConfiguration
-        With params.ProductionMode
-            .iSelectionMode = SelectionModeEnum.Inputs
-            .iFirstCodingInput = 1
-            .iLastCodingInput = 1
-            .strInputsAssociations = {"*****", "*****"}
-        End With
+        Dim params As ApplicationParameters = InputsMode(1, 1, {"*****", "*****"})
         Dim form As New frmWaitingData(params)
         Dim unit As New InputsUnit With {.Inputs = {"0", "0"}}
         form.UC = unit
@@ -181,14 +174,7 @@ Public Class ProductionModeTests
 
     <Fact>
     Public Sub ResetProductionData_InputsThenWaitFindsNoFileForAnyCode()
-        Dim params As New ApplicationParameters
-        params.ProductionMode = New ProductionModeConfiguration
-        With params.ProductionMode
-            .iSelectionMode = SelectionModeEnum.Inputs
-            .iFirstCodingInput = 1
-            .iLastCodingInput = 2
-            .strInputsAssociations = {"zero.renrenia", "one.renrenia", "two.renrenia", "three.renrenia"}
-        End With
+        Dim params As ApplicationParameters = InputsMode(1, 2, {"zero.renrenia", "one.renrenia", "two.renrenia", "three.renrenia"})
         Using reset As New frmResetProductionData(params.ProductionMode)
             reset.Show()
             Find(Of CheckBox)(reset, "chkDeleteInputsData").Checked = True
