@@ -64,12 +64,12 @@ Public Class CAddBlock
         SetFunctionsListVisible = True
         SetFunctionName = "Add"
         nupVariable.Minimum = 0
-        nupVariable.Maximum = m_UC.m_Machine.Variables.Count - 1
         RemoveHandler chkUseFileVariables.CheckedChanged, AddressOf chkUseFileVariables_CheckedChanged
         ' The check box is set with its handler detached so that loading does not rewrite
         ' ADDVARIABLE.
         chkUseFileVariables.Checked = m_row.Item("ADDVARIABLE").ToString.StartsWith("f")
         AddHandler chkUseFileVariables.CheckedChanged, AddressOf chkUseFileVariables_CheckedChanged
+        nupVariable.Maximum = IIf(chkUseFileVariables.Checked, 4, 9)
         If chkUseFileVariables.Checked Then
             ' This strips the "f" prefix, so "f3" gives 3.
             nupVariable.Value = CDbl(m_row.Item("ADDVARIABLE").ToString.Substring(1))
@@ -159,16 +159,16 @@ Public Class CAddBlock
 
     Private Sub txtParameterA_TextChanged(sender As Object, e As EventArgs) Handles txtParameterA.TextChanged
         If Not bTextWithCCUCodesEdition Then
-            ' Free text keeps a single item by replacing the first one. This is skipped while the
+            ' Free text keeps a single item by replacing all items. This is skipped while the
             ' composed editor writes the box, so composed content is not overwritten.
-            If DataColParameterA.Count > 0 Then DataColParameterA.Remove(1)
+            DataColParameterA.Clear()
             DataColParameterA.Add("FreeText" & Chr(10) & txtParameterA.Text)
             PropertyValueChanged("ADDPARAMETERA", "FreeText" & Chr(10) & txtParameterA.Text & Chr(12))
         End If
     End Sub
     Private Sub txtParameterB_TextChanged(sender As Object, e As EventArgs) Handles txtParameterB.TextChanged
         If Not bTextWithCCUCodesEdition Then
-            If DataColParameterB.Count > 0 Then DataColParameterB.Remove(1)
+            DataColParameterB.Clear()
             DataColParameterB.Add("FreeText" & Chr(10) & txtParameterB.Text)
             PropertyValueChanged("ADDPARAMETERB", "FreeText" & Chr(10) & txtParameterB.Text & Chr(12))
         End If

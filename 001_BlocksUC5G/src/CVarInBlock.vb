@@ -92,7 +92,7 @@ Public Class CVarInBlock
 
         Me.nupVariable.Minimum = 0
         ' Maximum is set before Value, because a Value outside Minimum..Maximum throws.
-        Me.nupVariable.Maximum = m_UC.m_Machine.Variables.Count - 1
+        Me.nupVariable.Maximum = IIf(Me.chkUseFileVariables.Checked, 4, 9)
         ' Strips the "f" marker, so "f3" loads as 3.
         Me.nupVariable.Value = Convert.ToDecimal(strVar.Trim("f"))
 
