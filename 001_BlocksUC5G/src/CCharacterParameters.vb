@@ -11,6 +11,7 @@ Partial Public Class CCharacterParameters
     Dim m_row As DataRow
     Private Images As ResourceManager
     Private Globalizer As CGlobalize
+    Private m_ToolTipMachine As New ToolTip()
     Public Event ValueChanged(ByVal strProperty As String, ByVal strValue As String)
     Public Event GetNextBlockControl()
 
@@ -60,7 +61,7 @@ Partial Public Class CCharacterParameters
     End Sub
 
     Public Sub LoadData(ByVal RowOfData As DataRow)
-        Dim toolTipMachine As New ToolTip()
+        Dim toolTipMachine As ToolTip = m_ToolTipMachine
         toolTipMachine.AutoPopDelay = 5000
         toolTipMachine.InitialDelay = 100
         toolTipMachine.ReshowDelay = 100
@@ -73,17 +74,19 @@ Partial Public Class CCharacterParameters
         RemoveHandler nupCompression.ValueChanged, AddressOf nupCompression_ValueChanged
         RemoveHandler nupSpacing.ValueChanged, AddressOf nupSpacing_ValueChanged
         RemoveHandler nupItalic.ValueChanged, AddressOf nupItalic_ValueChanged
+        toolTipMachine.RemoveAll()
+        nupCompression.ResetBackColor()
+        nupSpacing.ResetBackColor()
+        nupItalic.ResetBackColor()
 
         ' The out-of-range value must be clamped before it reaches Value, which throws when given
         ' a number outside Minimum..Maximum. The tooltip is set first so that it keeps the stored
         ' value before clamping. The clamped value is written back into the row as well.
         If (RowOfData("COMPRESSION") < m_Machine.CompressionCharacteristics.decMinimum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupCompression, CStr(RowOfData("COMPRESSION")))
             RowOfData("COMPRESSION") = m_Machine.CompressionCharacteristics.decMinimum
             nupCompression.BackColor = Color.Red
         ElseIf (RowOfData("COMPRESSION") > m_Machine.CompressionCharacteristics.decMaximum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupCompression, CStr(RowOfData("COMPRESSION")))
             RowOfData("COMPRESSION") = m_Machine.CompressionCharacteristics.decMaximum
             nupCompression.BackColor = Color.Red
@@ -91,12 +94,10 @@ Partial Public Class CCharacterParameters
         nupCompression.Value = RowOfData("COMPRESSION")
 
         If (RowOfData("SPACING") < m_Machine.SpacingCharacteristics.decMinimum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupSpacing, CStr(RowOfData("SPACING")))
             RowOfData("SPACING") = m_Machine.SpacingCharacteristics.decMinimum
             nupSpacing.BackColor = Color.Red
         ElseIf (RowOfData("SPACING") > m_Machine.SpacingCharacteristics.decMaximum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupSpacing, CStr(RowOfData("SPACING")))
             RowOfData("SPACING") = m_Machine.SpacingCharacteristics.decMaximum
             nupSpacing.BackColor = Color.Red
@@ -104,12 +105,10 @@ Partial Public Class CCharacterParameters
         nupSpacing.Value = RowOfData("SPACING")
 
         If (RowOfData("ITALIC") < m_Machine.ItalicCharacteristics.decMinimum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupItalic, CStr(RowOfData("ITALIC")))
             RowOfData("ITALIC") = m_Machine.ItalicCharacteristics.decMinimum
             nupItalic.BackColor = Color.Red
         ElseIf (RowOfData("ITALIC") > m_Machine.ItalicCharacteristics.decMaximum) Then
-            Dim toolTip1 As New ToolTip()
             toolTipMachine.SetToolTip(nupItalic, CStr(RowOfData("ITALIC")))
             RowOfData("ITALIC") = m_Machine.ItalicCharacteristics.decMaximum
             nupItalic.BackColor = Color.Red

@@ -171,6 +171,7 @@ Public Class CLinearBlockDetailsUC5G
         AddHandler tbStrength.ValueChanged, AddressOf tbStrength_ValueChanged
 
         RemoveHandler nupAngle.ValueChanged, AddressOf nupAngle_ValueChanged
+        nupAngle.ResetBackColor()
         ' An angle is either a fixed number in ANGLE or a composed text in ANGLECOMPOSED.
         ' UcComposedAngle sits over nupAngle and hides it when shown.
         If m_row("ANGLEINTERPRETED") = "NO" Then
