@@ -63,7 +63,7 @@ Partial Class CCircleBlock
         '
         'nupY
         '
-        Me.nupY.AccessibleName = "XCoordinate"
+        Me.nupY.AccessibleName = "YCoordinate"
         Me.nupY.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.nupY.Location = New System.Drawing.Point(564, 14)
         Me.nupY.Name = "nupY"
