@@ -129,6 +129,8 @@ Partial Public Class CCircleBlockDetailsUC5G
         AddHandler tbStrength.ValueChanged, AddressOf tbStrength_ValueChanged
 
         RemoveHandler nupBeginAngle.ValueChanged, AddressOf nupBeginAngle_ValueChanged
+        nupBeginAngle.ResetBackColor()
+        nupEndAngle.ResetBackColor()
 
         ' Clamp the angle before it reaches the NumericUpDown, which throws on values outside
         ' Minimum and Maximum. The clamped value is written back into the row, and the red
@@ -270,7 +272,7 @@ Partial Public Class CCircleBlockDetailsUC5G
 
     Public Sub CCircleBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The frame's width follows the combo box: Left 266 plus Width 60 plus 5 gives 331.
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(4, 5, cmbMarkingDirection.Left + cmbMarkingDirection.Width + 5, 70))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(4, 5, cmbMarkingDirection.Left + cmbMarkingDirection.Width + 5, 70))
     End Sub
 
     Public Sub ManageAccess()
