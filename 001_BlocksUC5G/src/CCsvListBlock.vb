@@ -97,9 +97,11 @@ Public Class CCsvListBlock
         ' variable as the number alone (e.g. "3").
         If CStr(m_row("CSVTABLEVAROUT")).ToLower.StartsWith("f") Then
             chkFileVariables.Checked = True
+            nudVariable.Maximum = 4
             nudVariable.Value = CInt(CStr(m_row("CSVTABLEVAROUT")).Substring(1))
         Else
             chkFileVariables.Checked = False
+            nudVariable.Maximum = 9
             nudVariable.Value = CInt(m_row("CSVTABLEVAROUT"))
         End If
 
@@ -240,6 +242,7 @@ Public Class CCsvListBlock
             Next
             m_row("CSVTABLEFILENAME") = strD
         End If
+        frmTextFilename.Dispose()
     End Sub
 
     Private Sub btnTxtAppend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTxtAppend.Click
@@ -255,6 +258,7 @@ Public Class CCsvListBlock
             Next
             m_row("CSVTABLETXTAPPEND") = strD
         End If
+        frmTextFilename.Dispose()
     End Sub
 
 #Region "GotFocus Handlers"
