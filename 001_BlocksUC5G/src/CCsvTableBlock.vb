@@ -114,6 +114,7 @@ Public Class CCsvTableBlock
         If CStr(m_row("CSVTABLEVARSEEK")).ToLower.StartsWith("f") Then
             chkFileVariablesSearch.Checked = True
             nudVariableSearch.Value = CInt(CStr(m_row("CSVTABLEVARSEEK")).Substring(1))
+            nudVariableSearch.Maximum = 4
         Else
             chkFileVariablesSearch.Checked = False
             nudVariableSearch.Value = CInt(m_row("CSVTABLEVARSEEK"))
@@ -123,6 +124,7 @@ Public Class CCsvTableBlock
         If CStr(m_row("CSVTABLEVAROUT")).ToLower.StartsWith("f") Then
             chkFileVariablesRead.Checked = True
             nudVariableRead.Value = CInt(CStr(m_row("CSVTABLEVAROUT")).Substring(1))
+            nudVariableRead.Maximum = 4
         Else
             chkFileVariablesRead.Checked = False
             nudVariableRead.Value = CInt(m_row("CSVTABLEVAROUT"))
@@ -312,6 +314,7 @@ ByVal e As System.EventArgs) Handles nudBatch.ValueChanged
             Next
             Me.m_row("CSVTABLEFILENAME") = strText
         End If
+        FormText.Dispose()
     End Sub
 
     Private Sub btnTxtAppend_Click(ByVal sender As System.Object, _
@@ -331,6 +334,7 @@ ByVal e As System.EventArgs) Handles nudBatch.ValueChanged
             Next
             Me.m_row("CSVTABLETXTAPPEND") = strText
         End If
+        FormText.Dispose()
     End Sub
 
     ''' <summary>
