@@ -477,8 +477,10 @@ Public Class CDMCBlockDetailsUC5G
     Public Sub CDMCBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' Two frames are drawn: one around the font through delay fields and one around the four
         ' image combos.
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(3, tbStrength.Top - 5, CInt(CDbl(nudTempo.Left.ToString) + nudTempo.Width + 25), tbStrength.Height + lblStrength.Height + 5))
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(cmbTextOrientation.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbTextOrientation.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        Using framePen As New Pen(Color.Black)
+            e.Graphics.DrawRectangle(framePen, New Rectangle(3, tbStrength.Top - 5, CInt(CDbl(nudTempo.Left.ToString) + nudTempo.Width + 25), tbStrength.Height + lblStrength.Height + 5))
+            e.Graphics.DrawRectangle(framePen, New Rectangle(cmbTextOrientation.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbTextOrientation.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        End Using
 
     End Sub
 
@@ -596,7 +598,7 @@ Public Class CDMCBlockDetailsUC5G
         ' combo index is used as an index into Fonts.Dpd, so combo order has to follow the machine
         ' font table.
         cEMParameters.DotmmVisible = (m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS")) AndAlso _
-                                        (Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex))
+                                        (cmbFont.SelectedIndex >= m_Machine.Fonts.Number.Length OrElse Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex))
     End Sub
     Protected Sub PropertyValueChanged(ByVal strProperty As String, ByVal strValue As String)
 
@@ -622,7 +624,8 @@ Public Class CDMCBlockDetailsUC5G
             '********************************************************************
             DataCol = FormComposed.GetDataCollection
             PreviewCCUCodes.SetCompo = FormComposed.GetDataCollection
-            PreviewCCUCodes.Visible = Not nud.Visible
+            PreviewCCUCodes.Visible = DataCol.Count > 0
+            PreviewCCUCodes.BringToFront()
             For i = 1 To DataCol.Count
                 ' The collection is 1-based. Every item is followed by a form feed, the last one
                 ' included, so items "a" and "b" give "a" FF "b" FF.
@@ -633,6 +636,7 @@ Public Class CDMCBlockDetailsUC5G
             '********************************************************************
             PropertyValueChanged(PropertyToChange, myString)
         End If
+        FormComposed.Dispose()
     End Sub
     Private Sub UcComposedAngle_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles nupDMCAngle.DoubleClick, UcComposedDMCAngle.DoubleClick
         If Not UcComposedDMCAngle.Visible Then

@@ -486,7 +486,7 @@ Public Class CLinearBlockDetailsUC5G
     Private Sub DisplayOrNotDotmm()
         ' The dots-per-mm field shows only on bUC8 EM or 3DS machines whose selected font is not
         ' Dpd.
-        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex)
+        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso (cmbFont.SelectedIndex >= m_Machine.Fonts.Number.Length OrElse Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex))
     End Sub
 
     Private Sub EditAngleWithCCUVariable(ByRef nud As NumericUpDown, ByRef PreviewCCUCodes As ucComposedText, ByRef DataCol As Collection, ByVal PropertyToChange As String)
