@@ -133,6 +133,8 @@ Public Class CDatamatrixBlock
             ucComposed2DCodeText.Visible = Not txtText.Visible
         Else
             txtText.Visible = False
+            ucComposed2DCodeText.SetCompo = DataCollection
+            ucComposed2DCodeText.Visible = True
         End If
 
         ' Datamatrix dimensions
@@ -200,11 +202,11 @@ Public Class CDatamatrixBlock
                 Else
                     If Convert.ToDecimal(m_row("CELLSIZE") * CInt(cmbDatamatrixDimensions.Text.Substring(0, cmbDatamatrixDimensions.Text.IndexOf("*")))) > nupHeight.Maximum Then
                         ' When cell size times module count exceeds the height maximum, the stored
-                        ' CELLSIZE is recomputed from the height currently shown, so loading can
+                        ' CELLSIZE is recomputed from the height maximum, so loading can
                         ' change the row itself.
-                        m_row("CELLSIZE") = nupHeight.Value / CInt(cmbDatamatrixDimensions.Text.Substring(0, cmbDatamatrixDimensions.Text.IndexOf("*")))
+                        m_row("CELLSIZE") = nupHeight.Maximum / CInt(cmbDatamatrixDimensions.Text.Substring(0, cmbDatamatrixDimensions.Text.IndexOf("*")))
                     End If
-                    nupHeight.Value = Convert.ToDecimal(m_row("CELLSIZE") * CInt(cmbDatamatrixDimensions.Text.Substring(0, cmbDatamatrixDimensions.Text.IndexOf("*"))))
+                    nupHeight.Value = Math.Min(Convert.ToDecimal(m_row("CELLSIZE") * CInt(cmbDatamatrixDimensions.Text.Substring(0, cmbDatamatrixDimensions.Text.IndexOf("*")))), nupHeight.Maximum)
                 End If
             Else
                 ' Index 0 is the automatic format, where CELLSIZE is shown directly as the height;
@@ -323,8 +325,8 @@ Public Class CDatamatrixBlock
 
     Private Sub txtText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtText.TextChanged
         If Not bTextWithCCUCodesEdition Then
-            If DataCollection.Count > 0 Then DataCollection.Remove(1)
-            ' The first entry is replaced by a single FreeText entry. The stored TEXT ends with
+            DataCollection.Clear()
+            ' All entries are replaced by a single FreeText entry. The stored TEXT ends with
             ' Chr(12), while the collection entry does not. Nothing is pushed while
             ' bTextWithCCUCodesEdition is set.
             DataCollection.Add("FreeText" & Chr(10) & txtText.Text)
@@ -380,6 +382,7 @@ Public Class CDatamatrixBlock
         End If
         ' The wizard's parameters are taken back whether or not it returned OK.
         m_ApplicationParameters = frm.ApplicationParams
+        frm.Dispose()
     End Sub
 
     Private Sub mnuDatamatrix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDatamatrix.Click
