@@ -118,10 +118,6 @@ Public Class CDatamatrixBlockDetailsUC5G
     Private m_RowOfData As DataRow
     Public Sub LoadData(ByVal RowOfData As DataRow)
         m_RowOfData = RowOfData
-        Dim ToolTip1 As New ToolTip()
-        ToolTip1.AutoPopDelay = 5000
-        ToolTip1.InitialDelay = 100
-        ToolTip1.ReshowDelay = 100
         ' The row's block position overrides any value set through BlockPosition.
         m_iBlockPosition = RowOfData("BLOCKPOSITION")
 
@@ -145,6 +141,7 @@ Public Class CDatamatrixBlockDetailsUC5G
 
         'Load Angle
         RemoveHandler nupAngle.ValueChanged, AddressOf nupAngle_ValueChanged
+        nupAngle.ResetBackColor()
         ' Anything other than "NO" means the angle comes from a composed variable.
         ' NumericUpDown.Value throws when set outside Minimum and Maximum, so an out-of-range
         ' stored angle is clamped first. The clamped value is written back into the row and the
@@ -213,11 +210,20 @@ Public Class CDatamatrixBlockDetailsUC5G
                 End If
             End If
         Else
-            nupCellSize.Value = RowOfData("GMCELLSIZE")
+            If RowOfData("GMCELLSIZE") > nupCellSize.Maximum Then
+                nupCellSize.Value = nupCellSize.Maximum
+            Else
+                nupCellSize.Value = RowOfData("GMCELLSIZE")
+            End If
         End If
         ' The value actually shown, after capping, is written back so the row and the control
         ' agree.
-        RowOfData("CELLSIZE") = nupCellSize.Value
+        If Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
+            RowOfData("CELLSIZE") = nupCellSize.Value
+        Else
+            RowOfData("GMCELLSIZE") = nupCellSize.Value
+        End If
+        RemoveHandler nupCellSize.ValueChanged, AddressOf nupCellSize_ValueChanged
         AddHandler nupCellSize.ValueChanged, AddressOf nupCellSize_ValueChanged
         ' The cell size can be edited only with non-zero dimensions or for either grid matrix
         ' mode.
@@ -415,7 +421,7 @@ Public Class CDatamatrixBlockDetailsUC5G
     ''' </summary>
     Public Sub CDatamatrixBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' marquage 
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Color.Black), New System.Drawing.Rectangle(3, cmbMarkingDirection.Top - 5, chkCompression.Left + chkCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, New System.Drawing.Rectangle(3, cmbMarkingDirection.Top - 5, chkCompression.Left + chkCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
     End Sub
 
 #End Region
@@ -515,7 +521,8 @@ Public Class CDatamatrixBlockDetailsUC5G
             Dim i As Integer
             DataCol = frmComposedText.GetDataCollection
             PreviewCCUCodes.SetCompo = frmComposedText.GetDataCollection
-            PreviewCCUCodes.Visible = Not nud.Visible
+            PreviewCCUCodes.BringToFront()
+            PreviewCCUCodes.Visible = True
             ' Every item is followed by Chr(12), including the last one: items "a" and "b" give
             ' "a" & Chr(12) & "b" & Chr(12). Collection indexes start at 1.
             For i = 1 To DataCol.Count
@@ -523,6 +530,7 @@ Public Class CDatamatrixBlockDetailsUC5G
             Next
             PropertyValueChanged(PropertyToChange, CCUCode)
         End If
+        frmComposedText.Dispose()
     End Sub
 
     Private Sub UcComposedAngle_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UcComposedAngle.DoubleClick, nupAngle.DoubleClick
