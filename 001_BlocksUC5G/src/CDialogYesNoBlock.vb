@@ -150,6 +150,7 @@ Public Class CDialogYesNoBlock
             ' fields.
             m_row("DIALOGYESNOQUESTiON") = strToStoreInDB
         End If
+        frm.Dispose()
 
     End Sub
 End Class

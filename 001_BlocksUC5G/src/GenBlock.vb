@@ -935,6 +935,7 @@ Partial Public Class GenBlock
             Next
             PropertyValueChanged(PropertyToChange, strValue)
         End If
+        frmComposedText.Dispose()
 
         bTextWithCCUCodesEdition = False
     End Sub
@@ -960,6 +961,7 @@ Partial Public Class GenBlock
             Next
             PropertyValueChanged(PropertyToChange, strValue)
         End If
+        frmComposedText.Dispose()
     End Sub
 
     ''' <summary>
