@@ -141,6 +141,7 @@ Public Class CFTPGetFileBlock
             ' batch.
             m_row("FTPGETFILEFILENAME") = strTextFileName
         End If
+        fTextBox.Dispose()
     End Sub
 
 #End Region
