@@ -169,6 +169,7 @@ Public Class CIfBlock
 
             m_row.Item("IFFUNCTIONTEXT1") = sTemp
         End If
+        Txt_Frm.Dispose()
 
     End Sub
 
@@ -190,6 +191,7 @@ Public Class CIfBlock
 
             m_row.Item("IFFUNCTIONTEXT2") = sTemp
         End If
+        Txt_Frm.Dispose()
 
     End Sub
     Private Sub cmbCondition_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbCondition.SelectedIndexChanged
@@ -206,6 +208,7 @@ Public Class CIfBlock
         ' A new condition always starts on the first sign, and this saved value never carries the
         ' 256 flag.
         cmbSign.SelectedIndex = 0
+        chkTailleEnChiffres.Checked = False
         sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
 
         PropertyValueChanged("IFFUNCTION", sProp)
@@ -227,7 +230,7 @@ Public Class CIfBlock
 
     Private Sub cmbBlockNumber_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBlockNumber.SelectedIndexChanged
         Dim sProp As String
-        sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
+        sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + If(chkTailleEnChiffres.Visible AndAlso chkTailleEnChiffres.Checked, 256, 0)).ToString & "," & cmbBlockNumber.Text.ToString
         PropertyValueChanged("IFFUNCTION", sProp)
     End Sub
 
