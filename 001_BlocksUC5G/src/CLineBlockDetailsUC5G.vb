@@ -1,4 +1,5 @@
 Imports System.Drawing.Drawing2D
+Imports System.Globalization
 Imports System.Resources
 Imports CommonStructure
 Imports TorroZa
@@ -133,7 +134,12 @@ Partial Public Class CLineBlockDetailsUC5G
         ReDim nupX(iPair \ 2 - 1)
         ReDim nupY(iPair \ 2 - 1)
         ReDim Points(iPair \ 2 - 1)
+        Dim oldControls(pnlCoordinates.Controls.Count - 1) As Control
+        pnlCoordinates.Controls.CopyTo(oldControls, 0)
         pnlCoordinates.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            oldControl.Dispose()
+        Next
         For i = 0 To iPair \ 2 - 1
             lblNumber(i) = New Label
             ' Labels show 1-based point numbers.
@@ -150,15 +156,15 @@ Partial Public Class CLineBlockDetailsUC5G
             'X
             nupX(i) = New NumericUpDown
             nupX(i).Name = "X"
-            ' Tag holds the point index. nupGotFocus copies it into m_iCurrentPoint, which
-            ' nupValueChanged then uses to choose the point to update.
+            ' Tag holds the point index. nupGotFocus copies it into m_iCurrentPoint, and
+            ' nupValueChanged reads it to choose the point to update.
             nupX(i).Tag = i
             nupX(i).Minimum = m_Machine.XCharacteristics.decMinimum
             nupX(i).Maximum = m_Machine.XCharacteristics.decMaximum
-            If Convert.ToDecimal(strPoints(i * 2)) <= m_Machine.CourseXmm Then
+            If Convert.ToDecimal(strPoints(i * 2), CultureInfo.InvariantCulture) <= m_Machine.CourseXmm Then
                 ' The value is set before the ValueChanged handler is attached below, so building
                 ' the list raises no change event.
-                nupX(i).Value = Convert.ToDecimal(strPoints(i * 2))
+                nupX(i).Value = Convert.ToDecimal(strPoints(i * 2), CultureInfo.InvariantCulture)
             Else
                 ' A coordinate beyond the machine course is shown at the axis minimum and marked
                 ' red. Points still keeps the parsed value.
@@ -171,7 +177,7 @@ Partial Public Class CLineBlockDetailsUC5G
             nupX(i).Width = 56
             nupX(i).DecimalPlaces = m_Machine.XCharacteristics.iDecimalPlaces
             nupX(i).Increment = m_Machine.XCharacteristics.decIncrement
-            Points(i).X = Convert.ToSingle(strPoints(i * 2))
+            Points(i).X = Convert.ToSingle(strPoints(i * 2), CultureInfo.InvariantCulture)
             AddHandler nupX(i).GotFocus, AddressOf nupGotFocus
             AddHandler nupX(i).ValueChanged, AddressOf nupValueChanged
             AddHandler nupX(i).Enter, AddressOf nupEnter
@@ -181,8 +187,8 @@ Partial Public Class CLineBlockDetailsUC5G
             nupY(i).Tag = i
             nupY(i).Minimum = m_Machine.YCharacteristics.decMinimum
             nupY(i).Maximum = m_Machine.YCharacteristics.decMaximum
-            If Convert.ToDecimal(strPoints(i * 2 + 1)) <= m_Machine.CourseYmm Then
-                nupY(i).Value = Convert.ToDecimal(strPoints(i * 2 + 1))
+            If Convert.ToDecimal(strPoints(i * 2 + 1), CultureInfo.InvariantCulture) <= m_Machine.CourseYmm Then
+                nupY(i).Value = Convert.ToDecimal(strPoints(i * 2 + 1), CultureInfo.InvariantCulture)
             Else
                 nupY(i).Value = nupY(i).Minimum
                 nupY(i).BackColor = Color.Red
@@ -193,7 +199,7 @@ Partial Public Class CLineBlockDetailsUC5G
             nupY(i).Width = 56
             nupY(i).DecimalPlaces = m_Machine.YCharacteristics.iDecimalPlaces
             nupY(i).Increment = m_Machine.YCharacteristics.decIncrement
-            Points(i).Y = Convert.ToSingle(strPoints(i * 2 + 1))
+            Points(i).Y = Convert.ToSingle(strPoints(i * 2 + 1), CultureInfo.InvariantCulture)
             AddHandler nupY(i).GotFocus, AddressOf nupGotFocus
             AddHandler nupY(i).ValueChanged, AddressOf nupValueChanged
             AddHandler nupY(i).Enter, AddressOf nupEnter
@@ -252,7 +258,7 @@ Partial Public Class CLineBlockDetailsUC5G
     End Sub
 
     Public Sub CLineBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(4, 5, cmbMarkingDirection.Left + cmbMarkingDirection.Width + 5, 188))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(4, 5, cmbMarkingDirection.Left + cmbMarkingDirection.Width + 5, 188))
     End Sub
     Public Sub ManageAccess()
         ' With access management on, the whole block is disabled unless the user is in admin mode.
@@ -293,8 +299,8 @@ Partial Public Class CLineBlockDetailsUC5G
 
             ReDim strPoints((iPoints + 1) * 2 - 1)
             For i = 0 To iPoints
-                strPoints(i * 2) = Points(i).X
-                strPoints(i * 2 + 1) = Points(i).Y
+                strPoints(i * 2) = Points(i).X.ToString(CultureInfo.InvariantCulture)
+                strPoints(i * 2 + 1) = Points(i).Y.ToString(CultureInfo.InvariantCulture)
             Next
             GeneratePoints()
             EvaluateString()
@@ -316,8 +322,8 @@ Partial Public Class CLineBlockDetailsUC5G
 
             ReDim strPoints((iPoints + 1) * 2 - 1)
             For i = 0 To iPoints
-                strPoints(i * 2) = bNewPoints(i).X
-                strPoints(i * 2 + 1) = bNewPoints(i).Y
+                strPoints(i * 2) = bNewPoints(i).X.ToString(CultureInfo.InvariantCulture)
+                strPoints(i * 2 + 1) = bNewPoints(i).Y.ToString(CultureInfo.InvariantCulture)
             Next
             GeneratePoints()
             EvaluateString()
@@ -336,13 +342,12 @@ Partial Public Class CLineBlockDetailsUC5G
         pnlCoordinates.Invalidate()
     End Sub
     Private Sub nupValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Name is only "X" or "Y". The point index comes from m_iCurrentPoint, which the focus
-        ' event sets before any edit.
+        ' Name is only "X" or "Y". The point index comes from the box's Tag.
         Select Case sender.name
             Case "X"
-                Points(m_iCurrentPoint).X = sender.value
+                Points(CInt(sender.Tag)).X = sender.value
             Case "Y"
-                Points(m_iCurrentPoint).Y = sender.value
+                Points(CInt(sender.Tag)).Y = sender.value
         End Select
         EvaluateString()
     End Sub
@@ -350,8 +355,8 @@ Partial Public Class CLineBlockDetailsUC5G
         Dim i As Integer
         Dim lines As String
         For i = 0 To Points.GetUpperBound(0)
-            strPoints(i * 2) = Points(i).X
-            strPoints(i * 2 + 1) = Points(i).Y
+            strPoints(i * 2) = Points(i).X.ToString(CultureInfo.InvariantCulture)
+            strPoints(i * 2 + 1) = Points(i).Y.ToString(CultureInfo.InvariantCulture)
             lines += strPoints(i * 2) & "," & strPoints(i * 2 + 1) & ","
         Next
         ' This removes the trailing comma, so 2 points give "0,0,10,5".
@@ -363,7 +368,7 @@ Partial Public Class CLineBlockDetailsUC5G
         ' Before the first successful load the arrays are Nothing. The exception is swallowed and
         ' no frame is drawn.
         Try
-            e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(lblNumber(m_iCurrentPoint).Left - 2, lblNumber(m_iCurrentPoint).Top - 2, nupY(m_iCurrentPoint).Left + nupY(m_iCurrentPoint).Width - lblNumber(m_iCurrentPoint).Left + 4, nupY(m_iCurrentPoint).Height + 4))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(lblNumber(m_iCurrentPoint).Left - 2, lblNumber(m_iCurrentPoint).Top - 2, nupY(m_iCurrentPoint).Left + nupY(m_iCurrentPoint).Width - lblNumber(m_iCurrentPoint).Left + 4, nupY(m_iCurrentPoint).Height + 4))
         Catch
         End Try
     End Sub
