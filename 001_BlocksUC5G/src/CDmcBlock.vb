@@ -176,11 +176,9 @@ Public Class CDmcBlock
         ' Skipped while the text is being edited with CCU codes, so that editor's own updates are
         ' not reported again.
         If Not bTextWithCCUCodesEdition Then
-            ' Free text replaces the first item, and the job receives it as "FreeText" & vbLf &
+            ' Free text replaces all items, and the job receives it as "FreeText" & vbLf &
             ' text, ended by Chr(12).
-            If DataCollection.Count > 0 Then
-                DataCollection.Remove(1)
-            End If
+            DataCollection.Clear()
             DataCollection.Add("FreeText" & vbLf & txtText.Text)
             PropertyValueChanged("TEXT", "FreeText" & vbLf & txtText.Text & Chr(12))
         End If

@@ -97,6 +97,8 @@ Public Class CLinearBlock
             ucComposedLinearText.Visible = Not txtText.Visible
         Else
             txtText.Visible = False
+            ucComposedLinearText.SetCompo = DataCollection
+            ucComposedLinearText.Visible = True
         End If
 
         ''Coordinates
@@ -189,11 +191,11 @@ Public Class CLinearBlock
     Private Sub txtText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtText.TextChanged
         If Not bTextWithCCUCodesEdition Then
             'remove previous value of free text
-            If DataCollection.Count > 0 Then
-                ' A Collection starts at index 1; the free text replaces the previous entry
-                ' instead of being added to it.
+            Do While DataCollection.Count > 0
+                ' A Collection starts at index 1; the free text replaces all previous entries
+                ' instead of being added to them.
                 DataCollection.Remove(1)
-            End If
+            Loop
             DataCollection.Add("FreeText" & Chr(10) & txtText.Text)
             ' The stored value ends with Chr(12), unlike the collection entry.
             PropertyValueChanged("TEXT", "FreeText" & Chr(10) & txtText.Text & Chr(12))

@@ -274,8 +274,8 @@ Public Class DataMatrixBlockPreviewParameters
     Private Sub txtText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtText.TextChanged
         ' Skipped while EditBlockText is writing the box, so its text is not sent a second time.
         If Not bBlockTextEdition Then
-            ' The free text always replaces the first item, leaving one FreeText entry.
-            If DataCollection.Count > 0 Then DataCollection.Remove(1)
+            ' The free text always replaces all items, leaving one FreeText entry.
+            DataCollection.Clear()
             DataCollection.Add("FreeText" + vbLf + txtText.Text)
 
             ' The sent TEXT ends with Chr(12) after the value.
