@@ -140,6 +140,7 @@ Public Class CLogoBlock
         ' to the current block structure
         ' Selects 0 if Logo number not defined
         Dim strOneLogoNumber() As String, iLen, iMaxLen, iIndex, i As Integer
+        Dim oStoredLogo As Object = m_row("LOGO")
 
         If Not (m_UC.m_Machine.Logos.Number Is Nothing) Then
             ReDim strOneLogoNumber(m_UC.m_Machine.Logos.Number.GetUpperBound(0))
@@ -148,9 +149,9 @@ Public Class CLogoBlock
                 strOneLogoNumber(i) = m_UC.m_Machine.Logos.Number(i).Trim & ":" & m_UC.m_Machine.Logos.Name(i).Trim
             Next
 
-            ' MaxDropDownItems accepts only 1 to 100, so Number must not be empty. Adding one more
-            ' entry at the step below must not pass 100.
-            cmbLogo.MaxDropDownItems = m_UC.m_Machine.Logos.Number.Length
+            ' MaxDropDownItems accepts only 1 to 100, so an empty Number counts as 1. Adding one
+            ' more entry at the step below must not pass 100.
+            cmbLogo.MaxDropDownItems = Math.Max(m_UC.m_Machine.Logos.Number.Length, 1)
 
             iMaxLen = 0
             For i = 0 To strOneLogoNumber.GetUpperBound(0)
@@ -169,7 +170,7 @@ Public Class CLogoBlock
 
             If iIndex > 0 Then
                 cmbLogo.SelectedIndex = iIndex
-            Else
+            ElseIf cmbLogo.Items.Count > 0 Then
                 cmbLogo.SelectedIndex = 0
             End If
 
@@ -184,9 +185,9 @@ Public Class CLogoBlock
             ' Offline only. A stored logo above 100 gets an entry with an empty name, so the value
             ' stays visible and is written back unchanged when selected. CInt requires LOGO to be
             ' numeric.
-            If CInt(m_row("LOGO")) > 100 Then
+            If CInt(oStoredLogo) > 100 Then
                 ' Not found => add an empty name item in list to allow the user to show the invalid logo value
-                cmbLogo.Items.Add(m_row("LOGO") & ":")
+                cmbLogo.Items.Add(oStoredLogo & ":")
                 cmbLogo.MaxDropDownItems += 1
                 cmbLogo.SelectedIndex = cmbLogo.Items.Count - 1
             End If
