@@ -356,8 +356,8 @@ Public Class CLinearBlockDetailsUC5G
 
         ' This frames the font, strength and angle group, then the effect, justification and
         ' direction buttons.
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
 
     End Sub
 
@@ -502,8 +502,9 @@ Public Class CLinearBlockDetailsUC5G
             Dim strVariableCharacters As String = ""
             DataCol = m_frmWizard.GetDataCollection
             PreviewCCUCodes.SetCompo = m_frmWizard.GetDataCollection
-            ' The preview is visible exactly when nud is not.
-            PreviewCCUCodes.Visible = Not nud.Visible
+            ' The preview is shown whenever the composition is not empty.
+            PreviewCCUCodes.Visible = DataCol.Count > 0
+            PreviewCCUCodes.BringToFront()
 
             ' Each item is followed by Chr(12), so items "a" and "b" become "a", Chr(12), "b",
             ' Chr(12).
@@ -513,6 +514,7 @@ Public Class CLinearBlockDetailsUC5G
             PropertyValueChanged(PropertyToChange, strVariableCharacters)
 
         End If
+        m_frmWizard.Dispose()
 
 
     End Sub

@@ -133,6 +133,8 @@ Partial Public Class CLogoBlockDetailsUC5G
         AddHandler tbStrength.ValueChanged, AddressOf tbStrength_ValueChanged
 
         RemoveHandler nupAngle.ValueChanged, AddressOf nupAngle_ValueChanged
+        nupAngle.ResetBackColor()
+        nupCompression.ResetBackColor()
 
         If m_row("ANGLEINTERPRETED") = "NO" Then
             UcComposedAngle.Visible = False
@@ -342,8 +344,10 @@ Partial Public Class CLogoBlockDetailsUC5G
     End Sub
 
     Private Sub CLogoBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Color.Black), New Rectangle(3, tbStrength.Top - 5, nupCompression.Left.ToString + nupCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
-        e.Graphics.DrawRectangle(New System.Drawing.Pen(Color.Black), New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        Using BlackPen As New System.Drawing.Pen(Color.Black)
+            e.Graphics.DrawRectangle(BlackPen, New Rectangle(3, tbStrength.Top - 5, nupCompression.Left.ToString + nupCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+            e.Graphics.DrawRectangle(BlackPen, New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        End Using
     End Sub
 #End Region
 
@@ -431,8 +435,9 @@ Partial Public Class CLogoBlockDetailsUC5G
             Dim FinalString As String = ""
             DataCol = MyEditor.GetDataCollection
             PreviewCCUCodes.SetCompo = MyEditor.GetDataCollection
-            ' The preview is shown only while the numeric field is hidden.
-            PreviewCCUCodes.Visible = Not nud.Visible
+            ' The preview is shown whenever the composition is not empty.
+            PreviewCCUCodes.Visible = DataCol.Count > 0
+            PreviewCCUCodes.BringToFront()
             ' A Collection is 1-based. Each item is followed by Chr(12), including the last, so
             ' items "a" and "b" give "a" & Chr(12) & "b" & Chr(12).
             For j As Integer = 1 To DataCol.Count
@@ -440,6 +445,7 @@ Partial Public Class CLogoBlockDetailsUC5G
             Next
             PropertyValueChanged(PropertyToChange, FinalString)
         End If
+        MyEditor.Dispose()
     End Sub
 
 #End Region
