@@ -1,3 +1,5 @@
+Imports System.Globalization
+
 Public Class COffsetBlock
     Inherits GenBlock
 
@@ -114,10 +116,10 @@ Public Class COffsetBlock
         nudAppliedOn.Value = CInt(strAppliedOn)
         ' Xr, Yr, X and Y must lie within 0 to 999, the designer range of these controls, or the
         ' assignment throws.
-        nudXr.Value = CDbl(strXr)
-        nudYr.Value = CDbl(strYr)
-        nudX.Value = CDbl(strX)
-        nudY.Value = CDbl(strY)
+        nudXr.Value = Decimal.Parse(strXr, CultureInfo.InvariantCulture)
+        nudYr.Value = Decimal.Parse(strYr, CultureInfo.InvariantCulture)
+        nudX.Value = Decimal.Parse(strX, CultureInfo.InvariantCulture)
+        nudY.Value = Decimal.Parse(strY, CultureInfo.InvariantCulture)
 
 
 
@@ -186,8 +188,8 @@ Public Class COffsetBlock
                 nudX.Visible = True
                 nudY.Visible = True
                 strType = "F"
-                strX = nudX.Value
-                strY = nudY.Value
+                strX = nudX.Value.ToString(CultureInfo.InvariantCulture)
+                strY = nudY.Value.ToString(CultureInfo.InvariantCulture)
         End Select
 
         'Save data
@@ -202,22 +204,22 @@ Public Class COffsetBlock
     End Sub
 
     Private Sub nudX_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudX.ValueChanged
-        strX = nudX.Value
+        strX = nudX.Value.ToString(CultureInfo.InvariantCulture)
         PropertyValueChanged("OFFSET", strType & "," & strBatch & "," & strAppliedOn & "," & strXr & "," & strYr & "," & strX & "," & strY)
     End Sub
 
     Private Sub nudXr_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudXr.ValueChanged
-        strXr = nudXr.Value
+        strXr = nudXr.Value.ToString(CultureInfo.InvariantCulture)
         PropertyValueChanged("OFFSET", strType & "," & strBatch & "," & strAppliedOn & "," & strXr & "," & strYr & "," & strX & "," & strY)
     End Sub
 
     Private Sub nudY_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudY.ValueChanged
-        strY = nudY.Value
+        strY = nudY.Value.ToString(CultureInfo.InvariantCulture)
         PropertyValueChanged("OFFSET", strType & "," & strBatch & "," & strAppliedOn & "," & strXr & "," & strYr & "," & strX & "," & strY)
     End Sub
 
     Private Sub nudYr_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudYr.ValueChanged
-        strYr = nudYr.Value
+        strYr = nudYr.Value.ToString(CultureInfo.InvariantCulture)
         PropertyValueChanged("OFFSET", strType & "," & strBatch & "," & strAppliedOn & "," & strXr & "," & strYr & "," & strX & "," & strY)
     End Sub
 
