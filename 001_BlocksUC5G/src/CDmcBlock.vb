@@ -71,6 +71,8 @@ Public Class CDmcBlock
             ucComposedDMCText.Visible = Not txtText.Visible
         Else
             txtText.Visible = False
+            ucComposedDMCText.SetCompo = DataCollection
+            ucComposedDMCText.Visible = True
         End If
 
         'X,Y,H

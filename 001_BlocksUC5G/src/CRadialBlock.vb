@@ -80,6 +80,8 @@ Public Class CRadialBlock
             ucComposedRadialText.Visible = Not txtText.Visible
         Else
             txtText.Visible = False 'si oui on cache la textebox d'affichage simple
+            ucComposedRadialText.SetCompo = DataCollection
+            ucComposedRadialText.Visible = True
         End If
 
         'définition des unités ainsi que des valeurs min et max
@@ -180,9 +182,8 @@ Public Class CRadialBlock
     'MODIF VI 3.1.22
     Private Sub txtText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtText.TextChanged
         If Not bTextWithCCUCodesEdition Then
-            ' The collection is one-based. The first item is replaced, so free text is always
-            ' stored as a single item.
-            If DataCollection.Count > 0 Then DataCollection.Remove(1)
+            ' All items are replaced, so free text is always stored as a single item.
+            DataCollection.Clear()
             DataCollection.Add("FreeText" & Chr(10) & txtText.Text)
             ' The saved text ends with Chr(12) after the value, unlike the item added to the
             ' collection.
