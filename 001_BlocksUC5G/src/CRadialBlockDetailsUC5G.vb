@@ -151,11 +151,6 @@ Partial Public Class CRadialBlockDetailsUC5G
     End Sub
 
     Public Sub LoadData(ByVal RowOfData As DataRow)
-        Dim tt As New ToolTip
-        tt.AutoPopDelay = 5000
-        tt.InitialDelay = 100
-        tt.ReshowDelay = 100
-
         m_row = RowOfData
         ' Every ValueChanged raised by this panel carries this position, so it must be set before
         ' any handler runs.
@@ -204,6 +199,7 @@ Partial Public Class CRadialBlockDetailsUC5G
 
         'Angle
         RemoveHandler nupAngle.ValueChanged, AddressOf nupAngle_ValueChanged
+        nupAngle.ResetBackColor()
 
         ' A "NO" angle is a fixed number. It must be clamped into the machine range before
         ' nupAngle.Value is set, because a NumericUpDown rejects values outside Minimum/Maximum.
@@ -372,8 +368,10 @@ Partial Public Class CRadialBlockDetailsUC5G
     Private m_iBlockPosition As Integer
 
     Public Sub CRadialBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
-        e.Graphics.DrawRectangle(New Pen(Color.Black), New Rectangle(cmbEffect.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        Using BlackPen As New Pen(Color.Black)
+            e.Graphics.DrawRectangle(BlackPen, New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+            e.Graphics.DrawRectangle(BlackPen, New Rectangle(cmbEffect.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
+        End Using
     End Sub
 
     Public Sub ManageAccess()
@@ -466,7 +464,7 @@ Partial Public Class CRadialBlockDetailsUC5G
 
     Private Sub DisplayOrNotDotmm()
         'Display or hide dotmm for EM UC8
-        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex)
+        cEMParameters.DotmmVisible = m_Machine.bUC8 AndAlso (m_Machine.EM OrElse m_Machine.Stylus = "3DS") AndAlso (cmbFont.SelectedIndex >= m_Machine.Fonts.Number.Length OrElse Not m_Machine.Fonts.Dpd(cmbFont.SelectedIndex))
     End Sub
 
     Private Sub EditAngleWithCCUVariable(ByRef nud As NumericUpDown, ByRef PreviewCCUCodes As ucComposedText, ByRef DataCol As Collection, ByVal PropertyToChange As String)
@@ -482,13 +480,17 @@ Partial Public Class CRadialBlockDetailsUC5G
         frm.HideElementsButton()
 
         ' On Cancel the collection and the row are left untouched and nothing is reported.
-        If frm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If frm.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            frm.Dispose()
+            Exit Sub
+        End If
 
         Dim s As String = ""
 
         DataCol = frm.GetDataCollection
         PreviewCCUCodes.SetCompo = frm.GetDataCollection
-        PreviewCCUCodes.Visible = Not nud.Visible
+        PreviewCCUCodes.BringToFront()
+        PreviewCCUCodes.Visible = True
         ' VB Collections are 1-based. Every item, including the last, is followed by a form feed:
         ' items "a" and "b" give "a" & FF & "b" & FF.
         For i As Integer = 1 To DataCol.Count
@@ -496,6 +498,7 @@ Partial Public Class CRadialBlockDetailsUC5G
 
         Next
         PropertyValueChanged(PropertyToChange, s)
+        frm.Dispose()
 
     End Sub
 

@@ -642,7 +642,7 @@ Partial Public Class GenBlock
     ''' field, a tooltip "12", and 10 in both the row and the control.
     ''' </summary>
     Protected Sub GetValue(ByRef nupControl As NumericUpDown)
-        Dim ttValue As New ToolTip
+        Dim ttValue As New ToolTip(components)
         ttValue.AutoPopDelay = 5000
         ttValue.InitialDelay = 100
         ttValue.ReshowDelay = 100
