@@ -142,7 +142,7 @@ Partial Class CSpeedsUC5GQualavik
         'pctMarkingSpeed
         '
         Me.pctMarkingSpeed.AccessibleName = "MarkingSpeed"
-        Me.pctMarkingSpeed.Image = Global.BlocksUC5G.Images.move_speed
+        Me.pctMarkingSpeed.Image = Global.BlocksUC5G.Images.marking_speed
         Me.pctMarkingSpeed.Location = New System.Drawing.Point(115, 27)
         Me.pctMarkingSpeed.Name = "pctMarkingSpeed"
         Me.pctMarkingSpeed.Size = New System.Drawing.Size(32, 32)
@@ -153,7 +153,7 @@ Partial Class CSpeedsUC5GQualavik
         'pctMovementSpeed
         '
         Me.pctMovementSpeed.AccessibleName = "MovementSpeed"
-        Me.pctMovementSpeed.Image = Global.BlocksUC5G.Images.marking_speed
+        Me.pctMovementSpeed.Image = Global.BlocksUC5G.Images.move_speed
         Me.pctMovementSpeed.Location = New System.Drawing.Point(10, 27)
         Me.pctMovementSpeed.Name = "pctMovementSpeed"
         Me.pctMovementSpeed.Size = New System.Drawing.Size(32, 32)
