@@ -8,6 +8,7 @@ Public Class CSpeedsUC5GQualavik
     Private m_Machine As Machine
     Private m_ApplicationParameters As ApplicationParameters
     Private m_bFileSpeeds As Boolean
+    Private m_LoadTips As ToolTip
 
     Private Images As System.Resources.ResourceManager = New System.Resources.ResourceManager("BlocksUC5G.Images", System.Reflection.Assembly.GetExecutingAssembly())
 
@@ -16,15 +17,13 @@ Public Class CSpeedsUC5GQualavik
         ' This call is required by the Windows Form Designer.
         m_bFileSpeeds = bFileSpeeds
         InitializeComponent()
-        Me.BackColor = m_ApplicationParameters.clrBlockColor
+        Me.BackColor = oApplicationParameters.clrBlockColor
         m_Machine = oMachine
         m_bFileSpeeds = bFileSpeeds
 
         ' In file-speeds mode the checkbox is hidden below and its change is not handled.
         If m_bFileSpeeds Then
             RemoveHandler chkUseFileSpeeds.CheckedChanged, AddressOf chkUseFileSpeeds_CheckedChanged
-        Else
-            AddHandler chkUseFileSpeeds.CheckedChanged, AddressOf chkUseFileSpeeds_CheckedChanged
         End If
 
         m_ApplicationParameters = oApplicationParameters
@@ -142,23 +141,26 @@ Public Class CSpeedsUC5GQualavik
             Exit Sub
         End If
 
+        If m_LoadTips IsNot Nothing Then m_LoadTips.Dispose()
         Dim toolTips As ToolTip = New ToolTip()
+        m_LoadTips = toolTips
         toolTips.AutoPopDelay = 5000
         toolTips.InitialDelay = 100
         toolTips.ReshowDelay = 100
+        nupMovementSpeed.ResetBackColor()
+        nupMarkingSpeed.ResetBackColor()
+        nupQuality.ResetBackColor()
 
 
         'Speed Movement Max parameters
         If RowOfData("SPEEDMOVEMAX") < m_Machine.SpeedMoveCharacteristics.decMinimum Then
 
-            Dim newTip As ToolTip = New ToolTip()
             toolTips.SetToolTip(Me.nupMovementSpeed, RowOfData("SPEEDMOVEMAX"))
             RowOfData("SPEEDMOVEMAX") = m_Machine.SpeedMoveCharacteristics.decMinimum
             nupMovementSpeed.BackColor = Color.Red
 
         ElseIf RowOfData("SPEEDMOVEMAX") > m_Machine.SpeedMoveCharacteristics.decMaximum Then
 
-            Dim newTip As ToolTip = New ToolTip()
             toolTips.SetToolTip(Me.nupMovementSpeed, RowOfData("SPEEDMOVEMAX"))
             RowOfData("SPEEDMOVEMAX") = m_Machine.SpeedMoveCharacteristics.decMaximum
             nupMovementSpeed.BackColor = Color.Red
@@ -173,14 +175,12 @@ Public Class CSpeedsUC5GQualavik
         'Speed Max parameters
         If RowOfData("SPEEDMARKMAX") < m_Machine.SpeedMarkCharacteristics.decMinimum Then
 
-            Dim newTip As ToolTip = New ToolTip()
             toolTips.SetToolTip(Me.nupMarkingSpeed, RowOfData("SPEEDMARKMAX"))
             RowOfData("SPEEDMARKMAX") = m_Machine.SpeedMarkCharacteristics.decMinimum
             nupMarkingSpeed.BackColor = Color.Red
 
         ElseIf RowOfData("SPEEDMARKMAX") > m_Machine.SpeedMarkCharacteristics.decMaximum Then
 
-            Dim newTip As ToolTip = New ToolTip()
             toolTips.SetToolTip(Me.nupMarkingSpeed, RowOfData("SPEEDMARKMAX"))
             RowOfData("SPEEDMARKMAX") = m_Machine.SpeedMarkCharacteristics.decMaximum
             nupMarkingSpeed.BackColor = Color.Red
@@ -199,26 +199,24 @@ Public Class CSpeedsUC5GQualavik
         AddHandler nupMarkingSpeed.ValueChanged, AddressOf nupMarkingSpeed_ValueChanged
         AddHandler trckbrSpeed.ValueChanged, AddressOf trckbrSpeed_ValueChanged
 
-        ' On this path TEMPO is not clamped, unlike the other branch. Impact or EM heads always
+        ' On this path TEMPO is only pulled into the box range, unlike the other branch. Impact or EM heads always
         ' get quality 100.
         If m_Machine.bUC8 Then
             If m_Machine.Tete.ToLower.IndexOf("impact") > -1 OrElse m_Machine.EM Then
                 nupQuality.Value = 100
             Else
-                nupQuality.Value = RowOfData("TEMPO")
+                nupQuality.Value = Math.Min(Math.Max(CDec(RowOfData("TEMPO")), nupQuality.Minimum), nupQuality.Maximum)
             End If
         Else
             'Tempo parameters
             If RowOfData("TEMPO") < m_Machine.QualityCharacteristics.decMinimum Then
 
-                Dim newTip As ToolTip = New ToolTip()
                 toolTips.SetToolTip(Me.nupQuality, RowOfData("TEMPO"))
                 RowOfData("TEMPO") = m_Machine.QualityCharacteristics.decMinimum
                 nupQuality.BackColor = Color.Red
 
             ElseIf RowOfData("TEMPO") > m_Machine.QualityCharacteristics.decMaximum Then
 
-                Dim newTip As ToolTip = New ToolTip()
                 toolTips.SetToolTip(Me.nupQuality, RowOfData("TEMPO"))
                 RowOfData("TEMPO") = m_Machine.QualityCharacteristics.decMaximum
                 nupQuality.BackColor = Color.Red
@@ -347,6 +345,9 @@ Public Class CSpeedsUC5GQualavik
 
     Private Sub trckBarVelsatraSpeeds_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
+    End Sub
+    Private Sub CSpeedsUC5GQualavik_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If m_LoadTips IsNot Nothing Then m_LoadTips.Dispose()
     End Sub
     Protected Sub nupEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         sender.Select(0, sender.Text.Length)
