@@ -41,15 +41,19 @@ Partial Public Class CVarCounterBlock
 
         RemoveHandler nupCounter.ValueChanged, AddressOf nupVariable_ValueChanged
         ' A leading "f" in either case marks a file counter, and the rest is its slot: "f3" gives
-        ' the box checked and value 3. Checked is set first because its handler sets Maximum (4 or
-        ' 9) before Value is assigned, and a stored number beyond that range throws.
+        ' the box checked and value 3. Maximum (4 or 9) is set before Value is assigned, because
+        ' a stored number beyond that range throws.
+        RemoveHandler chkFileCounters.CheckedChanged, AddressOf chkFileCounters_CheckedChanged
         If CStr(m_row.Item("VARCOUNTERNUMBER")).ToLower.StartsWith("f") Then
             chkFileCounters.Checked = True
+            nupCounter.Maximum = 4
             nupCounter.Value = CType(CStr(m_row.Item("VARCOUNTERNUMBER")).Substring(1), Integer)
         Else
             chkFileCounters.Checked = False
+            nupCounter.Maximum = 9
             nupCounter.Value = CType(m_row.Item("VARCOUNTERNUMBER"), Integer)
         End If
+        AddHandler chkFileCounters.CheckedChanged, AddressOf chkFileCounters_CheckedChanged
 
         btnText.TextAlign = IIf(m_ApplicationParameters.RightToLeftWritingLanguage, ContentAlignment.MiddleRight, ContentAlignment.MiddleLeft)
 
@@ -125,6 +129,7 @@ Partial Public Class CVarCounterBlock
             Next
             m_row.Item("VARCOUNTERTEXT") = TextOfBlocks
         End If
+        frmTxtEdit.Dispose()
     End Sub
 
     Private Sub chkFileCounters_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFileCounters.CheckedChanged
