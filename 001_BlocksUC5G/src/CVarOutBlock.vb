@@ -95,11 +95,12 @@ Public Class CVarOutBlock
         RemoveHandler nudBatch.ValueChanged, AddressOf nudBatch_ValueChanged
         RemoveHandler chkCarriageReturn.CheckedChanged, AddressOf chkCarriageReturn_CheckedChanged
 
-        ' VAROUT holds four comma-separated fields, port,batch,cr,var; field 0 is not read here,
+        ' VAROUT holds four comma-separated fields, port,batch,cr,var; field 0 is kept for saving,
         ' and a value with fewer than four fields throws on the indexing below. Example:
         ' "0,12,Y,f3" shows batch 12, carriage return on and file variable 3.
         tokencoder = Convert.ToString(m_row("VAROUT")).Split(",")
 
+        strPort = tokencoder(0)
         strBatch = tokencoder(1)
         strCR = tokencoder(2)
         strVar = tokencoder(3)
