@@ -155,6 +155,8 @@ Public Class CVarRENRENIABlock
 
             btnText.Text = m_UC.DataCollectionToDisplayedBlockText(DataColText, False)
         Else
+            nudLineNumber.Value = CDbl(m_row.Item("VARTMLLINE0"))
+            nudPosition.Value = CDbl(m_row.Item("VARTMLPOSITION0"))
             AddHandler cmbPlage.SelectedIndexChanged, AddressOf cmbPlage_SelectedIndexChanged
             AddHandler nudLineNumber.ValueChanged, AddressOf nudLineNumber_ValueChanged
             AddHandler nudPosition.ValueChanged, AddressOf nudPosition_ValueChanged
@@ -211,6 +213,7 @@ Public Class CVarRENRENIABlock
             ' "". If the dialog is cancelled, nothing changes.
             PropertyValueChanged("VARTMLFILENAME", sVarData)
         End If
+        oFrm.Dispose()
     End Sub
 
     ''' <summary>
@@ -328,6 +331,7 @@ Public Class CVarRENRENIABlock
             End Select
 
         End If
+        oFrm.Dispose()
     End Sub
 
 
