@@ -284,7 +284,7 @@ Public Class CVarXYBlock
     Public Overrides Sub ManageAccess(ByVal ApplicationParam As ApplicationParameters)
         Dim i As Integer
         For i = 0 To Me.Controls.Count - 1
-            Me.Controls(i).Enabled = m_ApplicationParameters.AdminMode
+            Me.Controls(i).Enabled = ApplicationParam.AdminMode
         Next
     End Sub
 
