@@ -75,7 +75,7 @@ Public Class CZAxisBlock
 
         ' Index 1 is the scanning entry, which is added only when StylusType is "Em".
         If m_row.Item("ZUSESENSOR") = "Y" OrElse m_row.Item("ZUSESENSOR") = "YES" Then
-            cmbZFunction.SelectedIndex = 1
+            cmbZFunction.SelectedIndex = Math.Min(1, cmbZFunction.Items.Count - 1)
         Else
             cmbZFunction.SelectedIndex = 0
         End If
@@ -121,7 +121,7 @@ Public Class CZAxisBlock
             If m_Machine.AxeZCourse <> 0 Then
                 ' A stored distance beyond the travel is shown as the maximum, e.g. with
                 ' AxeZCourse 150 a stored 200 shows 150.
-                If CDbl(m_row.Item("ZMOVE")) > m_Machine.AxeZCourse Then
+                If Math.Abs(CDbl(m_row.Item("ZMOVE"))) > m_Machine.AxeZCourse Then
                     nudMovement.Value = nudMovement.Maximum
                 Else
                     ' Only the magnitude is shown; the sign is carried by the up/down choice, so a
