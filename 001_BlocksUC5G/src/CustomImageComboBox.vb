@@ -22,7 +22,9 @@ Public Class CustomImageComboBox
 
         ' The separator sits 8 px right of the image, for example x = 24 with a 16 px image, and
         ' spans y 1 to Height - 2 inside the border.
-        e.Graphics.DrawLine(Pens.Black, Me.Image.Width + 8, 1, Me.Image.Width + 8, Me.Height - 2)
+        If Me.Image IsNot Nothing Then
+            e.Graphics.DrawLine(Pens.Black, Me.Image.Width + 8, 1, Me.Image.Width + 8, Me.Height - 2)
+        End If
     End Sub
 
     Private Sub CustomButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
