@@ -65,8 +65,9 @@ Public Class GenericBlockPreviewParamaters
                 Case "TextBox"
                     CType(Me.ActiveControl, TextBox).SelectAll()
             End Select
+            Return True
         Else
-            Return False
+            Return MyBase.ProcessDialogKey(keyData)
         End If
     End Function
 
@@ -118,6 +119,7 @@ Public Class GenericBlockPreviewParamaters
 
         End If
 
+        form.Dispose()
         bBlockTextEdition = False
     End Sub
 
