@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports CommonStructure
 Imports TorroZa
 
@@ -41,7 +42,7 @@ Public Class LineBlockPreviewParameters
                 gvt.Maximum = m_Machine.YCharacteristics.decMaximum
                 Me.FlowLayoutPanel1.SetFlowBreak(gvt, True)
             End If
-            gvt.Value = CSng(Coords(i))
+            gvt.Value = Single.Parse(Coords(i), CultureInfo.InvariantCulture)
             AddHandler gvt.ValueChanged, AddressOf CoordChanged
             AddHandler gvt.GotFocus, AddressOf CoordGotFocus
         Next
@@ -53,6 +54,9 @@ Public Class LineBlockPreviewParameters
     Private Sub ManageOperatorAccess()
         Me.txtLabel.Enabled = m_ApplicationParameters.AdminMode
         Me.FlowLayoutPanel1.Enabled = m_ApplicationParameters.AdminMode
+        Me.btnAdd.Enabled = m_ApplicationParameters.AdminMode
+        Me.btnInsert.Enabled = m_ApplicationParameters.AdminMode
+        Me.btnRemove.Enabled = m_ApplicationParameters.AdminMode
     End Sub
 
     Private Sub txtLabel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLabel.TextChanged
@@ -127,8 +131,13 @@ Public Class LineBlockPreviewParameters
         If FlowLayoutPanel1.Controls.Count > 4 Then
             ' After the X control is removed, the Y control moves into the same index, so both
             ' removals use iCurrentPoint * 2.
+            Dim ctlX As Control = FlowLayoutPanel1.Controls.Item(iCurrentPoint * 2)
+            Dim ctlY As Control = FlowLayoutPanel1.Controls.Item(iCurrentPoint * 2 + 1)
             FlowLayoutPanel1.Controls.RemoveAt(iCurrentPoint * 2)
             FlowLayoutPanel1.Controls.RemoveAt(iCurrentPoint * 2)
+            ctlX.Dispose()
+            ctlY.Dispose()
+            If iCurrentPoint * 2 >= FlowLayoutPanel1.Controls.Count Then iCurrentPoint = FlowLayoutPanel1.Controls.Count \ 2 - 1
             RefreshPoints()
         End If
     End Sub
@@ -137,7 +146,7 @@ Public Class LineBlockPreviewParameters
         Dim str As String = ""
         For i As Integer = 0 To Me.FlowLayoutPanel1.Controls.Count - 1
             ' The order of the controls is the order of the values in LINES.
-            str &= DirectCast(Me.FlowLayoutPanel1.Controls.Item(i), GVTNumericUpDown).Value.ToString()
+            str &= DirectCast(Me.FlowLayoutPanel1.Controls.Item(i), GVTNumericUpDown).Value.ToString(CultureInfo.InvariantCulture)
             If i < Me.FlowLayoutPanel1.Controls.Count - 1 Then str &= ","
         Next
         RaisedParamChangedFromDerivedClass("LINES", str)
