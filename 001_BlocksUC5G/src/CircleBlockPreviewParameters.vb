@@ -97,9 +97,10 @@ Public Class CircleBlockPreviewParameters
         nudStartAngle.Enabled = m_ApplicationParameters.AdminMode
         nudEndAngle.Enabled = m_ApplicationParameters.AdminMode
 
-        ' In admin mode nudX and nudY are not set here and keep whatever Enabled state they
-        ' already had.
+        ' In admin mode nudX and nudY are enabled.
         If (m_ApplicationParameters.AdminMode) Then
+            nudX.Enabled = True
+            nudY.Enabled = True
             Return
         End If
 

@@ -68,7 +68,8 @@ Public Class DataMatrixBlockPreviewParameters
         ucComposed2DCodeText.Width = txtText.Width
         ' The free text box is shown only when NoCCUCodes is true; otherwise the composed view is
         ' shown.
-        If NoCCUCodes() Then
+        Dim bNoCCUCodes As Boolean = NoCCUCodes()
+        If bNoCCUCodes Then
 
             txtText.Visible = True
 
@@ -89,7 +90,7 @@ Public Class DataMatrixBlockPreviewParameters
         End If
 
         ' Exactly one of the two text views is visible.
-        ucComposed2DCodeText.Visible = Not txtText.Visible
+        ucComposed2DCodeText.Visible = Not bNoCCUCodes
 
 
         ' The control is shown and filled only when the flag is "NO". Otherwise it is hidden and
@@ -245,6 +246,13 @@ Public Class DataMatrixBlockPreviewParameters
                 nudAngle.Enabled = m_ApplicationParameters.OperatorAccess.Angle
             End If
 
+        Else
+            txtText.Enabled = True
+            ucComposed2DCodeText.Enabled = True
+            nudX.Enabled = True
+            nudY.Enabled = True
+            nudHeight.Enabled = True
+            nudAngle.Enabled = True
         End If
 
     End Sub

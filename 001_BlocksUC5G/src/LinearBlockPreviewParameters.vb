@@ -34,7 +34,8 @@ Public Class LinearBlockPreviewParameters
         ucComposedLinearText.SetCompo = DataCollection
         ' Both text controls sit at the same place, and only one of them is shown at a time.
         ucComposedLinearText.Width = txtText.Width
-        If Me.NoCCUCodes Then
+        Dim bNoCCUCodes As Boolean = Me.NoCCUCodes
+        If bNoCCUCodes Then
             txtText.Visible = True
             RemoveHandler txtText.TextChanged, AddressOf txtText_TextChanged
             txtText.Text = ""
@@ -49,7 +50,7 @@ Public Class LinearBlockPreviewParameters
             txtText.Visible = False
         End If
 
-        ucComposedLinearText.Visible = Not txtText.Visible
+        ucComposedLinearText.Visible = Not bNoCCUCodes
 
         'x
         If m_BlockParams("XINTERPRETED") = "NO" Then
@@ -177,8 +178,8 @@ Public Class LinearBlockPreviewParameters
     '''     Le reste activé selon les droits
     ''' </summary>
     Private Sub ManageOperatorAccess()
-        ' In admin mode only these five fields are set. The other fields keep whatever enabled
-        ' state they already had.
+        ' These five fields follow the admin mode. In admin mode the other fields are all enabled
+        ' below.
         txtLabel.Enabled = m_ApplicationParameters.AdminMode
         cmbFont.Enabled = m_ApplicationParameters.AdminMode
         nudItalic.Enabled = m_ApplicationParameters.AdminMode
@@ -207,6 +208,15 @@ Public Class LinearBlockPreviewParameters
                 nudCompression.Enabled = m_ApplicationParameters.OperatorAccess.Compression
                 nudSpacing.Enabled = m_ApplicationParameters.OperatorAccess.Spacing
             End If
+        Else
+            txtText.Enabled = True
+            ucComposedLinearText.Enabled = True
+            nudX.Enabled = True
+            nudY.Enabled = True
+            nudHeight.Enabled = True
+            nudAngle.Enabled = True
+            nudCompression.Enabled = True
+            nudSpacing.Enabled = True
         End If
 
     End Sub
@@ -219,9 +229,8 @@ Public Class LinearBlockPreviewParameters
     Private Sub txtText_TextChanged(sender As Object, e As EventArgs) Handles txtText.TextChanged
         ' While bBlockTextEdition is set, text changes are not reported.
         If bBlockTextEdition Then Exit Sub
-        ' Only the first entry is replaced, and the new entry is added at the end of the
-        ' collection.
-        If DataCollection.Count > 0 Then DataCollection.Remove(1)
+        ' All previous entries are replaced by the new one.
+        DataCollection.Clear()
         DataCollection.Add("FreeText" & vbLf & txtText.Text)
         ' Chr(12) is added to the reported TEXT but not to the stored entry.
         RaisedParamChangedFromDerivedClass("TEXT", "FreeText" & vbLf & Me.txtText.Text & Chr(12))

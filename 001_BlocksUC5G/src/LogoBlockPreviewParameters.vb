@@ -157,8 +157,8 @@ Public Class LogoBlockPreviewParameters
         cmbAlignment.Enabled = Me.m_ApplicationParameters.AdminMode
 
 
-        ' In admin mode only the four fields above are set. The numeric fields keep whatever
-        ' Enabled state they already had.
+        ' The four fields above follow the admin mode. In admin mode the numeric fields are all
+        ' enabled below.
         If Not Me.m_ApplicationParameters.AdminMode Then
             ' With ApplyOnFirstBlockOnly, an operator may edit only the block at index 0. Every
             ' other block gets all numeric fields disabled.
@@ -176,6 +176,12 @@ Public Class LogoBlockPreviewParameters
                 nudCompression.Enabled = m_ApplicationParameters.OperatorAccess.Compression
             End If
 
+        Else
+            nudX.Enabled = True
+            nudY.Enabled = True
+            nudHeight.Enabled = True
+            nudAngle.Enabled = True
+            nudCompression.Enabled = True
         End If
     End Sub
 
