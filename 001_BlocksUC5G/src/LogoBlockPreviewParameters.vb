@@ -59,7 +59,7 @@ Public Class LogoBlockPreviewParameters
             Next
             cmbLogo.Items.AddRange(logoStrings)
             cmbLogo.EndUpdate()
-            cmbLogo.MaxDropDownItems = m_Machine.Fonts.Number.Length
+            cmbLogo.MaxDropDownItems = Math.Min(Math.Max(logoStrings.Length, 1), 100)
 
             Dim iLogoIndex As Integer
             iLogoIndex = Array.IndexOf(m_UC.m_Machine.Logos.Number, m_BlockParams("LOGO"))
@@ -67,7 +67,7 @@ Public Class LogoBlockPreviewParameters
             ' detached here, so that fallback is not reported as a change.
             If iLogoIndex > 0 Then
                 cmbLogo.SelectedIndex = iLogoIndex
-            Else
+            ElseIf cmbLogo.Items.Count > 0 Then
                 cmbLogo.SelectedIndex = 0
             End If
             AddHandler cmbLogo.SelectedIndexChanged, AddressOf cmbLogo_SelectedIndexChanged
