@@ -38,7 +38,8 @@ Public Class RadialBlockPreviewParameters
 
         ' When NoCCUCodes returns True, the text is edited in the plain text box. Otherwise the
         ' composed-text control shows the entries.
-        If NoCCUCodes() Then
+        Dim bNoCCUCodes As Boolean = NoCCUCodes()
+        If bNoCCUCodes Then
             txtText.Visible = True
             RemoveHandler txtText.TextChanged, AddressOf Me.txtText_TextChanged
             txtText.Text = ""
@@ -54,7 +55,7 @@ Public Class RadialBlockPreviewParameters
         End If
 
         ' Exactly one of the two text editors is visible.
-        ucComposedRadialText.Visible = Not txtText.Visible
+        ucComposedRadialText.Visible = Not bNoCCUCodes
         'X
         If m_BlockParams("XINTERPRETED") = "NO" Then
             RemoveHandler nudX.ValueChanged, AddressOf Me.nudX_ValueChanged
@@ -196,8 +197,7 @@ Public Class RadialBlockPreviewParameters
 
     ''' <summary>
     ''' Label, font, slant, effect, alignment and marking sense are editable only in admin mode. The
-    ''' other fields are set only for operators; in admin mode they keep their current Enabled
-    ''' state.
+    ''' other fields follow the operator rights, and are all enabled in admin mode.
     ''' </summary>
     Private Sub ManageOperatorAccess()
         txtLabel.Enabled = m_ApplicationParameters.AdminMode
@@ -231,6 +231,16 @@ Public Class RadialBlockPreviewParameters
                 nudCompression.Enabled = (m_ApplicationParameters.OperatorAccess.Compression)
                 nudSpacing.Enabled = (m_ApplicationParameters.OperatorAccess.Spacing)
             End If
+        Else
+            txtText.Enabled = True
+            ucComposedRadialText.Enabled = True
+            nudX.Enabled = True
+            nudY.Enabled = True
+            nudHeight.Enabled = True
+            nudRadius.Enabled = True
+            nudAngle.Enabled = True
+            nudCompression.Enabled = True
+            nudSpacing.Enabled = True
         End If
     End Sub
 
@@ -253,9 +263,9 @@ Public Class RadialBlockPreviewParameters
         ' While bBlockTextEdition is set, text changes come from block text editing and are not
         ' reported here.
         If Not bBlockTextEdition Then
-            ' Item 1 is dropped and a new entry is added, so the free-text entry is rebuilt from
-            ' the box contents on every change.
-            If DataCollection.Count > 0 Then DataCollection.Remove(1)
+            ' All entries are dropped and a new one is added, so the free-text entry is rebuilt
+            ' from the box contents on every change.
+            DataCollection.Clear()
             DataCollection.Add("FreeText" & vbLf & txtText.Text)
             ' The reported value ends with ChrW(&HC), which the entry kept in DataCollection does
             ' not carry.
