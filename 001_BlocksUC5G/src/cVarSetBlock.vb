@@ -167,6 +167,7 @@ Partial Public Class CVarSetBlock
             Next
             m_row.Item("VARSETVALUE") = BlockTextDataString
         End If
+        frmComposedTextBlock.Dispose()
     End Sub
 
     Private Sub txtText_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtText.DoubleClick
