@@ -887,7 +887,7 @@ Public Class frmComposedTextBlock
                     cmbElement.Visible = True
                     chkSubstring.Visible = False
                     gbVariableSubstring.Visible = False
-                    FillFileCounters(1)
+                    FillFileCounters(If(dtFileCounters Is Nothing OrElse dtFileCounters.Rows.Count = 0, 1, dtFileCounters.Rows.Count))
                     cmbElement.SelectedItem = "k" & strValue
                 Case "FileVariable"
                     lblElementToAdd.Text = btnFileVariable.Text
@@ -984,6 +984,10 @@ Public Class frmComposedTextBlock
                     gbVariableSubstring.Enabled = False
                     If strValue.IndexOf("{") > -1 Then
                         chkSubstring.Checked = True
+                        cmbBeginLeftSpec.SelectedIndex = 0
+                        cmbBeginRightSpec.SelectedIndex = 0
+                        cmbEndLeftSpec.SelectedIndex = 0
+                        cmbEndRightSpec.SelectedIndex = 0
                         Dim strSubstring As String = strValue.Substring(strValue.IndexOf("{") + 1)
                         Dim strLimits() As String = Strings.Left(strSubstring, strSubstring.Length - 1).Split(";"c)
                         Dim strNumber As String = ""
@@ -1333,6 +1337,9 @@ Public Class frmComposedTextBlock
             TmpCompo.Add(DataCollection(i), CStr(j), Nothing, Nothing)
             j += 1
         Next
+        If lstbBlockElements.SelectedIndex + 1 = DataCollection.Count Then
+            TmpCompo.Add("FreeText" & vbLf & strSpaces, CStr(j), Nothing, Nothing)
+        End If
         DataCollection = TmpCompo
         RefreshListBoxAndPreview()
     End Sub
