@@ -10,9 +10,9 @@ Module modMain
         Dim nIndex As Integer = 0
         nIndex = szText.IndexOf(":")
         If nIndex <> -1 Then
-            ' Keeps text before the first colon, minus the character just before it: "Arial : 12"
+            ' Keeps text before the first colon, trimmed: "Arial : 12"
             ' gives "Arial".
-            szText = szText.Substring(0, nIndex - 1).Trim
+            szText = szText.Substring(0, nIndex).Trim
         End If
         Return szText
     End Function

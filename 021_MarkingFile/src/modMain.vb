@@ -5,9 +5,8 @@ Module modMain
 
         Dim k As Integer = strfontname.IndexOf(":")
         If k <> -1 Then
-            ' Text is cut one character before the colon, so the character in front of it is
-            ' dropped as well. For example, "Arial : bold" gives "Arial".
-            strfontname = strfontname.Substring(0, k - 1).Trim()
+            ' Keeps the text before the first colon, trimmed: "Arial : bold" gives "Arial".
+            strfontname = strfontname.Substring(0, k).Trim()
         End If
 
         Return strfontname
