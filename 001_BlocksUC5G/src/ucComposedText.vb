@@ -39,6 +39,13 @@ Public Class ucComposedText
 
         ' The panel is rebuilt from scratch, so an entry removed from the composition disappears
         ' on the next call.
+        For iControl As Integer = Me.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = Me.Controls(iControl)
+            Dim oldImage As Image = Nothing
+            If TypeOf ctl Is PictureBox Then oldImage = DirectCast(ctl, PictureBox).Image
+            ctl.Dispose()
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        Next
         Me.Controls.Clear()
 
         ' Collection is 1-based. m_Compo must not be Nothing here, or the loop throws.
