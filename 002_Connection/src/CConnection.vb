@@ -145,7 +145,7 @@ Public Class CConnection
 
                         oMachine.InversY = CU2Verify("InversY")
                         oMachine.Matrix = CU2Verify("Matrix")
-                        oMachine.EM = (CU2Verify("Matrix") = 0)
+                        oMachine.EM = (CU2Verify("EV") = 0)
                         oMachine.CourseXmm = CU2Verify("CourseX")
                         oMachine.CourseYmm = CU2Verify("CourseY")
 
@@ -216,17 +216,17 @@ Public Class CConnection
                         UC.m_Machine.DMCParameters.typ_mark = CUDmcParameters.Rows(0).Item("typ_mark")
                         UC.m_Machine.DMCParameters.Vdep = CUDmcParameters.Rows(0).Item("VDep")
                         UC.m_Machine.DMCParameters.Vmar = CUDmcParameters.Rows(0).Item("VMar")
+                        CheckConnection = True
 
                     End If
 
                 Else
 
                     ' The dialog title shows the port parameters. Only a Retry answer calls this
-                    ' method again for the same row. Every path through this branch leaves the
-                    ' result False.
+                    ' method again for the same row, and its result is returned.
                     If MsgBox(Globalizer.GetString("PortAlreadyOpened"), vbQuestion + vbYesNo + vbCritical + vbOKCancel, CU2Verify("CommParameters")) = vbRetry Then
                         'Loop untill Ok or Cancel press
-                        CheckConnection(CU2Verify, UC)
+                        CheckConnection = CheckConnection(CU2Verify, UC)
                     Else
                         CheckConnection = False
                     End If
@@ -405,7 +405,12 @@ Public Class CConnection
 
                     If CU2Verify.Rows(i).Item("Active") <> False Then   'Enable or disable this CU
 
-                        If TCPIP.open([paramArray](0).Trim, [paramArray](1).Trim, True) = True Then
+                        ' A Retry answer opens this row again; OK or Cancel leaves it offline.
+                        Dim bOpened As Boolean = TCPIP.open([paramArray](0).Trim, [paramArray](1).Trim, True)
+                        Do While bOpened = False AndAlso MsgBox(Globalizer.GetString("PortAlreadyOpened"), vbQuestion + vbYesNo + vbCritical + vbOKCancel, CU2Verify.Rows(i).Item("CommParameters")) = vbRetry
+                            bOpened = TCPIP.open([paramArray](0).Trim, [paramArray](1).Trim, True)
+                        Loop
+                        If bOpened = True Then
                             Dim oGenericUC As GenericUC = New GenericUC(TCPIP, UC(i), m_ApplicationParameters, CU2Verify.Rows(i).Item("Units"), CU2Verify.Rows(i).Item("Name"), Convert.ToInt32(CU2Verify.Rows(i).Item("Id")))
 
                             If UC(i) Is Nothing = False Then
@@ -453,14 +458,6 @@ Public Class CConnection
 
                                 CheckConnection = True
                             End If
-                        Else
-
-                            ' A Retry answer reruns the whole table from row 0, not only this row.
-                            ' The recursive call's result is not used here.
-                            If MsgBox(Globalizer.GetString("PortAlreadyOpened"), vbQuestion + vbYesNo + vbCritical + vbOKCancel, CU2Verify.Rows(i).Item("CommParameters")) = vbRetry Then
-                                'Loop untill Ok or Cancel press
-                                CheckConnection(CU2Verify, UC)
-                            End If
                         End If
                     End If
 
@@ -499,9 +496,9 @@ Public Class CConnection
                         oMachine.CourseYmm = CU2Verify.Rows(i).Item("CourseY")
 
                         oMachine.Fonts.Number = CStr(CU2Verify.Rows(i).Item("AvailableFonts")).Split(",")
-                        UCTranslation.GenericUC.GetFontsNames(oMachine, m_ApplicationParameters.SoftwareName)
+                        UCTranslation.GenericUC.GetFontsNames(oMachine, m_ApplicationParameters.DataPath & "Fonts\" & "PO3" & "\")
                         oMachine.Logos.Number = CStr(CU2Verify.Rows(i).Item("AvailableLogos")).Split(",")
-                        UCTranslation.GenericUC.GetLogosNames(oMachine, m_ApplicationParameters.SoftwareName)
+                        UCTranslation.GenericUC.GetLogosNames(oMachine, m_ApplicationParameters.DataPath & "Logos\" & "LO3" & "\")
                         oMachine.Strokes = CStr(CU2Verify.Rows(i).Item("AvailableStrokes")).Split(";")
 
                         If oMachine.Id < -99 Then
