@@ -68,10 +68,10 @@ Public Class CBezier
         Origine(nbPoints).X = P(Degré).X
         Origine(nbPoints).Y = P(Degré).Y
         ' on trace
-        Destination.DrawLines(New Pen(Color.Black), Origine)
+        Destination.DrawLines(Pens.Black, Origine)
         If ShowTangeant Then
-            Destination.DrawLine(New Pen(Color.Red), P(0), P(1))
-            Destination.DrawLine(New Pen(Color.Red), P(1), P(2))
+            Destination.DrawLine(Pens.Red, P(0), P(1))
+            Destination.DrawLine(Pens.Red, P(1), P(2))
         End If
 
     End Sub
