@@ -324,9 +324,10 @@ Public Class CtrlDrawingEditor
         ' Be sure all properties are set on the new element
         ' -----------------------------------------------------------
         Dim NewDrawingElement As New CDrawingElement
-        ' A new contour copies the editor's Bezier settings and point-by-point mode. The property
-        ' setters above push later changes to contours that already exist.
+        ' A new contour copies the editor's Bezier settings, lock setting and point-by-point mode.
+        ' The property setters above push later changes to contours that already exist.
         NewDrawingElement.BezierPointsCount = BezierPointsCount
+        NewDrawingElement.LockLastAndFirstPoints = m_bLockLastAndFirstPoints
         NewDrawingElement.NoBeziers = NoBeziers
         NewDrawingElement.PointParPoint = bPointParPoint
         NewDrawingElement.Selected = False
@@ -376,7 +377,7 @@ Public Class CtrlDrawingEditor
                     Next
                     DrawingElements(UBound(DrawingElements)) = Nothing
                     ReDim Preserve DrawingElements(UBound(DrawingElements) - 1)
-                    Exit Sub
+                    Exit For
                 End If
             End If
         Next
@@ -457,9 +458,9 @@ Public Class CtrlDrawingEditor
                 '  Recherche si la figure est fermée si oui, on n'a rien de plus à faire
                 '  Sinon on ferme la figure en créant un segment joignant les deux extrémités
                 TabSelectedPointsPF = DrawingElements(i).GetPoints()
-                ' A contour whose two ends already coincide counts as closed. Exit For then also
-                ' leaves every later contour unchanged.
-                If TabSelectedPointsPF(0).Equals(TabSelectedPointsPF(UBound(TabSelectedPointsPF))) Then Exit For
+                ' A contour whose two ends already coincide counts as closed and is skipped; later
+                ' contours are still processed.
+                If TabSelectedPointsPF(0).Equals(TabSelectedPointsPF(UBound(TabSelectedPointsPF))) Then Continue For
                 A.X = TabSelectedPointsPF(0).X
                 A.Y = TabSelectedPointsPF(0).Y
                 B.X = TabSelectedPointsPF(UBound(TabSelectedPointsPF)).X
@@ -625,12 +626,12 @@ Public Class CtrlDrawingEditor
         '   Recherche du contour suivant
         For i = 1 To UBound(DrawingElements)
             If DrawingElements(i).Selected Then
+                DrawingElements(i).Selected = False
                 If i = UBound(DrawingElements) Then
                     DrawingElements(1).Selected = True
                 Else
                     DrawingElements(i + 1).Selected = True
                 End If
-                DrawingElements(i).Selected = False
                 Call DrawAll()
                 Exit Sub
             End If
@@ -649,12 +650,12 @@ Public Class CtrlDrawingEditor
         '   Recherche du contour précédent
         For i = 1 To UBound(DrawingElements)
             If DrawingElements(i).Selected Then
+                DrawingElements(i).Selected = False
                 If i = 1 Then
                     DrawingElements(UBound(DrawingElements)).Selected = True
                 Else
                     DrawingElements(i - 1).Selected = True
                 End If
-                DrawingElements(i).Selected = False
                 Call DrawAll()
                 Exit Sub
             End If
@@ -737,7 +738,7 @@ Public Class CtrlDrawingEditor
             aTemp = NewElement.GetData(GetType(CDrawingElement()))
             For i = LBound(aTemp) To UBound(aTemp)
                 ReDim Preserve DrawingElements(UBound(DrawingElements) + 1)
-                DrawingElements(UBound(DrawingElements)) = aTemp(i)
+                DrawingElements(UBound(DrawingElements)) = CType(aTemp(i).Clone(), CDrawingElement)
                 ' Pasted contours are shifted one unit in each direction so they do not sit
                 ' exactly on top of the copied ones.
                 DrawingElements(UBound(DrawingElements)).Translate(1.0, 1.0)
@@ -858,7 +859,7 @@ Public Class CtrlDrawingEditor
         Dim MyCollections As New Collection
         Dim MyCollection As Collection
         Dim MyPoint As Point
-        MyTextWindow.MyFont.GetStringVectors(MyCollections, MyTextWindow.txtText.Text, MouseDownPos.X, MouseDownPos.Y, Convert.ToSingle(MyTextWindow.nudHeight.Value))
+        MyTextWindow.MyFont.GetStringVectors(MyCollections, MyTextWindow.txtText.Text, Convert.ToInt32(MyTextWindow.nudX.Value), Convert.ToInt32(MyTextWindow.nudY.Value), Convert.ToSingle(MyTextWindow.nudHeight.Value))
         ' Each inner collection is one stroke and becomes its own contour.
         For Each MyCollection In MyCollections
             NewFigure()
@@ -894,10 +895,12 @@ Public Class CtrlDrawingEditor
                     PictureBox1.Refresh()
                     PictureBoxGraphic = PictureBox1.CreateGraphics
                     PictureBoxGraphic.DrawEllipse(PreviewPen, Min(e.X, MouseDownPos.X), Min(e.Y, MouseDownPos.Y), Abs(e.X - MouseDownPos.X), Abs(e.Y - MouseDownPos.Y))
+                    PictureBoxGraphic.Dispose()
                 Case CTools.InsertRect
                     PictureBox1.Refresh()
                     PictureBoxGraphic = PictureBox1.CreateGraphics
                     PictureBoxGraphic.DrawRectangle(PreviewPen, Min(e.X, MouseDownPos.X), Min(e.Y, MouseDownPos.Y), Abs(e.X - MouseDownPos.X), Abs(e.Y - MouseDownPos.Y))
+                    PictureBoxGraphic.Dispose()
                 Case CTools.FreePen
                     ' A point is added only after the pen moves more than 2 drawing units from the
                     ' last added point. MouseDownPos then tracks that point in screen pixels and
@@ -945,14 +948,14 @@ Public Class CtrlDrawingEditor
                 DrawingElements(UBound(DrawingElements)).AddPoint(OldPoint)
             Case CTools.InsertEllipse
                 fFinesse_Ellipse = 64
-                NewFigure()
-                DrawingElements(UBound(DrawingElements)).Selected = True
-                DrawingElements(UBound(DrawingElements)).SuspendLayout = True
                 ' The base radius is half the shorter side of the drag box; the stretch factors
                 ' reach the longer side. A zero width or height makes this zero, and the exit
                 ' below also keeps the ratio on the next lines from dividing by zero.
                 fRayon_base = (Min(Abs(TempPoint.X - OldPoint.X), Abs(TempPoint.Y - OldPoint.Y)) / 2.0)
                 If fRayon_base = 0 Then Exit Sub
+                NewFigure()
+                DrawingElements(UBound(DrawingElements)).Selected = True
+                DrawingElements(UBound(DrawingElements)).SuspendLayout = True
                 fAngle_ellipse = PI * 2
                 fecart_angul = fAngle_ellipse / fFinesse_Ellipse
                 ' Example: a 100 × 50 drag gives r = 25, a ratio of 0.5 and fvariation_X = 2, so
@@ -965,8 +968,8 @@ Public Class CtrlDrawingEditor
                     fvariation_X = 1.0!
                     fvariation_Y = origine_P_value
                 End If
-                origine_X = OldPoint.X + Abs(TempPoint.X - OldPoint.X) / 2.0
-                origine_Y = OldPoint.Y + Abs(TempPoint.Y - OldPoint.Y) / 2.0
+                origine_X = Min(TempPoint.X, OldPoint.X) + Abs(TempPoint.X - OldPoint.X) / 2.0
+                origine_Y = Min(TempPoint.Y, OldPoint.Y) + Abs(TempPoint.Y - OldPoint.Y) / 2.0
                 fx1 = origine_X - (fvariation_X * fRayon_base)
                 fy1 = origine_Y
                 fx2 = origine_X - (fvariation_X * fRayon_base)
@@ -1103,6 +1106,7 @@ Public Class CtrlDrawingEditor
             VScrollBar1.SmallChange = 1
             VScrollBar1.LargeChange = (10 * Zoom)
         End If
+        g.Dispose()
     End Sub
 
     Protected Overridable Sub DrawBackground(ByRef MyGraphic As Graphics, ByVal OffsetX As Integer, ByVal OffsetY As Integer, Optional ByVal bRedrawGrid As Boolean = True)
@@ -1110,7 +1114,9 @@ Public Class CtrlDrawingEditor
 
         ' The drawing origin sits at −Offset in the bitmap. At scroll 0 that is OffsetWidth,
         ' OffsetHeight in from the corner.
-        MyGraphic.FillRectangle(New SolidBrush(Color.White), -OffsetX, -OffsetY, m_iDrawingWidth, m_iDrawingHeight)
+        Using WhiteBrush As New SolidBrush(Color.White)
+            MyGraphic.FillRectangle(WhiteBrush, -OffsetX, -OffsetY, m_iDrawingWidth, m_iDrawingHeight)
+        End Using
 
         If Not (Me.ModelImage Is Nothing) Then
             Dim Dim_Image As New Rectangle
@@ -1141,7 +1147,7 @@ Public Class CtrlDrawingEditor
                     Next DeltaX
                     MyGraphic.DrawPath(GridPen, GridPathVertical)
                     GridPathHorizonatl.Reset()
-                    For DeltaY = -OffsetY To m_iDrawingHeight Step (2 * Zoom)
+                    For DeltaY = -OffsetY To -OffsetY + m_iDrawingHeight Step (2 * Zoom)
                         GridPathHorizonatl.AddLine(-OffsetX, DeltaY, -OffsetX + m_iDrawingWidth, DeltaY)
                         GridPathHorizonatl.AddLine(-OffsetX + m_iDrawingWidth, DeltaY + Zoom, -OffsetX, DeltaY + Zoom)
                     Next DeltaY
@@ -1195,6 +1201,7 @@ Public Class CtrlDrawingEditor
         Next i
 
         DrawingGraphic.Dispose()
+        PictureBoxGraphic.Dispose()
 
         Me.Refresh()
 
