@@ -28,7 +28,7 @@ Public Class TBC6
    ''' </summary>
    Public Declare Function BCSetFuncDrawRow Lib "TBarCode5.ocx" (ByVal hBarcode As UIntPtr, ByVal func As Callback, ByRef pData As Long) As Integer
 
-   Public Declare Function BCDrawCB Lib "TBarCode5.ocx" (ByRef hBarcode As UIntPtr, ByVal hDC As IntPtr, ByRef pRect As Rectangle, ByVal func As Callback, p4 As Callback, ByVal pData As IntPtr) As Integer
+   Public Declare Function BCDrawCB Lib "TBarCode5.ocx" (ByVal hBarcode As UIntPtr, ByVal hDC As IntPtr, ByRef pRect As Rectangle, ByVal func As Callback, p4 As Callback, ByVal pData As IntPtr) As Integer
    ''' <summary>
    ''' The marshaller copies the returned ANSI text and releases the native buffer with
    ''' CoTaskMemFree.
