@@ -352,7 +352,9 @@ Suivant:
                 ' With the designer box size, the preview is 300 − 60 = 240 pixels wide.
                 oLogo3.GetPreview(bpImage, pctPCLogo.Width - 60)
             End If
+            Dim oldImage As Image = pctPCLogo.Image
             pctPCLogo.Image = bpImage
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -417,7 +419,7 @@ Suivant:
             For i = 0 To lstvPCLogo.SelectedItems.Count - 1
                 sLogoNumber = lstvPCLogo.SelectedItems(i).Text
                 sLogoPath = txtLogoFolder.Text & "\" & sLogoNumber & ".lo3"
-                fsLogo = IO.File.Open(sLogoPath, IO.FileMode.Open)
+                fsLogo = IO.File.Open(sLogoPath, IO.FileMode.Open, IO.FileAccess.Read)
                 Dim iLogoFileSize As Integer = CInt(fsLogo.Length)
                 ' The largest accepted file is 199 999 bytes, which becomes 399 998 hex characters
                 ' on the line.
@@ -509,12 +511,20 @@ Suivant:
                 Dim fsLogo99 As New IO.FileStream(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3", IO.FileMode.Create)
                 Dim bwLogo99 As New IO.BinaryWriter(fsLogo99)
                 ' Each pair of hex characters becomes one byte, so "0A1F" writes 0x0A then 0x1F. A
-                ' trailing odd character is ignored, and a non-hex pair throws.
-                For j As Integer = 0 To iLogoSize99 - 2 Step 2
-                    bwLogo99.Write(System.Convert.ToByte(sLogo.Substring(j, 2), 16))
-                Next
-                bwLogo99.Close()
-                fsLogo99.Close()
+                ' trailing odd character is ignored, and a non-hex pair drops the partial file.
+                Try
+                    For j As Integer = 0 To iLogoSize99 - 2 Step 2
+                        bwLogo99.Write(System.Convert.ToByte(sLogo.Substring(j, 2), 16))
+                    Next
+                Catch ex As Exception
+                    bwLogo99.Close()
+                    fsLogo99.Close()
+                    IO.File.Delete(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3")
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, sLogoNumber)
+                Finally
+                    bwLogo99.Close()
+                    fsLogo99.Close()
+                End Try
                 pbLogo.Increment(1)
                 pbLogo.Refresh()
                 RefreshPCLogos()
@@ -637,7 +647,7 @@ Suivant:
             For i = 0 To lstvPCFont.SelectedItems.Count - 1
                 sFontNumber = lstvPCFont.SelectedItems(i).Text
                 sFontPath = txtFontFolder.Text & "\" & sFontNumber & ".po3"
-                fsFont = IO.File.Open(sFontPath, IO.FileMode.Open)
+                fsFont = IO.File.Open(sFontPath, IO.FileMode.Open, IO.FileAccess.Read)
                 ' The size is compared as a Long before CInt, so the conversion below only sees
                 ' values under 200 000.
                 If fsFont.Length >= 200000 Then ' Let's verify the file size (05.06.2011: new power board: limit set to 200K !)
@@ -717,11 +727,19 @@ Suivant:
                 Dim bwFont99 As New IO.BinaryWriter(fsFont99)
                 ' Same decoding as for logos: two hex characters per byte, trailing odd character
                 ' ignored.
-                For j As Integer = 0 To iFontSize99 - 2 Step 2
-                    bwFont99.Write(System.Convert.ToByte(sFont.Substring(j, 2), 16))
-                Next
-                bwFont99.Close()
-                fsFont99.Close()
+                Try
+                    For j As Integer = 0 To iFontSize99 - 2 Step 2
+                        bwFont99.Write(System.Convert.ToByte(sFont.Substring(j, 2), 16))
+                    Next
+                Catch ex As Exception
+                    bwFont99.Close()
+                    fsFont99.Close()
+                    IO.File.Delete(txtFontFolder.Text & "\" & sFontNumber2 & ".po3")
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation, sFontNumber)
+                Finally
+                    bwFont99.Close()
+                    fsFont99.Close()
+                End Try
                 pbFont.Increment(1)
                 pbFont.Refresh()
                 RefreshPCFonts()
