@@ -154,6 +154,10 @@ Public Class UCIOConfiguration
 
         m_UC.m_CommunicationPort.WriteWithESCAPE_CR("GI O", "", False)
         sRet = m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
+        If String.IsNullOrEmpty(sRet) Then
+            TimerInputsRead.Enabled = True
+            Exit Sub
+        End If
         sRet = sRet.Substring(4)
 
         If sRet.EndsWith(vbCr) Then
@@ -240,7 +244,7 @@ Public Class UCIOConfiguration
     End Sub
 
     Private Sub ChangeOutputState(ByVal sender As Object, ByVal e As EventArgs)
-        If CheckControlledMode() Then
+        If bLoading OrElse CheckControlledMode() Then
             If sender.tag = 0 Then
                 sender.image = Images.green_light
                 sender.tag = 1
@@ -352,7 +356,7 @@ Public Class UCIOConfiguration
     End Sub
 
     Private Sub UCIOConfiguration_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.MouseLeave
-        If TimerInputsRead.Enabled Then
+        If TimerInputsRead.Enabled AndAlso Not ClientRectangle.Contains(PointToClient(MousePosition)) Then
             TimerInputsRead.Enabled = False
         End If
     End Sub
