@@ -106,7 +106,7 @@ Public Class UCShiftsCodesConfiguration
             Me.dtpBegin(a).ShowUpDown = True
             Me.dtpBegin(a).Format = DateTimePickerFormat.Custom
             Me.dtpBegin(a).CustomFormat = "HH:mm"
-            Me.dtpBegin(a).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "0:00"
+            Me.dtpBegin(a).Value = Now.Date
             Me.dtpBegin(a).Enabled = False
             Me.dtpBegin(a).Dock = DockStyle.Fill
             Me.dtpBegin(a).Tag = a
@@ -117,7 +117,7 @@ Public Class UCShiftsCodesConfiguration
             Me.dtpEnd(a).ShowUpDown = True
             Me.dtpEnd(a).Format = DateTimePickerFormat.Custom
             Me.dtpEnd(a).CustomFormat = "HH:mm"
-            Me.dtpEnd(a).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "0:00"
+            Me.dtpEnd(a).Value = Now.Date
             Me.dtpEnd(a).Enabled = False
             Me.dtpEnd(a).Dock = DockStyle.Fill
             Me.dtpEnd(a).Tag = a
@@ -220,7 +220,7 @@ Public Class UCShiftsCodesConfiguration
             Me.dtpBegin(a).Format = DateTimePickerFormat.Custom
             Me.dtpBegin(a).CustomFormat = "HH:mm"
 
-            Me.dtpBegin(a).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "0:00"
+            Me.dtpBegin(a).Value = Now.Date
             Me.dtpBegin(a).Enabled = False
             Me.dtpBegin(a).Dock = DockStyle.Fill
             Me.dtpBegin(a).Tag = a
@@ -231,7 +231,7 @@ Public Class UCShiftsCodesConfiguration
             Me.dtpEnd(a).ShowUpDown = True
             Me.dtpEnd(a).Format = DateTimePickerFormat.Custom
             Me.dtpEnd(a).CustomFormat = "HH:mm"
-            Me.dtpEnd(a).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "0:00"
+            Me.dtpEnd(a).Value = Now.Date
             Me.dtpEnd(a).Enabled = False
             Me.dtpEnd(a).Dock = DockStyle.Fill
             Me.dtpEnd(a).Tag = a
@@ -266,12 +266,13 @@ Public Class UCShiftsCodesConfiguration
             Me.Enabled = False
         Else
             ' Since reception is ascii code, transform it...
-            Dim newstr As String = ""
-            ' Each pair of hex digits is one character code. Example: "5431" gives "T1". An odd
+            Dim bytes(str.Length \ 2 - 1) As Byte
+            ' Each pair of hex digits is one byte of UTF-8 text. Example: "5431" gives "T1". An odd
             ' trailing digit is ignored.
             For i As Integer = 0 To str.Length - 2 Step 2
-                newstr = newstr + ChrW(CInt("&H" & str.Substring(i, 2)))
+                bytes(i \ 2) = CByte(CInt("&H" & str.Substring(i, 2)))
             Next
+            Dim newstr As String = Encoding.UTF8.GetString(bytes)
             ' Splitting on both CR and LF with RemoveEmptyEntries keeps CRLF pairs from producing
             ' empty lines.
             TeamsConfLines = newstr.Split(vbCrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
@@ -300,7 +301,7 @@ Public Class UCShiftsCodesConfiguration
                             Else
                                 TimeString = temptext(ShiftParameters.BeginHour).Replace(".", ":")
                             End If
-                            dtpBegin(labelindex).Value = Format(Now.Date, "dd/MM/yyyy") & " " & TimeString
+                            dtpBegin(labelindex).Value = Now.Date.Add(TimeSpan.Parse(TimeString))
 
                             TimeString = "0:00"
                             If temptext(ShiftParameters.EndHour).IndexOf(".") = -1 Then
@@ -308,7 +309,7 @@ Public Class UCShiftsCodesConfiguration
                             Else
                                 TimeString = temptext(ShiftParameters.EndHour).Replace(".", ":")
                             End If
-                            dtpEnd(labelindex).Value = Format(Now.Date, "dd/MM/yyyy") & " " & TimeString
+                            dtpEnd(labelindex).Value = Now.Date.Add(TimeSpan.Parse(TimeString))
 
                             txtCode(labelindex).Text = temptext(ShiftParameters.Code)
 
@@ -368,27 +369,27 @@ Public Class UCShiftsCodesConfiguration
                 RemoveHandler Me.dtpBegin(index).ValueChanged, AddressOf ControlEndHour
                 ' MinDate is lowered before Value, because DateTimePicker rejects a Value below
                 ' MinDate.
-                Me.dtpBegin(index).MinDate = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
-                Me.dtpEnd(index).MinDate = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
+                Me.dtpBegin(index).MinDate = Now.Date
+                Me.dtpEnd(index).MinDate = Now.Date
 
-                Me.dtpBegin(index).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
-                Me.dtpEnd(index).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
+                Me.dtpBegin(index).Value = Now.Date
+                Me.dtpEnd(index).Value = Now.Date
                 AddHandler Me.dtpBegin(index).ValueChanged, AddressOf ControlEndHour
             End If
         Else
             If Me.chkActive(index).Checked = True Then
-                Me.dtpBegin(index).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
+                Me.dtpBegin(index).Value = Now.Date
                 Me.dtpEnd(index).Value = DateAdd(DateInterval.Minute, 1, dtpBegin(index).Value)
 
                 Me.dtpBegin(index).MinDate = dtpBegin(index).Value
                 Me.dtpEnd(index).MinDate = dtpEnd(index).Value
             Else
                 RemoveHandler Me.dtpBegin(index).ValueChanged, AddressOf ControlEndHour
-                Me.dtpBegin(index).MinDate = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
-                Me.dtpEnd(index).MinDate = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
+                Me.dtpBegin(index).MinDate = Now.Date
+                Me.dtpEnd(index).MinDate = Now.Date
 
-                Me.dtpBegin(index).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
-                Me.dtpEnd(index).Value = Format(Now.Date, "dd/MM/yyyy") & " " & "00:00"
+                Me.dtpBegin(index).Value = Now.Date
+                Me.dtpEnd(index).Value = Now.Date
                 AddHandler Me.dtpBegin(index).ValueChanged, AddressOf ControlEndHour
             End If
         End If
@@ -484,22 +485,25 @@ Public Class UCShiftsCodesConfiguration
 
         ' Write variables.conf file
         ' newstring (text) => all teams.cfg lines...
-        ' Convert to ascii code for PF function
-        Dim arr As Byte() = System.Text.Encoding.ASCII.GetBytes(newstring)
+        ' Convert to UTF-8 bytes for PF function
+        Dim arr As Byte() = System.Text.Encoding.UTF8.GetBytes(newstring)
         Dim asciistring As New StringBuilder
-        ' Upload starts at the first "!". ASCII uses one byte per character, so the character
-        ' index is also the byte index.
+        ' Upload starts at the first "!". The character index is converted to the matching
+        ' byte index in the UTF-8 bytes.
         Dim index As Integer = newstring.IndexOf("!")
 
-        For Zx As Integer = index To arr.Length - 1
-            ' Each byte becomes two uppercase hex digits. Example: "T" becomes "54".
-            asciistring.AppendFormat("{0:X2}", arr(Zx))
-        Next
+        If index >= 0 Then
+            index = Encoding.UTF8.GetByteCount(newstring.Substring(0, index))
+            For Zx As Integer = index To arr.Length - 1
+                ' Each byte becomes two uppercase hex digits. Example: "T" becomes "54".
+                asciistring.AppendFormat("{0:X2}", arr(Zx))
+            Next
 
-        ' Update file
-        m_UC.m_CommunicationPort.WriteWithESCAPE_CR("PF """ & ConfFileName & """ H EFBBBF" & asciistring.ToString, "", False)
-        ' The device's reply is read to clear it from the port, and its content is not checked.
-        m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
+            ' Update file
+            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("PF """ & ConfFileName & """ H EFBBBF" & asciistring.ToString, "", False)
+            ' The device's reply is read to clear it from the port, and its content is not checked.
+            m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
+        End If
 
         ' Enable panel + default cursor
         Me.Enabled = True

@@ -450,10 +450,12 @@ Partial Public Class ControlUnitConfigurator
         Try
             m_CommunicationPort.WriteWithESCAPE_CR("GF """ & FileHeader & """ H", "", False)
             Dim temp2 = m_CommunicationPort.ThreadReadUntilCR(2000)
-            Dim t As String = ""
+            ' The file is UTF-8 text: each pair of hex digits is one byte of it.
+            Dim bytes(temp2.Length \ 2 - 1) As Byte
             For i = 0 To temp2.Length - 2 Step 2
-                t &= ChrW(CInt("&H" & temp2.Substring(i, 2)))
+                bytes(i \ 2) = CByte(CInt("&H" & temp2.Substring(i, 2)))
             Next
+            Dim t As String = Encoding.UTF8.GetString(bytes)
             tabTmp = t.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
 
             ' Starts at 1, so the first line of the file is never read as a shift.

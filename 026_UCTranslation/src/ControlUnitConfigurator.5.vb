@@ -83,7 +83,7 @@ Partial Public Class ControlUnitConfigurator
                     ' A line feed directly after one already converted is dropped, collapsing the
                     ' doubled line feeds into one.
                     If New String(arrChar) <> Chr(10) OrElse strConfig.Substring(strConfig.Length - 2) <> "0A" Then
-                        strConfig += ConvertFromAsciiToHexadecimal(Asc(arrChar(0)), 2)
+                        strConfig += BitConverter.ToString(System.Text.Encoding.UTF8.GetBytes(arrChar)).Replace("-", "")
                     End If
                 End If
 
