@@ -112,6 +112,7 @@ Public Class UCVariablesConfiguration
 
 #Region " Events "
     Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
+        Dim bFailed As Boolean = False
         Me.Enabled = False
         For i As Integer = 0 To 9
             ' The highlight colour is the only record of which boxes were edited, so only those
@@ -119,18 +120,26 @@ Public Class UCVariablesConfiguration
             If (txtVariables(i).BackColor = ChangeColor) Then
                 ' For example, variable 2 holding AB is sent as VS 2 "AB".
                 m_UC.m_CommunicationPort.WriteWithESCAPE_CR("VS " + i.ToString + " " + Chr(34) + txtVariables(i).Text + Chr(34), "", False)
-                m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
+                If m_UC.m_CommunicationPort.ThreadReadUntilCR(1000) = "" OrElse m_UC.m_CommunicationPort.UC5GTotalAnswer.StartsWith("ER ") Then
+                    bFailed = True
+                    Continue For
+                End If
             End If
             txtVariables(i).BackColor = SystemColors.Info
         Next
         Me.Enabled = True
-        btnApply.Enabled = False
+        btnApply.Enabled = bFailed
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Enabled = False
 
         GetVariables(True)
+        ' On an error the edits stay highlighted and the page stays usable.
+        If m_UC.m_CommunicationPort.UC5GTotalAnswer.StartsWith("ER ") Then
+            Me.Enabled = True
+            Exit Sub
+        End If
         For i As Integer = 0 To 9
             If (txtVariables(i).BackColor = ChangeColor) Then
                 txtVariables(i).BackColor = SystemColors.Info
