@@ -40,7 +40,7 @@ Public Class frmChoose
                         For i = 0 To 255
                             tb_Numbers(i) = i
                         Next
-                        Me.nudChoose.Minimum = 100
+                        Me.nudChoose.Minimum = 0
                         Me.nudChoose.Maximum = 255
                         ' Only this generation starts at the top of the range.
                         Me.nudChoose.Value = Me.nudChoose.Maximum
