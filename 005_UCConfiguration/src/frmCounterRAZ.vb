@@ -222,9 +222,9 @@ Public Class frmCounterRAZ
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' Date mode stores the month as 1 to 12, and weekday mode stores the index with 0 for
-        ' Sunday, which Load reads back unchanged. Mode is not set here, since the handlers keep
-        ' it current.
-        m_Month = IIf(rdbDate.Checked, cmbMonth.SelectedIndex + 1, cmbMonth.SelectedIndex)
+        ' Sunday, which Load reads back unchanged. The other modes lock the list and keep the
+        ' month they were given. Mode is not set here, since the handlers keep it current.
+        m_Month = IIf(rdbDate.Checked, cmbMonth.SelectedIndex + 1, IIf(rdbWeek.Checked, cmbMonth.SelectedIndex, m_Month))
         m_Day = nudDay.Value
         m_Hour = nudHour.Value
         m_Minute = nudMinute.Value
