@@ -51,10 +51,12 @@ Public Class frmLogoDownload
         End If
 
         ' Cas d'un fichier de logo :
-        m_strFilePath = CtrlExplorer.SelectedFolder & CtrlExplorer.SelectedFiles(0)
-        CurrentLogo = New CPlt
+        Dim strPath As String = CtrlExplorer.SelectedFolder & CtrlExplorer.SelectedFiles(0)
+        Dim NewLogo As New CPlt
         ' If Load fails, the preview keeps its last image.
-        If CurrentLogo.Load(m_strFilePath) Then
+        If NewLogo.Load(strPath) Then
+            m_strFilePath = strPath
+            CurrentLogo = NewLogo
             If chkDotPerDot.Checked Then
                 CurrentLogo.DotPerDot(1)
             End If
@@ -80,7 +82,11 @@ Public Class frmLogoDownload
         Me.Cursor = Cursors.WaitCursor
         bmpPreview = New Bitmap(nDeltaX, nDeltaY)
         CurrentLogo.GetPreview(bmpPreview, nDeltaX)
+        Dim imgOld As Image = pctLogo.Image
         pctLogo.Image = bmpPreview
+        If imgOld IsNot Nothing Then
+            imgOld.Dispose()
+        End If
         Me.Cursor = Cursors.Default
 
     End Sub
@@ -104,6 +110,9 @@ Public Class frmLogoDownload
     ''' The value is applied on mouse release, so a drag converts once rather than at every step.
     ''' </summary>
     Private Sub trbarDotPerDot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trbarDotPerDot.MouseUp
+        If CurrentLogo Is Nothing Then
+            Exit Sub
+        End If
         CurrentLogo.DotPerDot(trbarDotPerDot.Value)
         RefreshLogoView()
     End Sub
