@@ -417,7 +417,12 @@ Public Class frmSetRazDatetime
                                     If ckbMinutes.Checked Then dtResult = dtResult.AddMinutes(iMinute)
                                 Case 0, -1
                                     'iDay<=Now.Day
-                                    If ckbHour.Checked Then
+                                    dtResult = dtResult.AddDays(iDay - 1)
+                                    If iDay < Now.Day Then
+                                        dtResult = dtResult.AddYears(1)
+                                        If ckbHour.Checked Then dtResult = dtResult.AddHours(iHour)
+                                        If ckbMinutes.Checked Then dtResult = dtResult.AddMinutes(iMinute)
+                                    ElseIf ckbHour.Checked Then
                                         Select Case iHour.CompareTo(Now.Hour)
                                             Case 1
                                                 'iHour> Now.Hour
@@ -431,11 +436,18 @@ Public Class frmSetRazDatetime
                                                         Case 1
                                                             'iMinute>Now.Minute
                                                             'on ajoute les minutes
+                                                            If iHour < Now.Hour Then dtResult = dtResult.AddYears(1)
+                                                            dtResult = dtResult.AddHours(iHour)
                                                             dtResult = dtResult.AddMinutes(iMinute)
                                                         Case 0, -1
                                                             'iMinute<=Now.Minute
                                                             dtResult = dtResult.AddYears(1)
+                                                            dtResult = dtResult.AddHours(iHour)
+                                                            dtResult = dtResult.AddMinutes(iMinute)
                                                     End Select
+                                                Else
+                                                    dtResult = dtResult.AddYears(1)
+                                                    dtResult = dtResult.AddHours(iHour)
                                                 End If
                                         End Select
                                     ElseIf ckbMinutes.Checked Then
@@ -448,6 +460,7 @@ Public Class frmSetRazDatetime
                                             Case 0, -1
                                                 'iMinute<=Now.Minute
                                                 dtResult = dtResult.AddYears(1)
+                                                dtResult = dtResult.AddMinutes(iMinute)
                                         End Select
                                     End If
                             End Select
@@ -509,7 +522,7 @@ Public Class frmSetRazDatetime
                 Select Case iDay.CompareTo(Now.Day)
                     Case 1
                         'iDay>Now.Day
-                        dtResult = CDate("01/" & Now.Month.ToString & "/" & Now.Year.ToString & " 00:00")
+                        dtResult = New Date(Now.Year, Now.Month, 1)
                         'on ajoute le jour
                         dtResult = dtResult.AddDays(iDay - 1)
                         'on ajoute les heures
@@ -519,7 +532,7 @@ Public Class frmSetRazDatetime
 
                     Case 0
                         'iDay=Now.Day
-                        dtResult = CDate("01/" & Now.Month.ToString & "/" & Now.Year.ToString & " 00:00")
+                        dtResult = New Date(Now.Year, Now.Month, 1)
                         'on ajoute le jour
                         dtResult = dtResult.AddDays(iDay - 1)
                         If ckbHour.Checked Then
@@ -536,10 +549,13 @@ Public Class frmSetRazDatetime
                                             Case 1
                                                 'iMinute>Now.Minute
                                                 'on ajoute les minutes
+                                                If iHour < Now.Hour Then dtResult = dtResult.AddMonths(1)
+                                                dtResult = dtResult.AddHours(iHour)
                                                 dtResult = dtResult.AddMinutes(iMinute)
                                             Case 0, -1
                                                 'iMinute<=Now.Minute
                                                 dtResult = dtResult.AddMonths(1)
+                                                dtResult = dtResult.AddHours(iHour)
                                                 dtResult = dtResult.AddMinutes(iMinute)
                                         End Select
                                     Else
@@ -560,12 +576,13 @@ Public Class frmSetRazDatetime
                                 Case 0, -1
                                     'iMinute<=Now.Minute
                                     dtResult = dtResult.AddMonths(1)
+                                    dtResult = dtResult.AddMinutes(iMinute)
                             End Select
                         End If
 
                     Case -1
                         'iDay<Now.Day
-                        dtResult = CDate("01/" & Now.Month.ToString & "/" & Now.Year.ToString & " 00:00")
+                        dtResult = New Date(Now.Year, Now.Month, 1)
                         ' The month is added before the day offset, so the day counts from the 1st
                         ' of next month. nudDay allows 31, so in a 30-day month day 31 lands on
                         ' the 1st of the month after.
@@ -588,10 +605,8 @@ Public Class frmSetRazDatetime
                 iMask = 64
                 iMonth = iWeekDay
                 iDay = Convert.ToInt32(nudWeek.Value)
-                ' Formatting and converting back truncates Now to today at midnight. The "/" in
-                ' the format becomes the culture's date separator, and the text round trip expects
-                ' the current culture to read the day before the month.
-                dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                ' Truncates Now to today at midnight.
+                dtResult = Now.Date
 
                 Select Case iMonth.CompareTo(Now.DayOfWeek)
                     Case -1
@@ -615,10 +630,10 @@ Public Class frmSetRazDatetime
                                 dtResult = dtResult.AddHours(iHour)
                                 dtResult = dtResult.AddMinutes(iMinute)
                             Else
-                                'on reporte a la semaine prochaine
+                                'on reporte a dans semaine(s)
                                 dtResult = dtResult.AddHours(iHour)
                                 dtResult = dtResult.AddMinutes(iMinute)
-                                dtResult = dtResult.AddDays(7)
+                                dtResult = dtResult.AddDays(7 * iDay)
                             End If
                         Else
                             'on reporte a dans semaine(s)
@@ -640,7 +655,7 @@ Public Class frmSetRazDatetime
                 Select Case iHour.CompareTo(Now.Hour)
                     Case 1
                         'iHour>Now.hour
-                        dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                        dtResult = Now.Date
                         'on ajoute les heures
                         dtResult = dtResult.AddHours(iHour)
                         If ckbMinutes.Checked Then
@@ -653,14 +668,14 @@ Public Class frmSetRazDatetime
                             Select Case iMinute.CompareTo(Now.Minute)
                                 Case 1
                                     'iMinute>Now.minute
-                                    dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                                    dtResult = Now.Date
                                     'on ajoute les heures
                                     dtResult = dtResult.AddHours(iHour)
                                     'on ajoute les minutes
                                     dtResult = dtResult.AddMinutes(iMinute)
                                 Case 0, -1
                                     'iMinute<=Now.minute
-                                    dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                                    dtResult = Now.Date
                                     'on ajoute les heures
                                     dtResult = dtResult.AddDays(1)
                                     dtResult = dtResult.AddHours(iHour)
@@ -670,7 +685,7 @@ Public Class frmSetRazDatetime
                         Else
                             'on ajoute les heures
 
-                            dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                            dtResult = Now.Date
                             'on ajoute les heures
                             dtResult = dtResult.AddDays(1)
                             dtResult = dtResult.AddHours(iHour)
@@ -680,14 +695,14 @@ Public Class frmSetRazDatetime
                         'on ajoute les heures
                         If ckbMinutes.Checked Then
                             'on regarel les minutes
-                            dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                            dtResult = Now.Date
                             'on ajoute les heures
                             dtResult = dtResult.AddDays(1)
                             dtResult = dtResult.AddHours(iHour)
                             'on ajoute les minutes
                             dtResult = dtResult.AddMinutes(iMinute)
                         Else
-                            dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                            dtResult = Now.Date
                             'on ajoute les heures
                             dtResult = dtResult.AddDays(1)
                             dtResult = dtResult.AddHours(iHour)
@@ -703,14 +718,14 @@ Public Class frmSetRazDatetime
                 Select Case iMinute.CompareTo(Now.Minute)
                     Case 1
                         'iMinute>Now.minute
-                        dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                        dtResult = Now.Date
                         'on ajoute les heures
                         dtResult = dtResult.AddHours(Now.Hour)
                         'on ajoute les minutes
                         dtResult = dtResult.AddMinutes(iMinute)
                     Case 0, -1
                         'iMinute<=Now.minute
-                        dtResult = CDate(Format(Now, "dd/MM/yy 00:00"))
+                        dtResult = Now.Date
                         'on ajoute les heures
                         dtResult = dtResult.AddHours(Now.Hour + 1)
                         'on ajoute les minutes
