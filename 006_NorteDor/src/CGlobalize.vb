@@ -70,9 +70,9 @@ Public Class CGlobalize
                 If MyResource.GetString(KeyName + ".Text") <> "" Then MyControl.Text = MyResource.GetString(KeyName + ".Text")
         End Select
         If MyResource.GetString(KeyName + ".ToolTip") <> "" Then
-            ' A new ToolTip is made for each control that has one. The field keeps only the last
-            ' one made.
-            Tooltip = New ToolTip
+            ' One ToolTip is made on first use and the field keeps it for every control that has
+            ' one.
+            If Tooltip Is Nothing Then Tooltip = New ToolTip
             ' The delays are in milliseconds: the tip shows after 1 s, stays for 5 s, and reshows
             ' after 0.5 s.
             Tooltip.AutoPopDelay = 5000
@@ -186,7 +186,7 @@ Public Class CGlobalize
         ' Tag must be Nothing or convertible to a string key. A node with no Tag keeps its text,
         ' and its children are still visited.
         strTmp = CType(MyNode.Tag, String)
-        If strTmp <> "" Then MyNode.Text = MyResource.GetString(strTmp)
+        If strTmp <> "" AndAlso MyResource.GetString(strTmp) <> "" Then MyNode.Text = MyResource.GetString(strTmp)
         For Each child_node As TreeNode In MyNode.Nodes
             GlobalizeNode(MyResource, child_node)
         Next
@@ -262,7 +262,7 @@ Public Class CGlobalize
     Public Sub GlobalizeNode(ByRef MyNode As TreeNode)
         Dim strTmp As String
         strTmp = CType(MyNode.Tag, String)
-        If strTmp <> "" Then MyNode.Text = Strings.GetString(strTmp)
+        If strTmp <> "" AndAlso Strings.GetString(strTmp) <> "" Then MyNode.Text = Strings.GetString(strTmp)
         For Each child_node As TreeNode In MyNode.Nodes
             GlobalizeNode(Strings, child_node)
         Next
@@ -284,11 +284,13 @@ Public Class CGlobalize
     Public Sub GlobalizeByAccessibleName(ByRef myControl As Control)
         ' The parent needs a Name, but its text is looked up by its accessible name. Only direct
         ' children are translated, not deeper levels.
-        If myControl.Name <> "" AndAlso Strings.GetString(myControl.AccessibleName) <> "" Then
+        If myControl.Name <> "" AndAlso myControl.AccessibleName <> "" AndAlso Strings.GetString(myControl.AccessibleName) <> "" Then
             myControl.Text = Strings.GetString(myControl.AccessibleName)
         End If
         For Each child_node As Control In myControl.Controls
-            child_node.Text = Strings.GetString(child_node.AccessibleName)
+            If child_node.AccessibleName <> "" AndAlso Strings.GetString(child_node.AccessibleName) <> "" Then
+                child_node.Text = Strings.GetString(child_node.AccessibleName)
+            End If
         Next
     End Sub
     Public Function GetString(ByVal strValue As String) As String
