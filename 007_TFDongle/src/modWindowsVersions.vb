@@ -90,7 +90,7 @@ Module modWindowsVersions
                                             Case VER_NT_WORKSTATION
                                                 getOSVer = WindowsVersion.Windows_2000_Pro
 
-                                            Case VER_NT_SERVER
+                                            Case VER_NT_SERVER, 2
                                                 getOSVer = WindowsVersion.Windows_2000_Server
 
                                             Case Else
