@@ -883,7 +883,7 @@ Public Class frmEditLogo
         strFilePathName = m_strFilePath + "\" + m_strFileName
 
         ' Replace the doubllon
-        strFilePathName = strFilePathName.Replace("\\", "\")
+        strFilePathName = strFilePathName.Substring(0, 2) + strFilePathName.Substring(2).Replace("\\", "\")
 
         If m_bLO3 = True Then
             strFilePathName += ".lo3"

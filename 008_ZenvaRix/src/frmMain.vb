@@ -68,6 +68,10 @@ Public Class frmMain
             Try
                 sList = Directory.GetFiles(ShellTreeView1.SelectedFolder.FileSystemPath, "*.lo3")
             Catch ex As Exception
+                btnEdit.Enabled = True
+                btnSimplify.Enabled = True
+                bLoading = False
+                MessageBox.Show(ex.Message)
                 Return
             End Try
             If chkPreview.Checked Then
@@ -82,6 +86,8 @@ Public Class frmMain
                         Dim bmp As New Bitmap(1, 1)
                         LogoLO3.GetPreview(bmp, bPreviewSize)
                         ImageList2.Images.Add(bmp)
+                        ' Once its handle exists the list keeps a copy; before that it keeps bmp.
+                        If ImageList2.HandleCreated Then bmp.Dispose()
                         ' Count - 1 is the bitmap just added, which keeps each item paired with
                         ' its preview. A file that fails Load gets no item in preview mode.
                         ListView1.Items.Add(Path.GetFileName(sList(pct)), ImageList2.Images.Count - 1)
@@ -91,14 +97,18 @@ Public Class frmMain
                 End If
                 ' DoEvents lets the UI handle input between files, and bCancel is checked once per
                 ' file.
-                If bCancel Then Exit For
                 Application.DoEvents()
+                If bCancel Then Exit For
             Next
         Else
             Dim sList() As String
             Try
                 sList = Directory.GetFiles(ShellTreeView1.SelectedFolder.FileSystemPath, "*.plt")
             Catch ex As Exception
+                btnEdit.Enabled = True
+                btnSimplify.Enabled = True
+                bLoading = False
+                MessageBox.Show(ex.Message)
                 Return
             End Try
             If chkPreview.Checked Then
@@ -112,11 +122,13 @@ Public Class frmMain
                         Dim bmp As New Bitmap(1, 1)
                         Logo.GetPreview(bmp, bPreviewSize)
                         ImageList2.Images.Add(bmp)
+                        If ImageList2.HandleCreated Then bmp.Dispose()
                         ListView1.Items.Add(Path.GetFileName(sList(pct)), ImageList2.Images.Count - 1)
                     End If
                 Else
                     ListView1.Items.Add(Path.GetFileName(sList(pct)))
                 End If
+                Application.DoEvents()
                 If bCancel Then Exit For
             Next
         End If
@@ -126,9 +138,15 @@ Public Class frmMain
     End Sub
 
     Private Sub RefreshListbox()
+        If bLoading Then
+            bCancel = True
+            Return
+        End If
         ' Reset before every load so a cancel from an earlier load cannot stop this one.
-        bCancel = False
-        ThreadRefreshListBox()
+        Do
+            bCancel = False
+            ThreadRefreshListBox()
+        Loop While bCancel
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
@@ -159,7 +177,7 @@ Public Class frmMain
         ' Doubling can only come from the join above, when FileSystemPath already ends in a
         ' separator. For example, root "C:\" plus "\" plus "a.lo3" gives "C:\\a.lo3", which
         ' collapses to "C:\a.lo3".
-        sFilename = sFilename.Replace("\\", "\")
+        sFilename = sFilename.Substring(0, 2) + sFilename.Substring(2).Replace("\\", "\")
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
