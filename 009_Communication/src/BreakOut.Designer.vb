@@ -4,6 +4,8 @@ Partial Public Class BreakOut
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Add any disposal code here.
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        MyBase.Dispose(disposing)
     End Sub
 
     Friend WithEvents rchtxtDialog As RichTextBoxPrintCtrl
