@@ -19,10 +19,11 @@ Public Class CTCPIP
     Private m_bPrompt As Boolean = True
 
     ''' <summary>
-    ''' Only drops the reference to the TcpClient and never closes it, so Close has to be called
-    ''' before this if the socket must be released.
+    ''' Closes the TcpClient if there is one and drops the reference to it. The address and port
+    ''' are left as they were.
     ''' </summary>
     Public Sub Dispose() Implements System.IDisposable.Dispose
+        If mConnection IsNot Nothing Then mConnection.Close()
         mConnection = Nothing
 
         GC.SuppressFinalize(Me)
@@ -51,6 +52,7 @@ Public Class CTCPIP
     Public Overloads Function open(ByVal strAddress As String, ByVal iPort As Integer, Optional ByVal bPrompt As Boolean = True) As Boolean
         m_bPrompt = bPrompt
         Try
+            If mConnection IsNot Nothing Then mConnection.Close()
             mConnection = New TcpClient
             Dim bOpen As Boolean
             ' BeginConnect waits up to 2 s. A wait that completes can still be a refused connect,
@@ -68,8 +70,10 @@ Public Class CTCPIP
                     Return True
                 End If
             End If
+            mConnection.Close()
             Return False
         Catch ex As Exception
+            If mConnection IsNot Nothing Then mConnection.Close()
             MsgBox(ex.Message)
             mIPAddress = ""
             mPort = -1
@@ -131,7 +135,8 @@ Public Class CTCPIP
 
     ''' <summary>
     ''' Polls with DoEvents on the calling thread. It returns "" on timeout, "AnswerAborted" when
-    ''' StopReadingThread is set, and Nothing if an exception is caught.
+    ''' StopReadingThread is set, Nothing when a read started meanwhile took the reply, and throws if
+    ''' an exception is caught.
     ''' </summary>
     Public Overrides Function ThreadReadUntilCR(Optional ByVal Timeout_ms As Double = 1000) As String
         Try
@@ -141,7 +146,8 @@ Public Class CTCPIP
             Dim RUC As New ReadUntilChar(AddressOf ThreadReadUntilCharUC5G)
             ' ThreadReadUntilCharUC5G never reads EndByte. The end of its reply is decided by its
             ' own rules.
-            IArResultReadUntilCr = RUC.BeginInvoke(&HD, Timeout_ms, Nothing, Nothing)
+            Dim IArResult As IAsyncResult = RUC.BeginInvoke(&HD, Timeout_ms, Nothing, Nothing)
+            IArResultReadUntilCr = IArResult
             Dim tstart As Date = DateTime.Now
             Dim bTimeOut As Boolean = False
             Do While Not (IArResultReadUntilCr.IsCompleted = True) And (StopReadingThread = False)
@@ -151,16 +157,22 @@ Public Class CTCPIP
                     Exit Do
                 End If
             Loop
-            ' After a timeout or an abort EndInvoke is not called, and the worker keeps running
-            ' until its own wait ends.
+            ' A read started by an event handled in the loop above has taken the reply, and Nothing
+            ' is returned.
+            If IArResultReadUntilCr IsNot IArResult Then Return Nothing
+            ' After a timeout or an abort the worker is still waited for, so it cannot take the
+            ' reply to a later command.
             If bTimeOut = True Then
+                RUC.EndInvoke(IArResult)
                 Return ""
             ElseIf StopReadingThread = True Then
+                RUC.EndInvoke(IArResult)
                 Return "AnswerAborted"
             Else
-                Return CType(RUC.EndInvoke(IArResultReadUntilCr), String)
+                Return CType(RUC.EndInvoke(IArResult), String)
             End If
-        Catch
+        Catch ex As Exception
+            Throw New Exception("Error in ThreadReadUntilCR : " & ex.Message)
         End Try
     End Function
 
@@ -233,7 +245,7 @@ Public Class CTCPIP
             ' returned if no data has arrived.
             Do
                 bTimeOut = (DateAndTime.Timer - StartDate) * 1000 > db_Tempo
-            Loop Until TcpClient.GetStream.DataAvailable = True OrElse (bTimeOut = True OrElse GO_M_AlreadyReceived = True)
+            Loop Until TcpClient.GetStream.DataAvailable = True OrElse (bTimeOut = True OrElse GO_M_AlreadyReceived = True OrElse StopReadingThread = True)
 
             If bTimeOut = True Then
                 Console.WriteLine("TCP timeout (" & db_Tempo & " ms)")
