@@ -11,6 +11,7 @@ Public Class CTCPIPListener
     Private FluxReseau() As NetworkStream
     Private sr() As IO.StreamReader
     Private bAddingSocket As Boolean
+    Private mLock As New Object
     Public ReadOnly Property IPAddress() As Object
         Get
             Return mIPAddressListener
@@ -26,8 +27,8 @@ Public Class CTCPIPListener
             mConnectionListener = New TcpListener(System.Net.IPAddress.Parse(strAddress), iPort)
             mIPAddressListener = strAddress
             mPortListener = iPort
-            ' A failure to bind the port happens in Listen on this thread and is not reflected in
-            ' the return value.
+            ' The port is bound here, so a failure to bind it is reflected in the return value.
+            mConnectionListener.Start()
             Dim threadListen As New Threading.Thread(AddressOf Me.Listen)
             threadListen.Start()
             Return True
@@ -38,7 +39,6 @@ Public Class CTCPIPListener
         End Try
     End Function
     Private Sub Listen()
-        mConnectionListener.Start()
         Try
             ' Polls Pending with no pause. After Close stops the listener, Pending throws, and the
             ' exception ends this loop.
@@ -52,11 +52,12 @@ Public Class CTCPIPListener
     End Sub
     ''' <summary>
     ''' The three arrays grow together, indexed by the order in which clients arrived. Clients are
-    ''' never removed.
+    ''' removed only by Close.
     ''' </summary>
     Public Sub AddClientSocket()
         Do While mConnectionListener.Pending
             bAddingSocket = True
+            SyncLock mLock
             If mSocketforClient Is Nothing Then
                 miLastSocket = 0
                 ReDim mSocketforClient(miLastSocket)
@@ -71,6 +72,7 @@ Public Class CTCPIPListener
             mSocketforClient(miLastSocket) = mConnectionListener.AcceptSocket
             FluxReseau(miLastSocket) = New NetworkStream(mSocketforClient(miLastSocket))
             sr(miLastSocket) = New IO.StreamReader(FluxReseau(miLastSocket))
+            End SyncLock
         Loop
         bAddingSocket = False
     End Sub
@@ -83,6 +85,7 @@ Public Class CTCPIPListener
             System.Windows.Forms.Application.DoEvents()
         Loop While bAddingSocket
         Dim astrClients() As String
+        SyncLock mLock
         If Not mSocketforClient Is Nothing Then
             Dim iUBound As Integer = mSocketforClient.GetUpperBound(0)
             ReDim astrClients(iUBound)
@@ -99,6 +102,7 @@ Public Class CTCPIPListener
                 End If
             Next
         End If
+        End SyncLock
         Return astrClients
     End Function
     Public Sub Close()
@@ -106,6 +110,18 @@ Public Class CTCPIPListener
             mConnectionListener.Stop()
         Catch
         End Try
+        SyncLock mLock
+            If Not mSocketforClient Is Nothing Then
+                For iSocket As Integer = 0 To mSocketforClient.GetUpperBound(0)
+                    If Not sr(iSocket) Is Nothing Then sr(iSocket).Close()
+                    If Not FluxReseau(iSocket) Is Nothing Then FluxReseau(iSocket).Close()
+                    If Not mSocketforClient(iSocket) Is Nothing Then mSocketforClient(iSocket).Close()
+                Next
+                mSocketforClient = Nothing
+                FluxReseau = Nothing
+                sr = Nothing
+            End If
+        End SyncLock
         mIPAddressListener = ""
         mPortListener = -1
     End Sub
