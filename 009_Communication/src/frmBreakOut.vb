@@ -46,6 +46,7 @@ Partial Public Class frmBreakOut
             rchtxtDialog.SaveFile(SaveFileDialog1.FileName)
 
         End If
+        SaveFileDialog1.Dispose()
     End Sub
 
     Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
