@@ -57,7 +57,11 @@ Public Class PCVariablesConfiguration
             Database.CDatabase.DataTableUpdate(m_tbPCVariables, m_da, Nothing)
         Catch Ex As DBConcurrencyException
             Dim strError As String = Ex.Message + ControlChars.NewLine
-            strError += CStr(Ex.Row.Item(0))
+            If Ex.Row.RowState = DataRowState.Deleted Then
+                strError += Convert.ToString(Ex.Row.Item(0, DataRowVersion.Original))
+            Else
+                strError += Convert.ToString(Ex.Row.Item(0))
+            End If
             Dim strStack As String = Ex.StackTrace
             MsgBox(strStack)
             MessageBox.Show(strError)
