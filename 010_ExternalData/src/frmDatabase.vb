@@ -226,6 +226,7 @@ Public Class frmDatabase
 
     Private Sub ConnectExcelDatabase()
 
+        If Not (ExcelConnection Is Nothing) Then ExcelConnection.Close()
         ExcelConnection = New Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtExcelFile.Text & ";" & "Extended Properties=""Excel 8.0;HDR=YES""")
 
         Try
@@ -259,6 +260,7 @@ Public Class frmDatabase
 
     Private Sub ConnectAccessDatabase()
 
+        If Not (AccessConnection Is Nothing) Then AccessConnection.Close()
         AccessConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtAccessFile.Text & ";User Id=" & txtUserIDAccess.Text & ";Password=" & txtPasswordAccess.Text & ";")
 
         Try
@@ -285,6 +287,7 @@ Public Class frmDatabase
 
         ' The Data Source is the folder and each file in it is one table. A Schema.ini in that
         ' folder overrides these extended properties per file.
+        If Not (TextConnection Is Nothing) Then TextConnection.Close()
         TextConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtTextFolder.Text & ";" & "Extended Properties=""text;HDR=Yes;FMT=Delimited"";")
 
         Try
@@ -306,7 +309,7 @@ Public Class frmDatabase
         Next
 
         cmbTextFile.SelectedIndex = cmbTextFile.Items.IndexOf(m_ApplicationParameters.DatabaseProfiles(iProfileIndex).Table)
-        If cmbTextFile.SelectedIndex = -1 Then cmbTextFile.SelectedIndex = 0
+        If cmbTextFile.SelectedIndex = -1 AndAlso cmbTextFile.Items.Count > 0 Then cmbTextFile.SelectedIndex = 0
 
     End Sub
 
@@ -528,6 +531,8 @@ Public Class frmDatabase
                 m_ApplicationParameters.DatabaseProfiles(iProfileIndex).SequentialMode = True
                 ' Deleting and recreating the subkey removes every stored value, including the
                 ' KeysUsed subkey.
+                If Not (keyKeysUsed Is Nothing) Then keyKeysUsed.Close()
+                keyProfile.Close()
                 CommonStructure.RegEdit.keyDatabaseProfiles.DeleteSubKeyTree(cmbProfile.Text)
                 CommonStructure.RegEdit.keyDatabaseProfiles.CreateSubKey(cmbProfile.Text)
                 ' This must return before the mode settings below, because keyProfile refers to
@@ -586,6 +591,9 @@ Public Class frmDatabase
             End If
 
         End If
+
+        If Not (keyKeysUsed Is Nothing) Then keyKeysUsed.Close()
+        keyProfile.Close()
 
     End Sub
 
@@ -764,7 +772,7 @@ Public Class frmDatabase
             gbExcel.Enabled = False
             chkFirstRowExcel.Checked = False
             cmbExcelTable.Items.Clear()
-            If (Not ExcelConnection Is Nothing) AndAlso (ExcelConnection.State = ConnectionState.Open) Then ExcelConnection = Nothing
+            If (Not ExcelConnection Is Nothing) AndAlso (ExcelConnection.State = ConnectionState.Open) Then ExcelConnection.Close() : ExcelConnection = Nothing
 
         End If
         If CurrentProvider <> CommonStructure.DatabaseProviderEnum.Access Then
@@ -774,14 +782,14 @@ Public Class frmDatabase
             txtUserIDAccess.Text = "Admin"
             txtPasswordAccess.Text = ""
             cmbAccessTable.Items.Clear()
-            If (Not AccessConnection Is Nothing) AndAlso (AccessConnection.State = ConnectionState.Open) Then AccessConnection = Nothing
+            If (Not AccessConnection Is Nothing) AndAlso (AccessConnection.State = ConnectionState.Open) Then AccessConnection.Close() : AccessConnection = Nothing
         End If
         If CurrentProvider <> CommonStructure.DatabaseProviderEnum.Text Then
             txtTextFolder.Text = ""
             gbText.Enabled = False
             chkFirstRowText.Checked = False
             cmbTextFile.Items.Clear()
-            If (Not TextConnection Is Nothing) AndAlso (TextConnection.State = ConnectionState.Open) Then TextConnection = Nothing
+            If (Not TextConnection Is Nothing) AndAlso (TextConnection.State = ConnectionState.Open) Then TextConnection.Close() : TextConnection = Nothing
         End If
 
         rdbSequential.Checked = True
