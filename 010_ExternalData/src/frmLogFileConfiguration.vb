@@ -185,12 +185,13 @@ Public Class frmLogFileConfiguration
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        Dim FBD As New System.Windows.Forms.FolderBrowserDialog()
-        ' Cancel keeps the old folder. txtAccessPath is read-only, so this dialog is the only way
-        ' to change the folder.
-        If FBD.ShowDialog() = DialogResult.OK Then
-            txtAccessPath.Text = FBD.SelectedPath
-        End If
+        Using FBD As New System.Windows.Forms.FolderBrowserDialog()
+            ' Cancel keeps the old folder. txtAccessPath is read-only, so this dialog is the only way
+            ' to change the folder.
+            If FBD.ShowDialog() = DialogResult.OK Then
+                txtAccessPath.Text = FBD.SelectedPath
+            End If
+        End Using
     End Sub
 
 #End Region
