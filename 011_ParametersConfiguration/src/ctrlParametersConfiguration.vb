@@ -111,6 +111,7 @@ Partial Public Class ctrlParametersConfiguration
     ''' </summary>
     Private IO As UCConfiguration.UCIOConfiguration
     Private Sub btnIO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIO.Click
+        If Not IO Is Nothing Then IO.Dispose()
         IO = New UCConfiguration.UCIOConfiguration(m_Uc, m_ApplicationParameters)
         RefreshInformations(IO)
     End Sub
@@ -146,6 +147,9 @@ Partial Public Class ctrlParametersConfiguration
         ' The panel is hidden while its content is swapped, so the half-built state is not drawn.
         pnlInformations.Visible = False
 
+        While pnlInformations.Controls.Count > 0
+            pnlInformations.Controls(0).Dispose()
+        End While
         pnlInformations.Controls.Clear()
 
         ' Dock is set before Add so the page fills the panel as soon as it is inserted.
