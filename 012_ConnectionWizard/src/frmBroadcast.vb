@@ -44,7 +44,12 @@ Public Class frmBroadcast
             Me.lvMachines.Items.Clear()
 
             Dim adr As String = Me.lstvwNetworkInterfaces.Items(Me.lstvwNetworkInterfaces.SelectedIndices(0)).SubItems(1).Text
-            adr = adr.Substring(0, adr.LastIndexOf(".")) + ".255"
+            Dim adrBytes() As Byte = IPAddress.Parse(adr).GetAddressBytes()
+            Dim maskBytes() As Byte = IPAddress.Parse(Me.lstvwNetworkInterfaces.Items(Me.lstvwNetworkInterfaces.SelectedIndices(0)).SubItems(2).Text).GetAddressBytes()
+            For i As Integer = 0 To adrBytes.Length - 1
+                adrBytes(i) = adrBytes(i) Or (Not maskBytes(i))
+            Next
+            adr = New IPAddress(adrBytes).ToString()
 
             Dim UdpSocket As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
             UdpSocket.EnableBroadcast = True
@@ -59,14 +64,17 @@ Public Class frmBroadcast
 
     End Sub
     Private Sub frmBroadcast_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Closed
-        If client.Client.Connected Then client.Client.Close()
-        client.Close()
-        client = Nothing
+        ' The reader leaves its loop once the flag is cleared and its client closed.
+        bWaitForPackets = False
+        If client IsNot Nothing Then
+            If client.Client.Connected Then client.Client.Close()
+            client.Close()
+            client = Nothing
+        End If
         If readThread IsNot Nothing Then
-            readThread.Abort()
+            readThread.Join()
             readThread = Nothing
         End If
-        bWaitForPackets = False
     End Sub
 
 #End Region
@@ -111,7 +119,7 @@ Public Class frmBroadcast
         If Me.lstvwNetworkInterfaces.Items.Count > 0 Then
             Me.lstvwNetworkInterfaces.Items(0).Selected = True
             Me.lstvwNetworkInterfaces.Refresh()
-            btnDetect.PerformClick()
+            btnDetect_Click(btnDetect, EventArgs.Empty)
         End If
 
         Return True
