@@ -54,6 +54,7 @@ Public Class frmConfigLogFileTypes
             rdbVariable.Checked = True
         Else
             rdbFixed.Checked = True
+            nudFixedWidth.Value = Math.Min(nudFixedWidth.Maximum, Math.Max(nudFixedWidth.Minimum, CDec(m_ProductionModeConfig.iHistoColumnLength)))
         End If
         chkASCIIHeader.Checked = m_ProductionModeConfig.bASCIIHistoHeader
 
