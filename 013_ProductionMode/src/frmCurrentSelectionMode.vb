@@ -134,9 +134,11 @@ Public Class frmCurrentSelectionMode
 
         If SelectionModeConfiguration.ShowDialog(Me) = DialogResult.Cancel Then
             ' The backup is taken before the settings dialog can edit the shared
-            ' configuration; on Cancel this form continues with the copy, so a later OK saves
-            ' the pre-dialog values.
-            m_ProductionModeConfig = ConfBackup
+            ' configuration; on Cancel its values are copied back into the shared object, so
+            ' a later OK saves the pre-dialog values.
+            For Each f As System.Reflection.FieldInfo In GetType(ProductionModeConfiguration).GetFields()
+                f.SetValue(m_ProductionModeConfig, f.GetValue(ConfBackup))
+            Next
         End If
 
         SelectionModeConfiguration = Nothing
