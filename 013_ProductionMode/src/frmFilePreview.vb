@@ -177,6 +177,7 @@ Public Class frmFilePreview
                 Dim MyReader As StreamReader
 
                 MyReader = New StreamReader(strTableName)
+                Try
                 ' With a header, this first line is discarded by the next read.
                 Dim strFirstLine As String = MyReader.ReadLine
                 Me.GridPreview.AddRow()
@@ -194,14 +195,14 @@ Public Class frmFilePreview
                 End If
 
                 'Loop until the last line
-                Do While strFirstLine <> Nothing
+                Do While strFirstLine IsNot Nothing
 
                     s = strFirstLine.Split(m_ProductionModeConfig.cASCIISeparator)
                     Me.GridPreview.AddRow()
 
-                    ' Each line must split into at least as many fields as the grid has columns;
+                    ' A line with fewer fields, such as an empty one, leaves the other cells empty;
                     ' extra fields are not shown.
-                    For j As Integer = 0 To Me.GridPreview.ColsCount - 1
+                    For j As Integer = 0 To Math.Min(s.GetUpperBound(0), Me.GridPreview.ColsCount - 1)
                         Me.GridPreview.Cell(i, j).Text = s(j)
                     Next
                     i += 1
@@ -210,7 +211,9 @@ Public Class frmFilePreview
                     strFirstLine = MyReader.ReadLine
                 Loop
 
-                MyReader.Close()
+                Finally
+                    MyReader.Close()
+                End Try
 
                 'Set the marking database files that were already processed to another color
                 SetMarkingFilesAlreadyProcessed(m_ProductionModeConfig.iASCIICurrentRow)
