@@ -243,10 +243,10 @@ Public Class frmMarkingFilesSelection
         GridMarkingFiles.CurrentRow = 0
 
         ' this operation will clear the list
-        Do
-            ' This runs once before the count is tested.
+        Do While GridMarkingFiles.RowsCount > 0
+            ' The count is tested before each removal.
             GridMarkingFiles.RemoveRow(GridMarkingFiles.CurrentRow)
-        Loop While GridMarkingFiles.RowsCount > 0
+        Loop
 
     End Sub
 
