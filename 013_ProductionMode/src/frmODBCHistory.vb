@@ -222,11 +222,11 @@ Public Class frmODBCHistory
 			Select Case m_ProductionModeConfig.iSelectionMode
 				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessDateTimeFieldIndex <> -1 Then
-						Me.cmbDateTimeMarking.SelectedIndex = m_ProductionModeConfig.iAccessDateTimeFieldIndex
+						Me.cmbDateTimeMarking.SelectedItem = m_ProductionModeConfig.strAccessFields(m_ProductionModeConfig.iAccessDateTimeFieldIndex)
 					End If
 				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelDateTimeFieldIndex <> -1 Then
-						Me.cmbDateTimeMarking.SelectedIndex = m_ProductionModeConfig.iExcelDateTimeFieldIndex
+						Me.cmbDateTimeMarking.SelectedItem = m_ProductionModeConfig.strExcelFields(m_ProductionModeConfig.iExcelDateTimeFieldIndex)
 					End If
 			End Select
 		Else
@@ -241,11 +241,11 @@ Public Class frmODBCHistory
 			Select Case m_ProductionModeConfig.iSelectionMode
 				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessMarkingFilenameFieldIndex <> -1 Then
-						Me.cmbFilenameMarkedFile.SelectedIndex = m_ProductionModeConfig.iAccessMarkingFilenameFieldIndex
+						Me.cmbFilenameMarkedFile.SelectedItem = m_ProductionModeConfig.strAccessFields(m_ProductionModeConfig.iAccessMarkingFilenameFieldIndex)
 					End If
 				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelMarkingFilenameFieldIndex <> -1 Then
-						Me.cmbFilenameMarkedFile.SelectedIndex = m_ProductionModeConfig.iExcelMarkingFilenameFieldIndex
+						Me.cmbFilenameMarkedFile.SelectedItem = m_ProductionModeConfig.strExcelFields(m_ProductionModeConfig.iExcelMarkingFilenameFieldIndex)
 					End If
 			End Select
 		Else
@@ -260,11 +260,11 @@ Public Class frmODBCHistory
 			Select Case m_ProductionModeConfig.iSelectionMode
 				Case SelectionModeEnum.Access
 					If m_ProductionModeConfig.iAccessMarkingNumberFieldIndex <> -1 Then
-						Me.cmbMarkingNumberCurrentCycle.SelectedIndex = m_ProductionModeConfig.iAccessMarkingNumberFieldIndex
+						Me.cmbMarkingNumberCurrentCycle.SelectedItem = m_ProductionModeConfig.strAccessFields(m_ProductionModeConfig.iAccessMarkingNumberFieldIndex)
 					End If
 				Case SelectionModeEnum.Excel
 					If m_ProductionModeConfig.iExcelMarkingNumberFieldIndex <> -1 Then
-						Me.cmbMarkingNumberCurrentCycle.SelectedIndex = m_ProductionModeConfig.iExcelMarkingNumberFieldIndex
+						Me.cmbMarkingNumberCurrentCycle.SelectedItem = m_ProductionModeConfig.strExcelFields(m_ProductionModeConfig.iExcelMarkingNumberFieldIndex)
 					End If
 			End Select
 		Else
