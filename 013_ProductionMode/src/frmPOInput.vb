@@ -128,11 +128,11 @@ Public Class frmPOInput
 
         'Cette condition permet de traiter les NULL en DBNULL en STRING EMPTY
         Dim j As Integer
-        ' Every DBNull cell becomes an empty string before the fields below are read.
+        ' Every DBNull cell of a text column becomes an empty string before the fields below are read.
         For i As Integer = 0 To m_ProductionModeConfig.dtMarkingDataTable.Rows.Count - 1
             'condition sur tous les caractères
             For j = 0 To m_ProductionModeConfig.dtMarkingDataTable.Columns.Count - 1
-                If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) = True Then
+                If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) = True AndAlso m_ProductionModeConfig.dtMarkingDataTable.Columns(j).DataType Is GetType(String) Then
                     m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j) = String.Empty
                 End If
             Next
@@ -151,13 +151,18 @@ Public Class frmPOInput
                 'find integrated batch
                 If m_ProductionModeConfig.iAccessPOIntegratedBatchFieldIndex <> -1 Then
                     ReDim Preserve iIntegratedBatch(i)
-                    iIntegratedBatch(i) = CInt(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iAccessPOIntegratedBatchFieldIndex))
+                    Dim oBatch As Object = m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iAccessPOIntegratedBatchFieldIndex)
+                    If oBatch.ToString() <> String.Empty Then
+                        iIntegratedBatch(i) = CInt(oBatch)
+                    Else
+                        iIntegratedBatch(i) = 0
+                    End If
                 End If
 
                 'find duplicate
                 If m_ProductionModeConfig.iAccessDateTimeFieldIndex <> -1 Then
                     ReDim Preserve bDuplicate(i)
-                    bDuplicate(i) = Not m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iAccessDateTimeFieldIndex) Is DBNull.Value
+                    bDuplicate(i) = m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iAccessDateTimeFieldIndex).ToString() <> String.Empty
                 End If
             Next
 
@@ -201,7 +206,7 @@ Public Class frmPOInput
         For i As Integer = 0 To m_ProductionModeConfig.dtMarkingDataTable.Rows.Count - 1
             'condition sur tous les caractères
             For j = 0 To m_ProductionModeConfig.dtMarkingDataTable.Columns.Count - 1
-                If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) = True Then
+                If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) = True AndAlso m_ProductionModeConfig.dtMarkingDataTable.Columns(j).DataType Is GetType(String) Then
                     m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j) = String.Empty
                 End If
             Next
@@ -217,13 +222,18 @@ Public Class frmPOInput
                 'find integrated batch
                 If m_ProductionModeConfig.iExcelPOIntegratedBatchFieldIndex <> -1 Then
                     ReDim Preserve iIntegratedBatch(i)
-                    iIntegratedBatch(i) = CInt(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iExcelPOIntegratedBatchFieldIndex))
+                    Dim oBatch As Object = m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iExcelPOIntegratedBatchFieldIndex)
+                    If oBatch.ToString() <> String.Empty Then
+                        iIntegratedBatch(i) = CInt(oBatch)
+                    Else
+                        iIntegratedBatch(i) = 0
+                    End If
                 End If
 
                 'find duplicate
                 If m_ProductionModeConfig.iExcelDateTimeFieldIndex <> -1 Then
                     ReDim Preserve bDuplicate(i)
-                    bDuplicate(i) = Not m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iExcelDateTimeFieldIndex) Is DBNull.Value
+                    bDuplicate(i) = m_ProductionModeConfig.dtMarkingDataTable.Rows(i).ItemArray.GetValue(m_ProductionModeConfig.iExcelDateTimeFieldIndex).ToString() <> String.Empty
                 End If
             Next
 

@@ -182,9 +182,9 @@ Public Class frmWaitingData
 
                     For j As Integer = 0 To m_ProductionModeConfig.dtMarkingDataTable.Columns.Count - 1
 
-                        ' DBNull cells become empty strings so later readers can treat every cell
-                        ' as a string.
-                        If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) Then
+                        ' DBNull cells of text columns become empty strings; a typed column keeps
+                        ' DBNull, which it cannot hold as a string.
+                        If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) AndAlso m_ProductionModeConfig.dtMarkingDataTable.Columns(j).DataType Is GetType(String) Then
                             m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j) = ""
                         End If
 
@@ -252,7 +252,7 @@ Public Class frmWaitingData
 
                     For j As Integer = 0 To m_ProductionModeConfig.dtMarkingDataTable.Columns.Count - 1
 
-                        If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) Then
+                        If IsDBNull(m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j)) AndAlso m_ProductionModeConfig.dtMarkingDataTable.Columns(j).DataType Is GetType(String) Then
                             m_ProductionModeConfig.dtMarkingDataTable.Rows(i).Item(j) = ""
                         End If
 
