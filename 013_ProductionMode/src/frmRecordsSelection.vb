@@ -131,7 +131,7 @@ Public Class frmRecordsSelection
                 ' record numbers still count from row 1.
                 GridPreview.FixedRowsCount = IIf(m_ProductionModeConfig.bASCIIHeader = True, 1, 0)
 
-                Dim sr As New StreamReader(m_ProductionModeConfig.strASCIIFilePath)
+                Using sr As New StreamReader(m_ProductionModeConfig.strASCIIFilePath)
                 Dim str As String = sr.ReadLine()
 
                 If str IsNot Nothing Then
@@ -144,7 +144,7 @@ Public Class frmRecordsSelection
                     GridPreview.AddRow()
                     Dim tabResult As String() = str.Split(New Char() {m_ProductionModeConfig.cASCIISeparator})
 
-                    For i As Integer = 0 To tabResult.GetUpperBound(0)
+                    For i As Integer = 0 To Math.Min(tabResult.GetUpperBound(0), GridPreview.ColsCount - 1)
                         ' RowsCount - 1 is the row that AddRow just appended.
                         GridPreview.Cell(GridPreview.RowsCount - 1, i).Text = tabResult(i)
                     Next
@@ -152,7 +152,7 @@ Public Class frmRecordsSelection
                     str = sr.ReadLine()
                 Loop
 
-                sr.Close()
+                End Using
         End Select
 
 
@@ -187,14 +187,14 @@ Public Class frmRecordsSelection
                             ' The + 1 skips the header row and mirrors the i - 1 in btnOk_Click,
                             ' so the string survives a round trip.
                             intRowNumber = CInt(tabRecords(i).Trim(New Char() {"*"c})) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrAlreadyProcessed
                                 Next
                             End If
                         Else
                             intRowNumber = CInt(tabRecords(i)) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrToBeProcessed
                                 Next
@@ -211,14 +211,14 @@ Public Class frmRecordsSelection
                         Dim intRowNumber As Integer
                         If tabRecords(i).EndsWith("*") Then
                             intRowNumber = CInt(tabRecords(i).Trim(New Char() {"*"c})) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrAlreadyProcessed
                                 Next
                             End If
                         Else
                             intRowNumber = CInt(tabRecords(i)) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrToBeProcessed
                                 Next
@@ -235,14 +235,14 @@ Public Class frmRecordsSelection
                         Dim intRowNumber As Integer
                         If tabRecords(i).EndsWith("*") Then
                             intRowNumber = CInt(tabRecords(i).Trim(New Char() {"*"c})) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrAlreadyProcessed
                                 Next
                             End If
                         Else
                             intRowNumber = CInt(tabRecords(i)) + 1
-                            If Me.GridPreview.RowsCount >= intRowNumber Then
+                            If Me.GridPreview.RowsCount > intRowNumber Then
                                 For j As Integer = 0 To (Me.GridPreview.ColsCount - 1)
                                     Me.GridPreview.Cell(intRowNumber, j).BackColor = Me.clrToBeProcessed
                                 Next
