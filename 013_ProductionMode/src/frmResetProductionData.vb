@@ -177,7 +177,7 @@ Public Class frmResetProductionData
         If chkDeleteFolderScanningData.Checked = True Then
             'Delete all production mode configuration data by CRegedit functions
             keyProduction.DeleteSubKeyTree("FolderScanning")
-            keyProductionManual = keyProduction.CreateSubKey("FolderScanning")
+            keyProductionByFolderScanning = keyProduction.CreateSubKey("FolderScanning")
             m_ProductionModeConfig.strFolderScanningASCIIData = Nothing
             m_ProductionModeConfig.strFolderScanningWorkingFilePath = ""
             m_ProductionModeConfig.strFolderPath = ""
