@@ -116,6 +116,7 @@ Partial Public Class frmSelectionModeConfiguration
         rdbRetrieveSomeAccess.Checked = Not (m_ProductionModeConfig.bAccessRetrieveAllText)
         nudFirstCharAccess.Value = m_ProductionModeConfig.iAccessRetrieveFirstChar
         nudLastCharAccess.Value = m_ProductionModeConfig.iAccessRetrieveLastChar
+        nudFirstCharAccess.Value = m_ProductionModeConfig.iAccessRetrieveFirstChar
         nudAccessCurrentRow.Value = m_ProductionModeConfig.iAccessCurrentRow
 
     End Sub
@@ -176,6 +177,7 @@ Partial Public Class frmSelectionModeConfiguration
         ' Jet 4.0 reads .mdb files, matching the browse filter. The user admin with an empty
         ' password is the Jet default for a database without user security. A failure in Open
         ' propagates to the caller, and during Load it stops the remaining tabs from loading.
+        If m_ProductionModeConfig.MyAccessConnection IsNot Nothing Then m_ProductionModeConfig.MyAccessConnection.Close()
         m_ProductionModeConfig.MyAccessConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtAccessDatabase.Text & ";User Id=admin;Password=;")
         m_ProductionModeConfig.MyAccessConnection.Open()
 
@@ -252,6 +254,7 @@ Partial Public Class frmSelectionModeConfiguration
         rdbRetrieveSomeExcel.Checked = Not (m_ProductionModeConfig.bExcelRetrieveAllText)
         nudFirstCharExcel.Value = m_ProductionModeConfig.iExcelRetrieveFirstChar
         nudLastCharExcel.Value = m_ProductionModeConfig.iExcelRetrieveLastChar
+        nudFirstCharExcel.Value = m_ProductionModeConfig.iExcelRetrieveFirstChar
         nudExcelCurrentRow.Value = m_ProductionModeConfig.iExcelCurrentRow
     End Sub
 
@@ -297,6 +300,7 @@ Partial Public Class frmSelectionModeConfiguration
     Private Sub ConnectExcel()
         ' Excel 8.0 reads .xls workbooks. HDR=Yes takes the first sheet row as column names.
         ' IMEX=1 reads mixed-type columns as text.
+        If m_ProductionModeConfig.MyExcelConnection IsNot Nothing Then m_ProductionModeConfig.MyExcelConnection.Close()
         m_ProductionModeConfig.MyExcelConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & txtExcelFile.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";")
         m_ProductionModeConfig.MyExcelConnection.Open()
 
@@ -367,6 +371,7 @@ Partial Public Class frmSelectionModeConfiguration
         rdbRetrieveSomeASCII.Checked = Not (m_ProductionModeConfig.bASCIIRetrieveAllText)
         nudFirstCharASCII.Value = m_ProductionModeConfig.iASCIIRetrieveFirstChar
         nudLastCharASCII.Value = m_ProductionModeConfig.iASCIIRetrieveLastChar
+        nudFirstCharASCII.Value = m_ProductionModeConfig.iASCIIRetrieveFirstChar
         nudASCIICurrentRow.Value = m_ProductionModeConfig.iASCIICurrentRow
         ' Set last on purpose. While this is False, the change handlers fired by filling the
         ' separator, header and current-row controls above keep the saved field names and the
@@ -521,6 +526,7 @@ Partial Public Class frmSelectionModeConfiguration
         rdbPartCode.Checked = Not (m_ProductionModeConfig.bBarcodeRetrieveAllText)
         nudFirstCharBarcode.Value = m_ProductionModeConfig.iBarcodeRetrieveFirstChar
         nudLastCharBarcode.Value = m_ProductionModeConfig.iBarcodeRetrieveLastChar
+        nudFirstCharBarcode.Value = m_ProductionModeConfig.iBarcodeRetrieveFirstChar
 
     End Sub
 
