@@ -74,9 +74,11 @@ Public Class frmNoConnections
         Dim arrMachinesList As String() = RegEdit.keyMachines.GetSubKeyNames()
         For Each subKeyName As String In arrMachinesList
 
-            strXPath = CType(RegEdit.keyMachines.OpenSubKey(subKeyName).GetValue("XPath"), String)
-            strYPath = CType(RegEdit.keyMachines.OpenSubKey(subKeyName).GetValue("YPath"), String)
-            strType = CType(RegEdit.keyMachines.OpenSubKey(subKeyName).GetValue("Stylus"), String)
+            Using MachineSubKey As Microsoft.Win32.RegistryKey = RegEdit.keyMachines.OpenSubKey(subKeyName)
+                strXPath = CType(MachineSubKey.GetValue("XPath"), String)
+                strYPath = CType(MachineSubKey.GetValue("YPath"), String)
+                strType = CType(MachineSubKey.GetValue("Stylus"), String)
+            End Using
             LastAdded = False
 
             For i As Integer = 0 To Me.lvVirtualMachines.Groups.Count - 1
@@ -157,6 +159,8 @@ Public Class frmNoConnections
             Next
 
         End With
+
+        MachineKey.Close()
 
     End Sub
 
