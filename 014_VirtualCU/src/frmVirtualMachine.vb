@@ -52,9 +52,11 @@ Public Class frmVirtualMachine
         Dim GroupNotFound As Boolean = False
 
         For Each SousCle As String In SousCles
-            strXPath = CType(RegEdit.keyMachines.OpenSubKey(SousCle).GetValue("XPath"), String)
-            strYPath = CType(RegEdit.keyMachines.OpenSubKey(SousCle).GetValue("YPath"), String)
-            strStylus = CType(RegEdit.keyMachines.OpenSubKey(SousCle).GetValue("Stylus"), String)
+            Using rSubKey As RegistryKey = RegEdit.keyMachines.OpenSubKey(SousCle)
+                strXPath = CType(rSubKey.GetValue("XPath"), String)
+                strYPath = CType(rSubKey.GetValue("YPath"), String)
+                strStylus = CType(rSubKey.GetValue("Stylus"), String)
+            End Using
             GroupNotFound = False
 
             For i As Integer = 0 To Me.lvVirtualMachines.Groups.Count - 1 Step 1
@@ -127,6 +129,7 @@ Public Class frmVirtualMachine
                 .Logos.Name(i) = CLO3.GetLogoName(Me.m_ApplicationParameters.DataPath & "Logos\LO3\" & .Logos.Number(i) & ".lo3").Trim
             Next
         End With
+        rKey.Close()
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOk.Click
