@@ -162,7 +162,7 @@ Public Class frmChoose2
     Private Sub cmbRightBegin_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRightBegin.SelectedIndexChanged
         ' A right mark with no left mark pins the begin value to 0.
         If cmbRightBegin.SelectedIndex > 0 Then
-            If cmbLeftBegin.SelectedIndex = 0 Then
+            If cmbLeftBegin.SelectedIndex <= 0 Then
                 nupBegin.Value = 0
                 nupBegin.Maximum = 0
             Else
@@ -186,7 +186,7 @@ Public Class frmChoose2
 
     Private Sub cmbRightEnd_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRightEnd.SelectedIndexChanged
         If cmbRightEnd.SelectedIndex > 0 Then
-            If cmbLeftEnd.SelectedIndex = 0 Then
+            If cmbLeftEnd.SelectedIndex <= 0 Then
                 nupEnd.Value = 0
                 nupEnd.Maximum = 0
             Else
