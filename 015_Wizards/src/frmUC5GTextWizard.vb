@@ -459,9 +459,13 @@ Public Class frmUC5GTextWizard
         ' The machine and file counters table are passed on so the chooser can list what applies
         ' to this machine.
         frmChoose = New frmChoose2(strDataCode, m_Uc.m_Machine, strInitial, m_dtFileCounters)
-        If frmChoose.ShowDialog(Me) = DialogResult.OK Then
-            strReturnCode = strDataCode & vbLf & frmChoose.DataChoice
-        End If
+        Try
+            If frmChoose.ShowDialog(Me) = DialogResult.OK Then
+                strReturnCode = strDataCode & vbLf & frmChoose.DataChoice
+            End If
+        Finally
+            frmChoose.Dispose()
+        End Try
 
         Return strReturnCode
     End Function
