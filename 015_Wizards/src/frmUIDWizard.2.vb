@@ -381,7 +381,7 @@ Partial Public Class frmUIDWizard
         cmbFormat.SelectedIndex = 0
 
         'Set focus on 1st data element
-        txtDataElement1.Focus()
+        Me.ActiveControl = txtDataElement1
     End Sub
 
     ''' <summary>
