@@ -66,13 +66,13 @@ Partial Public Class frmUIDWizard
         ElseIf ((e.KeyChar >= "a"c) AndAlso (e.KeyChar <= "z"c)) Then
             'allow only UPPER case letters for Format06
             Dim textBox As System.Windows.Forms.TextBox = DirectCast(sender, System.Windows.Forms.TextBox)
-            ' The lowercase key itself stays rejected; its uppercase form is appended to the end
-            ' of the text, not inserted at the caret. For example, typing "b" into "A1" gives
+            ' The lowercase key is replaced by its uppercase form and let through, so it is
+            ' inserted at the caret like any other key. For example, typing "b" into "A1" gives
             ' "A1B".
-            textBox.Text &= _
+            e.KeyChar = _
                 Char.ToUpper(e.KeyChar)
-            ' Moves the caret past the appended letter so the next keystroke lands after it.
-            textBox.SelectionStart = textBox.Text.Length
+            ' The text box then places the letter, replaces any selection and applies its length limit.
+            e.Handled = False
         ElseIf bSlashAllowed AndAlso (e.KeyChar = "/"c) Then
             e.Handled = False
         ElseIf bCommaAllowed AndAlso (e.KeyChar = ","c) Then
