@@ -126,7 +126,7 @@ Partial Public Class frmUIDWizard
         If (txtDataElement3.TextLength < txtDataElement3.Tag) Then
             MsgBox((lblDataElement3.Text & vbCrLf & Globalizer.GetString("MinSize") & " " & _
                     txtDataElement3.Tag & vbCrLf & Globalizer.GetString("MaxSize") & " " & _
-                                txtDataElement3.MaxLength), MsgBoxStyle.Exclamation)
+                                txtDataElement3.MaxLength), MsgBoxStyle.Exclamation, DI_UID)
             txtDataElement3.Focus()
             Return False 'canceled
         End If
