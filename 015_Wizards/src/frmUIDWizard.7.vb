@@ -144,6 +144,7 @@ Partial Public Class frmUIDWizard
                 cmbDataIdentifier.SelectedIndex = index
             End If
         End If
+        custIds.Dispose()
     End Sub
 
 #End Region
