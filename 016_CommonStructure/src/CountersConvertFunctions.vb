@@ -196,7 +196,8 @@ Public Class CountersConvertFunctions
     End Function
 
     ''' <summary>
-    ''' "FF" gives 15 × 16 + 15 = 255; leading zeros add nothing.
+    ''' "FF" gives 15 × 16 + 15 = 255; leading zeros add nothing. Lower case reads as upper case,
+    ''' and any other character throws a FormatException.
     ''' </summary>
     Public Shared Function FromHexadecimalToInt(ByVal strValue As String) As String
         Dim iDivision As Integer
@@ -209,13 +210,16 @@ Public Class CountersConvertFunctions
         iDivision = strValue.Length
         iResult = 0
         For i = 0 To strValue.Length - 1
-            strChar = strValue.Substring(i, 1)
+            strChar = strValue.Substring(i, 1).ToUpper
             For iIndexDigit = 0 To strHexadecimalCharacters.GetUpperBound(0)
                 If strHexadecimalCharacters(iIndexDigit) = strChar Then
                     iLastDigitValue = iIndexDigit
                     Exit For
                 End If
             Next
+            If iIndexDigit > strHexadecimalCharacters.GetUpperBound(0) Then
+                Throw New System.FormatException("Invalid hexadecimal character: " & strChar)
+            End If
             iResult = iResult + iLastDigitValue * (strHexadecimalCharacters.Length ^ (iDivision - 1))
             iDivision = iDivision - 1
         Next
