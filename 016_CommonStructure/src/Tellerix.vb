@@ -74,7 +74,7 @@ SaiziPasSatisfait:
 
         ' Closes the writer opened in New so the reader below can open the file and see all lines
         ' written so far.
-        If IO.File.Exists(Application.StartupPath + "\SNHISTO.txt") Then sw.Close()
+        If IO.File.Exists(Application.StartupPath + "\SNHISTO.txt") AndAlso sw IsNot Nothing Then sw.Close()
 
         sr = New IO.StreamReader(Application.StartupPath + "\SNHISTO.txt")
 
