@@ -106,9 +106,12 @@ Public Class frmOperatorsList
             CDatabase.DataTableUpdate(tbUsers, daUsers, Nothing)
 
         Catch ex As DBConcurrencyException
-            Dim msg As String = ex.Message & vbNewLine & CStr(ex.Row(0))
+            Dim ver As DataRowVersion = DataRowVersion.Default
+            If ex.Row.RowState = DataRowState.Deleted Then ver = DataRowVersion.Original
+            Dim msg As String = ex.Message & vbNewLine & CStr(ex.Row(0, ver))
             MsgBox(ex.StackTrace)
             MessageBox.Show(msg)
+            Return
 
         End Try
 
