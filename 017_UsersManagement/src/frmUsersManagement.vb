@@ -76,8 +76,10 @@ Public Class frmUsersManagement
             m_ApplicationParameters.Operators(m_ApplicationParameters.Operators.GetUpperBound(0)).Name = frmMO.OperatorName
             m_ApplicationParameters.Operators(m_ApplicationParameters.Operators.GetUpperBound(0)).Password = frmMO.OperatorPassword
 
-            RegEdit.keyOperators.CreateSubKey(frmMO.OperatorName)
-            RegEdit.keyOperators.OpenSubKey(frmMO.OperatorName, True).SetValue("Password", frmMO.OperatorPassword)
+            RegEdit.keyOperators.CreateSubKey(frmMO.OperatorName).Close()
+            Using keyOperator As RegistryKey = RegEdit.keyOperators.OpenSubKey(frmMO.OperatorName, True)
+                keyOperator.SetValue("Password", frmMO.OperatorPassword)
+            End Using
 
         End If
 
@@ -93,7 +95,9 @@ Public Class frmUsersManagement
 
                 m_ApplicationParameters.Operators(lstvOperators.SelectedIndices(0)).Password = frmMO.OperatorPassword
 
-                RegEdit.keyOperators.OpenSubKey(lstvOperators.SelectedItems(0).Text, True).SetValue("Password", frmMO.OperatorPassword)
+                Using keyOperator As RegistryKey = RegEdit.keyOperators.OpenSubKey(lstvOperators.SelectedItems(0).Text, True)
+                    keyOperator.SetValue("Password", frmMO.OperatorPassword)
+                End Using
 
             End If
         End If
