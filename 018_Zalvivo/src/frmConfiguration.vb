@@ -121,6 +121,8 @@ Public Class frmConfiguration
 
             oFichier.WriteLine("VARIABLE=" + m_ZodiacConfig.iNumberVariable.ToString)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             ' fermeture fichier config
             If oFichier IsNot Nothing Then oFichier.Close()
@@ -130,7 +132,11 @@ Public Class frmConfiguration
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
         ' Ecriture fichier config
-        WriteZodiacConfigurationFile()
+        Try
+            WriteZodiacConfigurationFile()
+        Catch ex As Exception
+            Return
+        End Try
 
         Me.DialogResult = DialogResult.OK
         Me.Close()
