@@ -94,6 +94,7 @@ Public Event PauseChanged()
         Set(ByVal Value As String)
             m_State = Value
             Me.Invalidate()
+            RaiseEvent StateChanged()
         End Set
     End Property
     Public Property Available() As Boolean
@@ -263,9 +264,6 @@ Public Event PauseChanged()
         ' Draw the boundary rectangle
         g.DrawRectangle(m_BlackPen, m_TotalRectangle)
 
-
-        g.Dispose()
-
     End Sub
 
     ' ********************* PROTECTED METHODS THAT WE OVERRIDE (TO HANDLE EVENTS)  ************
@@ -273,12 +271,14 @@ Public Event PauseChanged()
     Protected Overrides Sub OnResize(ByVal e As EventArgs)
         ' Called every time our control is resized
         ' This happens b4 the form loads too
+        MyBase.OnResize(e)
         Me.Invalidate()                ' redraw everything
     End Sub
 
     Protected Overrides Sub OnClick(ByVal e As EventArgs)
         ' Click only takes focus; the actions are raised from MouseUp.
         Me.Focus()
+        MyBase.OnClick(e)
     End Sub
 
     ''' <summary>
@@ -298,6 +298,7 @@ Public Event PauseChanged()
     End Sub
 
     Protected Overrides Sub OnFontChanged(ByVal e As System.EventArgs)
+        MyBase.OnFontChanged(e)
         ' A new font is used, so reset the control height
         ' according to font height
         Dim g As Graphics
