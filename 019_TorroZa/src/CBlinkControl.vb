@@ -15,8 +15,8 @@ Public Class CBlinkControl
         ' The text is captured once here, and StopBlinking writes this value back, replacing any
         ' later text change.
         m_Text = m_ctrl.Text
-        ' Each colour lasts 400 ms, so one full on/off cycle takes 800 ms.
-        tmrBlinkText.Interval = 400
+        ' Each colour lasts Interval ms, so one full on/off cycle takes twice that.
+        tmrBlinkText.Interval = Interval
     End Sub
 
     Public Sub Dispose()
