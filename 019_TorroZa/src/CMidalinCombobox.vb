@@ -94,6 +94,7 @@ Public Class CMidalinCombobox
         m_ArrowPoints(1) = New System.Drawing.Point(CInt((Me.Width - XSep - 4) / 2 + XSep + 2), Me.Height - 12)
         m_ArrowPoints(2) = New System.Drawing.Point(Me.Width - 4, 8)
         m_ArrowPoints(3) = New System.Drawing.Point(XSep + 4, 8)
+        If m_TrianglePath IsNot Nothing Then m_TrianglePath.Dispose()
         m_TrianglePath = New Drawing2D.GraphicsPath
         m_TrianglePath.AddLines(m_ArrowPoints)
     End Sub
@@ -136,13 +137,15 @@ Public Class CMidalinCombobox
         ' draw the rectangle for the arrow
         e.Graphics.DrawRectangle(m_BlackPen, m_ArrowRectangle)
         ' fill in with appropriate color!
-        e.Graphics.FillRectangle(New SolidBrush(SystemColors.Control), _
-                                 m_ArrowRectangle)
+        Using controlBrush As New SolidBrush(SystemColors.Control)
+            e.Graphics.FillRectangle(controlBrush, m_ArrowRectangle)
+        End Using
         ' draw the rectangle for the image
         e.Graphics.DrawRectangle(m_BlackPen, m_ImageRectangle)
         ' draw the triangle using the path created in the calculatepaths event
         brush = New SolidBrush(Color.Black)
         e.Graphics.FillPath(brush, m_TrianglePath)
+        brush.Dispose()
         ' The focus fill lies inside the image rectangle and is painted before the image, so it
         ' shows only where no image is drawn or the image is transparent.
         If m_bGotFocus Then
@@ -200,6 +203,7 @@ Public Class CMidalinCombobox
             ' call our event
             RaiseEvent TypeSelected(m_Strings(m_iTempSelected))
         End If
+        frm.Dispose()
     End Sub
 
     Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
