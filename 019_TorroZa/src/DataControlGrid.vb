@@ -186,6 +186,12 @@ Public Class DataControlGrid
         Dim scType As String
 
         m_iRowCount = 0
+        If Not IsNothing(btnRowSelection) Then
+            For Each btn As Button In btnRowSelection
+                btn.Dispose()
+            Next
+            btnRowSelection = Nothing
+        End If
         mDatatableSource = DataTableSource
         While Columns.Count > 0
             Columns(0).Dispose()
@@ -224,8 +230,9 @@ Public Class DataControlGrid
         Dim values() As Object
 
         ' Edits are written back by position: grid column N fills table column N, and grid row R
-        ' maps to table row R-1. LoadDataRow with False matches rows by primary key (or adds new
-        ' ones) and leaves them Modified or Added, not accepted.
+        ' maps to the R-th table row not marked Deleted. Without a primary key that row is
+        ' overwritten in place; otherwise LoadDataRow with False matches rows by primary key (or
+        ' adds new ones). Rows are left Modified or Added, not accepted.
         If mDatatableSource Is Nothing Then Throw New Exception("Error in UpdateDataTable : no datatable to update")
         ReDim values(mDatatableSource.Columns.Count - 1)
 
@@ -236,10 +243,27 @@ Public Class DataControlGrid
             For iCol = 0 To Columns.Count - 1
                 values(iCol) = Columns(iCol).GetCellValue(i)
             Next
-            mDatatableSource.LoadDataRow(values, False)
+            Dim row As DataRow = Nothing
+            If mDatatableSource.PrimaryKey.Length = 0 Then row = SourceRow(i)
+            If row Is Nothing Then
+                mDatatableSource.LoadDataRow(values, False)
+            Else
+                row.ItemArray = values
+            End If
         Next
         mDatatableSource.EndLoadData()
     End Sub
+
+    Private Function SourceRow(ByVal gridRow As Integer) As DataRow
+        Dim iLive As Integer = 0
+        For Each r As DataRow In mDatatableSource.Rows
+            If r.RowState <> DataRowState.Deleted Then
+                iLive += 1
+                If iLive = gridRow Then Return r
+            End If
+        Next
+        Return Nothing
+    End Function
 
     Public Sub SetTabIndexes()
         Dim i As Integer, iCol As Integer
@@ -315,7 +339,7 @@ Public Class DataControlGrid
             If mShowColumnsCaption Then
                 If ActualPosition = 1 Then Return False
             Else
-                If ActualPosition = 0 Then Return False
+                If ActualPosition = 1 Then Return False
             End If
         End If
 
@@ -347,7 +371,7 @@ Public Class DataControlGrid
 
         ' Delete marks the row Deleted, so it stays in Rows until AcceptChanges. A row that was
         ' only Added is removed at once.
-        If Not mDatatableSource Is Nothing Then mDatatableSource.Rows(index - 1).Delete()
+        If Not mDatatableSource Is Nothing Then SourceRow(index).Delete()
 
         m_iRowCount -= 1
         If m_iRowCount = 0 Then m_iSelectedRow = -1
