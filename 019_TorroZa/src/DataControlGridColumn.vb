@@ -35,8 +35,8 @@ Public Class DataControlGridColumn
             m_bLocked = Value
             ' used as a flag for setting the readonly property
             Dim I As Integer
-            ' Item 1 is skipped; while the caption is shown that item is the caption label.
-            For I = 2 To Cells.Count
+            ' Item 1 is skipped while the caption is shown, because that item is the caption label.
+            For I = If(mShowCaption, 2, 1) To Cells.Count
                 ' ReadOnly is set late-bound. Controls without that property, such as CheckBox,
                 ' Button, Label and ComboBox, throw, and the Catch disables them instead.
                 Try
@@ -430,7 +430,7 @@ Public Class DataControlGridColumn
         If e.KeyChar = "," And CaretPosition = 2 Then
             If iText.StartsWith("I") Then
                 If iText.Length > CaretPosition Then
-                    DirectCast(sender, TextBox).Text.Remove(CaretPosition, 1)
+                    DirectCast(sender, TextBox).SelectionLength = 1
                 End If
                 e.Handled = False
             End If
@@ -440,7 +440,7 @@ Public Class DataControlGridColumn
                 ' After a leading "I", digits are accepted only at positions 1 and 3.
                 If CaretPosition = 1 Or CaretPosition = 3 Then
                     If iText.Length > CaretPosition Then
-                        DirectCast(sender, TextBox).Text.Remove(CaretPosition, 1)
+                        DirectCast(sender, TextBox).SelectionLength = 1
                     End If
                     e.Handled = False
                 End If
@@ -652,11 +652,13 @@ Public Class DataControlGridColumn
             ' Removal stops at one item so the caption is left in place; it is already in TempCol.
             Do While Cells.Count > 1
                 m_Owner.Controls.Remove(Cells(2))
+                Cells(2).dispose()
                 Cells.Remove(2)
             Loop
         Else
             Do While Cells.Count > 0
                 m_Owner.Controls.Remove(Cells(1))
+                Cells(1).dispose()
                 Cells.Remove(1)
             Loop
         End If
@@ -698,11 +700,13 @@ Public Class DataControlGridColumn
         If mShowCaption Then
             Do While Cells.Count > 1
                 m_Owner.Controls.Remove(Cells(2))
+                Cells(2).dispose()
                 Cells.Remove(2)
             Loop
         Else
             Do While Cells.Count > 0
                 m_Owner.Controls.Remove(Cells(1))
+                Cells(1).dispose()
                 Cells.Remove(1)
             Loop
         End If
@@ -746,11 +750,13 @@ Public Class DataControlGridColumn
         If mShowCaption Then
             Do While Cells.Count > 1
                 m_Owner.Controls.Remove(Cells(2))
+                Cells(2).dispose()
                 Cells.Remove(2)
             Loop
         Else
             Do While Cells.Count > 0
                 m_Owner.Controls.Remove(Cells(1))
+                Cells(1).dispose()
                 Cells.Remove(1)
             Loop
         End If
@@ -789,11 +795,13 @@ Public Class DataControlGridColumn
         If mShowCaption Then
             Do While Cells.Count > 1
                 m_Owner.Controls.Remove(Cells(2))
+                Cells(2).dispose()
                 Cells.Remove(2)
             Loop
         Else
             Do While Cells.Count > 0
                 m_Owner.Controls.Remove(Cells(1))
+                Cells(1).dispose()
                 Cells.Remove(1)
             Loop
         End If
@@ -837,11 +845,13 @@ Public Class DataControlGridColumn
         If mShowCaption Then
             Do While Cells.Count > 1
                 m_Owner.Controls.Remove(Cells(2))
+                Cells(2).dispose()
                 Cells.Remove(2)
             Loop
         Else
             Do While Cells.Count > 0
                 m_Owner.Controls.Remove(Cells(1))
+                Cells(1).dispose()
                 Cells.Remove(1)
             Loop
         End If
@@ -883,8 +893,8 @@ Public Class DataControlGridColumn
             RaiseEvent CellEnter(Me, mCurrentCellIndex + 1)
             Cells(mCurrentCellIndex + 1).backcolor = mSelectedCellBackColor
         Else
-            RaiseEvent CellEnter(Me, mCurrentCellIndex)
-            Cells(mCurrentCellIndex).backcolor = mSelectedCellBackColor
+            RaiseEvent CellEnter(Me, mCurrentCellIndex + 1)
+            Cells(mCurrentCellIndex + 1).backcolor = mSelectedCellBackColor
         End If
         ' select all the text in the box
         '(Location, Length)
@@ -896,8 +906,8 @@ Public Class DataControlGridColumn
             RaiseEvent CellLeave(Me, mCurrentCellIndex + 1)
             Cells(mCurrentCellIndex + 1).backcolor = mUnselectedCellBackColor
         Else
-            RaiseEvent CellLeave(Me, mCurrentCellIndex)
-            Cells(mCurrentCellIndex).backcolor = mUnselectedCellBackColor
+            RaiseEvent CellLeave(Me, mCurrentCellIndex + 1)
+            Cells(mCurrentCellIndex + 1).backcolor = mUnselectedCellBackColor
         End If
         ' Stays -1 until another cell takes focus, so GetSelectedCell reads -1 when nothing is
         ' focused.
