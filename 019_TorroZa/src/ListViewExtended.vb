@@ -40,6 +40,8 @@ Partial Public Class ListViewExtended
         ' The whole bitmap is stretched to the control's current size on each paint, without
         ' keeping its aspect ratio.
         pevent.Graphics.DrawImage(gr, New Rectangle(0, 0, Me.Width, Me.Height), 0, 0, gr.Width, gr.Height, GraphicsUnit.Pixel, att)
+        gr.Dispose()
+        att.Dispose()
     End Sub
 	
     <System.ComponentModel.DefaultValue(GetType(String), "Default"), System.ComponentModel.Category("Appearance"), System.ComponentModel.Description("Image that will be displayed on the background.")> Public Property Image() As String
