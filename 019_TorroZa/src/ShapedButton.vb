@@ -53,8 +53,9 @@ Partial Public Class ShapedButton
        
         ' This runs after the standard button face is painted, so the fill covers it inside the
         ' Region.
-        Dim ColorBrush = New SolidBrush(m_ActualColor)
-        e.Graphics.FillEllipse(ColorBrush, m_rect)
+        Using ColorBrush As New SolidBrush(m_ActualColor)
+            e.Graphics.FillEllipse(ColorBrush, m_rect)
+        End Using
         ' Disabled buttons show the fill without an outline.
         If Me.Enabled = True Then
             e.Graphics.DrawEllipse(m_BlackPen, m_rect)
