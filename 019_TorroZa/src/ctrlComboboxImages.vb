@@ -25,7 +25,7 @@ Public Class ctrlComboboxImages
         ' Set up some ComboBox properties
         MyBase.ItemHeight = m_imgList.ImageSize.Height
         MyBase.Width = m_imgList.ImageSize.Width + 22
-        MyBase.MaxDropDownItems = m_imgList.Images.Count
+        MyBase.MaxDropDownItems = Math.Max(1, Math.Min(100, m_imgList.Images.Count))
     End Sub
 
     ' Handle the spacebar to show the combo's list
@@ -37,11 +37,13 @@ Public Class ctrlComboboxImages
     ' Change the color when the control receives focus
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
         Me.BackColor = Color.Lavender
+        MyBase.OnGotFocus(e)
     End Sub
 
     ' Change the color when the control loses focus
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
         Me.BackColor = Color.White
+        MyBase.OnLostFocus(e)
     End Sub
 
     ' Draw the image and separator for each of the items
@@ -50,12 +52,14 @@ Public Class ctrlComboboxImages
         If e.Index <> -1 Then
             ' Draw the image
             e.Graphics.DrawImage(m_imgList.Images(e.Index), e.Bounds.Left, e.Bounds.Top)
-            ' MaxDropDownItems equals the image count, so the last row gets no separator.
-            If Me.DroppedDown AndAlso e.Index <> MaxDropDownItems - 1 Then
+            ' One item per image, so the last row gets no separator.
+            If Me.DroppedDown AndAlso e.Index <> m_imgList.Images.Count - 1 Then
                 ' Draw a separator line
-                e.Graphics.DrawLine(New Pen(Color.Lavender, 2), e.Bounds.Left, e.Bounds.Top + _
-                   e.Bounds.Height - 2, e.Bounds.Left + e.Bounds.Width, _
-                   e.Bounds.Top + e.Bounds.Height - 2)
+                Using sepPen As New Pen(Color.Lavender, 2)
+                    e.Graphics.DrawLine(sepPen, e.Bounds.Left, e.Bounds.Top + _
+                       e.Bounds.Height - 2, e.Bounds.Left + e.Bounds.Width, _
+                       e.Bounds.Top + e.Bounds.Height - 2)
+                End Using
             End If
         End If
     End Sub
@@ -74,6 +78,7 @@ Public Class ctrlComboboxImages
     ' Change the background to white when the drop down part is opened
     Protected Overrides Sub OnDropDown(ByVal e As EventArgs)
         Me.BackColor = Color.White
+        MyBase.OnDropDown(e)
     End Sub
 
 End Class
