@@ -22,6 +22,10 @@ Public Class ctrlDrives
         RaiseEvent DriveChange(Me.cmbDrives.Text)
     End Sub
 
+    Private Sub ctrlDrives_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        RaiseEvent DriveChange(Me.cmbDrives.Text)
+    End Sub
+
     Private Sub cmbDrives_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDrives.SelectedIndexChanged
         RaiseEvent DriveChange(Me.cmbDrives.Text)
     End Sub
