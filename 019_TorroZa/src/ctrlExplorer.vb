@@ -45,6 +45,8 @@ Public Class ctrlExplorer
                 ' An upper bound of 0 means a single extension, so there is nothing to choose.
                 If m_strExtensions.GetUpperBound(0) = 0 Then
                     cmbFileExtension.Visible = False
+                Else
+                    cmbFileExtension.Visible = True
                 End If
             End If
         End Set
