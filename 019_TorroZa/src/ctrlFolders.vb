@@ -63,7 +63,7 @@ Public Class ctrlFolders
                 tvwFolders.Nodes.Add(newNode)
                 tvwFolders.SelectedNode = newNode
                 newNode.Expand()
-                RaiseEvent FolderChange(newNode.Tag.ToString)
+                If Not tvwFolders.IsHandleCreated Then RaiseEvent FolderChange(newNode.Tag.ToString)
             Else
                 SelectedNode.Nodes.Clear()
                 SelectedNode.Nodes.AddRange(Nodos)
