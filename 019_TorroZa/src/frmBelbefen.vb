@@ -103,11 +103,11 @@ Public Class frmBelbefen
             Dim table As New System.Data.DataTable
             ' HDR=Yes makes Jet treat the first sheet row as column names, not data. IMEX=1 makes
             ' it read columns of mixed type as text.
-            Dim Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";")
+            Using Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";")
             ' The workbook must contain a sheet named "Data"; Jet addresses a whole sheet as
             ' [Name$].
-            Dim Command As New System.Data.OleDb.OleDbCommand("SELECT * FROM [Data$]", Connection)
-            Dim Adapter As New System.Data.OleDb.OleDbDataAdapter
+            Using Command As New System.Data.OleDb.OleDbCommand("SELECT * FROM [Data$]", Connection)
+            Using Adapter As New System.Data.OleDb.OleDbDataAdapter
 
             ' Open the connection
             Connection.Open()
@@ -159,6 +159,9 @@ Public Class frmBelbefen
                     End If
                 Next
             Next
+            End Using
+            End Using
+            End Using
         End If
     End Sub
 
@@ -179,12 +182,12 @@ Public Class frmBelbefen
                 Me.lblExcelFilePath.ForeColor = Drawing.Color.Black
             End If
 
-            Dim myReader As New StreamReader(Me.lblExcelFilePath.Text)
+            Using myReader As New StreamReader(Me.lblExcelFilePath.Text)
             Dim arLine() As String
             Dim numberOfRows As Integer = 0
             Dim currentLine As String = myReader.ReadLine
 
-            ' The first line fixes the number of columns. An empty file adds no rows and leaves
+            ' The first line sets the initial number of columns. An empty file adds no rows and leaves
             ' the previous column count in place.
             If currentLine IsNot Nothing Then
                 'Définition du nombre de colonnes de la grille
@@ -200,6 +203,9 @@ Public Class frmBelbefen
             While currentLine IsNot Nothing
                 Call Me.gpExcel.AddRow()
                 arLine = currentLine.Split(",")
+                If arLine.Length > Me.gpExcel.ColsCount Then
+                    Me.gpExcel.ColsCount = arLine.Length
+                End If
 
                 For i As Integer = 0 To arLine.GetUpperBound(0)
                     Me.gpExcel.Cell(numberOfRows, i).Text = arLine(i)
@@ -210,6 +216,7 @@ Public Class frmBelbefen
             End While
 
             myReader.Close()
+            End Using
         End If
     End Sub
 
