@@ -161,6 +161,10 @@ Public Class frmChoices
         MyBase.Dispose()
     End Sub
 
+    Private Sub frmChoices_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        brushSelected.Dispose()
+    End Sub
+
 #End Region
 
 #End Region
