@@ -43,7 +43,7 @@ Public Class frmChoixTypePompe
             ' Each entry is the text after the last backslash, read backwards one character at a
             ' time: "C:\Etiq\P200" gives "P200".
             For I = 0 To m_BraroviaParams.EtiquFileFolders.GetUpperBound(0)
-                While m_BraroviaParams.EtiquFileFolders(I).Substring(m_BraroviaParams.EtiquFileFolders(I).Length - CptCar, 1) <> "\"
+                While CptCar <= m_BraroviaParams.EtiquFileFolders(I).Length AndAlso m_BraroviaParams.EtiquFileFolders(I).Substring(m_BraroviaParams.EtiquFileFolders(I).Length - CptCar, 1) <> "\"
                     strType = m_BraroviaParams.EtiquFileFolders(I).Substring(m_BraroviaParams.EtiquFileFolders(I).Length - CptCar, 1) & strType
                     CptCar = CptCar + 1
                 End While
