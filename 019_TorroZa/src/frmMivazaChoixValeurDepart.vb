@@ -15,8 +15,9 @@ Public Class frmMivazaChoixValeurDepart
 
     Public Property ValeurDepart() As Integer
         Get
-            ' Zero-based row of the selection, matching the NumeroSerie and PoidsMoment arrays; it
-            ' needs a selected row, which Load gives whenever the file had a data line.
+            ' Zero-based row of the selection, matching the NumeroSerie and PoidsMoment arrays; with
+            ' no selected row the value is -1.
+            If lvDonnees.SelectedIndices.Count = 0 Then Return -1
             Return lvDonnees.SelectedIndices(0)
         End Get
         Set(ByVal Value As Integer)
@@ -79,6 +80,7 @@ Public Class frmMivazaChoixValeurDepart
         Dim bEnPouce As Boolean = False
         Dim strCharInvalid As String = "*\/:?""<>|[];=,."
         Dim objStreamReader As New System.IO.StreamReader(strFichierPesee)
+        Try
         Dim strLigne As String = objStreamReader.ReadLine()
 
         If Not strLigne Is Nothing Then
@@ -128,7 +130,9 @@ Public Class frmMivazaChoixValeurDepart
             strLigne = objStreamReader.ReadLine()
         End While
 
-        objStreamReader.Close()
+        Finally
+            objStreamReader.Close()
+        End Try
 
     End Sub
 
@@ -137,6 +141,8 @@ Public Class frmMivazaChoixValeurDepart
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        ' With no row selected there is no starting value, so the dialog stays open.
+        If ValeurDepart = -1 Then Return
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
