@@ -88,12 +88,17 @@ Public Class frmPNR
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' Rewrites the whole file, skipping the header row and any half-filled row.
-        Dim oS As StreamWriter = New StreamWriter(System.Windows.Forms.Application.StartupPath & "\PNR.txt", False)
         Dim i As Int32
         For i = 1 To gdPNR.RowsCount - 1
+            If CheckValidLine(i) = True AndAlso (InStr(gdPNR.Cell(i, 0).Text, ",") > 0 OrElse InStr(gdPNR.Cell(i, 1).Text, ",") > 0) Then
+                MessageBox.Show("A cell contains a comma, which PNR.txt cannot hold. Remove it before saving.")
+                Return
+            End If
+        Next
+        Dim oS As StreamWriter = New StreamWriter(System.Windows.Forms.Application.StartupPath & "\PNR.txt", False)
+        For i = 1 To gdPNR.RowsCount - 1
             If CheckValidLine(i) = True Then
-                ' A comma inside a cell is written as-is; "a,b" beside "c" reloads as "a" and
-                ' "b".
+                ' Cells holding a comma were refused above, since a reload splits at each comma.
                 oS.WriteLine(gdPNR.Cell(i, 0).Text & "," & gdPNR.Cell(i, 1).Text)
             End If
         Next
