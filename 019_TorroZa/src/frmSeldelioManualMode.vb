@@ -91,8 +91,8 @@ Public Class frmSeldelioManualMode
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        txtField(0).Focus()
-        For i As Integer = 0 To txtField.GetUpperBound(0)
+        If txtField IsNot Nothing Then txtField(0).Focus()
+        For i As Integer = 0 To If(txtField Is Nothing, -1, txtField.GetUpperBound(0))
             If txtField(i).AccessibleName = "" Then
                 ' The row's TEXT is replaced by "FreeText", a line feed, the value and Chr(12), so
                 ' the placeholder is gone afterwards.
@@ -115,7 +115,7 @@ Public Class frmSeldelioManualMode
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        txtField(0).Focus()
+        If txtField IsNot Nothing Then txtField(0).Focus()
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
