@@ -80,6 +80,7 @@ Public Class frmSeldelioODBCMode
             CommonStructure.Seldelio_SP19074.CurrentPN = CommonStructure.Seldelio_SP19074.PNList(lstvSN.SelectedIndices(0))
             Dim f As New frmSeldelioODBCValuesPreview(m_tbBlock, lstvSN.SelectedIndices(0))
             dr = f.ShowDialog()
+            f.Dispose()
             If dr = Windows.Forms.DialogResult.OK Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
