@@ -9,7 +9,7 @@ Public Class frmSeldelioODBCValuesPreview
     Private m_tbBlock As DataTable
 
     Private lblField() As Label
-    Private txtField() As TextBox
+    Private txtField() As TextBox = New TextBox() {}
     Private iSNIndex As Integer = -1
 
     ''' <summary>
