@@ -113,7 +113,10 @@ Partial Public Class CCUControl
         SetProductionFlags(False, True, False)
         If m_ApplicationParameters.ProductionMode.strMarkingFilesPathList Is Nothing Then Exit Sub
 
+        Dim bMarked As Boolean
+        Dim bRestarted As Boolean = False
 test:
+        bMarked = False
         For i As Integer = 0 To m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.GetUpperBound(0)
 
             ' Flagged entries are skipped, but they still reach the end-of-list check below.
@@ -151,6 +154,7 @@ test:
                     ' Registry value names are 1-based, so index 0 is stored as "MarkingFile1".
                     m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i) &= "|"
                     RegEdit.keyproductionManualMarkingFiles.SetValue("MarkingFile" & i + 1, m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i))
+                    bMarked = True
                 Else
                     MsgBox(Globalizer.GetString("MarkingFileDoesNotExistAnymore"), MsgBoxStyle.Information, m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i))
 
@@ -165,13 +169,16 @@ test:
                 Else
                     ' With automatic reinit on, all flags are cleared and saved, and the pass
                     ' restarts from the first file. It keeps cycling until a validation box is
-                    ' refused or marking is stopped.
+                    ' refused, marking is stopped, or a restarted pass marks no file.
                     For j As Integer = 0 To m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.GetUpperBound(0)
                         ' Trim removes "|" from both ends of the path, which clears the done flag.
                         m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(j) = m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(j).Trim("|"c)
                         RegEdit.keyproductionManualMarkingFiles.SetValue("MarkingFile" & j + 1, m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(j))
                     Next j
-                    GoTo test
+                    If bMarked OrElse Not bRestarted Then
+                        bRestarted = True
+                        GoTo test
+                    End If
                 End If
 
             End If

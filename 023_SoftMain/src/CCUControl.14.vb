@@ -441,14 +441,18 @@ Partial Public Class CCUControl
     ''' <summary>
     ''' Marks each listed file once, in list order. A path ending in "|" has already been marked and
     ''' is skipped. With automatic reinit on, the list restarts from the top after the last file, so
-    ''' the loop ends only on a stop, a refused validation, or the operator turning reinit off.
+    ''' the loop ends only on a stop, a refused validation, the operator turning reinit off, or a
+    ''' restarted pass that marks no file.
     ''' </summary>
     Private Sub mnuProductionMarkingFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuProductionMarkingFiles.Click
         Dim i, j As Integer
 
         SetProductionFlags(False, True, False)
         If m_ApplicationParameters.ProductionMode.strMarkingFilesPathList IsNot Nothing Then
+            Dim bMarked As Boolean
+            Dim bRestarted As Boolean = False
             Do
+                bMarked = False
                 For i = 0 To m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.GetUpperBound(0)
                     If Not m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i).EndsWith("|") Then
                         If IO.File.Exists(m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i)) Then
@@ -476,6 +480,7 @@ Partial Public Class CCUControl
                             ' Registry value names are 1-based, so list index 0 is stored as
                             ' "MarkingFile1".
                             RegEdit.keyproductionManualMarkingFiles.SetValue("MarkingFile" & CStr(i + 1), m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(i))
+                            bMarked = True
                         Else
                             ' A missing file is reported and skipped, and the run continues with
                             ' the next one.
@@ -495,7 +500,10 @@ Partial Public Class CCUControl
                                 RegEdit.keyproductionManualMarkingFiles.SetValue("MarkingFile" & CStr(j + 1), m_ApplicationParameters.ProductionMode.strMarkingFilesPathList(j))
                             Next
                             ' Restarts the For from index 0 for another full pass.
-                            Continue Do
+                            If bMarked OrElse Not bRestarted Then
+                                bRestarted = True
+                                Continue Do
+                            End If
                         End If
                     End If
                 Next
