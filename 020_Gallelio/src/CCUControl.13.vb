@@ -46,7 +46,7 @@ Partial Public Class CCUControl
                 ' until it appears or the timeout passes.
                 Dim dStart As Double = DateAndTime.Timer
                 Do
-                    If DateAndTime.Timer - dStart > WaitingResultFileTimeout Then
+                    If (DateAndTime.Timer - dStart + 86400) Mod 86400 > WaitingResultFileTimeout Then
                         MsgBox("The data request against the database timed out." & ControlChars.CrLf & _
                                "Please ensure the ODBC module is currently connected to the database.", _
                                MsgBoxStyle.Critical, "ODBC tool results file")
@@ -83,6 +83,7 @@ Partial Public Class CCUControl
                             ' columns may appear in any order in the result file.
                             Dim iSNIndex As Integer = Array.IndexOf(Headers, "S/N")
                             Dim iPNIndex As Integer = Array.IndexOf(Headers, "P/N")
+                            If iSNIndex < 0 OrElse iPNIndex < 0 Then Exit Sub
                             Dim fields() As String = Nothing
                             ' Index 0 is the header, so data rows start at 1. The terminating
                             ' Nothing slot is skipped by the check below.
@@ -94,6 +95,7 @@ Partial Public Class CCUControl
                                     AddToSNInfos = parts(i)
                                 End If
                             Next i
+                            If fields Is Nothing Then Exit Sub
                             ' open the corresponding file
                             If File.Exists(m_ApplicationParameters.OpeningFolder & "\" & fields(iPNIndex) & ".renrenia") Then
                                 OpenSpecificStartFile(m_ApplicationParameters.OpeningFolder & "\" & fields(iPNIndex) & ".renrenia")
@@ -196,6 +198,7 @@ Partial Public Class CCUControl
             Dim index As Integer = -1
             ' The first folder whose path ends with the chosen pump type is used. If none matches,
             ' the cycle ends.
+            If m_ApplicationParameters.Brarovia.EtiquFileFolders Is Nothing Then Exit Sub
             For i As Integer = 0 To m_ApplicationParameters.Brarovia.EtiquFileFolders.GetUpperBound(0)
                 If m_ApplicationParameters.Brarovia.EtiquFileFolders(i).EndsWith(newTypePompe.TypePompe) Then
                     index = i
@@ -215,7 +218,7 @@ Partial Public Class CCUControl
                     Do
                         strLine = srEtiqu.ReadLine
                         If strLine <> Nothing Then m_ApplicationParameters.Brarovia.EtiquFileLines.Items.Add(strLine)
-                    Loop Until strLine = Nothing
+                    Loop Until strLine Is Nothing
                     srEtiqu.Close()
 
                     If m_ApplicationParameters.Brarovia.EtiquFileLines.Items.Count > 0 Then
@@ -434,6 +437,11 @@ Partial Public Class CCUControl
                     srFile.Close()
                     Dim sNumSerie As String = smNumSerie(0)
                     'Find the SYMERIO root path
+                    If m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.IndexOf("\Exe\") < 0 Then
+                        MsgBox(m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath, MsgBoxStyle.Exclamation, "Este caminho não existe")
+                        mnuStopCycleRalnoTiaBrazil.PerformClick()
+                        Exit Do
+                    End If
                     Dim RootPath = m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.Substring(0, m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.IndexOf("\Exe\"))
                     If File.Exists(RootPath + "\ShapeScript\SymerioLs.bat") Then
                         'Refuse serial numbers that the command line would interpret

@@ -313,7 +313,7 @@ Partial Public Class CCUControl : Inherits UserControl
         Const kTimeout As Double = 20
         Dim startTime As Double = DateAndTime.Timer
         Do
-            If DateAndTime.Timer - startTime > kTimeout Then
+            If (DateAndTime.Timer - startTime + 86400) Mod 86400 > kTimeout Then
                 MsgBox("The data request against the database timed out." & vbCrLf & "Please ensure the ODBC module is currently connected to the database." _
                        , MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "ODBC tool results file")
                 Exit Sub
@@ -349,6 +349,8 @@ Partial Public Class CCUControl : Inherits UserControl
                 Seldelio_YT439537.Headers = myarrays(0).Split(",")
 
                 Dim SNIndex As Integer = Array.IndexOf(Seldelio_YT439537.Headers, "S/N")
+                Dim PNIndex As Integer = Array.IndexOf(Seldelio_YT439537.Headers, "P/N")
+                If SNIndex < 0 OrElse PNIndex < 0 Then Exit Sub
 
                 Dim currentArray() As String = Nothing
 
@@ -359,11 +361,11 @@ Partial Public Class CCUControl : Inherits UserControl
                         Seldelio_YT439537.AddToSNInfos = myarrays(i)
                     End If
                 Next i
+                If currentArray Is Nothing Then Exit Sub
 
                 ' The part number is taken from the last data row read. The template in
                 ' OpeningFolder is named after it, for example "P1234" opens
                 ' OpeningFolder\P1234.renrenia.
-                Dim PNIndex As Integer = Array.IndexOf(Seldelio_YT439537.Headers, "P/N")
                 If System.IO.File.Exists(Me.m_ApplicationParameters.OpeningFolder & "\" & currentArray(PNIndex) & ".renrenia") Then
                     OpenSpecificStartFile(Me.m_ApplicationParameters.OpeningFolder & "\" & currentArray(PNIndex) & ".renrenia")
                 Else
@@ -444,6 +446,7 @@ tryAgain:
                 'continue
 
                 Dim iIndexPompe As Integer = -1
+                If m_ApplicationParameters.Brarovia.EtiquFileFolders Is Nothing Then Exit Sub
                 For iCompt As Integer = 0 To m_ApplicationParameters.Brarovia.EtiquFileFolders.GetUpperBound(0)
                     ' The first folder whose path ends with the chosen pump type is used.
                     If m_ApplicationParameters.Brarovia.EtiquFileFolders(iCompt).EndsWith(frm.TypePompe) Then
@@ -461,14 +464,13 @@ TryAgain2:
                         m_ApplicationParameters.Brarovia.EtiquFileLines = New System.Windows.Forms.ListBox
                         Dim sr As New StreamReader(m_ApplicationParameters.Brarovia.EtiquFileFolders(iIndexPompe) & "\etiqu.txt")
                         Dim myline As String = Nothing
-                        ' Reading stops at the first empty line as well as at end of file, since
-                        ' the Nothing comparison treats an empty string as Nothing.
+                        ' Reading stops at end of file; empty lines are skipped.
                         Do
                             myline = sr.ReadLine
                             If myline <> Nothing Then
                                 m_ApplicationParameters.Brarovia.EtiquFileLines.Items.Add(myline)
                             End If
-                        Loop While (myline <> Nothing)
+                        Loop While (myline IsNot Nothing)
                         sr.Close()
 
                         If m_ApplicationParameters.Brarovia.EtiquFileLines.Items.Count > 0 Then

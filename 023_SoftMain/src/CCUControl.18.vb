@@ -170,8 +170,12 @@ Partial Public Class CCUControl
                     End If
                     Dim labelPath As String
                     ' Keeps the part of the path before "\Exe\", for example "C:\LS\Exe\ls.exe"
-                    ' gives "C:\LS". A path without "\Exe\" makes IndexOf return -1, and Substring
-                    ' throws.
+                    ' gives "C:\LS". A path without "\Exe\" stops the cycle.
+                    If m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.IndexOf("\Exe\") < 0 Then
+                        MsgBox(m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath, MsgBoxStyle.Exclamation, "Este caminho não existe")
+                        mnuStopCycleRalnoTiaBrazil.PerformClick()
+                        Exit Do
+                    End If
                     labelPath = m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.Substring(0, m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.IndexOf("\Exe\"))
                     If IO.File.Exists(labelPath & "\ShapeScript\SymerioLs.bat") Then
                         ' With Wait set to False, Shell returns the process id at once. The loop
