@@ -253,7 +253,7 @@ L1:
                         SetPriderioCurrentJobName(IIf(bFileStillAvailable = True, m_ApplicationParameters.JALDANIA48805.strCurrentJobName, Path.GetFileNameWithoutExtension(filesToBeMarked(0))))
                         If bFileStillAvailable = False Then SetPriderioCurrentPosition(1)
 
-                        Dim re As IO.StreamReader = New IO.StreamReader(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName)
+                        Dim re As IO.StreamReader = New IO.StreamReader(GetPriderioJobFilePath())
                         ' The first line of a job file is the tag type. Every further line is one
                         ' marking.
                         Dim strLine As String = re.ReadLine()
@@ -281,9 +281,10 @@ L1:
 
                     Do
 MarkNext:
+                        If m_ApplicationParameters.JALDANIA48805.bInProgress = False Then Exit Do
                         ' iCurrentPosition is 1-based and strData is 0-based, so position 3 reads
                         ' strData(2). A position past the last line means the job is finished.
-                        If (m_ApplicationParameters.JALDANIA48805.iCurrentPosition - 1) <= m_ApplicationParameters.JALDANIA48805.strData.GetUpperBound(0) Then
+                        If m_ApplicationParameters.JALDANIA48805.strData IsNot Nothing AndAlso (m_ApplicationParameters.JALDANIA48805.iCurrentPosition - 1) <= m_ApplicationParameters.JALDANIA48805.strData.GetUpperBound(0) Then
                             ' Check format of data
                             If m_ApplicationParameters.JALDANIA48805.strData(m_ApplicationParameters.JALDANIA48805.iCurrentPosition - 1).Length <> 21 Then
                                 MsgBox("Job's data line #" & m_ApplicationParameters.JALDANIA48805.iCurrentPosition & " format is not correct", MsgBoxStyle.Information, m_ApplicationParameters.JALDANIA48805.strCurrentJobName)
@@ -301,7 +302,7 @@ MarkNext:
                             CurrentJobFile.WriteLine("BH()")
                             ' Markings setup
                             CurrentJobFile.WriteLine("SP(" & m_ApplicationParameters.JALDANIA48805.iTextsMarkingSpeed & "," & m_ApplicationParameters.JALDANIA48805.iTextsMovementSpeed & "," & m_ApplicationParameters.JALDANIA48805.iTextsQuality & ")")
-                            CurrentJobFile.WriteLine("OH(A,Y,2,1")
+                            CurrentJobFile.WriteLine("OH(A,Y,2,1)")
                             CurrentJobFile.WriteLine("EH()")
                             CurrentJobFile.WriteLine("BM()")
 
@@ -436,7 +437,7 @@ MarkNext:
 
                             ' The finished job file is removed here directly, because the
                             ' Initialize handler acts only when no cycle is in progress.
-                            IO.File.Delete(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName)
+                            IO.File.Delete(GetPriderioJobFilePath())
 
                             SetPriderioCurrentPosition(1)
 
@@ -461,10 +462,10 @@ MarkNext:
                                 SetPriderioCurrentPosition(m_ApplicationParameters.JALDANIA48805.iCurrentPosition + 1)
                             Case "MarkingStopAcquited"
                                 Exit Do
-                            ' Any other status leaves the sub at once, without the
+                            ' Any other status leaves the loop and goes to the
                             ' StopPriderioCycle step below.
                             Case Else
-                                Exit Sub
+                                Exit Do
                         End Select
                     Loop
 
@@ -508,6 +509,13 @@ MarkNext:
         m_ApplicationParameters.JALDANIA48805.iCurrentPosition = Position
         RegEdit.keyJALDANIA48805.SetValue("CurrentPosition", Position)
     End Sub
+
+    Private Function GetPriderioJobFilePath() As String
+        For Each filePath As String In System.IO.Directory.GetFiles(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath)
+            If Path.GetFileNameWithoutExtension(filePath) = Path.GetFileNameWithoutExtension(m_ApplicationParameters.JALDANIA48805.strCurrentJobName) Then Return filePath
+        Next
+        Return m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName
+    End Function
 
 #End Region
 

@@ -46,7 +46,7 @@ Partial Public Class CCUControl
                 End If
                 ' The first line of the job file is the tag type. Every later line becomes one
                 ' comma-split row in strData.
-                Dim rstrJobFile As New StreamReader(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName)
+                Dim rstrJobFile As New StreamReader(GetPriderioJobFilePath())
                 Dim strLine As String = rstrJobFile.ReadLine()
                 If Not strLine Is Nothing Then
                     m_ApplicationParameters.JALDANIA48805.strTagType = strLine
@@ -65,7 +65,8 @@ Partial Public Class CCUControl
             End If
             ' iCurrentPosition is 1-based and strData is 0-based. For example, 3 rows are marked
             ' at positions 1 to 3, and position 4 ends the job.
-            While m_ApplicationParameters.JALDANIA48805.iCurrentPosition - 1 <= m_ApplicationParameters.JALDANIA48805.strData.GetUpperBound(0)
+            While m_ApplicationParameters.JALDANIA48805.strData IsNot Nothing AndAlso m_ApplicationParameters.JALDANIA48805.iCurrentPosition - 1 <= m_ApplicationParameters.JALDANIA48805.strData.GetUpperBound(0)
+                If m_ApplicationParameters.JALDANIA48805.bInProgress = False Then Exit Sub
 
                 ' Each data row must split into exactly 21 fields: seven blocks of X, Y and text
                 ' (7 × 3 = 21). A comma inside a text therefore adds a field and rejects the row.
@@ -83,7 +84,7 @@ Partial Public Class CCUControl
                     rstrWriteRENRENIAFile.WriteLine("RENRENIA()")
                     rstrWriteRENRENIAFile.WriteLine("BH()")
                     rstrWriteRENRENIAFile.WriteLine("SP(" & m_ApplicationParameters.JALDANIA48805.iTextsMarkingSpeed & "," & m_ApplicationParameters.JALDANIA48805.iTextsMovementSpeed & "," & m_ApplicationParameters.JALDANIA48805.iTextsQuality & ")")
-                    rstrWriteRENRENIAFile.WriteLine("OH(A,Y,2,1")
+                    rstrWriteRENRENIAFile.WriteLine("OH(A,Y,2,1)")
                     rstrWriteRENRENIAFile.WriteLine("EH()")
                     rstrWriteRENRENIAFile.WriteLine("BM()") 'Do NoLube marquage
                     ' Every text block is written with tag number "0".
@@ -187,17 +188,14 @@ Partial Public Class CCUControl
                 OpenSpecificStartFile(m_ApplicationParameters.JALDANIA48805.strRENRENIALocalPath)
                 mnuMarkOnce.PerformClick()
                 CloseFile()
-                ' Only "MarkingComplete" advances to the next row. A stop acknowledgement ends the
-                ' cycle. Any other status leaves the sub with the position unchanged and
-                ' bInProgress still set, so the same row is marked again when the cycle is run
-                ' again.
+                ' Only "MarkingComplete" advances to the next row. Any other status ends the
+                ' cycle with the position unchanged, so the same row is marked again when the
+                ' cycle is run again.
                 Select Case m_UC.m_CUStatus.strCodeMessage
                     Case "MarkingComplete"
                         SetPriderioCurrentPosition(m_ApplicationParameters.JALDANIA48805.iCurrentPosition + 1)
-                    Case "MarkingStopAcquited"
-                        StopPriderioCycle()
-                        Exit Sub
                     Case Else
+                        StopPriderioCycle()
                         Exit Sub
                 End Select
             End While
@@ -206,7 +204,7 @@ Partial Public Class CCUControl
             ' up again. Resetting to 1 prepares the next job, which the name check above then
             ' treats as new.
             mnuPriderioInitialize.PerformClick()
-            File.Delete(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName)
+            File.Delete(GetPriderioJobFilePath())
             SetPriderioCurrentPosition(1)
         Loop
     End Sub
@@ -234,6 +232,13 @@ Partial Public Class CCUControl
         m_ApplicationParameters.JALDANIA48805.iCurrentPosition = Position
         keyJALDANIA48805.SetValue("CurrentPosition", Position)
     End Sub
+
+    Private Function GetPriderioJobFilePath() As String
+        For Each filePath As String In Directory.GetFiles(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath)
+            If Path.GetFileNameWithoutExtension(filePath) = Path.GetFileNameWithoutExtension(m_ApplicationParameters.JALDANIA48805.strCurrentJobName) Then Return filePath
+        Next
+        Return m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath & "\" & m_ApplicationParameters.JALDANIA48805.strCurrentJobName
+    End Function
 
 
     Private Sub mnuMivazaDemarrerCycle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMivazaDemarrerCycle.Click
