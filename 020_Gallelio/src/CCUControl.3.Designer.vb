@@ -1975,7 +1975,8 @@ Partial Class CCUControl
         Me.mnuPreferences.Image = My.Resources.MainToolbar.settings2
         Me.mnuPreferences.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.mnuPreferences.Name = "mnuPreferences"
-        Me.mnuPreferences.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.mnuPreferences.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
+            Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.mnuPreferences.Size = New System.Drawing.Size(297, 54)
         Me.mnuPreferences.Text = "Préférences"
         '

@@ -2279,7 +2279,8 @@ Partial Class CCUControl
         'mnuPreferences
         '
         Me.mnuPreferences.Name = "mnuPreferences"
-        Me.mnuPreferences.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.mnuPreferences.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
+            Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.mnuPreferences.Size = New System.Drawing.Size(265, 22)
         Me.mnuPreferences.Text = "Préférences"
         '
