@@ -442,7 +442,7 @@ Partial Public Class CCUControl
                 End Select
             Case CUGeneration.UC4G
                 Select Case e.KeyCode
-                    Case Keys.Alt
+                    Case Keys.Menu
                         MainShortcuts()
                 End Select
         End Select

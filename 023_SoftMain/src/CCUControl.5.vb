@@ -501,7 +501,7 @@ Partial Public Class CCUControl
 
             Case CUGeneration.vVirtual
                 Select Case e.KeyCode
-                    Case Keys.Alt
+                    Case Keys.Menu
                         'prevent from launching several times the shortcuts when the key is depressed
                         Call MainShortcuts()
                 End Select
