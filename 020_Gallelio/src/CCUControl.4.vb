@@ -176,7 +176,7 @@ Partial Public Class CCUControl
 
             mnuConnections.Enabled = m_ApplicationParameters.AdminMode
 
-            mnuConnectionTest.Enabled = True
+            mnuConnectionTest.Enabled = m_ApplicationParameters.AdminMode AndAlso Not (m_bCCUMarking) AndAlso Not m_UC.m_Machine.AutonomousModeActive
 
         End If
 
@@ -257,7 +257,7 @@ Partial Public Class CCUControl
         ' Must run before the toolbar section, which reads the production menu items' Enabled
         ' state.
         If mnuProduction.Visible Then RefreshProductionMenu()
-        tssProduction.Visible = mnuProduction.Visible
+        tssProduction.Visible = mnuProduction.Visible AndAlso (m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173" OrElse (m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" AndAlso m_ApplicationParameters.AdminMode))
 
         ' The OBTANIX branch leaves btnProductionBatchIntegrated and btnProduction visibility
         ' untouched.

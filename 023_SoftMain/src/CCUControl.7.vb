@@ -190,7 +190,7 @@ Partial Public Class CCUControl
             mnuConfigurationLogFileTypes.Enabled = m_ApplicationParameters.AdminMode
 
             mnuConnections.Enabled = m_ApplicationParameters.AdminMode
-            mnuConnectionTest.Enabled = True
+            mnuConnectionTest.Enabled = m_ApplicationParameters.AdminMode AndAlso Not (m_bCCUMarking) AndAlso Not m_UC.m_Machine.AutonomousModeActive
         End If
 
         'Belbefen Application variation
@@ -275,7 +275,7 @@ Partial Public Class CCUControl
 
         'ToolBar
         '-------
-        tssProduction.Visible = mnuProduction.Visible
+        tssProduction.Visible = mnuProduction.Visible AndAlso ((m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173") OrElse ((m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173") AndAlso (m_ApplicationParameters.AdminMode)))
 
         ' In the Obtanix branch, btnProductionBatchIntegrated and btnProduction are not assigned,
         ' so they keep their previous visibility.
