@@ -137,7 +137,7 @@ Partial Public Class CCUControl
 						btnStartMarking.Enabled = Not m_ApplicationParameters.ShowMarkingProgressWindow
 					Case "StatusMarking", "ResumeMarkingSignal"
 						btnStartMarking.Enabled = False
-					' Database, Log and Preferences are enabled here whatever AdminMode says.
+					' Database, Log and Preferences follow AdminMode here.
 					Case "AutonomousMode"
 						btnMarkOnce.Enabled = False
 						btnMarkNTimes.Enabled = False
@@ -149,9 +149,9 @@ Partial Public Class CCUControl
 						btnStopMarking.Enabled = False
 						btnStartMarking.Enabled = False
 						btnLogin.Enabled = True
-						btnDatabase.Enabled = True
-						btnLog.Enabled = True
-						btnPreferences.Enabled = True
+						btnDatabase.Enabled = m_ApplicationParameters.AdminMode
+						btnLog.Enabled = m_ApplicationParameters.AdminMode
+						btnPreferences.Enabled = m_ApplicationParameters.AdminMode
 						btnXYOrigins.Enabled = False
 						btnDMCOrigin.Enabled = False
 						btnZAxisOrigin.Enabled = False
@@ -212,8 +212,10 @@ Partial Public Class CCUControl
 			iTextWidth = 0
 			' Width is measured on the two-space key name plus "=", not on the localized label
 			' appended below. Wrapping therefore follows the untranslated key.
-			iTextWidth += Convert.ToInt32(Me.rchTxtShortcuts.CreateGraphics.MeasureString("  " + strHelp(iCount) + "=", fntTitle).Width) * fMapWidth
-			iTextWidth += Convert.ToInt32(Me.rchTxtShortcuts.CreateGraphics.MeasureString(Resources.GetString(strHelp(iCount)), fntInfo).Width) * fMapWidth
+			Using grfx As Graphics = Me.rchTxtShortcuts.CreateGraphics
+				iTextWidth += Convert.ToInt32(grfx.MeasureString("  " + strHelp(iCount) + "=", fntTitle).Width) * fMapWidth
+				iTextWidth += Convert.ToInt32(grfx.MeasureString(Resources.GetString(strHelp(iCount)), fntInfo).Width) * fMapWidth
+			End Using
 			iWidth += iTextWidth
 			' When the running width passes the control width, a line break goes in first and the
 			' count restarts at this item. An item wider than the control still sits alone on one
@@ -316,7 +318,9 @@ Partial Public Class CCUControl
 		' Strip height is one "A" line in the title font, times the line count, times 1.2.
 		' Example: 19 px * 2 lines * 1.2 = 45.6, stored as 46. With no text, Lines is empty and
 		' the height is 0.
-		iRchTxtShortCutsHeightInPixel = CInt(Convert.ToInt32(rchTxtShortcuts.CreateGraphics.MeasureString("A", fntTitle).Height) * (rchTxtShortcuts.Lines.GetUpperBound(0) + 1) * 1.2)
+		Using grfx As Graphics = Me.rchTxtShortcuts.CreateGraphics
+			iRchTxtShortCutsHeightInPixel = CInt(Convert.ToInt32(grfx.MeasureString("A", fntTitle).Height) * (rchTxtShortcuts.Lines.GetUpperBound(0) + 1) * 1.2)
+		End Using
 		' The stored height only grows. Max keeps the strip from shrinking when a shorter list
 		' replaces a longer one.
 		Me.iRchTxtShortCutsHeight = Max(Me.iRchTxtShortCutsHeight, iRchTxtShortCutsHeightInPixel)
@@ -325,6 +329,9 @@ Partial Public Class CCUControl
 		' rchTxtShortcuts.Visible was set False just above, so this always takes the second
 		' branch: control height minus toolbar, status bar and 24.
 		Me.DataTabControl.Height = IIf(rchTxtShortcuts.Visible, Me.Height - Me.rchTxtShortcuts.Height - Me.ssMainStatusBar.Height - Me.tsMainToolbar.Height - Me.msMainMenu.Height, Me.Height - Me.tsMainToolbar.Height - Me.ssMainStatusBar.Height - 24)
+		fntInfo.Dispose()
+		fntTitle.Dispose()
+		fntNormal.Dispose()
 	End Sub
 
 	Private Sub MainShortcuts()

@@ -188,8 +188,8 @@ Partial Public Class CCUControl
           Case "StatusMarking", "ResumeMarkingSignal"
             btnStartMarking.Enabled = False
 
-          ' Database, log and preferences are enabled regardless of AdminMode, unlike the
-          ' autonomous branch under ready-to-mark.
+          ' Database, log and preferences follow AdminMode, as in the autonomous branch under
+          ' ready-to-mark.
           Case "AutonomousMode"
             btnMarkOnce.Enabled = False
             btnMarkNTimes.Enabled = False
@@ -200,9 +200,9 @@ Partial Public Class CCUControl
             btnStopMarking.Enabled = False
             btnStartMarking.Enabled = False
             btnLogin.Enabled = True
-            btnDatabase.Enabled = True
-            btnLog.Enabled = True
-            btnPreferences.Enabled = True
+            btnDatabase.Enabled = m_ApplicationParameters.AdminMode
+            btnLog.Enabled = m_ApplicationParameters.AdminMode
+            btnPreferences.Enabled = m_ApplicationParameters.AdminMode
             btnXYOrigins.Enabled = False
             btnDMCOrigin.Enabled = False
             btnZAxisOrigin.Enabled = False
@@ -222,18 +222,17 @@ Partial Public Class CCUControl
   ''' cleared, and its height never drops below the previous maximum.
   ''' </summary>
   Private Sub DisplayShortcuts(ByVal strHelp As String())
-    ' This 1-point font is only used to obtain the Arial family for the two display fonts.
-    Dim tmpFontText As New Font("Arial", 1.0F)
-    Dim tmpBoldFont As Font
-    Dim tmpFontHelp As Font
+    ' This 1-point font is only used to obtain the Arial family for the two display fonts. The
+    ' fonts are made once and kept, since the box goes on drawing with them.
+    Static tmpFontText As New Font("Arial", 1.0F)
+    Static tmpBoldFont As New Font(tmpFontText.FontFamily, 12, FontStyle.Bold)
+    Static tmpFontHelp As New Font(tmpFontText.FontFamily, 10, FontStyle.Bold)
     Dim i, iHeight, iWidth As Integer
     Dim iTotalWidth As Integer = 0
     ' Scale relative to a 1050-pixel-high screen. For example, 1050 gives 1.0 and 768 gives
     ' about 0.731, so a 100-pixel measurement becomes 73.
     Dim factor As Single = m_ApplicationParameters.ScreenResolution.Height / 1050
 
-    tmpBoldFont = New Font(tmpFontText.FontFamily, 12, FontStyle.Bold)
-    tmpFontHelp = New Font(tmpFontText.FontFamily, 10, FontStyle.Bold)
     iTotalWidth = 0
     ' Clear the RichTextBox.
     rchTxtShortcuts.Text = ""
@@ -243,8 +242,10 @@ Partial Public Class CCUControl
       iWidth = 0
       ' Width is estimated from the key string, not from the localized label appended below.
       ' Wrapping can therefore be off for longer translations.
-      iWidth = iWidth + Convert.ToInt32(rchTxtShortcuts.CreateGraphics().MeasureString("  " & strHelp(i) & "=", tmpBoldFont).Width) * factor
-      iWidth = iWidth + Convert.ToInt32(rchTxtShortcuts.CreateGraphics().MeasureString(Resources.GetString(strHelp(i)), tmpFontHelp).Width) * factor
+      Using grfx As Graphics = rchTxtShortcuts.CreateGraphics()
+        iWidth = iWidth + Convert.ToInt32(grfx.MeasureString("  " & strHelp(i) & "=", tmpBoldFont).Width) * factor
+        iWidth = iWidth + Convert.ToInt32(grfx.MeasureString(Resources.GetString(strHelp(i)), tmpFontHelp).Width) * factor
+      End Using
 
       iTotalWidth = iTotalWidth + iWidth
 
@@ -416,7 +417,9 @@ Partial Public Class CCUControl
 
     ' Height is one line of the bold font times the line count times 1.2 for spacing. For
     ' example, 19 pixels × 3 lines × 1.2 = 68.4, stored as 68.
-    iHeight = Convert.ToInt32(rchTxtShortcuts.CreateGraphics().MeasureString("A", tmpBoldFont).Height) * (rchTxtShortcuts.Lines.GetUpperBound(0) + 1) * 1.2
+    Using grfx As Graphics = rchTxtShortcuts.CreateGraphics()
+      iHeight = Convert.ToInt32(grfx.MeasureString("A", tmpBoldFont).Height) * (rchTxtShortcuts.Lines.GetUpperBound(0) + 1) * 1.2
+    End Using
     ' The stored height only grows. A shorter list keeps the tallest height seen so far.
     iRchTxtShortCutsHeight = Math.Max(iRchTxtShortCutsHeight, iHeight)
 
