@@ -444,7 +444,7 @@ Partial Public Class CCUControl
         ' without saving.
         If m_ApplicationParameters.AdminMode Then
             If bModified AndAlso Not NoSaveAsking Then
-                Select Case MsgBox(Globalizer.GetString("SaveModifications"), MsgBoxStyle.YesNo, Globalizer.GetString("F11") & " - " & DataTabControl.SelectedTab.Text.Trim("*"c) & ".renrenia")
+                Select Case MsgBox(Globalizer.GetString("SaveModifications"), MsgBoxStyle.YesNoCancel, Globalizer.GetString("F11") & " - " & DataTabControl.SelectedTab.Text.Trim("*"c) & ".renrenia")
                     Case MsgBoxResult.Yes
                         ' A failed save leaves bSaveDone False, and the file stays open.
                         bSaveDone = SaveFile(False)
@@ -643,7 +643,10 @@ Partial Public Class CCUControl
     End Sub
 
     Private Sub UC5GFusion()
-        Dim iNbRows As Integer = Convert.ToInt32(InputBox(Globalizer.GetString("NumberOfRowsToTransfer")))
+        Dim iNbRows As Integer
+        If Not Integer.TryParse(InputBox(Globalizer.GetString("NumberOfRowsToTransfer")), iNbRows) Then
+            Exit Sub
+        End If
 
         If MsgBox(Globalizer.GetString("AllFilesWillBeCleared"), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             ' Existing ".renrenia" programs are deleted only when the machine reports a program list.

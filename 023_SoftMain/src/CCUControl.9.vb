@@ -341,7 +341,7 @@ Partial Public Class CCUControl
             ' Leading and trailing '*' markers are trimmed from the tab text to rebuild the file
             ' name for the title. Answering No keeps bSave True, so the file is closed without
             ' saving.
-            res = MsgBox(Globalizer.GetString("SaveModifications"), MsgBoxStyle.YesNo, Globalizer.GetString("F11") & " - " & DataTabControl.SelectedTab.Text.Trim("*"c) & ".renrenia")
+            res = MsgBox(Globalizer.GetString("SaveModifications"), MsgBoxStyle.YesNoCancel, Globalizer.GetString("F11") & " - " & DataTabControl.SelectedTab.Text.Trim("*"c) & ".renrenia")
             If res = MsgBoxResult.Cancel Then
                 Return False
             ElseIf res = MsgBoxResult.Yes Then
@@ -518,7 +518,7 @@ Partial Public Class CCUControl
         Dim iFusionSize As Integer
         Dim iCpt As Integer
         sTemp = InputBox(Globalizer.GetString("NumberOfRowsToTransfer"))
-        iFusionSize = Convert.ToInt32(sTemp)
+        If Not Integer.TryParse(sTemp, iFusionSize) Then Exit Sub
 
         ' Programs on the controller are deleted only after OK; Cancel exits before any transfer.
         If MsgBox(Globalizer.GetString("AllFilesWillBeCleared"), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
