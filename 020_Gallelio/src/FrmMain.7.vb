@@ -83,6 +83,7 @@ Partial Public Class frmMain
                         .StopBits = CInt(MyKey.GetValue("StopBits", 1))
                         .Active = CBool(MyKey.GetValue("Active", False))
                     End With
+                    MyKey.Close()
                 Next
             End If
         Else
@@ -122,6 +123,7 @@ Partial Public Class frmMain
                     If m_ApplicationParameters.EthernetConnections(I).Port.Trim = "" Then m_ApplicationParameters.EthernetConnections(I).Port = "55555"
                     .Active = CBool(MyKey.GetValue("Active", False))
                 End With
+                MyKey.Close()
             Next
         End If
     End Sub

@@ -75,6 +75,7 @@ Partial Public Class frmMain
                         m_ApplicationParameters.RS232Connections(i).StopBits = CInt(connKey.GetValue("StopBits", 1))
                         m_ApplicationParameters.RS232Connections(i).Active = CBool(connKey.GetValue("Active", False))
                     End With
+                    connKey.Close()
                 Next
             End If
         Else
@@ -120,6 +121,7 @@ Partial Public Class frmMain
                     m_ApplicationParameters.EthernetConnections(i).Port = CStr(connKey.GetValue("Port", ""))
                     m_ApplicationParameters.EthernetConnections(i).Active = CBool(connKey.GetValue("Active", False))
                 End With
+                connKey.Close()
             Next
         End If
         ' --------------------------------------------------------------------------------------------------
