@@ -113,6 +113,7 @@ Partial Public Class frmMain
                     RefreshRecentFiles()
                 End If
         End Select
+        _fPreferences.Dispose()
 
         ' This runs for every dialog result, even Cancel, so each panel re-reads the shared
         ' parameters and re-evaluates its menu access.
@@ -129,7 +130,12 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub Login()
 
-        If (Me.CCUControl(m_iCurrentCCU).DataTabControl.TabCount > 1) Then
+        Dim bFilesOpen As Boolean = False
+        For iIndex As Integer = 0 To CCUControl.GetUpperBound(0)
+            If (Me.CCUControl(iIndex).DataTabControl.TabCount > 1) Then bFilesOpen = True
+        Next
+
+        If bFilesOpen Then
             If (MsgBox(Globalizer.GetString("AllOpenedMarkingFilesWillBeClosed"), MsgBoxStyle.OkCancel, Me.CCUControl(m_iCurrentCCU).mnuPreferences.Text) = MsgBoxResult.Cancel) Then
                 Exit Sub
             End If

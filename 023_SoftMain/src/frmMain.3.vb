@@ -168,6 +168,7 @@ Partial Public Class frmMain
 
 
         End Select
+        fPreferences.Dispose()
 
         ' This runs for every dialog result, including Cancel, so every machine gets the current
         ' parameters and rebuilds its menu access.
@@ -187,7 +188,7 @@ Partial Public Class frmMain
 
         'Refuser le Login pndt l'utilisation de l'outil si un fichier marquage est ouvert
         If Not CCUControl Is Nothing Then
-            If CCUControl(m_iCurrentCCU).DataTabControl.TabCount > 1 Then
+            If Array.Exists(CCUControl, Function(ccu) ccu.DataTabControl.TabCount > 1) Then
 
                 bResponse = MsgBox(Globalizer.GetString("AllOpenedMarkingFilesWillBeClosed"), MsgBoxStyle.OkCancel, _
                  CCUControl(m_iCurrentCCU).mnuPreferences.Text) = MsgBoxResult.Cancel
@@ -228,6 +229,7 @@ Partial Public Class frmMain
             'relecture du mot de passe
             ReadPass()
         End If
+        fAdminPassword.Dispose()
 
     End Sub
 
@@ -240,6 +242,7 @@ Partial Public Class frmMain
         'récupérer le nouveau fichier Opetrators
         m_ApplicationParameters.Operators = fUsersManagement.Operators
         m_ApplicationParameters.AccessParameters.PasswordForOperators = fUsersManagement.PasswordForOperators
+        fUsersManagement.Dispose()
 
     End Sub
     'autoriser l'acces restreint pour les opérateurs
@@ -250,6 +253,7 @@ Partial Public Class frmMain
         If fOperatorModeSetting.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             m_ApplicationParameters.OperatorAccess = fOperatorModeSetting.OperatorAccess
         End If
+        fOperatorModeSetting.Dispose()
     End Sub
 
 End Class
