@@ -201,7 +201,7 @@ Partial Public Class frmMain
         ReadMarkingDataInputConfiguration()
         ReadUIDCustom()
 
-        Dim lCurrentLCID As Integer
+        Dim lCurrentLCID As Integer = 2057 ' UK by default
         ' Language 0 means no language is stored yet, so the user is asked once and the choice is
         ' saved.
         If m_ApplicationParameters.Language = 0 Then
