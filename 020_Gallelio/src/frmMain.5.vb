@@ -124,6 +124,7 @@ Partial Public Class frmMain
                     ' empty password.
                     subkey = CommonStructure.RegEdit.keyOperators.OpenSubKey(keyNames(neach))
                     m_ApplicationParameters.Operators(neach).Password = CStr(subkey.GetValue("Password", ""))
+                    subkey.Close()
 
                 Next neach
 
@@ -199,7 +200,7 @@ Partial Public Class frmMain
         ' -------------------------
         ' COMMENT
         m_ApplicationParameters.OperatorAccess.Comment = CType(CommonStructure.RegEdit.keyOperatorAccess.GetValue("Comment", False), Boolean)
-        m_ApplicationParameters.OperatorAccess.Comment = CType(CommonStructure.RegEdit.keyOperatorAccess.GetValue("DatabaseProfile", False), Boolean)
+        m_ApplicationParameters.OperatorAccess.DatabaseProfile = CType(CommonStructure.RegEdit.keyOperatorAccess.GetValue("DatabaseProfile", False), Boolean)
 
     End Sub
 
@@ -244,7 +245,7 @@ Partial Public Class frmMain
                 subkey = CommonStructure.RegEdit.keyDatabaseProfiles.OpenSubKey(SubKeysArray(neach), True)
                 ' CreateSubKey opens the key if it already exists, so every profile ends up with a
                 ' "KeysUsed" subkey and the next line never gets Nothing.
-                subkey.CreateSubKey("KeysUsed")
+                subkey.CreateSubKey("KeysUsed").Close()
                 ' It is opened read-only. Only its value names are used, as the list of keys in
                 ' use.
                 subkey2 = subkey.OpenSubKey("KeysUsed")
@@ -274,6 +275,8 @@ Partial Public Class frmMain
                 m_ApplicationParameters.DatabaseProfiles(neach).KeysUsed = subkey2.GetValueNames()
                 'Read separator
                 m_ApplicationParameters.DatabaseProfiles(neach).FieldSeparator = CChar(subkey.GetValue("FieldSeparator", ";"c))
+                subkey2.Close()
+                subkey.Close()
             Next
         End If
 

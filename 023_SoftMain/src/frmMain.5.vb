@@ -125,6 +125,7 @@ Partial Public Class frmMain
                     Dim skOp As RegistryKey = keyOperators.OpenSubKey(sOpKeyName(i))
                     ' A missing Password value gives an empty string.
                     m_ApplicationParameters.Operators(i).Password = skOp.GetValue("Password", "")
+                    skOp.Close()
                 Next
                 ' Registry key names are case-insensitive (Mono's registry hands them back in lower case).
                 Dim bOpFound As Boolean = sOpKeyName.Contains("OP", StringComparer.OrdinalIgnoreCase)
@@ -190,7 +191,7 @@ Partial Public Class frmMain
             m_ApplicationParameters.OperatorAccess.RotaryDevice = keyOperatorAccess.GetValue("RotaryDevice", False)
             m_ApplicationParameters.OperatorAccess.ZAxis = keyOperatorAccess.GetValue("ZAxis", False)
             m_ApplicationParameters.OperatorAccess.Comment = keyOperatorAccess.GetValue("Comment", False)
-            m_ApplicationParameters.OperatorAccess.Comment = keyOperatorAccess.GetValue("DatabaseProfile", False)
+            m_ApplicationParameters.OperatorAccess.DatabaseProfile = keyOperatorAccess.GetValue("DatabaseProfile", False)
         End With
     End Sub
 
@@ -229,7 +230,7 @@ Partial Public Class frmMain
                 skProfile = keyDatabaseProfiles.OpenSubKey(sProfileNames(nIndex), True)
                 ' CreateSubKey opens "KeysUsed" if it already exists, and creates it otherwise.
                 ' The OpenSubKey on the next line therefore never returns Nothing.
-                skProfile.CreateSubKey("KeysUsed")
+                skProfile.CreateSubKey("KeysUsed").Close()
                 skKeysUsed = skProfile.OpenSubKey("KeysUsed")
                 ' The array grows by one per profile, so index nIndex always matches
                 ' sProfileNames(nIndex).
@@ -258,6 +259,8 @@ Partial Public Class frmMain
                     ' the Char ';'.
                     m_ApplicationParameters.DatabaseProfiles(nIndex).FieldSeparator = CChar(skProfile.GetValue("FieldSeparator", ";"c))
                 End With
+                skKeysUsed.Close()
+                skProfile.Close()
             Next
         End If
     End Sub
