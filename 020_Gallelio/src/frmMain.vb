@@ -335,7 +335,7 @@ Partial Public Class frmMain
                     If Not UC(iindex).m_Machine.Tete Is Nothing Then
                         ' For XF510SP and XF510DP heads, new file rows default both origin types
                         ' to "X".
-                        If UC(iindex).m_Machine.Tete.ToUpper = "XF510SP" OrElse UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510DP" Then
+                        If UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510DP" Then
                             UC(iindex).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
                             UC(iindex).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
                         End If
@@ -408,7 +408,7 @@ Partial Public Class frmMain
                                 UC(iindex).SetUnit(m_ApplicationParameters.Units)
 
                                 If Not UC(iindex).m_Machine.Tete Is Nothing Then
-                                    If UC(iindex).m_Machine.Tete.ToUpper = "XF510SP" OrElse UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510DP" Then
+                                    If UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(iindex).m_Machine.Tete.Trim.ToUpper = "XF510DP" Then
                                         UC(iindex).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
                                         UC(iindex).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
                                     End If
@@ -416,6 +416,7 @@ Partial Public Class frmMain
                                 iindex += 1
                             ElseIf Not UC(iindex) Is Nothing AndAlso UC(iindex).m_Machine.ResetDefault = True Then
                                 UC(iindex).m_Machine.Connected = True
+                                iindex += 1
                             Else
                                 communicationPort.Close()
                                 If UC.GetUpperBound(0) > 0 Then
@@ -493,6 +494,7 @@ Partial Public Class frmMain
                                 If Not UC(iindex) Is Nothing Then
                                     If UC(iindex).m_Machine.ResetDefault = True Then
                                         UC(iindex).m_Machine.Connected = True
+                                        iindex += 1
                                     Else
                                         EthernetPort.Close()
                                         If UC.GetUpperBound(0) > 0 Then
@@ -537,6 +539,7 @@ Partial Public Class frmMain
         ' rescan can open the same ports again.
         If Not Me.CCUControl Is Nothing Then
             For i = 0 To CCUControl.GetUpperBound(0)
+                If Me.CCUControl(i) Is Nothing Then Continue For
                 If Not Me.CCUControl(i).m_UC.m_CommunicationPort Is Nothing Then
                     Me.CCUControl(i).m_UC.m_CommunicationPort.Close()
                 End If
@@ -586,13 +589,13 @@ Partial Public Class frmMain
 
                 If UC(i).m_Machine.Connected AndAlso Not UC(i).m_Machine.AutonomousModeActive Then
                     ' A connected unit that reports no Serie is treated as not connected. Its
-                    ' ResetDefault flag is kept for the message below, and the loop stops, so
-                    ' later entries get no panel or handlers.
+                    ' ResetDefault flag is kept for the message below, and the loop moves on to
+                    ' the next entry.
                     If UC(i).m_Machine.Serie Is Nothing Then
                         bResetDefault = UC(i).m_Machine.ResetDefault
                         MachineConnected = False
                         Me.Controls.Remove(CCUControl(i))
-                        Exit For
+                        Continue For
                     End If
 
                     ' Date and time are pushed only when StartupSynchronizeDateTime is set and the

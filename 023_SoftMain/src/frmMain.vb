@@ -326,7 +326,7 @@ Partial Public Class frmMain
                             UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
 
                             '1ere partie
-                            If Not UC(UCLanguage).m_Machine.Tete Is Nothing AndAlso (UC(UCLanguage).m_Machine.Tete.ToUpper = "XF510SP" OrElse UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
+                            If Not UC(UCLanguage).m_Machine.Tete Is Nothing AndAlso (UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
                                 'Default before
                                 UC(UCLanguage).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
                                 UC(UCLanguage).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
@@ -346,10 +346,10 @@ Partial Public Class frmMain
                             End If
 
                         Else
-                            ' A reset-default machine stays in the current slot marked connected,
-                            ' but the count does not advance. The next opened link reuses the same
-                            ' slot.
+                            ' A reset-default machine stays in its slot marked connected, and the
+                            ' next opened link takes the next slot.
                             UC(UCLanguage).m_Machine.Connected = True
+                            UCLanguage += 1
                         End If
                         'Fin de recherce de la translation 1
 
@@ -424,6 +424,7 @@ Partial Public Class frmMain
                             End If
                         Else
                             UC(UCLanguage).m_Machine.Connected = True
+                            UCLanguage += 1
                         End If
                         'Fin de recherce de la translation 1
 
@@ -450,6 +451,7 @@ Partial Public Class frmMain
         If Not CCUControl Is Nothing Then
             'Destroy Previous created form
             For i = 0 To CCUControl.GetUpperBound(0)
+                If CCUControl(i) Is Nothing Then Continue For
 
                 ' le thread de communication s'est initialize dans le formulaire principal
                 ' il faut donc egalement le terminer dans le formulaire principal
@@ -507,14 +509,13 @@ Partial Public Class frmMain
                 ' and the clock sync.
                 If UC(i).m_Machine.Connected AndAlso Not UC(i).m_Machine.AutonomousModeActive Then       ' idem a UC(i).UC_Connected
 
-                    ' A connected machine with no series stops the loop. Its panel is removed, and
-                    ' later machines get no panel. bResetDefault is kept for the message shown
-                    ' below.
+                    ' A connected machine with no series has its panel removed, and the loop moves on
+                    ' to the next machine. bResetDefault is kept for the message shown below.
                     If UC(i).m_Machine.Serie Is Nothing Then
                         bResetDefault = UC(i).m_Machine.ResetDefault
                         MachineConnected = False
                         Controls.Remove(CCUControl(i))   ' retour false
-                        Exit For                    ' break
+                        Continue For
                     End If
 
                     fm = New frmInteroperability
