@@ -207,7 +207,7 @@ Public Class frmPreferences
         If (m_ApplicationParameters.StartupVrtualMachine = String.Empty) OrElse (cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) = -1) Then
             ' If there is no saved machine, or it is no longer registered, the first entry of the
             ' sorted list is shown.
-            cmbStartVirtualMachine.SelectedIndex = 0
+            If cmbStartVirtualMachine.Items.Count > 0 Then cmbStartVirtualMachine.SelectedIndex = 0
         Else
             cmbStartVirtualMachine.SelectedItem = m_ApplicationParameters.StartupVrtualMachine
         End If
@@ -450,7 +450,7 @@ Public Class frmPreferences
                     If strLine.IndexOf("=") = -1 Then Continue Do
 
                     ' split
-                    values = strLine.Split("=")
+                    values = strLine.Split(New Char() {"="c}, 2)
 
                     ' convert
                     RegEdit.keyConfiguration.SetValue(values(0), values(1))

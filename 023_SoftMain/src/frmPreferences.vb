@@ -191,10 +191,9 @@ Public Class frmPreferences
         cmbStartVirtualMachine.Items.AddRange(CommonStructure.RegEdit.keyMachines.GetSubKeyNames)
         chkStartVirtualMachine.Checked = (m_ApplicationParameters.StartupVrtualMachine <> String.Empty AndAlso cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) <> ListBox.NoMatches)
         ' The saved machine counts only if it is non-empty and still a subkey. Otherwise the box
-        ' is unchecked and the first name in sorted order is shown. Index 0 needs at least one
-        ' machine subkey.
+        ' is unchecked and the first name in sorted order, if any, is shown.
         If m_ApplicationParameters.StartupVrtualMachine = String.Empty OrElse cmbStartVirtualMachine.FindStringExact(m_ApplicationParameters.StartupVrtualMachine) = ListBox.NoMatches Then
-            cmbStartVirtualMachine.SelectedIndex = 0
+            If cmbStartVirtualMachine.Items.Count > 0 Then cmbStartVirtualMachine.SelectedIndex = 0
         Else
             cmbStartVirtualMachine.SelectedItem = m_ApplicationParameters.StartupVrtualMachine
         End If
@@ -435,11 +434,10 @@ Public Class frmPreferences
                 Line = srImport.ReadLine
                 Do While Not Line Is Nothing
                     If Not Line.IndexOf("=") = -1 Then
-                        ' Split breaks at every "=" and only the first two pieces are kept, so
-                        ' "Name=a=b" stores "a". Each value is written as a string whatever kind
-                        ' it was before, and names are not checked against the ones this dialog
-                        ' knows.
-                        Values = Line.Split("=")
+                        ' Split breaks at the first "=" only, so "Name=a=b" stores "a=b". Each
+                        ' value is written as a string whatever kind it was before, and names are
+                        ' not checked against the ones this dialog knows.
+                        Values = Line.Split(New Char() {"="c}, 2)
                         CommonStructure.RegEdit.keyConfiguration.SetValue(Values(0), Values(1))
                     End If
                     Line = srImport.ReadLine
