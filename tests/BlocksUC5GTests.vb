@@ -184,6 +184,97 @@ Public Class BlocksUC5GTests
     End Sub
 
     ''' <summary>
+    ''' A point's box that changes without having had the focus (the mouse wheel) moves its own
+    ''' point of the line.
+    ''' </summary>
+    <Fact>
+    Public Sub LineDetails_ABoxChangedWithoutFocus_MovesItsOwnPoint()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim row As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
+        row("LINES") = "10,10,40,10"
+        Dim writer As New RowWriter(row)
+        Using form As New Form
+            Dim details As New CLineBlockDetailsUC5G(uc.m_Machine, params)
+            AddHandler details.ValueChanged, AddressOf writer.Changed
+            form.Controls.Add(details)
+            form.Show()
+            details.LoadData(row)
+            DirectCast(Find(Of Panel)(details, "pnlCoordinates").Controls.Find("X", False)(1), NumericUpDown).Value = 30D
+            form.Close()
+        End Using
+        Assert.Equal("10,10,30,10", CStr(row("LINES")))
+    End Sub
+
+    ''' <summary>
+    ''' Offline, a logo block keeps a stored user logo (above 100) that the unit's list lacks.
+    ''' </summary>
+    <Fact>
+    Public Sub LogoBlock_Offline_KeepsAStoredUserLogoMissingFromTheList()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.Logos.Number = {"1", "2"}
+        uc.m_Machine.Logos.Name = {"Star", "Arrow"}
+        Dim row As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
+        row("LOGO") = "150"
+        Dim writer As New RowWriter(row)
+        Using form As New Form
+            Dim block As New CLogoBlock(uc, row, 1, params)
+            AddHandler block.ValueChanged, AddressOf writer.Changed
+            form.Controls.Add(block)
+            form.Show()
+            form.Close()
+        End Using
+        Assert.Equal("150", CStr(row("LOGO")))
+    End Sub
+
+    ''' <summary>
+    ''' A LENGTH condition compared as a number keeps that flag when another jump block is chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub IfBlock_LengthAsNumber_KeepsItsFlagWhenTheJumpChanges()
+        Dim params As New ApplicationParameters
+        params.AdminMode = True
+        Dim uc As Uc = NewUnit(params)
+        Dim row As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
+        row("IFFUNCTION") = "1,258,5"
+        Dim writer As New RowWriter(row)
+        Using form As New Form
+            Dim block As New CIfBlock(uc, row, 8, params)
+            AddHandler block.ValueChanged, AddressOf writer.Changed
+            form.Controls.Add(block)
+            form.Show()
+            Find(Of ComboBox)(block, "cmbBlockNumber").SelectedItem = "6"
+            form.Close()
+        End Using
+        Assert.Equal("1,258,6", CStr(row("IFFUNCTION")))
+    End Sub
+
+    ''' <summary>
+    ''' A grid matrix keeps its cell size in GMCELLSIZE: loading it leaves CELLSIZE alone.
+    ''' </summary>
+    <Fact>
+    Public Sub DatamatrixDetails_GridMatrixLeavesTheCellSizeColumn()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim grid As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
+        grid("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
+        grid("CODETYPE") = CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable)
+        grid("DATAMATRIXDIMENSIONS") = "0"
+        grid("CELLSIZE") = "0.3"
+        grid("GMCELLSIZE") = "0.5"
+        Using form As New Form
+            Dim details As New CDatamatrixBlockDetailsUC5G(uc, params)
+            form.Controls.Add(details)
+            form.Show()
+            details.LoadData(grid)
+            Assert.Equal(0.5D, Find(Of NumericUpDown)(details, "nupCellSize").Value)
+            form.Close()
+        End Using
+        Assert.Equal("0.3", CStr(grid("CELLSIZE")))
+    End Sub
+
+    ''' <summary>
     ''' The preview's 2D code panel, built with the block type as the marking file builds it, offers
     ''' that code's dimensions.
     ''' </summary>
