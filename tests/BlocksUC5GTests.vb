@@ -299,4 +299,82 @@ Public Class BlocksUC5GTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A counter block keeps the file counter slot it was stored with, and a variable output block
+    ''' keeps its stored port when another of its fields is edited.
+    ''' </summary>
+    <Fact>
+    Public Sub VariableBlocks_KeepTheirStoredCounterSlotAndPort()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim counter As DataRow = NewBlockRow(blocks, 0)
+        counter("VARCOUNTERNUMBER") = "f3"
+        Dim varOut As DataRow = NewBlockRow(blocks, 1)
+        varOut("VAROUT") = "7,12,Y,f3"
+        Using form As New Form
+            Dim counterBlock As New CVarCounterBlock(uc, counter, 2, params)
+            Dim counterWriter As New RowWriter(counter)
+            AddHandler counterBlock.ValueChanged, AddressOf counterWriter.Changed
+            Dim outBlock As New CVarOutBlock(uc, varOut, 2, params)
+            Dim outWriter As New RowWriter(varOut)
+            AddHandler outBlock.ValueChanged, AddressOf outWriter.Changed
+            form.Controls.Add(counterBlock)
+            form.Controls.Add(outBlock)
+            form.Show()
+            Assert.Equal(3D, Find(Of NumericUpDown)(counterBlock, "nupCounter").Value)
+            Find(Of CheckBox)(outBlock, "chkCarriageReturn").Checked = False
+            form.Close()
+        End Using
+        Assert.Equal("f3", CStr(counter("VARCOUNTERNUMBER")))
+        Assert.Equal("7,12,N,f3", CStr(varOut("VAROUT")))
+    End Sub
+
+    ''' <summary>
+    ''' A Z block stored with the sensor on a unit without scanning shows the movement, and a
+    ''' relative move deeper than the Z travel shows the travel.
+    ''' </summary>
+    <Fact>
+    Public Sub ZAxisBlocks_LoadASensorMoveWithoutScanningAndADeepRelativeMove()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.AxeZCourse = 20
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim sensor As DataRow = NewBlockRow(blocks, 0)
+        sensor("ZUSESENSOR") = "Y"
+        Dim deep As DataRow = NewBlockRow(blocks, 1)
+        deep("ZABSOLUTEMOVE") = "N"
+        deep("ZMOVE") = "-30"
+        Using form As New Form
+            Dim sensorBlock As New CZAxisBlock(uc, sensor, 2, params)
+            Dim deepBlock As New CZAxisBlock(uc, deep, 2, params)
+            form.Controls.Add(sensorBlock)
+            form.Controls.Add(deepBlock)
+            form.Show()
+            Assert.Equal(0, Find(Of ComboBox)(sensorBlock, "cmbZFunction").SelectedIndex)
+            Assert.Equal(20D, Find(Of NumericUpDown)(deepBlock, "nudMovement").Value)
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' On a UC8 unit, a stored quality beyond the machine's range is shown as its maximum.
+    ''' </summary>
+    <Fact>
+    Public Sub SpeedsOnUC8_ShowAStoredQualityBeyondTheRangeAsItsMaximum()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.bUC8 = True
+        Dim row As DataRow = NewBlockRow(uc.tbBlocks.Clone(), 0)
+        row("TEMPO") = (uc.m_Machine.QualityCharacteristics.decMaximum + 50).ToString
+        Using form As New Form
+            Dim speeds As New CSpeedsUC5GQualavik(uc.m_Machine, params, False)
+            form.Controls.Add(speeds)
+            form.Show()
+            speeds.LoadData(row)
+            Assert.Equal(uc.m_Machine.QualityCharacteristics.decMaximum, Find(Of NumericUpDown)(speeds, "nupQuality").Value)
+            form.Close()
+        End Using
+    End Sub
+
 End Class
