@@ -20,4 +20,14 @@ Public Class NorteDorTests
             Assert.Equal("", panel.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub GlobalizeNode_KeepsTheTextOfANodeWhoseKeyHasNoString()
+        Dim node As New TreeNode("Counters") With {.Tag = "NoSuchKey"}
+        node.Nodes.Add(New TreeNode("K1") With {.Tag = "NoSuchKeyEither"})
+        Dim globalizer As New CGlobalize
+        globalizer.GlobalizeNode(node)
+        Assert.Equal("Counters", node.Text)
+        Assert.Equal("K1", node.Nodes(0).Text)
+    End Sub
 End Class

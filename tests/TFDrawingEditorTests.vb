@@ -170,6 +170,28 @@ Public Class TFDrawingEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Editor_EllipseDraggedUpAndLeftFillsTheBox_AndAClickAddsNoContour()
+        Using frm As New Form
+            Dim editor As New CtrlDrawingEditor
+            frm.ClientSize = New Size(600, 560)
+            frm.Controls.Add(editor)
+            frm.Show()
+            editor.DrawingWidth = 400
+            editor.DrawingHeight = 400
+            editor.ChangeTool(CtrlDrawingEditor.CTools.InsertEllipse)
+            Drag(editor, 120, 105, 120, 105)
+            Assert.Equal(0, UBound(editor.DrawingElements))
+
+            Drag(editor, 220, 155, 120, 105)
+            Assert.Equal(1, UBound(editor.DrawingElements))
+            Dim pts() As Point = editor.DrawingElements(1).GetPoints
+            Assert.InRange(pts.Min(Function(p) p.X), 98, 102)
+            Assert.InRange(pts.Max(Function(p) p.Y), 148, 152)
+            frm.Close()
+        End Using
+    End Sub
+
     Private Shared Function Nud(ByVal win As Form, ByVal name As String) As NumericUpDown
         Return CType(win.Controls.Find(name, True)(0), NumericUpDown)
     End Function
