@@ -271,4 +271,82 @@ Public Class UCConfigurationTests
             dlg.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CounterReset_EachYearAndEachDay_GiveTheNextResetTime_InAMonthFirstCulture()
+        Dim uc As New UC5G
+        uc.m_Machine.CUGeneration = CUGeneration.UC5G
+        Dim iHour As Integer = (Now.Hour + 2) Mod 24
+        ' The seconds from 1 Jan 1970 that Apply writes last, for today's month and day at iHour.
+        Dim Seconds = Function(strRaz As String) As Long
+                          Using dlg As New frmSetRazDatetime(uc, strRaz)
+                              dlg.Show()
+                              Find(Of NumericUpDown)(dlg, "nudMonth").Value = Now.Month
+                              Find(Of NumericUpDown)(dlg, "nudDay").Value = Now.Day
+                              Find(Of NumericUpDown)(dlg, "nudHour").Value = iHour
+                              Find(Of Button)(dlg, "btnApply").PerformClick()
+                              Return CLng(dlg.RAZString.Split(","c)(7))
+                          End Using
+                      End Function
+        Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        Try
+            Dim dtNext As Date = Now.Date.AddHours(iHour)
+            ' Each year on month, day and hour (mask 7), then each day at the hour (mask 4).
+            Assert.Equal(DateDiff(DateInterval.Second, #1/1/1970#, If(dtNext > Now, dtNext, dtNext.AddYears(1))), Seconds("1,7,0,1,1,0,0,0"))
+            Assert.Equal(DateDiff(DateInterval.Second, #1/1/1970#, If(dtNext > Now, dtNext, dtNext.AddDays(1))), Seconds("1,4,0,1,1,0,0,0"))
+        Finally
+            Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Shifts_PageShowsAndWritesBackAnAccentedCode()
+        Dim strLine As String = "T0D0(" & ChrW(&HC9) & "t" & ChrW(&HE9) & ",6,14,1)"
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            unit.Files("variables.conf") = Text.Encoding.UTF8.GetBytes("!TEAMS" & vbCrLf & strLine & vbCrLf)
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            Using f As Form = Host(New UCShiftsCodesConfiguration(uc, params))
+                Assert.Equal(ChrW(&HC9) & "t" & ChrW(&HE9), CType(Find(Of TableLayoutPanel)(f, "tlpSunday").GetControlFromPosition(3, 0), TextBox).Text)
+                Find(Of Button)(f, "btnApply").PerformClick()
+                f.Close()
+            End Using
+            Assert.Contains(strLine, Text.Encoding.UTF8.GetString(unit.Files("variables.conf")))
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileTransfer_LogoUploadAnsweredWithAnError_LeavesNoFileAndThePageUsable()
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(strFolder)
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            unit.Files("101.lo3") = Lines("101.lo3")
+            params.AdminMode = True
+            params.LogosFolder = strFolder
+            Using f As Form = Host(New UCFileTransfer(uc, params)), answer As New System.Windows.Forms.Timer With {.Interval = 50}
+                ' The unit no longer has the logo and answers "ER 1 5" instead of its bytes.
+                unit.Files.Remove("101.lo3")
+                Find(Of TabControl)(f, "tcFile").SelectedTab = Find(Of TabPage)(f, "tabLogos")
+                Find(Of CheckedListBox)(f, "chklbCCULogo").SetItemChecked(0, True)
+                ' The name asked for the copy, then any message, are answered with OK.
+                AddHandler answer.Tick, Sub()
+                                            For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                                box.Controls.OfType(Of TextBox).ToList().ForEach(Sub(t) t.Text = "copy")
+                                                box.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                            Next
+                                        End Sub
+                answer.Start()
+                Find(Of Button)(f, "btnUploadLogo").PerformClick()
+                Assert.True(f.Controls(0).Enabled)
+                Assert.Empty(IO.Directory.GetFiles(strFolder))
+                f.Close()
+            End Using
+            uc.m_CommunicationPort.Close()
+        End Using
+        IO.Directory.Delete(strFolder, True)
+    End Sub
 End Class
