@@ -105,6 +105,33 @@ Public Class CommunicationTests
     End Sub
 
     <Fact>
+    Public Sub TCPIP_ReadOnAClosedLinkThrows()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim unit As Task = StartUnit(listener, {}, New List(Of String))
+        Dim link As New CTCPIP
+        Try
+            Assert.True(link.open("127.0.0.1", CType(listener.LocalEndpoint, IPEndPoint).Port))
+            link.Close()
+            Assert.Throws(Of Exception)(Function() link.ThreadReadUntilCR(500))
+        Finally
+            unit.Wait(5000)
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TCPIPListener_OnAPortInUse_FailsToOpen()
+        Dim busy As New TcpListener(IPAddress.Loopback, 0)
+        busy.Start()
+        Try
+            Assert.False(New CTCPIPListener().OpenTCPIPListener("127.0.0.1", CType(busy.LocalEndpoint, IPEndPoint).Port))
+        Finally
+            busy.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TCPIPListener_ReturnsEachClientsLine()
         Dim iPort As Integer = FreePort()
         Dim listener As New CTCPIPListener
