@@ -160,6 +160,21 @@ Public Class WizardsTests
     End Sub
 
     <Fact>
+    Public Sub UIDWizard_LowercaseLetterTypedMidTextGoesInUppercaseAtTheCaret()
+        Using frm As New Wizards.frmUIDWizard(UC(CUGeneration.UC5G, 3.07F), New ApplicationParameters)
+            frm.Show()
+            Pick(Find(Of ComboBox)(frm, "cmbDataIdentifier"), "8002")
+            Dim box As TextBox = Find(Of TextBox)(frm, "txtDataElement1")
+            box.Text = "A1"
+            box.SelectionStart = 1
+            ' The character message that a "b" key sends to the box.
+            Dim m As Message = Message.Create(box.Handle, &H102, New IntPtr(AscW("b"c)), IntPtr.Zero)
+            GetType(TextBox).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, New Object() {m})
+            Assert.Equal("AB1", box.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UIDWizard_CustomIdentifiersSavedToParametersAndRegistry()
         Const TestKey As String = "Software\WizardsTests"
         RegEdit.keyUIDCustom12 = Registry.CurrentUser.CreateSubKey(TestKey & "\UIDCustom\12")
