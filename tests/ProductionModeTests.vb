@@ -98,6 +98,39 @@ Public Class ProductionModeTests
     End Sub
 
     <Fact>
+    Public Sub CurrentSelectionMode_OkAfterACancelledSettingsDialogStoresTheChosenMode()
+        Dim config As New ProductionModeConfiguration
+        config.iSelectionMode = SelectionModeEnum.Barcode
+        Using form As New frmCurrentSelectionMode(config, 4, "")
+            form.Show()
+            Using tmr As New Timer With {.Interval = 50}
+                AddHandler tmr.Tick, Sub()
+                                         Dim settings As Form = Application.OpenForms.OfType(Of frmSelectionModeConfiguration).FirstOrDefault(Function(f) f.Visible)
+                                         If settings IsNot Nothing Then Find(Of Button)(settings, "btnCancel").PerformClick()
+                                     End Sub
+                tmr.Start()
+                Find(Of Button)(form, "btnSettingBarcode").PerformClick()
+            End Using
+            Find(Of RadioButton)(form, "rbFolderScanning").Checked = True
+            Find(Of Button)(form, "btnOk").PerformClick()
+        End Using
+        Assert.Equal(CInt(SelectionModeEnum.FolderScanning), config.iSelectionMode)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionModeConfiguration_KeepsAStoredRangeThatStartsAfterTheFirstCharacter()
+        Dim config As New ProductionModeConfiguration
+        config.bBarcodeRetrieveAllText = False
+        config.iBarcodeRetrieveFirstChar = 3
+        config.iBarcodeRetrieveLastChar = 8
+        Using form As New frmSelectionModeConfiguration(config, 4, SelectionModeEnum.Barcode)
+            form.Show()
+            Find(Of Button)(form, "btnOk").PerformClick()
+        End Using
+        Assert.Equal({3, 8}, {config.iBarcodeRetrieveFirstChar, config.iBarcodeRetrieveLastChar})
+    End Sub
+
+    <Fact>
     Public Sub WaitingData_AsciiModeHandsBackTheFieldsOfTheCurrentRow()
         Dim params As New ApplicationParameters
         params.ProductionMode = New ProductionModeConfiguration
@@ -245,6 +278,23 @@ Public Class ProductionModeTests
     End Sub
 
     <Fact>
+    Public Sub RecordsSelection_OpensALineWithMoreFieldsAndARecordPastTheEnd()
+        Dim config As New ProductionModeConfiguration
+        config.iSelectionMode = SelectionModeEnum.ASCII
+        config.strASCIIFilePath = WriteFile("records.csv", "Code;Name" & vbCrLf & "A;a" & vbCrLf & "B;b;extra" & vbCrLf)
+        ' Record 2 would be the third data row; the file has two.
+        config.strASCIIFreeSelectionRecords = "0,2"
+        Using form As New frmRecordsSelection(config)
+            form.Show()
+            Dim grid As LameGrid.Grid = Find(Of LameGrid.Grid)(form, "GridPreview")
+            Assert.Equal({3, 2}, {grid.RowsCount, grid.ColsCount})
+            Assert.Equal("b", grid.Cell(2, 1).Text)
+            Find(Of Button)(form, "btnOk").PerformClick()
+            Assert.Equal("0", form.Records)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Batch_LastInputedBatchIsOfferedAgainOnlyWhenSaved()
         Using form As New frmBatch
             form.Show()
@@ -317,5 +367,17 @@ Public Class ProductionModeTests
         ' -1 stands for columns of variable width.
         Assert.Equal(-1, params.ProductionMode.iHistoColumnLength)
         Assert.Equal(";"c, params.ProductionMode.cHistoSeparator)
+    End Sub
+
+    <Fact>
+    Public Sub LogFileTypes_OkKeepsTheStoredFixedColumnWidth()
+        Dim config As New ProductionModeConfiguration
+        config.cHistoSeparator = ";"c
+        config.iHistoColumnLength = 40
+        Using form As New frmConfigLogFileTypes(config)
+            form.Show()
+            Find(Of Button)(form, "btnOk").PerformClick()
+        End Using
+        Assert.Equal(40, config.iHistoColumnLength)
     End Sub
 End Class
