@@ -68,6 +68,80 @@ Public Class TorroZaTests
     End Sub
 
     <Fact>
+    Public Sub DataControlGrid_WithoutPrimaryKey_EditsStayInPlaceAndEachDeleteTakesItsRow()
+        Dim table As New DataTable
+        table.Columns.Add("Name", GetType(String))
+        table.Rows.Add("A")
+        table.Rows.Add("B")
+        table.Rows.Add("C")
+        table.AcceptChanges()
+
+        Using form As New Form
+            Dim grid As New TorroZa.DataControlGrid
+            form.Controls.Add(grid)
+            form.Show()
+            grid.Fill(table)
+            grid.Columns(0).SetCellValue(3, "D")
+            grid.UpdateDatatable()
+            Assert.Equal(3, table.Rows.Count)
+            Assert.Equal("D", table.Rows(2)("Name"))
+
+            grid.DeleteRow(1)
+            grid.DeleteRow(1)
+            Assert.Equal("D", grid.Columns(0).GetCellValue(1))
+            Assert.Equal(2, table.Select("", "", DataViewRowState.Deleted).Length)
+            Assert.Equal("D", table.Rows(2)("Name"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Belbefen_CsvLineWithMoreFieldsThanTheHeaderIsLoadedWhole()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "belbefen" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "part.renrenia"), "")
+        Dim csv As String = IO.Path.Combine(folder, "data.csv")
+        IO.File.WriteAllText(csv, "Serial,Model" & vbCrLf & "S1,M1,extra" & vbCrLf)
+        Using form As New TorroZa.frmBelbefen
+            form.MarkingFilesFolder = folder
+            form.ExcelFilePath = csv
+            form.Show()
+            Dim grid As LameGrid.Grid = Find(Of LameGrid.Grid)(form, "gpExcel")
+            Assert.Equal(2, grid.RowsCount)
+            Assert.Equal("extra", grid.Cell(1, 2).Text)
+        End Using
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub SeldelioManualMode_LoneMarkerGivesNoFieldAndOkStillCloses()
+        Dim table As New DataTable
+        table.Columns.Add("TEXT", GetType(String))
+        table.Rows.Add("Lot @@")
+        Using form As New TorroZa.frmSeldelioManualMode(table)
+            form.InitForm()
+            Assert.True(form.AtLeastOneKeyword)
+            form.Show()
+            Find(Of Button)(form, "btnOK").PerformClick()
+            Assert.Equal(DialogResult.OK, form.DialogResult)
+            Assert.Equal("Lot @@", table.Rows(0)("TEXT"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MivazaStartValue_OkWithoutARowKeepsTheDialogOpen()
+        Dim file As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, """a"",""b"",""Gr.mm"",""d"",""e"",""Sheet""" & vbCrLf)
+        Using form As New TorroZa.frmMivazaChoixValeurDepart
+            form.FichierPesees = file
+            form.Show()
+            Find(Of Button)(form, "btnOk").PerformClick()
+            Assert.NotEqual(DialogResult.OK, form.DialogResult)
+            Assert.Equal(-1, form.ValeurDepart)
+        End Using
+        IO.File.Delete(file)
+    End Sub
+
+    <Fact>
     Public Sub AdminPassword_NewPasswordIsWrittenEncryptedOnceCurrentOneMatches()
         Dim params As New CommonStructure.ApplicationParameters
         params.AdminPass = "old"
