@@ -184,6 +184,49 @@ Public Class GallelioTests
     End Sub
 
     <Fact>
+    Public Sub Start_WithNoLanguageStored_LanguageCancelled_StartsInUKEnglish()
+        FirstStart(0,
+                   Sub(f)
+                       If TypeOf f Is Gallelio.frmLanguage Then f.Close() Else ChooseFirstVirtualMachine(f)
+                   End Sub,
+                   Sub(main)
+                       Assert.True(main.Visible)
+                       Assert.Equal(2057, Threading.Thread.CurrentThread.CurrentUICulture.LCID)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Start_ReadsTheOperatorsDatabaseProfileRight_AndLeavesTheirCommentRight()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim access As OperatorAccessStruct = main.Controls.OfType(Of Gallelio.CCUControl).Single.ApplicationParameters.OperatorAccess
+                       Assert.True(access.DatabaseProfile)
+                       Assert.False(access.Comment)
+                   End Sub, saved:=Sub(key) key.CreateSubKey("OperatorAccess").SetValue("DatabaseProfile", True))
+    End Sub
+
+    <Fact>
+    Public Sub ProductionByMarkingFiles_WithReinitAndOnlyMissingFiles_StopsAfterAPassThatMarksNothing()
+        ConnectedStart(Sub(ccu, unit, dialogs)
+                           ccu.ApplicationParameters.ProductionMode.strMarkingFilesPathList = {IO.Path.Combine(IO.Path.GetTempPath(), "gallelio_" & Guid.NewGuid().ToString("N") & ".renrenia")}
+                           Dim reinit As ToolStripMenuItem = DirectCast(MenuItem(ccu, "mnuAutomaticallyReinitSelection"), ToolStripMenuItem)
+                           reinit.Checked = True
+                           ' OK to each "file missing" box; past five boxes reinit is turned off, so a run
+                           ' that would go on for ever ends.
+                           Dim boxes As New HashSet(Of Form)
+                           Using tmr As Timer = Operate(Function(f)
+                                                            If Not f.Modal Then Return Nothing
+                                                            boxes.Add(f)
+                                                            If boxes.Count > 5 Then reinit.Checked = False
+                                                            Return "OK"
+                                                        End Function)
+                               MenuItem(ccu, "mnuProductionMarkingFiles").PerformClick()
+                           End Using
+                           Assert.Equal(2, boxes.Count)
+                       End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Login_PreselectsTheUserOfTheSession()
         Dim preselected As New List(Of String)
         FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
