@@ -191,11 +191,8 @@ Public Class CLinearBlock
     Private Sub txtText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtText.TextChanged
         If Not bTextWithCCUCodesEdition Then
             'remove previous value of free text
-            Do While DataCollection.Count > 0
-                ' A Collection starts at index 1; the free text replaces all previous entries
-                ' instead of being added to them.
-                DataCollection.Remove(1)
-            Loop
+            ' The free text replaces all previous entries instead of being added to them.
+            DataCollection.Clear()
             DataCollection.Add("FreeText" & Chr(10) & txtText.Text)
             ' The stored value ends with Chr(12), unlike the collection entry.
             PropertyValueChanged("TEXT", "FreeText" & Chr(10) & txtText.Text & Chr(12))

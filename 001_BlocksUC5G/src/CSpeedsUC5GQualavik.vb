@@ -8,7 +8,7 @@ Public Class CSpeedsUC5GQualavik
     Private m_Machine As Machine
     Private m_ApplicationParameters As ApplicationParameters
     Private m_bFileSpeeds As Boolean
-    Private m_LoadTips As ToolTip
+    Private m_LoadTips As New ToolTip()
 
     Private Images As System.Resources.ResourceManager = New System.Resources.ResourceManager("BlocksUC5G.Images", System.Reflection.Assembly.GetExecutingAssembly())
 
@@ -141,9 +141,8 @@ Public Class CSpeedsUC5GQualavik
             Exit Sub
         End If
 
-        If m_LoadTips IsNot Nothing Then m_LoadTips.Dispose()
-        Dim toolTips As ToolTip = New ToolTip()
-        m_LoadTips = toolTips
+        Dim toolTips As ToolTip = m_LoadTips
+        toolTips.RemoveAll()
         toolTips.AutoPopDelay = 5000
         toolTips.InitialDelay = 100
         toolTips.ReshowDelay = 100
@@ -199,8 +198,8 @@ Public Class CSpeedsUC5GQualavik
         AddHandler nupMarkingSpeed.ValueChanged, AddressOf nupMarkingSpeed_ValueChanged
         AddHandler trckbrSpeed.ValueChanged, AddressOf trckbrSpeed_ValueChanged
 
-        ' On this path TEMPO is only pulled into the box range, unlike the other branch. Impact or EM heads always
-        ' get quality 100.
+        ' On this path TEMPO is only pulled into the box range, unlike the other branch. Impact or
+        ' EM heads always get quality 100.
         If m_Machine.bUC8 Then
             If m_Machine.Tete.ToLower.IndexOf("impact") > -1 OrElse m_Machine.EM Then
                 nupQuality.Value = 100
@@ -347,7 +346,7 @@ Public Class CSpeedsUC5GQualavik
 
     End Sub
     Private Sub CSpeedsUC5GQualavik_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        If m_LoadTips IsNot Nothing Then m_LoadTips.Dispose()
+        m_LoadTips.Dispose()
     End Sub
     Protected Sub nupEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
         sender.Select(0, sender.Text.Length)

@@ -131,7 +131,7 @@ Public Class CWriteLineBlock
 
     Private Sub btnText_Click(sender As Object, e As EventArgs) Handles btnText.Click
         Dim sTitle As String = "WRITELINE - " & Globalizer.GetString("WRITELINE.dtxtText.Help")
-        Using oForm As New frmComposedTextBlock(sTitle, m_UC, DataColText, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
+        Dim oForm As New frmComposedTextBlock(sTitle, m_UC, DataColText, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
 
         If oForm.ShowDialog() = DialogResult.OK Then
             Dim sText As String = ""
@@ -146,12 +146,12 @@ Public Class CWriteLineBlock
             ' The row is written directly here, not through PropertyValueChanged.
             m_row("WRITELINETEXT") = sText
         End If
-        End Using
+        oForm.Dispose()
     End Sub
 
     Private Sub btnFilename_Click(sender As Object, e As EventArgs) Handles btnFilename.Click
         Dim sTitle As String = "WRITELINE - " & Globalizer.GetString("WRITELINE.dtxFileName.Help")
-        Using oForm As New frmComposedTextBlock(sTitle, m_UC, DataColFileName, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
+        Dim oForm As New frmComposedTextBlock(sTitle, m_UC, DataColFileName, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
 
         If oForm.ShowDialog() = DialogResult.OK Then
             Dim sText As String = ""
@@ -164,7 +164,7 @@ Public Class CWriteLineBlock
             Next
             m_row("WRITELINEFILENAME") = sText
         End If
-        End Using
+        oForm.Dispose()
     End Sub
 
     Private Sub cmbMode_Click(sender As Object, e As EventArgs) Handles cmbMode.Click

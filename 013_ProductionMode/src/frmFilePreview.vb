@@ -178,38 +178,38 @@ Public Class frmFilePreview
 
                 MyReader = New StreamReader(strTableName)
                 Try
-                ' With a header, this first line is discarded by the next read.
-                Dim strFirstLine As String = MyReader.ReadLine
-                Me.GridPreview.AddRow()
-                For j As Integer = 0 To m_ProductionModeConfig.strASCIIFields.GetUpperBound(0)
-                    Me.GridPreview.Cell(0, j).Text = m_ProductionModeConfig.strASCIIFields(j)
-                Next
-
-                If m_ProductionModeConfig.bASCIIHeader Then
-                    'Skip header in preview
-                    i += 1
-                    strFirstLine = MyReader.ReadLine
-                Else
-                    ' Either way, data starts at grid row 1, below the field names.
-                    i += 1
-                End If
-
-                'Loop until the last line
-                Do While strFirstLine IsNot Nothing
-
-                    s = strFirstLine.Split(m_ProductionModeConfig.cASCIISeparator)
+                    ' With a header, this first line is discarded by the next read.
+                    Dim strFirstLine As String = MyReader.ReadLine
                     Me.GridPreview.AddRow()
-
-                    ' A line with fewer fields, such as an empty one, leaves the other cells empty;
-                    ' extra fields are not shown.
-                    For j As Integer = 0 To Math.Min(s.GetUpperBound(0), Me.GridPreview.ColsCount - 1)
-                        Me.GridPreview.Cell(i, j).Text = s(j)
+                    For j As Integer = 0 To m_ProductionModeConfig.strASCIIFields.GetUpperBound(0)
+                        Me.GridPreview.Cell(0, j).Text = m_ProductionModeConfig.strASCIIFields(j)
                     Next
-                    i += 1
 
-                    'Reads the next line
-                    strFirstLine = MyReader.ReadLine
-                Loop
+                    If m_ProductionModeConfig.bASCIIHeader Then
+                        'Skip header in preview
+                        i += 1
+                        strFirstLine = MyReader.ReadLine
+                    Else
+                        ' Either way, data starts at grid row 1, below the field names.
+                        i += 1
+                    End If
+
+                    'Loop until the last line
+                    Do While strFirstLine IsNot Nothing
+
+                        s = strFirstLine.Split(m_ProductionModeConfig.cASCIISeparator)
+                        Me.GridPreview.AddRow()
+
+                        ' A line with fewer fields, such as an empty one, leaves the other cells empty;
+                        ' extra fields are not shown.
+                        For j As Integer = 0 To Math.Min(s.GetUpperBound(0), Me.GridPreview.ColsCount - 1)
+                            Me.GridPreview.Cell(i, j).Text = s(j)
+                        Next
+                        i += 1
+
+                        'Reads the next line
+                        strFirstLine = MyReader.ReadLine
+                    Loop
 
                 Finally
                     MyReader.Close()

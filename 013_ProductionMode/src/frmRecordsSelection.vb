@@ -132,25 +132,25 @@ Public Class frmRecordsSelection
                 GridPreview.FixedRowsCount = IIf(m_ProductionModeConfig.bASCIIHeader = True, 1, 0)
 
                 Using sr As New StreamReader(m_ProductionModeConfig.strASCIIFilePath)
-                Dim str As String = sr.ReadLine()
+                    Dim str As String = sr.ReadLine()
 
-                If str IsNot Nothing Then
-                    ' The column count comes from the first line only.
-                    GridPreview.ColsCount = str.Split(New Char() {m_ProductionModeConfig.cASCIISeparator}).Length
-                    Me.ResizeGridPreview()
-                End If
+                    If str IsNot Nothing Then
+                        ' The column count comes from the first line only.
+                        GridPreview.ColsCount = str.Split(New Char() {m_ProductionModeConfig.cASCIISeparator}).Length
+                        Me.ResizeGridPreview()
+                    End If
 
-                Do While Not (str Is Nothing)
-                    GridPreview.AddRow()
-                    Dim tabResult As String() = str.Split(New Char() {m_ProductionModeConfig.cASCIISeparator})
+                    Do While Not (str Is Nothing)
+                        GridPreview.AddRow()
+                        Dim tabResult As String() = str.Split(New Char() {m_ProductionModeConfig.cASCIISeparator})
 
-                    For i As Integer = 0 To Math.Min(tabResult.GetUpperBound(0), GridPreview.ColsCount - 1)
-                        ' RowsCount - 1 is the row that AddRow just appended.
-                        GridPreview.Cell(GridPreview.RowsCount - 1, i).Text = tabResult(i)
-                    Next
+                        For i As Integer = 0 To Math.Min(tabResult.GetUpperBound(0), GridPreview.ColsCount - 1)
+                            ' RowsCount - 1 is the row that AddRow just appended.
+                            GridPreview.Cell(GridPreview.RowsCount - 1, i).Text = tabResult(i)
+                        Next
 
-                    str = sr.ReadLine()
-                Loop
+                        str = sr.ReadLine()
+                    Loop
 
                 End Using
         End Select

@@ -65,13 +65,13 @@ Partial Public Class frmUIDWizard
             e.Handled = False
         ElseIf ((e.KeyChar >= "a"c) AndAlso (e.KeyChar <= "z"c)) Then
             'allow only UPPER case letters for Format06
-            Dim textBox As System.Windows.Forms.TextBox = DirectCast(sender, System.Windows.Forms.TextBox)
             ' The lowercase key is replaced by its uppercase form and let through, so it is
             ' inserted at the caret like any other key. For example, typing "b" into "A1" gives
             ' "A1B".
             e.KeyChar = _
                 Char.ToUpper(e.KeyChar)
-            ' The text box then places the letter, replaces any selection and applies its length limit.
+            ' The text box then places the letter, replaces any selection and applies its length
+            ' limit.
             e.Handled = False
         ElseIf bSlashAllowed AndAlso (e.KeyChar = "/"c) Then
             e.Handled = False

@@ -103,64 +103,62 @@ Public Class frmBelbefen
             Dim table As New System.Data.DataTable
             ' HDR=Yes makes Jet treat the first sheet row as column names, not data. IMEX=1 makes
             ' it read columns of mixed type as text.
-            Using Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";")
             ' The workbook must contain a sheet named "Data"; Jet addresses a whole sheet as
             ' [Name$].
-            Using Command As New System.Data.OleDb.OleDbCommand("SELECT * FROM [Data$]", Connection)
-            Using Adapter As New System.Data.OleDb.OleDbDataAdapter
+            Using Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";"), _
+                  Command As New System.Data.OleDb.OleDbCommand("SELECT * FROM [Data$]", Connection), _
+                  Adapter As New System.Data.OleDb.OleDbDataAdapter
 
-            ' Open the connection
-            Connection.Open()
+                ' Open the connection
+                Connection.Open()
 
-            ' Set timeout and start connecting
-            Command.CommandTimeout = 30
-            Adapter.SelectCommand = Command
+                ' Set timeout and start connecting
+                Command.CommandTimeout = 30
+                Adapter.SelectCommand = Command
 
-            ' Set options so all column meta information will be returned
-            Adapter.MissingSchemaAction = System.Data.MissingSchemaAction.AddWithKey
-            Adapter.MissingMappingAction = System.Data.MissingMappingAction.Passthrough
+                ' Set options so all column meta information will be returned
+                Adapter.MissingSchemaAction = System.Data.MissingSchemaAction.AddWithKey
+                Adapter.MissingMappingAction = System.Data.MissingMappingAction.Passthrough
 
-            table.BeginLoadData()
-            Adapter.Fill(table)
-            table.EndLoadData()
+                table.BeginLoadData()
+                Adapter.Fill(table)
+                table.EndLoadData()
 
-            'On définit le nombre de lignes fixes à 1
-            Me.gpExcel.FixedRowsCount = 1
+                'On définit le nombre de lignes fixes à 1
+                Me.gpExcel.FixedRowsCount = 1
 
-            'On définit le nombre de colonne de la grille avec le nombre de colonne de la datatable'
-            Me.gpExcel.ColsCount = table.Columns.Count
+                'On définit le nombre de colonne de la grille avec le nombre de colonne de la datatable'
+                Me.gpExcel.ColsCount = table.Columns.Count
 
-            'On définit un tableau de string qui contiendra les colonnes de la datatable
-            Dim arColumns() As String
+                'On définit un tableau de string qui contiendra les colonnes de la datatable
+                Dim arColumns() As String
 
-            For i As Integer = 0 To Me.gpExcel.ColsCount - 1
-                Me.gpExcel.Col(i).Width = 150
-            Next
+                For i As Integer = 0 To Me.gpExcel.ColsCount - 1
+                    Me.gpExcel.Col(i).Width = 150
+                Next
 
-            ' Grid row 0 is the fixed header row, so data row i in the grid holds table row i - 1.
-            Call Me.gpExcel.AddRow()
-
-            'On boucle sur ce tableau pour insérer les noms de colonnes
-            arColumns = CommonStructure.DatabaseFunctions.GetFields(Connection, "Data$")
-            For i As Integer = 0 To Me.gpExcel.ColsCount - 1
-                Me.gpExcel.Cell(0, i).Text = arColumns(i)
-            Next
-
-            For i As Integer = 1 To table.Rows.Count
+                ' Grid row 0 is the fixed header row, so data row i in the grid holds table row i - 1.
                 Call Me.gpExcel.AddRow()
 
-                For j As Integer = 0 To table.Columns.Count - 1
-                    ' Null cells are written as an empty string, so every cell in the row gets a
-                    ' Text value.
-                    If table.Rows(i - 1).Item(j) IsNot DBNull.Value Then
-                        Me.gpExcel.Cell(i, j).Text = table.Rows(i - 1).Item(j)
-                    Else
-                        Me.gpExcel.Cell(i, j).Text = String.Empty
-                    End If
+                'On boucle sur ce tableau pour insérer les noms de colonnes
+                arColumns = CommonStructure.DatabaseFunctions.GetFields(Connection, "Data$")
+                For i As Integer = 0 To Me.gpExcel.ColsCount - 1
+                    Me.gpExcel.Cell(0, i).Text = arColumns(i)
                 Next
-            Next
-            End Using
-            End Using
+
+                For i As Integer = 1 To table.Rows.Count
+                    Call Me.gpExcel.AddRow()
+
+                    For j As Integer = 0 To table.Columns.Count - 1
+                        ' Null cells are written as an empty string, so every cell in the row gets a
+                        ' Text value.
+                        If table.Rows(i - 1).Item(j) IsNot DBNull.Value Then
+                            Me.gpExcel.Cell(i, j).Text = table.Rows(i - 1).Item(j)
+                        Else
+                            Me.gpExcel.Cell(i, j).Text = String.Empty
+                        End If
+                    Next
+                Next
             End Using
         End If
     End Sub
@@ -183,39 +181,38 @@ Public Class frmBelbefen
             End If
 
             Using myReader As New StreamReader(Me.lblExcelFilePath.Text)
-            Dim arLine() As String
-            Dim numberOfRows As Integer = 0
-            Dim currentLine As String = myReader.ReadLine
+                Dim arLine() As String
+                Dim numberOfRows As Integer = 0
+                Dim currentLine As String = myReader.ReadLine
 
-            ' The first line sets the initial number of columns. An empty file adds no rows and leaves
-            ' the previous column count in place.
-            If currentLine IsNot Nothing Then
-                'Définition du nombre de colonnes de la grille
-                Me.gpExcel.ColsCount = currentLine.Split(",").Length
-            End If
-
-            For i As Integer = 0 To Me.gpExcel.ColsCount - 1
-                Me.gpExcel.Col(i).Width = 150
-            Next
-
-            ' The first line lands in row 0, the fixed row, so it serves as the header. Values are
-            ' split on every comma, and quotes get no special handling.
-            While currentLine IsNot Nothing
-                Call Me.gpExcel.AddRow()
-                arLine = currentLine.Split(",")
-                If arLine.Length > Me.gpExcel.ColsCount Then
-                    Me.gpExcel.ColsCount = arLine.Length
+                ' The first line sets the initial number of columns. An empty file adds no rows
+                ' and leaves the previous column count in place.
+                If currentLine IsNot Nothing Then
+                    'Définition du nombre de colonnes de la grille
+                    Me.gpExcel.ColsCount = currentLine.Split(",").Length
                 End If
 
-                For i As Integer = 0 To arLine.GetUpperBound(0)
-                    Me.gpExcel.Cell(numberOfRows, i).Text = arLine(i)
+                For i As Integer = 0 To Me.gpExcel.ColsCount - 1
+                    Me.gpExcel.Col(i).Width = 150
                 Next
 
-                numberOfRows += 1
-                currentLine = myReader.ReadLine
-            End While
+                ' The first line lands in row 0, the fixed row, so it serves as the header. Values are
+                ' split on every comma, and quotes get no special handling.
+                While currentLine IsNot Nothing
+                    Call Me.gpExcel.AddRow()
+                    arLine = currentLine.Split(",")
+                    If arLine.Length > Me.gpExcel.ColsCount Then
+                        Me.gpExcel.ColsCount = arLine.Length
+                    End If
 
-            myReader.Close()
+                    For i As Integer = 0 To arLine.GetUpperBound(0)
+                        Me.gpExcel.Cell(numberOfRows, i).Text = arLine(i)
+                    Next
+
+                    numberOfRows += 1
+                    currentLine = myReader.ReadLine
+                End While
+
             End Using
         End If
     End Sub

@@ -81,54 +81,54 @@ Public Class frmMivazaChoixValeurDepart
         Dim strCharInvalid As String = "*\/:?""<>|[];=,."
         Dim objStreamReader As New System.IO.StreamReader(strFichierPesee)
         Try
-        Dim strLigne As String = objStreamReader.ReadLine()
+            Dim strLigne As String = objStreamReader.ReadLine()
 
-        If Not strLigne Is Nothing Then
-            Dim strElements() As String = strLigne.Split(",")
+            If Not strLigne Is Nothing Then
+                Dim strElements() As String = strLigne.Split(",")
 
-            ' Header line: the third comma field gives the unit, the sixth the layout name, both
-            ' with quotes stripped.
-            bEnPouce = (strElements(2).Trim(""""c) = "Gr.inches")
-            strFicheMarquage = strElements(5).Trim(""""c)
+                ' Header line: the third comma field gives the unit, the sixth the layout name, both
+                ' with quotes stripped.
+                bEnPouce = (strElements(2).Trim(""""c) = "Gr.inches")
+                strFicheMarquage = strElements(5).Trim(""""c)
 
-            ' Dots are replaced too, so a name "A.B" becomes "A_B" and later "A_B.renrenia".
-            For i As Integer = 0 To strCharInvalid.Length - 1
-                strFicheMarquage = strFicheMarquage.Replace(strCharInvalid.Substring(i, 1), "_")
-            Next
+                ' Dots are replaced too, so a name "A.B" becomes "A_B" and later "A_B.renrenia".
+                For i As Integer = 0 To strCharInvalid.Length - 1
+                    strFicheMarquage = strFicheMarquage.Replace(strCharInvalid.Substring(i, 1), "_")
+                Next
 
-        End If
-
-        Dim iCompteur As Integer = 0
-        Dim strPoidsMomentLigne As String = ""
-        Dim objLvi As ListViewItem = Nothing
-
-        strLigne = objStreamReader.ReadLine()
-
-        ' Reading stops at end of file or at a line holding only Chr(26).
-        While (strLigne IsNot Nothing) AndAlso (strLigne <> Chr(26))
-            ' The displayed index starts at 1; the arrays and ValeurDepart start at 0.
-            objLvi = lvDonnees.Items.Add((iCompteur + 1).ToString)
-            strLigne = strLigne.Trim(""""c)
-
-            If Not bEnPouce Then
-                objLvi.SubItems.Add(Strings.Left(strLigne, 8))
-                strPoidsMomentLigne = Strings.Right(strLigne, 6)
-                objLvi.SubItems.Add(strPoidsMomentLigne)
-            Else
-                objLvi.SubItems.Add(Strings.Left(strLigne, 8))
-                ' In inches the value is reshaped: for "ABCD123405678" the serial is "ABCD1234"
-                ' and the value "05.678".
-                strPoidsMomentLigne = strLigne.Substring(8, 2) & "." & Strings.Right(strLigne, 3)
-                objLvi.SubItems.Add(strPoidsMomentLigne)
             End If
 
-            ReDim Preserve strNumeroSerie(iCompteur)
-            strNumeroSerie(iCompteur) = Strings.Left(strLigne, 8)
-            ReDim Preserve strPoidsMoment(iCompteur)
-            Me.strPoidsMoment(iCompteur) = strPoidsMomentLigne
-            iCompteur += 1
+            Dim iCompteur As Integer = 0
+            Dim strPoidsMomentLigne As String = ""
+            Dim objLvi As ListViewItem = Nothing
+
             strLigne = objStreamReader.ReadLine()
-        End While
+
+            ' Reading stops at end of file or at a line holding only Chr(26).
+            While (strLigne IsNot Nothing) AndAlso (strLigne <> Chr(26))
+                ' The displayed index starts at 1; the arrays and ValeurDepart start at 0.
+                objLvi = lvDonnees.Items.Add((iCompteur + 1).ToString)
+                strLigne = strLigne.Trim(""""c)
+
+                If Not bEnPouce Then
+                    objLvi.SubItems.Add(Strings.Left(strLigne, 8))
+                    strPoidsMomentLigne = Strings.Right(strLigne, 6)
+                    objLvi.SubItems.Add(strPoidsMomentLigne)
+                Else
+                    objLvi.SubItems.Add(Strings.Left(strLigne, 8))
+                    ' In inches the value is reshaped: for "ABCD123405678" the serial is "ABCD1234"
+                    ' and the value "05.678".
+                    strPoidsMomentLigne = strLigne.Substring(8, 2) & "." & Strings.Right(strLigne, 3)
+                    objLvi.SubItems.Add(strPoidsMomentLigne)
+                End If
+
+                ReDim Preserve strNumeroSerie(iCompteur)
+                strNumeroSerie(iCompteur) = Strings.Left(strLigne, 8)
+                ReDim Preserve strPoidsMoment(iCompteur)
+                Me.strPoidsMoment(iCompteur) = strPoidsMomentLigne
+                iCompteur += 1
+                strLigne = objStreamReader.ReadLine()
+            End While
 
         Finally
             objStreamReader.Close()

@@ -130,12 +130,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub Login()
 
-        Dim bFilesOpen As Boolean = False
-        For iIndex As Integer = 0 To CCUControl.GetUpperBound(0)
-            If (Me.CCUControl(iIndex).DataTabControl.TabCount > 1) Then bFilesOpen = True
-        Next
-
-        If bFilesOpen Then
+        If Array.Exists(Me.CCUControl, Function(ccu) ccu.DataTabControl.TabCount > 1) Then
             If (MsgBox(Globalizer.GetString("AllOpenedMarkingFilesWillBeClosed"), MsgBoxStyle.OkCancel, Me.CCUControl(m_iCurrentCCU).mnuPreferences.Text) = MsgBoxResult.Cancel) Then
                 Exit Sub
             End If
