@@ -185,10 +185,11 @@ Partial Public Class CCUControl
 	''' </summary>
 	Private Sub DisplayShortcuts(ByVal strHelp() As String)
 
-		' This font is used only for its family.
-		Dim fntNormal As New Font("Arial", 1)
-		Dim fntTitle As Font
-		Dim fntInfo As Font
+		' This font is used only for its family. The fonts are made once and kept, since the box
+		' goes on using them.
+		Static fntNormal As New Font("Arial", 1)
+		Static fntTitle As New Font(fntNormal.FontFamily, 12, FontStyle.Bold)
+		Static fntInfo As New Font(fntNormal.FontFamily, 10, FontStyle.Bold)
 
 		Dim iWidth As Integer
 		Dim iTextWidth As Integer
@@ -199,9 +200,6 @@ Partial Public Class CCUControl
 		' Scale factor from screen height against 1050. A height of 1050 gives 1.0 and 1080 gives
 		' about 1.029. It scales the measured widths, the zoom and the final height.
 		Dim fMapWidth As Single = m_ApplicationParameters.ScreenResolution.Height / 1050
-
-		fntTitle = New Font(fntNormal.FontFamily, 12, FontStyle.Bold)
-		fntInfo = New Font(fntNormal.FontFamily, 10, FontStyle.Bold)
 
 		iWidth = 0
 		rchTxtShortcuts.Text = ""
@@ -329,9 +327,6 @@ Partial Public Class CCUControl
 		' rchTxtShortcuts.Visible was set False just above, so this always takes the second
 		' branch: control height minus toolbar, status bar and 24.
 		Me.DataTabControl.Height = IIf(rchTxtShortcuts.Visible, Me.Height - Me.rchTxtShortcuts.Height - Me.ssMainStatusBar.Height - Me.tsMainToolbar.Height - Me.msMainMenu.Height, Me.Height - Me.tsMainToolbar.Height - Me.ssMainStatusBar.Height - 24)
-		fntInfo.Dispose()
-		fntTitle.Dispose()
-		fntNormal.Dispose()
 	End Sub
 
 	Private Sub MainShortcuts()
