@@ -262,10 +262,11 @@ Partial Public MustInherit Class GenBlock
             Exit Sub
         End If
 
-        bApplyOnFirstblockOnly = m_ApplicationParameters.OperatorAccess.ApplyOnFirstBlockOnly
+        ' With ApplyOnFirstBlockOnly the rights apply to block 0 only.
+        bApplyOnFirstblockOnly = Not m_ApplicationParameters.OperatorAccess.ApplyOnFirstBlockOnly OrElse m_iBlockPosition = 0
 
 
-        ' A field is enabled only when both its right and ApplyOnFirstBlockOnly are true. Controls
+        ' A field is enabled only when its right is true and applies to this block. Controls
         ' a derived panel never created are skipped.
         If nupX IsNot Nothing Then nupX.Enabled = m_ApplicationParameters.OperatorAccess.X And bApplyOnFirstblockOnly
         If nupY IsNot Nothing Then nupY.Enabled = m_ApplicationParameters.OperatorAccess.Y And bApplyOnFirstblockOnly
@@ -426,9 +427,10 @@ Partial Public MustInherit Class GenBlock
 
         If sender.name = "Text" Then
             Static dateTime As Date
-            If (CDate(Now.Date).Ticks - dateTime.Ticks) < 2000000L Then
+            If (Now.Ticks - dateTime.Ticks) < 2000000L Then
                 CallTextWizard(CType(sender, RichTextBox).Text.ToString)
             End If
+            dateTime = Now
         End If
     End Sub
 
@@ -484,12 +486,13 @@ Partial Public MustInherit Class GenBlock
     End Sub
 
     Public Overridable Sub EditComments(Optional ByVal strComments As String = Nothing)
-        Dim form As New frmComments(m_row("LABEL"), False, 10)
-        ' Any result other than OK keeps the old label.
-        If form.ShowDialog = Windows.Forms.DialogResult.OK Then
-            m_row("LABEL") = form.Comments
-            ctrlBlockActivation.Comments = m_row("LABEL")
-        End If
+        Using form As New frmComments(m_row("LABEL"), False, 10)
+            ' Any result other than OK keeps the old label.
+            If form.ShowDialog = Windows.Forms.DialogResult.OK Then
+                m_row("LABEL") = form.Comments
+                ctrlBlockActivation.Comments = m_row("LABEL")
+            End If
+        End Using
     End Sub
 
     Public Sub RefreshBlockNumber()
@@ -574,18 +577,19 @@ Partial Public MustInherit Class GenBlock
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
         ' Enter behaves like Tab. A NumericUpDown value is brought back to its limits before focus
-        ' moves on. If the active control is not a NumericUpDown, the cast throws and focus stays
-        ' put, but the key is still consumed.
+        ' moves on. Any other active control just passes focus on, and the key is consumed.
         If keyData = Keys.Enter Or keyData = Keys.Tab Then
             Try
-                Dim _min As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Minimum, Decimal)
-                Dim _max As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Maximum, Decimal)
-                Dim _precision As Integer = CType(Me.ActiveControl, NumericUpDown).DecimalPlaces
-                Dim _value As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Value, Decimal)
-                If _value < _min Then
-                    CType(Me.ActiveControl, NumericUpDown).Value = _min
-                ElseIf _value > _max Then
-                    CType(Me.ActiveControl, NumericUpDown).Value = _max
+                If TypeOf Me.ActiveControl Is NumericUpDown Then
+                    Dim _min As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Minimum, Decimal)
+                    Dim _max As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Maximum, Decimal)
+                    Dim _precision As Integer = CType(Me.ActiveControl, NumericUpDown).DecimalPlaces
+                    Dim _value As Decimal = CType(CType(Me.ActiveControl, NumericUpDown).Value, Decimal)
+                    If _value < _min Then
+                        CType(Me.ActiveControl, NumericUpDown).Value = _min
+                    ElseIf _value > _max Then
+                        CType(Me.ActiveControl, NumericUpDown).Value = _max
+                    End If
                 End If
 
                 ' The arguments are forward, tab stops only, nested controls included and wrapping

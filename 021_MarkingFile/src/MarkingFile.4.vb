@@ -210,6 +210,7 @@ Partial Public Class MarkingFile
         If frmEdit.ShowDialog() = DialogResult.OK Then
             m_dtrFileInformation.Item("FileComments") = frmEdit.Comments
         End If
+        frmEdit.Dispose()
     End Sub
 
     Public Sub SetSpeeds()
