@@ -99,6 +99,24 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' The file's blocks list fills the file's page as the window is made larger.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkingFile_WindowEnlarged_TheBlocksListFollows()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Using form As New Form
+            form.Size = New Size(800, 600)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, uc.tbBlocks.Clone(), uc.tbFilesInformations.NewRow())
+            Dim blocksList As Control = control.Controls.Find("pnlBlocks", True)(0)
+            Dim iWidth As Integer = blocksList.Width
+            form.Size = New Size(1000, 600)
+            Assert.Equal(iWidth + 200, blocksList.Width)
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Insert block bottom puts the new block just after the selected one and keeps the blocks
     ''' numbered in order, so that a paste after it finds its place.
     ''' </summary>

@@ -235,6 +235,7 @@ Partial Public Class MarkingFile
 
 
     Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
+        MyBase.OnSizeChanged(e)
         If Not Blocks Is Nothing AndAlso Blocks.Count > 0 Then
             Dim i As Integer
             For i = 0 To Blocks.Count - 1

@@ -729,6 +729,7 @@ Partial Public Class MarkingFile
         'that we can display according to the form's size
         '***************************************************
 
+        If m_ApplicationParameters.BlockCaracteristics.BlockHeight = 0 Then Exit Sub
         iMaxNumberOfBlocksToDisplay = Me.Height \ m_ApplicationParameters.BlockCaracteristics.BlockHeight
 
     End Sub
