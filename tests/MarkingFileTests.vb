@@ -168,6 +168,43 @@ Public Class MarkingFileTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Marking a file twice with the progress window turned off in the preferences: Go (the
+    ''' program's start button, as the window is off) is pressed for each marking, and both run.
+    ''' </summary>
+    <Fact>
+    Public Sub StandardMarking_TwiceWithoutTheProgressWindow_MarksBoth()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        params.SpecName = "SP 20152"
+        params.ShowMarkingProgressWindow = False
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.MarkingTime = 300
+            unit.Start()
+            Dim port As New Communication.CTCPIP
+            Assert.True(port.open("127.0.0.1", unit.Port, False))
+            uc.m_CommunicationPort = port
+            Using form As New Form, tmr As New Timer With {.Interval = 200}
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, uc.tbBlocks.Clone(), uc.tbFilesInformations.NewRow())
+                Dim iGo As Integer = 0, iMarked As Integer = 0
+                AddHandler control.FileMarked, Sub() iMarked += 1
+                AddHandler tmr.Tick, Sub()
+                                         SyncLock unit.Received
+                                             If iGo > iMarked OrElse iGo = 2 OrElse Not unit.Received.Contains("ld ""_temp.renrenia"" 2 n") Then Exit Sub
+                                         End SyncLock
+                                         iGo += 1
+                                         uc.MarkAndCatchAnswer()
+                                     End Sub
+                tmr.Start()
+                control.StandardMarking(params, 2)
+                form.Close()
+            End Using
+            port.Close()
+            Assert.Equal(2, unit.Received.Where(Function(c) c = "go").Count)
+            Assert.Equal("MarkingComplete", uc.m_CUStatus.strCodeMessage)
+        End Using
+    End Sub
+
     Private Shared Sub Mouse(ByVal control As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal p As PointF)
         GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(button, 1, CInt(p.X), CInt(p.Y), 0)})
     End Sub

@@ -117,7 +117,7 @@ Partial Public Class MarkingFile
                 ' This repeats while each marking ends with MarkingComplete.
                 Do
                     'To prevent too long marking, lengthening is too important
-                    If m_Uc.MarkingsCount > 1 Then 'If it's not the first marking (there is no CounterUnitReadyToMark information on the first marking)
+                    If m_Uc.MarkingsCount > 1 AndAlso m_ApplicationParameters.ShowMarkingProgressWindow Then 'If it's not the first marking (there is no CounterUnitReadyToMark information on the first marking)
                         frmMarkingProgress.EventRaisedCUReadyToMark() 'We update the frmMarkingProgress displayed feedback info
                     End If
 
@@ -146,12 +146,12 @@ Partial Public Class MarkingFile
                                 ' A False return ends the run at once, before counters are
                                 ' read back.
                                 If SeldelioManualMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
                             Case CommonStructure.SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
                         End Select
@@ -191,7 +191,7 @@ Partial Public Class MarkingFile
 
                     ElseIf m_Uc.m_CUStatus.strCodeMessage = "ResetOpened" Then
                         RaiseEvent FileMarkingStopAcquited()
-                        frmMarkingProgress.Close()
+                        If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
 
                     Else
                         Exit Do
@@ -418,7 +418,7 @@ Partial Public Class MarkingFile
 
 
                     'To prevent too long marking, lengthening is too important
-                    If m_Uc.MarkingsCount > 1 Then 'If it's not the first marking (there is no CounterUnitReadyToMark information on the first marking)
+                    If m_Uc.MarkingsCount > 1 AndAlso m_ApplicationParameters.ShowMarkingProgressWindow Then 'If it's not the first marking (there is no CounterUnitReadyToMark information on the first marking)
                         frmMarkingProgress.EventRaisedCUReadyToMark() 'We update the frmMarkingProgress displayed feedback info
                     End If
 
@@ -432,12 +432,12 @@ Partial Public Class MarkingFile
                         Select Case m_Uc.SeldelioMode
                             Case CommonStructure.SeldelioSP19074Modes.Manual
                                 If SeldelioManualMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
                             Case CommonStructure.SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
                         End Select
@@ -528,6 +528,7 @@ Partial Public Class MarkingFile
                                         .MyAccessConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_ApplicationParameters.ProductionMode.strAccessDatabasePath & ";User Id=admin;Password=;")
                                         'Select from Access database   
                                         .MyAccessConnection.Open()
+                                        Try
 
 
                                         Dim strUpdate, strSet, strWhere As String
@@ -594,6 +595,10 @@ Partial Public Class MarkingFile
                                                         Case "system.datetime"
                                                             strWhere = strWhere & "?"
                                                             lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+
+                                                        Case Else
+                                                            strWhere = strWhere & "?"
+                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
                                                     End Select
 
 
@@ -620,6 +625,10 @@ Partial Public Class MarkingFile
                                                             lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
 
                                                         Case "system.datetime"
+                                                            strWhere = strWhere & "?"
+                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                        Case Else
                                                             strWhere = strWhere & "?"
                                                             lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
                                                     End Select
@@ -651,7 +660,9 @@ Partial Public Class MarkingFile
 
                                         MyAccessCommand.ExecuteNonQuery()
 
+                                        Finally
                                         .MyAccessConnection.Close()
+                                        End Try
                                     End If
 
                                 Case 1 'Excel
@@ -662,6 +673,7 @@ Partial Public Class MarkingFile
                                         .MyExcelConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_ApplicationParameters.ProductionMode.strExcelFilePath & ";Extended Properties=""Excel 8.0;""")
                                         'Select from Excel database   
                                         .MyExcelConnection.Open()
+                                        Try
 
 
                                         Dim strUpdate, strSet, strWhere As String
@@ -713,6 +725,10 @@ Partial Public Class MarkingFile
                                                         Case "system.datetime"
                                                             strWhere = strWhere & "?"
                                                             lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+
+                                                        Case Else
+                                                            strWhere = strWhere & "?"
+                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
                                                     End Select
 
                                                 End If
@@ -737,6 +753,10 @@ Partial Public Class MarkingFile
                                                         Case "system.datetime"
                                                             strWhere = strWhere & "?"
                                                             lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                        Case Else
+                                                            strWhere = strWhere & "?"
+                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
                                                     End Select
 
                                                 End If
@@ -753,7 +773,9 @@ Partial Public Class MarkingFile
 
                                         MyExcelCommand.ExecuteNonQuery()
 
+                                        Finally
                                         .MyExcelConnection.Close()
+                                        End Try
                                     End If
 
                             End Select

@@ -101,13 +101,13 @@ Partial Class MarkingFile
                         Select Case m_Uc.SeldelioMode
                             Case SeldelioSP19074Modes.Manual
                                 If SeldelioManualMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
 
                             Case SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
 
@@ -156,7 +156,7 @@ Partial Class MarkingFile
                     ' bTeldatixMarkingProcess, so later sessions skip the scan until that flag is
                     ' set again.
                     If m_ApplicationParameters.SpecName = "TELDATIX ON52095" AndAlso m_ApplicationParameters.TELDATIX_ON52095.bTeldatixMarkingProcess Then
-                        frmMarkingProgress.TopMost = False
+                        If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.TopMost = False
                         Dim frmTeldatixScan2DCodeWindow As New TorroZa.frmTeldatixScan2DCode
 
                         If frmTeldatixScan2DCodeWindow.ShowDialog(Me) = DialogResult.OK Then
@@ -177,7 +177,7 @@ Partial Class MarkingFile
                             End If
                             Exit Sub
                         End If
-                        frmMarkingProgress.TopMost = True
+                        If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.TopMost = True
                     End If
 
                     m_Uc.SendProgram("", False)
@@ -416,13 +416,13 @@ Partial Class MarkingFile
                         Select Case m_Uc.SeldelioMode
                             Case SeldelioSP19074Modes.Manual
                                 If SeldelioManualMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
 
                             Case SeldelioSP19074Modes.ODBC
                                 If SeldelioODBCMode() = False Then
-                                    frmMarkingProgress.Close()
+                                    If m_ApplicationParameters.ShowMarkingProgressWindow Then frmMarkingProgress.Close()
                                     Exit Sub
                                 End If
                         End Select
@@ -643,6 +643,7 @@ Partial Class MarkingFile
                                             ' and closed for each marking.
                                             .MyAccessConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_ApplicationParameters.ProductionMode.strAccessDatabasePath & ";User Id=admin;Password=;")
                                             .MyAccessConnection.Open()
+                                            Try
 
                                             Dim strCommand As String
                                             Dim strSet As String
@@ -721,6 +722,9 @@ Partial Class MarkingFile
                                                                 Case "system.datetime"
                                                                     strWhere = strWhere & "?"
                                                                     AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                Case Else
+                                                                    strWhere = strWhere & "?"
+                                                                    AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
                                                             End Select
                                                         End If
                                                     End If
@@ -749,6 +753,9 @@ Partial Class MarkingFile
                                                             Case "system.datetime"
                                                                 strWhere = strWhere & "?"
                                                                 AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                         End Select
                                                     End If
                                                 Next
@@ -758,7 +765,9 @@ Partial Class MarkingFile
                                             AccessCommand.CommandText = strCommand
                                             AccessCommand.Connection = .MyAccessConnection
                                             AccessCommand.ExecuteNonQuery()
+                                            Finally
                                             .MyAccessConnection.Close()
+                                            End Try
                                         End If
 
                                         '----------Excel
@@ -768,15 +777,14 @@ Partial Class MarkingFile
                                            .iExcelMarkingNumberFieldIndex <> -1 Then
                                             .MyExcelConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_ApplicationParameters.ProductionMode.strExcelFilePath & ";Extended Properties=""Excel 8.0;""")
                                             .MyExcelConnection.Open()
+                                            Try
 
                                             Dim strCommand As String
                                             Dim strSet As String
                                             Dim strWhere As String
                                             Dim ExcelCommand As New OleDb.OleDbCommand()
 
-                                            ' Jet addresses an Excel worksheet as [name$]. Unlike
-                                            ' the Access branch, the Excel branch also binds
-                                            ' Double values.
+                                            ' Jet addresses an Excel worksheet as [name$].
                                             strCommand = "UPDATE [" & .strExcelTableName & "$] "
 
                                             strSet = "SET "
@@ -830,6 +838,9 @@ Partial Class MarkingFile
                                                                 Case "system.datetime"
                                                                     strWhere = strWhere & "?"
                                                                     ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                Case Else
+                                                                    strWhere = strWhere & "?"
+                                                                    ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
                                                             End Select
                                                         End If
                                                     End If
@@ -855,6 +866,9 @@ Partial Class MarkingFile
                                                             Case "system.datetime"
                                                                 strWhere = strWhere & "?"
                                                                 ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                         End Select
                                                     End If
                                                 Next
@@ -864,7 +878,9 @@ Partial Class MarkingFile
                                             ExcelCommand.CommandText = strCommand
                                             ExcelCommand.Connection = .MyExcelConnection
                                             ExcelCommand.ExecuteNonQuery()
+                                            Finally
                                             .MyExcelConnection.Close()
+                                            End Try
                                         End If
                                 End Select
 
