@@ -108,7 +108,8 @@ Partial Public Class MarkingFile
 
         If se.Trim <> "" Then
 
-            Dim nbLoop As Integer = Convert.ToInt32(se)
+            Dim nbLoop As Integer
+            If Not Integer.TryParse(se, nbLoop) Then Exit Sub
 
             If MsgBox(Me.Globalizer.GetString("AllFilesWillBeCleared"), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
@@ -141,7 +142,7 @@ Partial Public Class MarkingFile
 
                             ' The loop stops at the first transfer that does not report
                             ' DownloadingComplete.
-                            If m_Uc.m_CUStatus.strCodeMessage <> "DownloadingComplete" Then Exit Sub
+                            If m_Uc.m_CUStatus.strCodeMessage <> "DownloadingComplete" Then Exit For
                             frmProgress.ProgressBar.Value = k
 
                         Next
@@ -195,6 +196,7 @@ Partial Public Class MarkingFile
         RemoveHandler m_Uc.CUMarking, AddressOf cumarking
         RemoveHandler m_Uc.MarkingComplete, AddressOf MarkingComplete
         RemoveHandler m_Uc.MarkingStopped, AddressOf MarkingStopped
+        RemoveHandler m_Uc.MarkingStopAcquited, AddressOf MarkingStopAcquited
         RemoveHandler m_Uc.PauseFromMarking, AddressOf PauseFromMarking
         RemoveHandler m_Uc.MarkingInterruptionSignal, AddressOf PauseFromMarking
         RemoveHandler m_Uc.ResumeMarkingSignal, AddressOf ResumeMarkingSignal
@@ -520,7 +522,7 @@ Partial Public Class MarkingFile
 
         'This code is because the CU<3.02 doesn't answer anymore to the commands like nt, st...
         If m_Uc.m_Machine.iVersion < 3.02F Then
-            If Me.frmMarkingProgress.Visible Then
+            If Not Me.frmMarkingProgress Is Nothing AndAlso Me.frmMarkingProgress.Visible Then
                 Me.frmMarkingProgress.Close()
                 DisplayCCUReturnError()
             End If
