@@ -158,6 +158,7 @@ Partial Public Class MarkingFile
                 Me.AutoScrollPosition = New System.Drawing.Point(Math.Abs(FileGraphics.FileStatus.Graphics.ptAutoScrollPosition.X), 0 - FileGraphics.FileStatus.Graphics.ptAutoScrollPosition.Y)
                 AddHandler FileGraphics.Paint, AddressOf FileGraphics_Paint
 
+                RemoveHandler FileGraphics.FileModified, AddressOf FileModifiedInPreview
                 If m_ApplicationParameters.SaveOnlyOnModifications Then
                     ' File modifications in the preview reach this control's FileModified
                     ' event only when SaveOnlyOnModifications is set.
