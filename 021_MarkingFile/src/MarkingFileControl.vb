@@ -162,7 +162,7 @@ Partial Public Class MarkingFile
                         Case "CIRCLE"
                             ctrlCircleBlockDetailsUC5G.cEMParameters.DotmmVisible = True
                         Case "LINE"
-                            ctrlCircleBlockDetailsUC5G.cEMParameters.DotmmVisible = True
+                            ctrlLineBlockDetailsUC5G.cEMParameters.DotmmVisible = True
                     End Select
                 End If
             Case "STRENGTH"
