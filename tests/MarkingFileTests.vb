@@ -353,6 +353,50 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Left align on a circular text block leaves a selected line block, which it doesn't align,
+    ''' where it is.
+    ''' </summary>
+    <Fact>
+    Public Sub LeftAlign_OnACircularBlock_LeavesALineBlockWhereItIs()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        For Each row As String() In {New String() {BLOCKTYPE.CIRCULAR(), "", "60", "25"}, New String() {BLOCKTYPE.FIGURE(), "LINE", "10", "10"}}
+            Dim block As DataRow = blocks.NewRow()
+            block("BLOCKPOSITION") = blocks.Rows.Count.ToString()
+            block("BLOCKTYPE") = row(0)
+            block("FIGURETYPE") = row(1)
+            block("TEXT") = FreeText("Ab")
+            block("FONT") = "1"
+            block("X") = row(2)
+            block("Y") = row(3)
+            block("HEIGHT") = "5"
+            block("RADIUS") = "15"
+            block("LINES") = "10,10,40,10"
+            blocks.Rows.Add(block)
+        Next
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            preview.SelectedBlocksPositions = {0, 1}
+            Dim button As ToolStripItem = DirectCast(preview.Controls.Find("tsPreview", True)(0), ToolStrip).Items("btnLeftAlign")
+            ' The toolbar enables the button on its next tick.
+            For i As Integer = 1 To 40
+                If button.Enabled Then Exit For
+                Threading.Thread.Sleep(25)
+                Application.DoEvents()
+            Next
+            button.PerformClick()
+            Assert.Equal(10.0, CDbl(blocks.Rows(1)("X")))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' File properties › file variables, opened from the file's properties: Apply writes the box
     ''' into the file's variables and closes the page; Cancel closes it without writing.
     ''' </summary>

@@ -25,6 +25,7 @@ Partial Public Class Visualization
 
         Dim iIndex, iRef As Integer
         Dim ActualBlockType, strFigureType, strActualBlockType As String
+        Dim bMoved As Boolean
 
         iRef = -1
 
@@ -47,6 +48,8 @@ Partial Public Class Visualization
                     If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("BLOCKTYPE")) <> BLOCKTYPE.DMC Then
 
                         ActualBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("BLOCKTYPE")
+
+                        bMoved = True
 
                         Select Case ActualBlockType
 
@@ -82,12 +85,18 @@ Partial Public Class Visualization
 
                                         Block(m_FileStatus.iSelectedBlocksPositions(iIndex)).Modified = True
 
+                                    Case Else
+                                        bMoved = False
+
                                 End Select
 
                             Case BLOCKTYPE.CODE2D
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("X") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("X")
 
                                 Block(m_FileStatus.iSelectedBlocksPositions(iIndex)).Modified = True
+
+                            Case Else
+                                bMoved = False
 
                         End Select
 
@@ -96,9 +105,9 @@ Partial Public Class Visualization
                         ' X of a circular reference is its centre, so its radius is subtracted
                         ' to reach its left edge. With reference X 100 and radius 30, the
                         ' target left edge is 70.
-                        If strActualBlockType = BLOCKTYPE.CIRCULAR Then
+                        If bMoved AndAlso strActualBlockType = BLOCKTYPE.CIRCULAR Then
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("X") -= m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("RADIUS")
-                        ElseIf (strActualBlockType = BLOCKTYPE.FIGURE) AndAlso (CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("FIGURETYPE")) = "CIRCLE") Then
+                        ElseIf bMoved AndAlso (strActualBlockType = BLOCKTYPE.FIGURE) AndAlso (CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("FIGURETYPE")) = "CIRCLE") Then
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("X") -= m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("XRADIUS")
                         End If
 

@@ -10,6 +10,7 @@ Partial Public Class Visualization
         Dim i As Integer
         Dim iBaseBlock As Integer = -1
         Dim blockType, diagType As String
+        Dim bMoved As Boolean
 
         ' The base block is the first slot in the selection array that is not -1, where -1 marks
         ' an empty slot. Every other selected block is aligned to it.
@@ -32,6 +33,7 @@ Partial Public Class Visualization
                         ' Do nothing.
                     Else
                         blockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE")
+                        bMoved = True
                         Select Case blockType
                             Case CommonStructure.BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")
@@ -57,16 +59,21 @@ Partial Public Class Visualization
                                             CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")) - _
                                             CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS"))
                                         Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
+                                    Case Else
+                                        bMoved = False
                                 End Select
                             Case CommonStructure.BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("Y")
                                 Block(m_FileStatus.iSelectedBlocksPositions(i)).Modified = True
+                            Case Else
+                                bMoved = False
                         End Select
 
                         ' A base with a radius adds it back. For example, with a base Y of 100, a
                         ' base RADIUS of 20 and a moved RADIUS of 5, the result is 100 - 5 + 20 =
                         ' 115.
                         Dim [type] As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("BLOCKTYPE")
+                        If Not bMoved Then [type] = ""
                         Select Case [type]
                             Case CommonStructure.BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") += CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iBaseBlock))("RADIUS"))
