@@ -253,6 +253,16 @@ Partial Public Class Visualization
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            For Each p As Pen In New Pen() {AxisPen, NormalTextPen, OpEnabledTextPen, DeactivatedTextPen, OffLimitsTextPen, _
+                                            DMCTextPen, FontNotAvailablePen, GridPen, SelectionPen, SelectionRectanglePen}
+                p.Dispose()
+            Next
+            drawFont.Dispose()
+            fntBlocksNumber.Dispose()
+            drawBrush.Dispose()
+            brushBlocksNumber.Dispose()
+            VerticalString.Dispose()
+            daBlock.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
