@@ -336,7 +336,7 @@ Partial Public Class Visualization
         'btnZoomOut
         '
         Me.btnZoomOut.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.btnZoomOut.Image = My.Resources.Preview.zoom_in
+        Me.btnZoomOut.Image = My.Resources.Preview.zoom_out
         Me.btnZoomOut.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.btnZoomOut.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnZoomOut.Name = "btnZoomOut"
@@ -345,7 +345,7 @@ Partial Public Class Visualization
         'btnZoomIn
         '
         Me.btnZoomIn.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.btnZoomIn.Image = My.Resources.Preview.zoom_out
+        Me.btnZoomIn.Image = My.Resources.Preview.zoom_in
         Me.btnZoomIn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
         Me.btnZoomIn.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.btnZoomIn.Name = "btnZoomIn"
