@@ -87,7 +87,10 @@ Partial Public Class Visualization
         End If
 
         ' Nouvelle zone de dessin
-        m_DrawingArea = New Bitmap(Width, Height, CreateGraphics())
+        If m_DrawingArea IsNot Nothing Then m_DrawingArea.Dispose()
+        Using gWindow As Graphics = CreateGraphics()
+            m_DrawingArea = New Bitmap(Width, Height, gWindow)
+        End Using
 
         ' Zone de dessin avec lissage
         Dim DrawingAreaGraphics As Graphics = Graphics.FromImage(m_DrawingArea)
@@ -161,6 +164,7 @@ Partial Public Class Visualization
 
             ' The selection graphics gets the same offset and flip as the drawing area, so
             ' selection rectangles share the marking coordinates.
+            If m_GraphicsSelectionRectangle IsNot Nothing Then m_GraphicsSelectionRectangle.Dispose()
             m_GraphicsSelectionRectangle = CreateGraphics()
 
             m_GraphicsSelectionRectangle.TranslateTransform(iXPixelOffset, iYPixelOffset + sngYCourse)
@@ -193,6 +197,7 @@ Partial Public Class Visualization
 
             Next
 
+            If m_GraphicsSelectionRectangle IsNot Nothing Then m_GraphicsSelectionRectangle.Dispose()
             m_GraphicsSelectionRectangle = CreateGraphics()
 
             m_GraphicsSelectionRectangle.TranslateTransform(iXPixelOffset, iYPixelOffset)
@@ -234,9 +239,9 @@ Partial Public Class Visualization
         If bExistPicture Then
 
             Dim recPicture As Rectangle
-            ' The picture's X offset depends on whether pnlProperties is visible, so toggling that
-            ' panel moves the picture.
-            recPicture.X = System.Convert.ToInt32(recImgTag.X * sngPixelConversion) + IIf(pnlProperties.Visible, pnlProperties.Width, 0)
+            ' The picture's X offset is the block parameters panel width, as for the marking
+            ' area.
+            recPicture.X = System.Convert.ToInt32(recImgTag.X * sngPixelConversion) + pnlBlockParameters.Width
             If bInvertedAxis Then
                 recPicture.Y = System.Convert.ToInt32((recImgTag.Y + recImgTag.Height) * sngPixelConversion)
             Else
@@ -270,6 +275,7 @@ Partial Public Class Visualization
         DrawingAreaGraphics.ResetTransform()
         ' draw drawing area
         m_Graphics.DrawImage(m_DrawingArea, New Point(0, 0))
+        DrawingAreaGraphics.Dispose()
 
         ' La zone de dessin ne sera mise à jour que s'il y a un changement
         m_bDrawingAreaChanged = False
@@ -594,6 +600,7 @@ Partial Public Class Visualization
 
             If File.Exists(m_dtrFileInformation.Item("Image")) Then
 
+                If imgTag IsNot Nothing Then imgTag.Dispose()
                 imgTag = System.Drawing.Image.FromFile(m_dtrFileInformation.Item("Image"))
 
                 If bInvertedAxis Then

@@ -93,8 +93,8 @@ Partial Public Class Visualization
 
 		For j = 0 To Block(iBlock).PathStylusDown.PointCount - 1
 			' Every path point is tested, and the first point outside the course stops the loop.
-			' The X limits move by the properties panel width only while that panel is visible.
-			If Block(iBlock).PathStylusDown.PathPoints(j).X < sngQuadBeginCourseMin + IIf(pnlProperties.Visible, pnlProperties.Width, 0) OrElse Block(iBlock).PathStylusDown.PathPoints(j).X > sngQuadBeginCourseMax + IIf(pnlProperties.Visible, pnlProperties.Width, 0) OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y < sngQuadEndCourseMin OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y > sngQuadEndCourseMax Then
+			' The X limits move by the block parameters panel width, as the block's path does.
+			If Block(iBlock).PathStylusDown.PathPoints(j).X < sngQuadBeginCourseMin + pnlBlockParameters.Width OrElse Block(iBlock).PathStylusDown.PathPoints(j).X > sngQuadBeginCourseMax + pnlBlockParameters.Width OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y < sngQuadEndCourseMin OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y > sngQuadEndCourseMax Then
 				Block(iBlock).bInLimits = False
 				Exit For
 			End If
@@ -271,7 +271,7 @@ Partial Public Class Visualization
 		Block(iBlock).bInLimits = True
 
 		For j = 0 To Block(iBlock).PathStylusDown.PointCount - 1
-			If Block(iBlock).PathStylusDown.PathPoints(j).X < sngQuadBeginCourseMin + IIf(pnlProperties.Visible, pnlProperties.Width, 0) OrElse Block(iBlock).PathStylusDown.PathPoints(j).X > sngQuadBeginCourseMax + IIf(pnlProperties.Visible, pnlProperties.Width, 0) OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y < sngQuadEndCourseMin OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y > sngQuadEndCourseMax Then
+			If Block(iBlock).PathStylusDown.PathPoints(j).X < sngQuadBeginCourseMin + pnlBlockParameters.Width OrElse Block(iBlock).PathStylusDown.PathPoints(j).X > sngQuadBeginCourseMax + pnlBlockParameters.Width OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y < sngQuadEndCourseMin OrElse Block(iBlock).PathStylusDown.PathPoints(j).Y > sngQuadEndCourseMax Then
 				Block(iBlock).bInLimits = False
 				Exit For
 			End If
