@@ -168,9 +168,9 @@ Partial Public Class Visualization
 
                         Dim sLogoFilename As String = m_ApplicationParameters.DataPath & "Logos\LO3\" & System.Convert.ToString(m_tbBlocks.Rows(iBlockCounter).Item("LOGO")) & ".lo3"
 
-                        logoExist = System.IO.File.Exists(sLogoFilename)
+                        logoExist = System.IO.File.Exists(sLogoFilename) AndAlso m_UC.m_Machine.CUGeneration = CommonStructure.CUGeneration.UC5G
 
-                        If Not CurrentLogo.LogoFileName = sLogoFilename Then
+                        If logoExist AndAlso Not CurrentLogo.LogoFileName = sLogoFilename Then
 
                             If logoExist Then
 
@@ -366,7 +366,8 @@ Partial Public Class Visualization
             ' handles, a drag starts without testing the other blocks.
             If Not BlockTracker Is Nothing And m_FileStatus.iBlockPosition <> -1 Then
 
-                If BlockTracker.MouseDown(Graphics.FromHwnd(Me.Handle), sender, e) Then
+                Using gTracker As Graphics = Graphics.FromHwnd(Me.Handle)
+                If BlockTracker.MouseDown(gTracker, sender, e) Then
 
                     bMouseDown = True
 
@@ -379,6 +380,7 @@ Partial Public Class Visualization
                     Exit Sub
 
                 End If
+                End Using
 
             End If
 
@@ -573,7 +575,8 @@ Partial Public Class Visualization
 
                     BlockTracker = SelectedBlocksTrackers(i)
 
-                    Select Case BlockTracker.MouseMove(Graphics.FromHwnd(Me.Handle), bMouseDown, sender, e)
+                    Using gTracker As Graphics = Graphics.FromHwnd(Me.Handle)
+                    Select Case BlockTracker.MouseMove(gTracker, bMouseDown, sender, e)
 
                         Case CTracker.CTracker.ActualActionEnumeration.None
 
@@ -611,6 +614,7 @@ Partial Public Class Visualization
                             Exit Sub
 
                     End Select
+                    End Using
 
                 End If
 
