@@ -353,6 +353,53 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' An operator without the angle right selects a logo block: dragging its rotation handle
+    ''' leaves its angle as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_OperatorWithoutTheAngleRight_CannotTurnALogoBlock()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.AdminMode = False
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = "0"
+        block("BLOCKTYPE") = BLOCKTYPE.FIGURE()
+        block("FIGURETYPE") = FIGURETYPE.LOGO()
+        block("LOGO") = "1"
+        block("X") = "30"
+        block("Y") = "10"
+        block("HEIGHT") = "5"
+        block("ANGLE") = "0"
+        blocks.Rows.Add(block)
+        Try
+            Using form As New Form
+                form.Size = New Size(1000, 700)
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+                control.GraphicsMode = True
+                Dim preview As MarkingFile.Visualization = control.FileGraphics
+                Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(0)
+                Dim bounds As RectangleF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds()
+                ' The rotation handle is the frame's lower right corner.
+                Dim corner As New PointF(bounds.Right, bounds.Bottom)
+                Mouse(preview, "OnMouseDown", MouseButtons.Left, corner)
+                Mouse(preview, "OnMouseUp", MouseButtons.Left, New PointF(corner.X, corner.Y - 40))
+                Assert.Equal(0.0, CDbl(blocks.Rows(0)("ANGLE")))
+                form.Close()
+            End Using
+        Finally
+            ' The rights are shared by every tracker: the admin's are given back.
+            CTracker.CTracker.XCoordinateCanChange = True
+            CTracker.CTracker.YCoordinateCanChange = True
+            CTracker.CTracker.HeightCanChange = True
+            CTracker.CTracker.LengthCanChange = True
+            CTracker.CTracker.AngleCanChange = True
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Left align on a circular text block leaves a selected line block, which it doesn't align,
     ''' where it is.
     ''' </summary>

@@ -261,16 +261,16 @@ Partial Public Class Visualization
 
                         ' According to x/y variable interpretation, change
                         ' the properties of  the tracker
-                        CTracker.CTracker.XCoordinateCanChange = Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
+                        CTracker.CTracker.XCoordinateCanChange = CTracker.CTracker.XCoordinateCanChange AndAlso Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
 
-                        ' These assignments replace the X and Y rights set by the mode branches
-                        ' above, so they ignore AdminMode and OperatorAccess; if either coordinate
+                        ' These assignments narrow the X and Y rights set by the mode branches
+                        ' above; if either coordinate
                         ' is interpreted, both X and Y are locked.
-                        CTracker.CTracker.YCoordinateCanChange = Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
+                        CTracker.CTracker.YCoordinateCanChange = CTracker.CTracker.YCoordinateCanChange AndAlso Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
 
-                        ' Angle rights likewise end up decided only by ANGLEINTERPRETED, whatever
-                        ' the mode granted. Height and Length keep their mode-based values.
-                        CTracker.CTracker.AngleCanChange = CBool(Not (m_tbBlocks.Rows(iBlock).Item("ANGLEINTERPRETED") = "YES"))
+                        ' Angle rights are likewise locked when ANGLEINTERPRETED is set, on top of
+                        ' the mode rights. Height and Length keep their mode-based values.
+                        CTracker.CTracker.AngleCanChange = CTracker.CTracker.AngleCanChange AndAlso CBool(Not (m_tbBlocks.Rows(iBlock).Item("ANGLEINTERPRETED") = "YES"))
 
                         BlockTracker = New CRectangle(m_Graphics, Block(iBlock).PathStylusDown, Block(iBlock).RealBeginPoint, Convert.ToString(m_tbBlocks.Rows(iBlock).Item("JUSTIFICATION")), Convert.ToSingle(m_tbBlocks.Rows(iBlock).Item("ANGLE")), Convert.ToString(m_tbBlocks.Rows(iBlock).Item("EFFECT")), False)
 
@@ -477,13 +477,13 @@ Partial Public Class Visualization
                         CTracker.CTracker.LengthCanChange = False
                         ' According to x/y variable interpretation, change
                         ' the properties of  the tracker
-                        CTracker.CTracker.XCoordinateCanChange = Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
+                        CTracker.CTracker.XCoordinateCanChange = CTracker.CTracker.XCoordinateCanChange AndAlso Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
 
-                        ' These override the X and Y rights chosen above, in admin mode too; an
+                        ' These narrow the X and Y rights chosen above, in admin mode too; an
                         ' interpreted X or Y locks both axes.
-                        CTracker.CTracker.YCoordinateCanChange = Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
+                        CTracker.CTracker.YCoordinateCanChange = CTracker.CTracker.YCoordinateCanChange AndAlso Not (m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") = "YES") AndAlso Not (m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") = "YES")
 
-                        CTracker.CTracker.AngleCanChange = CBool(Not (m_tbBlocks.Rows(iBlock).Item("ANGLEINTERPRETED") = "YES"))
+                        CTracker.CTracker.AngleCanChange = CTracker.CTracker.AngleCanChange AndAlso CBool(Not (m_tbBlocks.Rows(iBlock).Item("ANGLEINTERPRETED") = "YES"))
 
                         ' Show a rectangle around the selected block
                         BlockTracker = New CRectangle(m_Graphics, Block(iBlock).PathStylusDown, Block(iBlock).RealBeginPoint, Convert.ToString(m_tbBlocks.Rows(iBlock).Item("JUSTIFICATION")), Convert.ToSingle(m_tbBlocks.Rows(iBlock).Item("ANGLE")), Convert.ToString(m_tbBlocks.Rows(iBlock).Item("EFFECT")), True)
