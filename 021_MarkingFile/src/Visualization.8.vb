@@ -172,8 +172,8 @@ Partial Public Class Visualization
 				End If
 
 
-				BlockTracker.XCoordinateCanChange = IIf(m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") <> "YES" And m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") <> "YES", True, False)
-				BlockTracker.YCoordinateCanChange = IIf(m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") <> "YES" And m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") <> "YES", True, False)
+				BlockTracker.XCoordinateCanChange = IIf(BlockTracker.XCoordinateCanChange And m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") <> "YES" And m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") <> "YES", True, False)
+				BlockTracker.YCoordinateCanChange = IIf(BlockTracker.YCoordinateCanChange And m_tbBlocks.Rows(iBlock).Item("XINTERPRETED") <> "YES" And m_tbBlocks.Rows(iBlock).Item("YINTERPRETED") <> "YES", True, False)
 
 				'-----------------------------------------------------------------
 				' Create Tracker class
