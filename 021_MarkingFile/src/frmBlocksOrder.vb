@@ -35,6 +35,7 @@ Public Class frmBlocksOrder
         Dim sBlockType As String = ""
 
         For i As Integer = 0 To m_tbBlocks.Rows.Count - 1
+            sBlockType = ""
 
             Select Case m_tbBlocks.Rows(i)("BLOCKTYPE")
 
