@@ -485,4 +485,27 @@ Public Class MarkingFileTests
         Assert.Equal("btnApply", variables.Rows(0)(1))
     End Sub
 
+    ''' <summary>
+    ''' File properties › counters: the current value of an alphabetic counter, edited and left
+    ''' for the next cell, passes the checks and is saved as its number.
+    ''' </summary>
+    <Fact>
+    Public Sub FileCounters_AlphabeticCurrentValueEditedAndLeft_IsSaved()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        Dim counters As DataTable = uc.tbCounters.Clone()
+        ' K0: alphabetic, start AAA, current AAC, end ADW, increment 1, batch, never reset.
+        counters.Rows.Add("K0", "1", "0", "2", "100", 1, "1", "0", 1, "D,0,0,1,1,0,0,0", "0", "0", "5", "", "", "3")
+        Using frm As New MarkingFile.frmFileCountersParameters(uc, uc.tbFilesInformations.NewRow(), counters, "fr")
+            frm.Show()
+            Dim current As Control = frm.dcgCounters.Columns(3).Cells(2)
+            Assert.Equal("AAC", current.Text)
+            frm.ActiveControl = current
+            current.Text = "AAD"
+            frm.ActiveControl = frm.dcgCounters.Columns(4).Cells(2)
+            frm.SaveValues()
+        End Using
+        Assert.Equal("3", counters.Rows(0)(3))
+    End Sub
+
 End Class

@@ -26,6 +26,7 @@ Public Class frmFileCountersParameters
     ''' Grid row of the cell whose value is in m_exValue; -1 before any cell has been entered.
     ''' </summary>
     Private m_exRow As Integer = -1
+    Private m_exCol As Integer = -1
 
     Private strCaracAlphabetic(25) As String
     Private strCaracAlphanumeric(35) As String
@@ -445,6 +446,7 @@ Public Class frmFileCountersParameters
             dcgCounters.Columns(COUNTER_RESET_COLUMN).SetCellValue(NumCounter + 1, CellText)
             BlinkButton.StartBlinking()
         End If
+        dlgSetRazTime.Dispose()
 
     End Sub
 
@@ -496,8 +498,9 @@ Public Class frmFileCountersParameters
     Private Sub dcgCounters_CellEnter(ByVal RowNumber As Integer, ByVal ColNumber As Integer) Handles dcgCounters.CellEnter
 
         ' A non-empty m_exValue means a cell's previous value is already saved, so nothing new is
-        ' captured until CellLeave clears it.
-        If m_exValue = "" Then
+        ' captured for that same cell until CellLeave clears it.
+        If m_exValue = "" OrElse RowNumber - 1 <> m_exRow OrElse ColNumber <> m_exCol Then
+            m_exCol = ColNumber
 
             Select Case ColNumber
 
@@ -636,9 +639,10 @@ Public Class frmFileCountersParameters
                 ' shorter.
                 If dcgCounters.Columns(COUNTER_INCREMENT_COLUMN).GetCellValue(m_exRow) >= 0 Then
                     If dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow) > dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow) Then
-                        ' Instead of rejecting the new start, a current value with leading zeros
-                        ' is shortened one character at a time until start no longer exceeds it.
-                        If CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), String).StartsWith("0") Then
+                        ' Instead of rejecting the new start, a current value whose extra leading
+                        ' characters are zeros is shortened one character at a time until start no
+                        ' longer exceeds it, when that is possible; otherwise the start is rejected.
+                        If CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), String).StartsWith("0") AndAlso CanShortenCurrent(CType(dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow), String), CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), String)) Then
                             Do
                                 dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(m_exRow, CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), String).Substring(1))
                             Loop Until dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow) <= dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow)
@@ -723,7 +727,7 @@ Public Class frmFileCountersParameters
                             Exit Sub
                         End If
                     End If
-                    If CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), Integer) < CType(dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow), Integer) Then
+                    If (dcgCounters.Columns(COUNTER_TYPE_COLUMN).GetCellValue(m_exRow) = m_UC.strCountersTypes(0) AndAlso CType(dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow), Integer) < CType(dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow), Integer)) OrElse (dcgCounters.Columns(COUNTER_TYPE_COLUMN).GetCellValue(m_exRow) <> m_UC.strCountersTypes(0) AndAlso dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).GetCellValue(m_exRow) < dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).GetCellValue(m_exRow)) Then
                         MsgBox("Error on K" & m_exRow - 1 & " current value")
                         dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(m_exRow, m_exValue)
                         Exit Sub
@@ -840,7 +844,7 @@ Public Class frmFileCountersParameters
         End Select
 
         ' Reached only when no check above exits early. The Exit Sub paths keep m_exValue and
-        ' m_exRow, and CellEnter then captures nothing new while m_exValue is non-empty.
+        ' m_exRow, and CellEnter captures again only when another cell is entered.
         m_exValue = ""
 
     End Sub
@@ -933,6 +937,15 @@ Public Class frmFileCountersParameters
         LoadValues()
 
     End Sub
+
+    ''' <summary>
+    ''' True when current is longer than start, its extra leading characters are all "0", and
+    ''' start does not exceed the remaining characters of current.
+    ''' </summary>
+    Private Function CanShortenCurrent(ByVal sStart As String, ByVal sCurrent As String) As Boolean
+        If sStart Is Nothing OrElse sCurrent Is Nothing OrElse sCurrent.Length <= sStart.Length Then Return False
+        Return sCurrent.Substring(0, sCurrent.Length - sStart.Length).Trim("0"c) = "" AndAlso sStart <= sCurrent.Substring(sCurrent.Length - sStart.Length)
+    End Function
 
     Private Sub InitTabCarac()
         Dim i As Integer
