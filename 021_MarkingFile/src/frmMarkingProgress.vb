@@ -195,6 +195,7 @@ Public Class frmMarkingProgress
         Select Case keyData
             Case Keys.Enter
                 btnGo.PerformClick()
+                Return True
             Case Keys.Escape
                 ' Escape closes only when neither button is active; otherwise it goes to Stop.
                 If Not btnGo.Enabled AndAlso Not btnStop.Enabled Then
@@ -202,7 +203,9 @@ Public Class frmMarkingProgress
                 Else
                     btnStop.PerformClick()
                 End If
+                Return True
         End Select
+        Return MyBase.ProcessDialogKey(keyData)
     End Function
 
     Private Sub tmrChrono_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrChrono.Tick
