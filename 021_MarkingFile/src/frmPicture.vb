@@ -186,12 +186,13 @@ Public Class frmPicture
     oRTmp.Width = 500
     oRTmp.Height = 500
 
-    Dim oIAttr As New ImageAttributes
+    Using oIAttr As New ImageAttributes
 
-    oIAttr.SetColorMatrix(cm, ColorMatrixFlag.Default, ColorAdjustType.Bitmap)
+      oIAttr.SetColorMatrix(cm, ColorMatrixFlag.Default, ColorAdjustType.Bitmap)
 
-    ' m_imgTag must not be Nothing; it is drawn here without a check.
-    e.Graphics.DrawImage(m_imgTag, oRTmp, 0, 0, m_imgTag.Width, m_imgTag.Height, GraphicsUnit.Pixel, oIAttr)
+      ' m_imgTag must not be Nothing; it is drawn here without a check.
+      e.Graphics.DrawImage(m_imgTag, oRTmp, 0, 0, m_imgTag.Width, m_imgTag.Height, GraphicsUnit.Pixel, oIAttr)
+    End Using
   End Sub
 
   Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
