@@ -51,21 +51,20 @@ Public Class frmUC5GFileParameters
     End Property
 
     Private Sub frmUC5GFileParameters_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Machines that are connected, not bUC8, and at version 1 up to but not including 2.39
-        ' lose variables and counters. Exiting here also skips the rights checks and the profile
-        ' list below.
-        If (m_uc.m_Machine.Connected = True) AndAlso (m_uc.m_Machine.bUC8 = False) AndAlso (m_uc.m_Machine.iVersion >= 1) AndAlso (m_uc.m_Machine.iVersion < 2.39) Then
-            btnFileVariables.Enabled = False
-            btnFileCounters.Enabled = False
-            Exit Sub
-        End If
-
         btnMarkingHead.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.XYAxis
         btnZAxis.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.ZAxis
         btnDMC.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.RotaryDevice
         btnFileVariables.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.FileVariables
         btnFileCounters.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.FileCounters
         cmbDatabaseProfile.Enabled = m_ApplicationParameters.AdminMode OrElse m_ApplicationParameters.OperatorAccess.DatabaseProfile
+
+        ' Machines that are connected, not bUC8, and at version 1 up to but not including 2.39
+        ' lose variables and counters. Exiting here also skips the profile list below.
+        If (m_uc.m_Machine.Connected = True) AndAlso (m_uc.m_Machine.bUC8 = False) AndAlso (m_uc.m_Machine.iVersion >= 1) AndAlso (m_uc.m_Machine.iVersion < 2.39) Then
+            btnFileVariables.Enabled = False
+            btnFileCounters.Enabled = False
+            Exit Sub
+        End If
 
         gbDatabaseProfile.Text = Globalizer.GetString("mnuDatabaseProfile").Trim("&"c)
 
