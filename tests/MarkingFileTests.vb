@@ -508,4 +508,35 @@ Public Class MarkingFileTests
         Assert.Equal("3", counters.Rows(0)(3))
     End Sub
 
+    ''' <summary>
+    ''' Coordinates setting on the unit, in relative mode: a 10 mm step right from X 30, then the
+    ''' offset -40 back to X 0 and Move; OK gives the block that X.
+    ''' </summary>
+    <Fact>
+    Public Sub StylusMovement_StepThenOffsetBackToTheEdge_MovesThereAndGivesThatX()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.CourseX = 100
+        uc.m_Machine.CourseY = 50
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.Start()
+            Dim port As New Communication.CTCPIP
+            Assert.True(port.open("127.0.0.1", unit.Port, False))
+            uc.m_CommunicationPort = port
+            Using frm As New MarkingFile.frmUC5GStylusMovement(uc, BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), 30, 20, 0, 0, 0, "", False, False)
+                frm.Show()
+                Dim find = Function(name As String) frm.Controls.Find(name, True)(0)
+                DirectCast(find("rdbRelative"), RadioButton).Checked = True
+                DirectCast(find("rdb10mm"), RadioButton).Checked = True
+                DirectCast(find("btnMoveRight"), Button).PerformClick()
+                DirectCast(find("nupX"), NumericUpDown).Value = -40
+                DirectCast(find("btnMove"), Button).PerformClick()
+                DirectCast(find("btnOk"), Button).PerformClick()
+                Assert.Equal(0.0F, frm.OldXCoord)
+            End Using
+            port.Close()
+            Assert.Contains("MV R -40 0 U 50", unit.Received)
+        End Using
+    End Sub
+
 End Class

@@ -473,8 +473,8 @@ Public Class frmUC5GStylusMovement
     ''' </summary>
     Private Sub rdbRelative_CheckedChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbRelative.CheckedChanged
         If rdbRelative.Checked Then
-            OldXCoord = CSng(nupX.Value)
-            OldYCoord = CSng(nupY.Value)
+            OldXCoord = CSng(txtXRef.Text)
+            OldYCoord = CSng(txtYRef.Text)
 
             nupX.Minimum = OldXCoord * -1
             nupX.Maximum = m_uc.m_Machine.CourseX - OldXCoord
@@ -531,8 +531,8 @@ Public Class frmUC5GStylusMovement
         ' A relative move adds the offset to the base, then recentres the ranges on the new base
         ' so the next offset still stays within the stroke.
         If rdbRelative.Checked Then
-            OldXCoord += CSng(nupX.Value)
-            OldYCoord += CSng(nupY.Value)
+            OldXCoord = CSng(txtXRef.Text) + CSng(nupX.Value)
+            OldYCoord = CSng(txtYRef.Text) + CSng(nupY.Value)
 
             nupX.Minimum = OldXCoord * -1
             nupX.Maximum = m_uc.m_Machine.CourseX - OldXCoord
@@ -629,7 +629,7 @@ Public Class frmUC5GStylusMovement
         If CSng(txtYRef.Text) - CSng(strXYMovePitch) < 0 Then Exit Sub
 
         nupY.Minimum = (CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1
-        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch)
         If (nupY.Maximum < 0) Then nupY.Maximum *= -1
         ' txtYRef is updated before the move command, so it always holds the absolute target.
         txtYRef.Text = CStr(CSng(txtYRef.Text) - CSng(strXYMovePitch))
@@ -641,7 +641,7 @@ Public Class frmUC5GStylusMovement
     Private Sub btnMoveRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveRight.Click
 
         If CSng(txtXRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseX Then Exit Sub
-        nupX.Minimum = CSng(txtXRef.Text) - CSng(strXYMovePitch)
+        nupX.Minimum = (CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupX.Minimum > 0) Then nupX.Minimum *= -1
         nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
         txtXRef.Text = CStr(CSng(txtXRef.Text) + CSng(strXYMovePitch))
@@ -654,7 +654,7 @@ Public Class frmUC5GStylusMovement
     Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
 
         If CSng(txtYRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseY Then Exit Sub
-        nupY.Minimum = CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Minimum = (CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupY.Minimum > 0) Then nupY.Minimum *= -1
         nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
         txtYRef.Text = CStr(CSng(txtYRef.Text) + CSng(strXYMovePitch))
@@ -667,7 +667,7 @@ Public Class frmUC5GStylusMovement
         ' Left moves only when X stays at 0 or more.
         If CSng(txtXRef.Text) - CSng(strXYMovePitch) >= 0 Then
             nupX.Minimum = (CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1
-            nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
+            nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch)
             If (nupX.Maximum < 0) Then nupX.Maximum *= -1
             txtXRef.Text = CStr(CSng(txtXRef.Text) - CSng(strXYMovePitch))
             nupX.Value = 0
@@ -679,14 +679,14 @@ Public Class frmUC5GStylusMovement
 
         ' A diagonal step is refused as a whole if either axis would leave the stroke.
         If CSng(txtYRef.Text) - CSng(strXYMovePitch) < 0 OrElse CSng(txtXRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseX Then Exit Sub
-        nupX.Minimum = CSng(txtXRef.Text) - CSng(strXYMovePitch)
+        nupX.Minimum = (CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupX.Minimum > 0) Then nupX.Minimum *= -1
         nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
         txtXRef.Text = CStr(CSng(txtXRef.Text) + CSng(strXYMovePitch))
         nupX.Value = 0
 
         nupY.Minimum = (CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1
-        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch)
         If (nupY.Maximum < 0) Then nupY.Maximum *= -1
         txtYRef.Text = CStr(CSng(txtYRef.Text) - CSng(strXYMovePitch))
         nupY.Value = 0
@@ -696,13 +696,13 @@ Public Class frmUC5GStylusMovement
 
     Private Sub btnMoveDownRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDownRight.Click
         If CSng(txtXRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseX OrElse CSng(txtYRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseY Then Exit Sub
-        nupX.Minimum = CSng(txtXRef.Text) - CSng(strXYMovePitch)
+        nupX.Minimum = (CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupX.Minimum > 0) Then nupX.Minimum *= -1
         nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
         txtXRef.Text = CStr(CSng(txtXRef.Text) + CSng(strXYMovePitch))
         nupX.Value = 0
 
-        nupY.Minimum = CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Minimum = (CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupY.Minimum > 0) Then nupY.Minimum *= -1
         nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
         txtYRef.Text = CStr(CSng(txtYRef.Text) + CSng(strXYMovePitch))
@@ -714,12 +714,12 @@ Public Class frmUC5GStylusMovement
     Private Sub btnMoveDownLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDownLeft.Click
         If CSng(txtXRef.Text) - CSng(strXYMovePitch) < 0 OrElse CSng(txtYRef.Text) + CSng(strXYMovePitch) > m_uc.m_Machine.CourseY Then Exit Sub
         nupX.Minimum = (CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1
-        nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
+        nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch)
         If (nupX.Maximum < 0) Then nupX.Maximum *= -1
         txtXRef.Text = CStr(CSng(txtXRef.Text) - CSng(strXYMovePitch))
         nupX.Value = 0
 
-        nupY.Minimum = CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Minimum = (CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1
         If (nupY.Minimum > 0) Then nupY.Minimum *= -1
         nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
         txtYRef.Text = CStr(CSng(txtYRef.Text) + CSng(strXYMovePitch))
@@ -730,13 +730,13 @@ Public Class frmUC5GStylusMovement
     Private Sub btnMoveUpLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUpLeft.Click
         If CSng(txtXRef.Text) - CSng(strXYMovePitch) < 0 OrElse CSng(txtYRef.Text) - CSng(strXYMovePitch) < 0 Then Exit Sub
         nupX.Minimum = (CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1
-        nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch)
+        nupX.Maximum = m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch)
         If (nupX.Maximum < 0) Then nupX.Maximum *= -1
         txtXRef.Text = CStr(CSng(txtXRef.Text) - CSng(strXYMovePitch))
         nupX.Value = 0
 
         nupY.Minimum = (CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1
-        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch)
+        nupY.Maximum = m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch)
         If (nupY.Maximum < 0) Then nupY.Maximum *= -1
         txtYRef.Text = CStr(CSng(txtYRef.Text) - CSng(strXYMovePitch))
         nupY.Value = 0

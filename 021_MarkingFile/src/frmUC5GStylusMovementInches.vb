@@ -442,8 +442,8 @@ Public Class frmUC5GStylusMovementInches
       ' In relative mode nupX and nupY hold an offset from OldXCoord and OldYCoord, and the bounds
       ' keep the target inside 0 to the course. Example: course 4 and position 1.5 give -1.5 to
       ' 2.5. The bounds are set before Value = 0 so that zero lies in range.
-      OldXCoord = CSng(nupX.Value)
-      OldYCoord = CSng(nupY.Value)
+      OldXCoord = CSng(txtXRef.Text)
+      OldYCoord = CSng(txtYRef.Text)
       nupX.Minimum = CDec(OldXCoord * -1)
       nupX.Maximum = CDec(m_uc.m_Machine.CourseX - OldXCoord)
       nupX.Value = CDec(0)
@@ -499,8 +499,8 @@ Public Class frmUC5GStylusMovementInches
     If rdbRelative.Checked Then
       ' The offset is added to the reference and the boxes are reset to 0, so each relative Move
       ' steps from the last target.
-      OldXCoord += CSng(nupX.Value)
-      OldYCoord += CSng(nupY.Value)
+      OldXCoord = CSng(txtXRef.Text) + CSng(nupX.Value)
+      OldYCoord = CSng(txtYRef.Text) + CSng(nupY.Value)
       nupX.Minimum = CDec(OldXCoord * -1)
       nupX.Maximum = CDec(m_uc.m_Machine.CourseX - OldXCoord)
       nupX.Value = CDec(0)
@@ -579,7 +579,7 @@ Public Class frmUC5GStylusMovementInches
       ' The step is accepted only if Y stays at or above 0. Moving up lowers Y, hence the minus
       ' sign in the command.
       nupY.Minimum = CDec((CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch))
 
       ' The sign flip keeps Maximum at or above 0, so nupY.Value = 0 below is accepted.
       If nupY.Maximum < 0 Then nupY.Maximum *= -1
@@ -592,9 +592,9 @@ Public Class frmUC5GStylusMovementInches
   Private Sub btnMoveRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveRight.Click
     'Allow move only the is no target overlap
     If CSng(txtXRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseX Then
-      ' The bounds use the position before the step. The flip below keeps Minimum at or below 0 so
-      ' that the zero Value is accepted.
-      nupX.Minimum = CDec(CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      ' The bounds are the offsets that keep the target, from the position after the step, inside
+      ' the stroke.
+      nupX.Minimum = CDec((CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupX.Minimum > 0 Then nupX.Minimum *= -1
       nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
 
@@ -607,7 +607,7 @@ Public Class frmUC5GStylusMovementInches
   Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
     'Allow move only if there is no target overlap
     If CSng(txtYRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseY Then
-      nupY.Minimum = CDec(CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Minimum = CDec((CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupY.Minimum > 0 Then nupY.Minimum *= -1
       nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
 
@@ -621,7 +621,7 @@ Public Class frmUC5GStylusMovementInches
     'Allow move only if there is no target overlap
     If CSng(txtXRef.Text) - CSng(strXYMovePitch) >= 0 Then
       nupX.Minimum = CDec((CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch))
       If nupX.Maximum < 0 Then
         nupX.Maximum *= -1
       End If
@@ -635,7 +635,7 @@ Public Class frmUC5GStylusMovementInches
   Private Sub btnMoveUpRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUpRight.Click
     'Allow move only if there is no target overlap
     If CSng(txtYRef.Text) - CSng(strXYMovePitch) >= 0 AndAlso CSng(txtXRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseX Then
-      nupX.Minimum = CDec(CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      nupX.Minimum = CDec((CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupX.Minimum > 0 Then nupX.Minimum *= -1
       nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
 
@@ -643,7 +643,7 @@ Public Class frmUC5GStylusMovementInches
       nupX.Value = CDec(0)
 
       nupY.Minimum = CDec((CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch))
       If nupY.Maximum < 0 Then nupY.Maximum *= -1
       txtYRef.Text = CStr(CSng(txtYRef.Text) - CSng(strXYMovePitch))
       nupY.Value = CDec(0)
@@ -654,14 +654,14 @@ Public Class frmUC5GStylusMovementInches
   Private Sub btnMoveDownRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDownRight.Click
     'Allow move only if there is no target overlap
     If CSng(txtXRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseX AndAlso CSng(txtYRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseY Then
-      nupX.Minimum = CDec(CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      nupX.Minimum = CDec((CSng(txtXRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupX.Minimum > 0 Then nupX.Minimum *= -1
       nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
 
       txtXRef.Text = CStr(CSng(txtXRef.Text) + CSng(strXYMovePitch))
       nupX.Value = CDec(0)
 
-      nupY.Minimum = CDec(CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Minimum = CDec((CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupY.Minimum > 0 Then nupY.Minimum *= -1
       nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
 
@@ -676,13 +676,13 @@ Public Class frmUC5GStylusMovementInches
     'Allow move only if there is no target overlap
     If CSng(txtXRef.Text) - CSng(strXYMovePitch) >= 0 AndAlso CSng(txtYRef.Text) + CSng(strXYMovePitch) <= m_uc.m_Machine.CourseY Then
       nupX.Minimum = CDec((CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch))
       If nupX.Maximum < 0 Then nupX.Maximum *= -1
 
       txtXRef.Text = CStr(CSng(txtXRef.Text) - CSng(strXYMovePitch))
       nupX.Value = CDec(0)
 
-      nupY.Minimum = CDec(CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Minimum = CDec((CSng(txtYRef.Text) + CSng(strXYMovePitch)) * -1)
       If nupY.Minimum > 0 Then nupY.Minimum *= -1
       nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
 
@@ -697,14 +697,14 @@ Public Class frmUC5GStylusMovementInches
     'Allow move only if there is no target overlap
     If CSng(txtXRef.Text) - CSng(strXYMovePitch) >= 0 AndAlso CSng(txtYRef.Text) - CSng(strXYMovePitch) >= 0 Then
       nupX.Minimum = CDec((CSng(txtXRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) - CSng(strXYMovePitch))
+      nupX.Maximum = CDec(m_uc.m_Machine.CourseX - CSng(txtXRef.Text) + CSng(strXYMovePitch))
       If nupX.Maximum < 0 Then nupX.Maximum *= -1
 
       txtXRef.Text = CStr(CSng(txtXRef.Text) - CSng(strXYMovePitch))
       nupX.Value = CDec(0)
 
       nupY.Minimum = CDec((CSng(txtYRef.Text) - CSng(strXYMovePitch)) * -1)
-      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) - CSng(strXYMovePitch))
+      nupY.Maximum = CDec(m_uc.m_Machine.CourseY - CSng(txtYRef.Text) + CSng(strXYMovePitch))
       If nupY.Maximum < 0 Then nupY.Maximum *= -1
 
       txtYRef.Text = CStr(CSng(txtYRef.Text) - CSng(strXYMovePitch))
