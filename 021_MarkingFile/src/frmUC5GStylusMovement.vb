@@ -279,6 +279,17 @@ Public Class frmUC5GStylusMovement
     ''' </summary>
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
+        ' Enter and Escape act even inside the numeric boxes.
+        If keyData = Keys.Enter Then
+            btnOk.PerformClick()
+            Return True
+        End If
+
+        If keyData = Keys.Escape Then
+            btnCancel.PerformClick()
+            Return True
+        End If
+
         If Not nupX.Focused AndAlso Not nupY.Focused AndAlso Not nudAngle.Focused Then
 
             Select Case keyData
@@ -329,18 +340,13 @@ Public Class frmUC5GStylusMovement
                         btnZDown.PerformClick()
                     End If
 
+                Case Else
+                    Return MyBase.ProcessDialogKey(keyData)
+
             End Select
+            Return True
         End If
-
-        ' Enter and Escape act even inside the numeric boxes. No value is returned, so the result
-        ' is False and the base dialog-key handling is skipped.
-        If keyData = Keys.Enter Then
-            btnOk.PerformClick()
-        End If
-
-        If keyData = Keys.Escape Then
-            btnCancel.PerformClick()
-        End If
+        Return MyBase.ProcessDialogKey(keyData)
 
     End Function
 

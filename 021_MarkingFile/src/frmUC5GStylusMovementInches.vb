@@ -292,8 +292,13 @@ Public Class frmUC5GStylusMovementInches
         Case Keys.Next
           If btnZDown.Visible Then btnZDown.PerformClick()
 
+        Case Else
+          Return MyBase.ProcessDialogKey(keyData)
+
       End Select
+      Return True
     End If
+    Return MyBase.ProcessDialogKey(keyData)
   End Function
 
 #End Region
