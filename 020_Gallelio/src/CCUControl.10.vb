@@ -53,15 +53,16 @@ Partial Public Class CCUControl
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
+                                            .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
-                                                Then Continue For
+                                                Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
-                                                Then Continue For
+                                                Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
-                                            If frmAdminPasswordAsking.ShowDialog = DialogResult.Cancel Then Continue For
+                                            If frmAdminPasswordAsking.ShowDialog = DialogResult.Cancel Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                     End Select
                                 End If
                                 ' The file name is derived from the record's marking file text
@@ -103,6 +104,7 @@ Partial Public Class CCUControl
                                 ' row has already been removed at that point.
                                 If Me.m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Do
                             Next
+                            .dtAccessPODatatable = CType(IIf(.dtMarkingDataTable.Rows.Count > 0, .dtMarkingDataTable, Nothing), DataTable)
                             ' OneTime runs the form once. Any other configuration reopens the form
                             ' for another batch of records.
                             If .iAccessPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
@@ -126,15 +128,16 @@ Partial Public Class CCUControl
                                 If tfrmPOInput.Duplicate(iRow) Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
+                                            .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
-                                                Then Continue For
+                                                Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No _
-                                                Then Continue For
+                                                Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                             Dim frmAdminPasswordAsking As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
-                                            If frmAdminPasswordAsking.ShowDialog = DialogResult.Cancel Then Continue For
+                                            If frmAdminPasswordAsking.ShowDialog = DialogResult.Cancel Then .dtMarkingDataTable.Rows.RemoveAt(0) : Continue For
                                     End Select
                                 End If
 
@@ -161,6 +164,7 @@ Partial Public Class CCUControl
 
                                 If Me.m_UC.m_CUStatus.strCodeMessage <> "MarkingComplete" Then Exit Do
                             Next
+                            .dtExcelPODataTable = CType(IIf(.dtMarkingDataTable.Rows.Count > 0, .dtMarkingDataTable, Nothing), DataTable)
                             If .iExcelPOProductionConfiguration = CommonStructure.ProductionByPOConfigurationEnum.AutomaticShutdown Then Exit Do
                         Loop
 

@@ -55,19 +55,23 @@ Partial Public Class CCUControl
                                 If ProductionPOConfiguration.Duplicate(iPO) Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
                                         Case 0 ' Do Nothing
+                                            .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
                                         Case 1 'Warning Message and Mark Anyway
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
+                                                .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             End If
                                         Case 2 'Warning Message and Admin Password
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
+                                                .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             Else
                                                 Dim AskAdminPasseword As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
                                                 ' Only Cancel skips the order. Any other dialog
                                                 ' result goes on to marking.
                                                 If AskAdminPasseword.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                                                    .dtMarkingDataTable.Rows.RemoveAt(0)
                                                     Continue For
                                                 End If
                                             End If
@@ -115,6 +119,7 @@ Partial Public Class CCUControl
                                 End If
 
                             Next
+                            .dtAccessPODatatable = IIf((.dtMarkingDataTable.Rows.Count > 0), .dtMarkingDataTable, Nothing)
 
                             ' Setting 0 allows a single dialog per click. Any other value keeps
                             ' asking for more orders until the dialog returns something other than
@@ -142,17 +147,21 @@ Partial Public Class CCUControl
                                 If ProductionPOConfiguration.Duplicate(iPO) Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
                                         Case 0 ' Do Nothing
+                                            .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
                                         Case 1 'Warning Message and Mark Anyway
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
+                                                .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             End If
                                         Case 2 'Warning Message and Admin Password
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
+                                                .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             Else
                                                 Dim AskAdminPasseword As New CommonStructure.frmAdminPasswordAsking(m_ApplicationParameters.AdminPass, "")
                                                 If AskAdminPasseword.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                                                    .dtMarkingDataTable.Rows.RemoveAt(0)
                                                     Continue For
                                                 End If
                                             End If
@@ -191,6 +200,7 @@ Partial Public Class CCUControl
 
 
                             Next
+                            .dtExcelPODataTable = IIf((.dtMarkingDataTable.Rows.Count > 0), .dtMarkingDataTable, Nothing)
 
 
                             ' Setting 0 allows a single dialog per click.
