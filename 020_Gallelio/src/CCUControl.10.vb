@@ -374,6 +374,7 @@ Partial Public Class CCUControl
                             Else
                                 MarkingParameters.Total = 1
                             End If
+                            MarkingParameters.Actual = 1
 
 
                             If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then
@@ -490,6 +491,7 @@ Partial Public Class CCUControl
                             Else
                                 MarkingParameters.Total = 1
                             End If
+                            MarkingParameters.Actual = 1
 
                             If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then
                                 If Not ValidationBox(strFileNameToBeMarked, MarkingParameters.Total) Then
@@ -585,6 +587,7 @@ Partial Public Class CCUControl
                             Else
                                 MarkingParameters.Total = 1
                             End If
+                            MarkingParameters.Actual = 1
 
 
                             If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then

@@ -129,6 +129,7 @@ Partial Public Class CCUControl
                         Else
                             MarkingParameters.Total = 1
                         End If
+                        MarkingParameters.Actual = 1
                         If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then
                             If Not ValidationBox(strFileName, MarkingParameters.Total) Then
                                 Exit Sub
@@ -241,6 +242,7 @@ Partial Public Class CCUControl
                         Else
                             MarkingParameters.Total = 1
                         End If
+                        MarkingParameters.Actual = 1
                         If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then
                             If Not ValidationBox(strFileName, MarkingParameters.Total) Then
                                 Exit Sub
@@ -320,6 +322,7 @@ Partial Public Class CCUControl
                         Else
                             MarkingParameters.Total = 1
                         End If
+                        MarkingParameters.Actual = 1
                         If m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInSemiAutomatedProduction Then
                             If Not ValidationBox(strFileName, MarkingParameters.Total) Then
                                 Exit Sub
