@@ -554,6 +554,27 @@ Public Class GallelioTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub BulkModifications_OnAListStartingWithAComma_ChangesTheListedBlock()
+        FirstStart(2057, AddressOf ChooseFirstVirtualMachine,
+                   Sub(main)
+                       Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
+                       MenuItem(ccu, "mnuNew").PerformClick()
+                       Dim file As MarkingFile.MarkingFile = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile)
+                       Dialogs(Sub() MenuItem(ccu, "mnuBulkModifications").PerformClick(),
+                               Sub(f)
+                                   If Not TypeOf f Is MarkingFile.frmBulkModifications Then Exit Sub
+                                   Find(Of RadioButton)(f, "rdbBlockRange").Checked = True
+                                   Find(Of TextBox)(f, "txtRange").Text = ",1"
+                                   Find(Of CheckBox)(f, "chkHeight").Checked = True
+                                   Find(Of NumericUpDown)(f, "nudHeight").Value = 4
+                                   Find(Of Button)(f, "btnOk").PerformClick()
+                               End Sub)
+                       Assert.Equal(4.0, CDbl(file.tbMarkingData.Rows(0)("HEIGHT")))
+                       file.tbMarkingData.AcceptChanges()
+                   End Sub)
+    End Sub
+
     ''' <summary>
     ''' Starts the program connected to the stand-in unit (stubs/ControlUnit) on a free port of
     ''' 127.0.0.1, its markings shortened; dialogs are noted and closed.

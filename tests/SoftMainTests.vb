@@ -205,4 +205,25 @@ Public Class SoftMainTests
                                MenuItem(ccu, "mnuClose").PerformClick()
                            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub BulkModifications_OnAListStartingWithAComma_ChangesTheListedBlock()
+        WithStartedProgram(Sub(frm)
+                               Dim ccu As SoftMain.CCUControl = MachineControl(frm)
+                               MenuItem(ccu, "mnuNew").PerformClick()
+                               ' Block 1 in a list typed ",1", and a new height for it.
+                               m_Operator = Function(f)
+                                                If Not TypeOf f Is MarkingFile.frmBulkModifications Then Return Nothing
+                                                DirectCast(f.Controls.Find("rdbBlockRange", True)(0), RadioButton).Checked = True
+                                                f.Controls.Find("txtRange", True)(0).Text = ",1"
+                                                DirectCast(f.Controls.Find("chkHeight", True)(0), CheckBox).Checked = True
+                                                DirectCast(f.Controls.Find("nudHeight", True)(0), NumericUpDown).Value = 4
+                                                Return "btnOk"
+                                            End Function
+                               MenuItem(ccu, "mnuBulkModifications").PerformClick()
+                               Assert.Equal(4.0, CDbl(ccu.CurrentMarkingFileControl.tbBlock.Rows(0)("HEIGHT")))
+                               m_Operator = Function(f) If(f.Modal, "No", Nothing)
+                               MenuItem(ccu, "mnuClose").PerformClick()
+                           End Sub)
+    End Sub
 End Class

@@ -61,10 +61,10 @@ Partial Public Class CCUControl
                             For j As Integer = strBlocks(0) - 1 To strBlocks(1) - 1
                                 Blocks.Add(j)
                             Next
-                        ElseIf frmBulkModifications.Range.IndexOf(",") <> 0 Then
+                        ElseIf frmBulkModifications.Range.IndexOf(",") <> -1 Then
                             ' List entries outside 1..row count are dropped rather than clamped.
                             ' With 4 rows, "2,9,4" selects zero-based rows 1 and 3.
-                            strBlocks = frmBulkModifications.Range.Split(",")
+                            strBlocks = frmBulkModifications.Range.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
                             For i As Integer = 0 To strBlocks.GetUpperBound(0)
                                 If CInt(strBlocks(i)) > 0 AndAlso CInt(strBlocks(i)) <= CurrentMarkingFileControl.tbBlock.Rows.Count Then
                                     Blocks.Add(CInt(strBlocks(i)) - 1)
@@ -106,9 +106,9 @@ Partial Public Class CCUControl
                                 If CSng(strOldLines(j)) + frmBulkModifications.XOffset < 0 Then
                                     New_Lines &= "0"
                                 ElseIf CSng(strOldLines(j)) + frmBulkModifications.XOffset > m_UC.m_Machine.CourseX Then
-                                    New_Lines &= m_UC.m_Machine.CourseX.ToString
+                                    New_Lines &= m_UC.m_Machine.CourseX.ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 Else
-                                    New_Lines &= CStr(CSng(strOldLines(j)) + frmBulkModifications.XOffset)
+                                    New_Lines &= (CSng(strOldLines(j)) + frmBulkModifications.XOffset).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 End If
                             Else
                                 New_Lines &= strOldLines(j)
@@ -146,9 +146,9 @@ Partial Public Class CCUControl
                                 If CSng(strOldLines(j)) + frmBulkModifications.YOffset < 0 Then
                                     New_Lines &= "0"
                                 ElseIf CSng(strOldLines(j)) + frmBulkModifications.YOffset > m_UC.m_Machine.CourseY Then
-                                    New_Lines &= m_UC.m_Machine.CourseY.ToString
+                                    New_Lines &= m_UC.m_Machine.CourseY.ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 Else
-                                    New_Lines &= CStr(CSng(strOldLines(j)) + frmBulkModifications.YOffset)
+                                    New_Lines &= (CSng(strOldLines(j)) + frmBulkModifications.YOffset).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 End If
                             End If
                             If j <> strOldLines.GetUpperBound(0) Then New_Lines &= ","

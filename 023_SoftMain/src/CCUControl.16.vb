@@ -278,10 +278,10 @@ Partial Public Class CCUControl
                                 arBlocks.Add(i)
                             Next
                         Else
-                            If frm.Range.IndexOf(",") Then
+                            If frm.Range.IndexOf(",") <> -1 Then
                                 ' Each list entry is a 1-based block number. Entries outside
                                 ' 1..row count are dropped, and the rest are stored 0-based.
-                                Dim strBlocks() = frm.Range.Split(",")
+                                Dim strBlocks() = frm.Range.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
                                 For i As Integer = 0 To strBlocks.GetUpperBound(0)
                                     If CType(strBlocks(i), Integer) > 0 AndAlso CType(strBlocks(i), Integer) <= CurrentMarkingFileControl.tbBlock.Rows.Count Then
                                         arBlocks.Add(CType(strBlocks(i), Integer) - 1)
@@ -335,9 +335,9 @@ Partial Public Class CCUControl
                                 If CSng(strPoints(i)) + frm.XOffset < 0 Then
                                     strNewPoints += "0"
                                 ElseIf CSng(strPoints(i)) + frm.XOffset > m_UC.m_Machine.CourseX Then
-                                    strNewPoints += m_UC.m_Machine.CourseX.ToString
+                                    strNewPoints += m_UC.m_Machine.CourseX.ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 Else
-                                    strNewPoints += CType(CSng(strPoints(i)) + frm.XOffset, String)
+                                    strNewPoints += (CSng(strPoints(i)) + frm.XOffset).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 End If
                             Else
                                 strNewPoints += strPoints(i)
@@ -376,9 +376,9 @@ Partial Public Class CCUControl
                                 If CSng(strPoints(i)) + frm.YOffset < 0 Then
                                     strNewPoints += "0"
                                 ElseIf CSng(strPoints(i)) + frm.YOffset > m_UC.m_Machine.CourseY Then
-                                    strNewPoints += m_UC.m_Machine.CourseY.ToString
+                                    strNewPoints += m_UC.m_Machine.CourseY.ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 Else
-                                    strNewPoints += CType(CSng(strPoints(i)) + frm.YOffset, String)
+                                    strNewPoints += (CSng(strPoints(i)) + frm.YOffset).ToString(System.Globalization.CultureInfo.InvariantCulture)
                                 End If
                             Else
                                 strNewPoints += strPoints(i)
