@@ -236,11 +236,11 @@ Partial Public Class CCUControl
         Dim bDMC As Boolean = False
         Dim bZ As Boolean = False
 
-        strBlockType = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("BLOCKTYPE")
-
         ' From here on, reads and writes use the graphic view's block position when graphics mode
-        ' is on. The block type above was read with the position held before this line.
+        ' is on. The block type below is read with that same position.
         If CurrentMarkingFileControl.GraphicsMode Then CurrentMarkingFileControl.FileStatus = CurrentMarkingFileControl.FileGraphics.FileStatus
+
+        strBlockType = colTbFilesBlocks(iSelectedFile).Rows(CurrentMarkingFileControl.FileStatus.iBlockPosition)("BLOCKTYPE")
 
         ' Only new-format block type names are matched. Any other type ends the command without a
         ' prompt.
@@ -300,6 +300,7 @@ Partial Public Class CCUControl
                     FileModified()
 
                 End If
+                StylusMovementFrame.Dispose()
 
             Else
                 Dim StylusMovementFrame As New MarkingFile.frmUC5GStylusMovementInches(m_UC, strBlockType, XCoord, YCoord, ZCoord, Angle, ymove, strRotation, m_UC.m_Machine.DMCName <> "", m_UC.m_Machine.AxeZName <> "")
@@ -319,6 +320,7 @@ Partial Public Class CCUControl
                     FileModified()
 
                 End If
+                StylusMovementFrame.Dispose()
             End If
         End If
 
@@ -360,6 +362,7 @@ Partial Public Class CCUControl
                 Else
                     ' Ceci ne devrait pas arriver vu le filtre mais on sait jamais
                     e.Effect = DragDropEffects.None
+                    Exit For
                 End If
             Next
         End If
