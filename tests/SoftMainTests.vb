@@ -207,6 +207,17 @@ Public Class SoftMainTests
     End Sub
 
     <Fact>
+    Public Sub Language_ChosenOnTheWelcomeTab_WithAFileOpen_RefreshesTheFile()
+        WithStartedProgram(Sub(frm)
+                               Dim ccu As SoftMain.CCUControl = MachineControl(frm)
+                               MenuItem(ccu, "mnuNew").PerformClick()
+                               Tabs(ccu).SelectedIndex = 0
+                               MenuItem(ccu, "mnuAnglais").PerformClick()
+                               Assert.Equal(2, Tabs(ccu).TabCount)
+                           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BulkModifications_OnAListStartingWithAComma_ChangesTheListedBlock()
         WithStartedProgram(Sub(frm)
                                Dim ccu As SoftMain.CCUControl = MachineControl(frm)

@@ -281,9 +281,9 @@ Partial Public Class CCUControl
             CType(DataTabControl.TabPages(0).Controls(0), UCConfiguration.UCAbout).FillInterface()
         End If
         ' The loop starts at 1, so with a single tab page it does not run. Each pass casts the Tag
-        ' of the selected tab, not of tab i, to MarkingFile.MarkingFile.
+        ' of tab i to MarkingFile.MarkingFile.
         For i As Integer = 1 To DataTabControl.TabPages.Count - 1
-            CType(DataTabControl.SelectedTab.Tag, MarkingFile.MarkingFile).RefreshFileDisplay(0)
+            CType(DataTabControl.TabPages(i).Tag, MarkingFile.MarkingFile).RefreshFileDisplay(0)
         Next
 
     End Sub
