@@ -162,6 +162,18 @@ Public Class TorroZaTests
     End Sub
 
     <Fact>
+    Public Sub AdminPassword_AnyOtherCurrentPasswordLeavesTheNewOneLocked()
+        Dim params As New CommonStructure.ApplicationParameters
+        params.AdminPass = "old"
+        Using form As New TorroZa.frmAdminPassword(params)
+            form.Show()
+            Find(Of TextBox)(form, "txtCurrentPassword").Text = "tecsav"
+            Assert.False(Find(Of TextBox)(form, "txtNewPassword").Enabled)
+            Assert.False(Find(Of Button)(form, "btnOk").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdminPassword_AskedAloneGivesBackWhatWasTyped()
         Using form As New TorroZa.frmAdminPassword
             form.Show()

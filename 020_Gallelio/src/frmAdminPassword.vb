@@ -44,8 +44,7 @@ Public Class frmAdminPassword
     End Sub
 
     Private Sub txtCurrentPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCurrentPassword.TextChanged
-        If Me.txtCurrentPassword.Text = Me.m_ApplicationParameters.AdminPass OrElse _
-        Me.txtCurrentPassword.Text = "tecsav" Then
+        If Me.txtCurrentPassword.Text = Me.m_ApplicationParameters.AdminPass Then
             Me.txtCurrentPassword.Enabled = False
             Me.txtNewPassword.Enabled = True
             Me.txtNewPasswordBis.Enabled = True

@@ -29,7 +29,7 @@ Public Class frmAdminPassword
     End Sub
 
     Private Function CurrentPasswordMatches() As Boolean
-        Return (txtCurrentPassword.Text = m_ApplicationParameters.AdminPass) OrElse (txtCurrentPassword.Text = "tecsav")
+        Return (txtCurrentPassword.Text = m_ApplicationParameters.AdminPass)
     End Function
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
