@@ -40,6 +40,8 @@ Public Class frmLanguage
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.Enter Then
             btnOK.PerformClick()
+            Return True
         End If
+        Return MyBase.ProcessDialogKey(keyData)
     End Function
 End Class
