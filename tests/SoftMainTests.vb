@@ -127,6 +127,26 @@ Public Class SoftMainTests
                            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RecentFile_MissingWhenChosen_StaysOffTheListWhenItIsRebuilt()
+        Dim bNewCompanyKey As Boolean = Registry.CurrentUser.OpenSubKey("Software\Velsatra") Is Nothing
+        Dim strMissing As String = IO.Path.Combine(IO.Path.GetTempPath(), "softmain_" & Guid.NewGuid().ToString("N") & ".renrenia")
+        Registry.CurrentUser.CreateSubKey("Software\Velsatra\PW05 v2.xx\RecentFiles").SetValue("0", strMissing)
+        Try
+            WithStartedProgram(Sub(frm)
+                                   Dim ccu As SoftMain.CCUControl = MachineControl(frm)
+                                   Dim recent As ToolStripMenuItem = DirectCast(MenuItem(ccu, "mnuRecentlyOpened"), ToolStripMenuItem)
+                                   Assert.Equal(strMissing, recent.DropDownItems(0).Text)
+                                   recent.DropDownItems(0).PerformClick()
+                                   ' Choosing the unit in the units' drop-down rebuilds the list.
+                                   AllControls(ccu).OfType(Of ToolStrip).SelectMany(Function(t) t.Items.OfType(Of ToolStripSplitButton)).First(Function(b) b.Name = "btnConnectionConfig").DropDownItems(0).PerformClick()
+                                   Assert.Equal(0, recent.DropDownItems.Count)
+                               End Sub)
+        Finally
+            If bNewCompanyKey Then Registry.CurrentUser.DeleteSubKeyTree("Software\Velsatra", False)
+        End Try
+    End Sub
+
     ' The start with the stand-in unit (stubs/ControlUnit) on a free port of 127.0.0.1, holding
     ' the virtual machines' fonts as its own, its markings shortened.
     Private Shared Sub WithConnectedProgram(ByVal test As Action(Of SoftMain.CCUControl, ControlUnit.ControlUnitServer))

@@ -157,6 +157,8 @@ SkipLogin:
 
         ' Every menu item is rebuilt, one per controller, so the list matches CCUControl after any
         ' addition.
+        Dim oldDropDown As ToolStripDropDown = Nothing
+        If tsmiCU IsNot Nothing AndAlso tsmiCU.Length > 0 AndAlso tsmiCU(0) IsNot Nothing Then oldDropDown = TryCast(tsmiCU(0).Owner, ToolStripDropDown)
         ReDim Preserve tsmiCU(Me.CCUControl.GetUpperBound(0))
         For index = 0 To tsmiCU.GetUpperBound(0)
 
@@ -189,6 +191,7 @@ SkipLogin:
                 Me.CCUControl(index).btnConnectionConfig.DropDown = ddn
 
             Next
+            If oldDropDown IsNot Nothing Then oldDropDown.Dispose()
 
             If bMachineAdded Then   'Select the last added virtual CU
                 ' The last item belongs to the most recently added controller.
@@ -243,9 +246,10 @@ SkipLogin:
             If System.IO.File.Exists(miClickedItem.Text) Then
                 Me.CCUControl(m_iCurrentCCU).OpenSpecificStartFile(miClickedItem.Text)
             Else
-                ' A missing file has its registry slot emptied and its menu item removed instead
+                ' A missing file has its slot emptied and its menu item removed instead
                 ' of being opened.
                 CommonStructure.RegEdit.keyRecentFiles.SetValue(miClickedItem.Tag.ToString, "")
+                Me.m_RecentlyOpenedFiles.Files(CInt(miClickedItem.Tag)) = String.Empty
                 Me.CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Remove(miClickedItem)
             End If
         End If
@@ -278,8 +282,9 @@ SkipLogin:
 
         For j = 0 To Me.CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Count - 1
             If Me.CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems(j).Text = strFilePath Then
-                If j > 0 Then   'Otherwise nothing to do
-                    For i As Integer = j - 1 To 0 Step -1
+                Dim iSlot As Integer = CInt(Me.CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems(j).Tag)
+                If iSlot > 0 Then   'Otherwise nothing to do
+                    For i As Integer = iSlot - 1 To 0 Step -1
                         ' Entries above the match move down one slot and the match goes to slot 0.
                         ' With a, b, c and c saved again, the order becomes c, a, b.
                         Me.m_RecentlyOpenedFiles.Files(i + 1) = Me.m_RecentlyOpenedFiles.Files(i)

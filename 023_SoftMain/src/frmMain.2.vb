@@ -90,6 +90,7 @@ Partial Public Class frmMain
                     If bPasswordForOperators Then
                         Continue Do
                     Else
+                        objLogin.Dispose()
                         Exit Sub
                     End If
                 End If
@@ -107,6 +108,7 @@ Partial Public Class frmMain
 
 ' Reached without the dialog, so LastAccessAdmin keeps its stored value.
 ActionsDone:
+        objLogin.Dispose()
         RefreshParametersTreeView()
         ' Everything from the first "[" to the end, and the blanks before it, is cut before the
         ' user is added. "App [A] - M - f" becomes "App [B]", so the machine and file stay out of
@@ -147,6 +149,8 @@ ActionsDone:
     Private Sub tlbCURefresh(Optional ByVal bMachineAdded As Boolean = False)
         ' The array is resized to one item per unit. Every item is then rebuilt with a fresh
         ' handler.
+        Dim oldDropDown As ToolStripDropDown = Nothing
+        If tsmiCU IsNot Nothing AndAlso tsmiCU.Length > 0 AndAlso tsmiCU(0) IsNot Nothing Then oldDropDown = TryCast(tsmiCU(0).Owner, ToolStripDropDown)
         ReDim Preserve tsmiCU(CCUControl.GetUpperBound(0))
         For i As Integer = 0 To tsmiCU.GetUpperBound(0)
             tsmiCU(i) = New ToolStripMenuItem
@@ -170,6 +174,7 @@ ActionsDone:
             For i As Integer = 0 To CCUControl.GetUpperBound(0)
                 CCUControl(i).btnConnectionConfig.DropDown = contexte
             Next
+            If oldDropDown IsNot Nothing Then oldDropDown.Dispose()
             ' The new unit is the last entry. Its click handler makes it current and refreshes the
             ' menu, title and recent files.
             If bMachineAdded Then contexte.Items(tsmiCU.GetUpperBound(0)).PerformClick()
@@ -205,12 +210,12 @@ ActionsDone:
     Private Sub OpenRecentFile(ByVal sender As Object, ByVal e As System.EventArgs)
         If Not Me.CCUControl Is Nothing Then
             Dim sender2 As ToolStripItem = DirectCast(sender, ToolStripItem)
-            ' A missing file has its registry slot, found through Tag, blanked, and its menu item
+            ' A missing file has its slot, found through Tag, blanked, and its menu item
             ' removed.
             If File.Exists(sender2.Text) Then
                 CCUControl(m_iCurrentCCU).OpenSpecificStartFile(sender2.Text)
             Else
-                RegEdit.keyRecentFiles.SetValue(sender2.Tag.ToString, "")
+                DeleteRecentFile(CInt(sender2.Tag))
                 CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Remove(sender2)
             End If
         End If
@@ -234,11 +239,12 @@ ActionsDone:
 
     Private Sub AddFileToRecentFiles(ByVal strFilePath As String)
         ' If the path is already listed at menu position k, the entries above it move down one and
-        ' it goes to the top. The menu position k is used as the slot number in Files.
+        ' it goes to the top. The Tag of that menu item gives the slot number in Files.
         For k As Integer = 0 To CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Count - 1
             If CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Item(k).Text = strFilePath Then
-                If k > 0 Then
-                    For j As Integer = k - 1 To 0 Step -1
+                Dim iSlot As Integer = CInt(CCUControl(m_iCurrentCCU).mnuRecentlyOpened.DropDownItems.Item(k).Tag)
+                If iSlot > 0 Then
+                    For j As Integer = iSlot - 1 To 0 Step -1
                         m_RecentlyOpenedFiles.Files(j + 1) = m_RecentlyOpenedFiles.Files(j)
                         RegEdit.keyRecentFiles.SetValue(j + 1, m_RecentlyOpenedFiles.Files(j))
                     Next
@@ -375,6 +381,7 @@ ShowMachineForm:
                 End Select
             End If
             ts = New UCTranslation.GenericUC(frmSoft.Machine, objUC, Me.m_ApplicationParameters)
+            frmSoft.Dispose()
         Else
             Dim frmSoft As New VirtualCU.frmNoConnections(Me.m_ApplicationParameters, strMessage)
             Dim ts As UCTranslation.GenericUC
@@ -411,6 +418,7 @@ ShowConnectionsForm:
 
 TheEnd:
             ts = New UCTranslation.GenericUC(frmSoft.Machine, objUC, Me.m_ApplicationParameters)
+            frmSoft.Dispose()
         End If
 
         ' Trim and ToUpper make the head match ignore case and surrounding spaces. For these heads
