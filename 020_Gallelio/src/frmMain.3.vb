@@ -94,12 +94,14 @@ Partial Public Class frmMain
                 End If
 
             Case DialogResult.Retry
+                Dim sOldUnits As String = m_ApplicationParameters.Units
+                Dim iOldMaxRecentFiles As Integer = m_ApplicationParameters.MaxRecentFiles
                 'Test if it is a lock display change
                 'Read the settings into the file
                 ReadSotwareConfigurationAndPreferences()
 
                 'Get and update the unit in use by all CCUControl objects
-                If m_ApplicationParameters.Units <> _fPreferences.Units Then
+                If m_ApplicationParameters.Units <> sOldUnits Then
                     Me.CCUControl(m_iCurrentCCU).m_UC.SetUnit(m_ApplicationParameters.Units)
                     Me.CCUControl(m_iCurrentCCU).tsslX.Text = "X <= " & CStr(Me.CCUControl(m_iCurrentCCU).m_UC.m_Machine.CourseX)
                     Me.CCUControl(m_iCurrentCCU).tsslY.Text = "Y <= " & CStr(Me.CCUControl(m_iCurrentCCU).m_UC.m_Machine.CourseY)
@@ -107,7 +109,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get and update the number of files to display in the recentfiles liste
-                If (m_ApplicationParameters.MaxRecentFiles <> _fPreferences.MaxRecentFiles) Then
+                If (m_ApplicationParameters.MaxRecentFiles <> iOldMaxRecentFiles) Then
                     'rebuild the simulated database
                     ReadRecentFiles()
                     RefreshRecentFiles()

@@ -20,7 +20,7 @@ Partial Public Class frmMain
         Dim bCloseAll As Boolean
         Dim bResponse As Boolean
 
-        If CCUControl(m_iCurrentCCU).DataTabControl.TabCount > 1 Then
+        If Not CCUControl Is Nothing AndAlso CCUControl(m_iCurrentCCU).DataTabControl.TabCount > 1 Then
             bResponse = MsgBox(Globalizer.GetString("AllOpenedMarkingFilesWillBeClosed"), MsgBoxStyle.OkCancel, _
             CCUControl(m_iCurrentCCU).mnuPreferences.Text) = MsgBoxResult.Cancel
 
@@ -143,10 +143,10 @@ Partial Public Class frmMain
                 sOldUnits = m_ApplicationParameters.Units
                 iOldMaxRecentFiles = m_ApplicationParameters.MaxRecentFiles
                 ' This reload replaces m_ApplicationParameters, so the checks below compare the
-                ' reloaded values with the dialog's values.
+                ' reloaded values with the values saved before the reload.
                 ReadSotwareConfigurationAndPreferences()
 
-                If m_ApplicationParameters.Units <> fPreferences.Units Then
+                If m_ApplicationParameters.Units <> sOldUnits Then
                     'Mise à jour de l'unite si necessaire
 
                     Me.CCUControl(m_iCurrentCCU).m_UC.SetUnit(m_ApplicationParameters.Units)
@@ -161,7 +161,7 @@ Partial Public Class frmMain
 
                 ' MaxRecentFiles already comes from the reload, so only the list is reread and
                 ' refreshed.
-                If m_ApplicationParameters.MaxRecentFiles <> fPreferences.MaxRecentFiles Then
+                If m_ApplicationParameters.MaxRecentFiles <> iOldMaxRecentFiles Then
                     ReadRecentFiles()
                     RefreshRecentFiles()
                 End If
@@ -201,6 +201,7 @@ Partial Public Class frmMain
 
         fLogin = New UsersManagement.frmLoginV2(m_ApplicationParameters)
         'fermer les fichier ouverts avant le changement d'utilisateur
+        If Not CCUControl Is Nothing Then
         For idxCCU = 0 To CCUControl.GetUpperBound(0)
             ' For the spec name compared here, open files stay open across a change of user.
             If m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173" Then
@@ -208,14 +209,17 @@ Partial Public Class frmMain
             End If
 
         Next idxCCU
+        End If
         Login(True)
 
 
         ' Access rights are reapplied on every machine after login, so the menus follow the new
         ' user.
+        If Not CCUControl Is Nothing Then
         For idxCCU = 0 To CCUControl.GetUpperBound(0)
             Me.CCUControl(idxCCU).AccessManagement(m_ApplicationParameters)
         Next
+        End If
 
     End Sub
 
