@@ -281,7 +281,7 @@ Partial Public Class frmMain
             End If
             If Not CCUControl Is Nothing Then m_iCurrentCCU = CCUControl.GetUpperBound(0)
 
-            CCUControl(0).AccessManagement(m_ApplicationParameters)
+            If Not CCUControl Is Nothing Then CCUControl(0).AccessManagement(m_ApplicationParameters)
         End If
 
         If Not CCUControl Is Nothing Then

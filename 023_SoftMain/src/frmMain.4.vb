@@ -277,12 +277,12 @@ Partial Public Class frmMain
 
             If Not CCUControl Is Nothing Then
                 m_iCurrentCCU = CCUControl.GetUpperBound(0)
-            End If
 
-            CCUControl(0).AccessManagement(m_ApplicationParameters)
+                CCUControl(0).AccessManagement(m_ApplicationParameters)
+            End If
         End If
 
-        If m_ApplicationParameters.Language = 0 Then
+        If m_ApplicationParameters.Language = 0 AndAlso Not CCUControl Is Nothing Then
 
             'Selection du language
             frmLanguage = New frmLanguage(CCUControl(m_iCurrentCCU).m_UC.strLanguages)
