@@ -144,7 +144,7 @@ Partial Public Class frmMain
         ' differing only in case is not found, and CreateSubKey then opens it and its values are
         ' overwritten.
         If Array.IndexOf(Machines, "P5000Pn") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Pn")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Pn").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("P5000Pn", True)
             ' XPath and YPath are numeric and EM is a Boolean. Fonts and Logos are comma-separated
             ' lists of indices, kept as text.
@@ -153,6 +153,7 @@ Partial Public Class frmMain
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,2,6")
+            keyMachine.Close()
         Else
         End If
 
@@ -162,13 +163,14 @@ Partial Public Class frmMain
         End If
 
         If Array.IndexOf(Machines, "P5000Em") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Em")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Em").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("P5000Em", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3,8,9,10")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
@@ -183,13 +185,14 @@ Partial Public Class frmMain
         End If
 
         If Array.IndexOf(Machines, "P5000Z Em") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Z Em")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("P5000Z Em").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("P5000Z Em", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3,8,9,10")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
@@ -199,13 +202,14 @@ Partial Public Class frmMain
         End If
 
         If Array.IndexOf(Machines, "M7000") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("M7000")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("M7000").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("M7000", True)
             keyMachine.SetValue("XPath", 80)
             keyMachine.SetValue("YPath", 30)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
     End Sub
@@ -221,57 +225,62 @@ Partial Public Class frmMain
         Machines = CommonStructure.RegEdit.keyMachines.GetSubKeyNames
 
         If Array.IndexOf(Machines, "MR7000") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("MR7000")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("MR7000").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("MR7000", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
 
         End If
 
         If Array.IndexOf(Machines, "SV510") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("SV510")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("SV510").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("SV510", True)
             keyMachine.SetValue("XPath", 120)
             keyMachine.SetValue("YPath", 40)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,2,3")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
         If Array.IndexOf(Machines, "XF500m") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500m")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500m").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF500m", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3,8,9,10")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF500p") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500p")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500p").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF500p", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF500Zm") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500Zm")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF500Zm").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF500Zm", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
@@ -281,150 +290,164 @@ Partial Public Class frmMain
         End If
 
         If Array.IndexOf(Machines, "XF510Cm") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cm")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cm").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Cm", True)
             keyMachine.SetValue("XPath", 50)
             keyMachine.SetValue("YPath", 20)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Cp") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cp")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cp").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Cp", True)
             keyMachine.SetValue("XPath", 50)
             keyMachine.SetValue("YPath", 20)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Cr") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cr")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Cr").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Cr", True)
             keyMachine.SetValue("XPath", 40)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Dm") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dm")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dm").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Dm", True)
             keyMachine.SetValue("XPath", 200)
             keyMachine.SetValue("YPath", 80)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Dp") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dp")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dp").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Dp", True)
             keyMachine.SetValue("XPath", 200)
             keyMachine.SetValue("YPath", 80)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Dr") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dr")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Dr").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Dr", True)
             keyMachine.SetValue("XPath", 160)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Sm") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sm")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sm").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Sm", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 80)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
             ' An existing XF510Sm entry has YPath reset to 80 on every start, while its other
             ' values are left as they are. A YPath edited in the registry for this model does not
             ' survive a restart.
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Sm", True)
             keyMachine.SetValue("YPath", 80)
+            keyMachine.Close()
         End If
 
         If Array.IndexOf(Machines, "XF510Sp") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sp")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sp").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Sp", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 80)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF510Sr") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sr")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF510Sr").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF510Sr", True)
             keyMachine.SetValue("XPath", 80)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
 
         If Array.IndexOf(Machines, "XF520Cp") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF520Cp")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF520Cp").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF520Cp", True)
             keyMachine.SetValue("XPath", 80)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
         If Array.IndexOf(Machines, "XF530m") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF530m")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF530m").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF530m", True)
             keyMachine.SetValue("XPath", 200)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XF530p") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF530p")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XF530p").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XF530p", True)
             keyMachine.SetValue("XPath", 200)
             keyMachine.SetValue("YPath", 50)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,1,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,3,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "XM700") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("XM700")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("XM700").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("XM700", True)
             keyMachine.SetValue("XPath", 80)
             keyMachine.SetValue("YPath", 30)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
     End Sub
@@ -458,6 +481,7 @@ Partial Public Class frmMain
                 keyMachine.SetValue("EM", TechniforMachines(i, 3))
                 keyMachine.SetValue("Fonts", TechniforMachines(i, 4))
                 keyMachine.SetValue("Logos", TechniforMachines(i, 5))
+                keyMachine.Close()
             End If
         Next
     End Sub
@@ -468,46 +492,50 @@ Partial Public Class frmMain
 
         Machines = CommonStructure.RegEdit.keyMachines.GetSubKeyNames
         If Array.IndexOf(Machines, "PS5000Em") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Em")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Em").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("PS5000Em", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3,8,9,10")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "PS5000Pn") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Pn")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Pn").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("PS5000Pn", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,2,3,8,9,10")
             keyMachine.SetValue("Logos", "0,1,5,6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "PS5000Z Em") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Z Em")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Z Em").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("PS5000Z Em", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", True)
             keyMachine.SetValue("Fonts", "1,3")
             keyMachine.SetValue("Logos", "6")
+            keyMachine.Close()
         Else
         End If
 
         If Array.IndexOf(Machines, "PS5000Z Pn") = -1 Then
-            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Z Pn")
+            CommonStructure.RegEdit.keyMachines.CreateSubKey("PS5000Z Pn").Close()
             keyMachine = CommonStructure.RegEdit.keyMachines.OpenSubKey("PS5000Z Pn", True)
             keyMachine.SetValue("XPath", 100)
             keyMachine.SetValue("YPath", 120)
             keyMachine.SetValue("EM", False)
             keyMachine.SetValue("Fonts", "0,2,3")
             keyMachine.SetValue("Logos", "0,1,5,6")
+            keyMachine.Close()
         Else
         End If
     End Sub
