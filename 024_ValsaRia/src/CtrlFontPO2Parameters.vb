@@ -63,6 +63,7 @@ Partial Public Class CtrlFontPO2Parameters
             Else
                 CType(mLinkedFont, CFontPO2).PoliceRemplissable = 0
             End If
+            RaiseEventFontHasChanged()
         End If
     End Sub
 
@@ -93,6 +94,7 @@ Partial Public Class CtrlFontPO2Parameters
         If Not mLinkedFont Is Nothing Then
             CType(mLinkedFont, CFontPO2).LargeurDemiEspace = nudLargeurDemiEspace.Value
         End If
+        RaiseEventFontHasChanged()
     End Sub
 
     Private Sub txtCommentaires_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCommentaires.TextChanged
