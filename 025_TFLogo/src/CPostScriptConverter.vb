@@ -11,6 +11,7 @@ Public Class CPostScriptConverter
 
         If System.IO.File.Exists(StartupPath & "\Temp.eps") = True Then System.IO.File.Delete(StartupPath & "\Temp.eps")
         If System.IO.File.Exists(StartupPath & "\Temp.plt") = True Then System.IO.File.Delete(StartupPath & "\Temp.plt")
+        If System.IO.File.Exists(StartupPath & "\Temp.dxf") = True Then System.IO.File.Delete(StartupPath & "\Temp.dxf")
 
         System.IO.File.Copy(PSFilename, StartupPath & "\Temp.eps", True)
         ' The copy keeps the source's read-only flag, which would make the later delete of
@@ -31,6 +32,10 @@ Public Class CPostScriptConverter
         Do
             DoEvents()
         Loop Until MyProcess.HasExited
+
+        Dim ExitCode As Integer = MyProcess.ExitCode
+        MyProcess.Dispose()
+        If ExitCode <> 0 Then Throw New System.Exception("pstoedit failed")
 
         HPGLResult.ImportFromDXF(StartupPath & "\Temp.dxf")
 
