@@ -253,6 +253,7 @@ Public Class CLO3
                 Catch ex As Exception
                     MsgBox(Me.LogoFileName, MsgBoxStyle.Critical, "Not a valid LO3 Logo file")
                     Me.bLoaded = False
+                    Me.Contours = New Collection
                 End Try
             End If
         End If
@@ -290,7 +291,7 @@ Public Class CLO3
         For Each c As Collection In Me.Contours
             nbp += c.Count
         Next
-        ReDim points(nbp)
+        ReDim points(Math.Max(nbp - 1, 0))
         ' Load points & type
         ktr = -1
         For Each c As Collection In Me.Contours
@@ -618,6 +619,8 @@ Public Class CLO3
             End If
             oResult = New System.Drawing.Bitmap(PreviewSize + 1, PreviewSize + 1)
             Dim gr As System.Drawing.Graphics = Graphics.FromImage(oResult)
+            Dim BlackPen As New Pen(System.Drawing.Color.Black, 1)
+            Dim RedBrush As New SolidBrush(System.Drawing.Color.Red)
             gr.Clear(System.Drawing.Color.WhiteSmoke)
             Dim LastPoint As Point
             Dim iSeg As Integer
@@ -625,14 +628,17 @@ Public Class CLO3
                 ' Item(1) needs a non-empty contour; Load and DotPerDot never store an empty one.
                 LastPoint = contour.Item(1)
                 For iSeg = 2 To contour.Count
-                    gr.DrawLine(New Pen(System.Drawing.Color.Black, 1), CInt((LastPoint.x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((LastPoint.y * PreviewSize) / CInt(Me.YMax)), CInt((contour.Item(iSeg).x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((contour.Item(iSeg).y * PreviewSize) / CInt(Me.YMax)))
+                    gr.DrawLine(BlackPen, CInt((LastPoint.x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((LastPoint.y * PreviewSize) / CInt(Me.YMax)), CInt((contour.Item(iSeg).x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((contour.Item(iSeg).y * PreviewSize) / CInt(Me.YMax)))
                     LastPoint = contour.Item(iSeg)
                     ' DoEvents after every segment keeps the window responsive on large logos.
                     System.Windows.Forms.Application.DoEvents()
                 Next
                 ' set Pen red
-                gr.FillEllipse(New SolidBrush(System.Drawing.Color.Red), CInt(contour.Item(1).X * PreviewSize / CInt(Me.XMax)) - 1, PreviewSize - CInt(contour.Item(1).Y * PreviewSize / CInt(Me.YMax)) - 1, 2, 2)
+                gr.FillEllipse(RedBrush, CInt(contour.Item(1).X * PreviewSize / CInt(Me.XMax)) - 1, PreviewSize - CInt(contour.Item(1).Y * PreviewSize / CInt(Me.YMax)) - 1, 2, 2)
             Next contour
+            RedBrush.Dispose()
+            BlackPen.Dispose()
+            gr.Dispose()
         End If
     End Sub
 
@@ -644,23 +650,27 @@ Public Class CLO3
             Throw New Exception("Invalid filename")
         End If
         Dim InputFileStream As New FileStream(sFileName, FileMode.Open, FileAccess.Read)
-        Dim InputBinaryReader As New BinaryReader(InputFileStream)
-        Dim bSignature() As Byte
-        bSignature = InputBinaryReader.ReadBytes(3)
-        If bSignature.Length <> 3 OrElse bSignature(0) <> IDLO3(0) OrElse bSignature(1) <> IDLO3(1) OrElse bSignature(2) <> IDLO3(2) Then Throw New Exception("Not a valid LO3 logo file")
-        ' HeaderSize is read only to move the reader on to the name.
-        Dim HeaderSize As UShort = ReadBigEndian(GetType(UShort), InputBinaryReader)
-        Dim NameBytesArray(31) As Byte
-        NameBytesArray = InputBinaryReader.ReadBytes(32)
-        Dim sLogoname As String = System.Text.Encoding.ASCII.GetString(NameBytesArray)
-        ' The name is cut at its first NUL, whereas Load keeps the padding in Name.
-        Dim index As Integer = sLogoname.IndexOf(Chr(0))
-        If index <> -1 Then
-            sLogoname = sLogoname.Substring(0, index)
-        End If
-        InputBinaryReader.Close()
-        InputFileStream.Close()
-        Return sLogoname
+        Try
+            Dim InputBinaryReader As New BinaryReader(InputFileStream)
+            Dim bSignature() As Byte
+            bSignature = InputBinaryReader.ReadBytes(3)
+            If bSignature.Length <> 3 OrElse bSignature(0) <> IDLO3(0) OrElse bSignature(1) <> IDLO3(1) OrElse bSignature(2) <> IDLO3(2) Then Throw New Exception("Not a valid LO3 logo file")
+            ' HeaderSize is read only to move the reader on to the name.
+            Dim HeaderSize As UShort = ReadBigEndian(GetType(UShort), InputBinaryReader)
+            Dim NameBytesArray(31) As Byte
+            NameBytesArray = InputBinaryReader.ReadBytes(32)
+            Dim sLogoname As String = System.Text.Encoding.ASCII.GetString(NameBytesArray)
+            ' The name is cut at its first NUL, whereas Load keeps the padding in Name.
+            Dim index As Integer = sLogoname.IndexOf(Chr(0))
+            If index <> -1 Then
+                sLogoname = sLogoname.Substring(0, index)
+            End If
+            InputBinaryReader.Close()
+            InputFileStream.Close()
+            Return sLogoname
+        Finally
+            InputFileStream.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -675,13 +685,14 @@ Public Class CLO3
         Dim bReturnState As Boolean
 
         Dim contour As Collection
+        Dim OutputFileStream As FileStream = Nothing
         Try
             If Dir(sFilePath, FileAttribute.Normal) <> "" Then
                 ' a file is already there so let's kill it
                 File.SetAttributes(sFilePath, FileAttributes.Normal)
                 Kill(sFilePath)
             End If
-            Dim OutputFileStream As New FileStream(sFilePath, FileMode.Create)
+            OutputFileStream = New FileStream(sFilePath, FileMode.Create)
             Dim BinaryWriter As New BinaryWriter(OutputFileStream)
             'Write the logo ID(3 bytes)
             WriteBigEndian(IDLO3(0), BinaryWriter)
@@ -797,6 +808,7 @@ Public Class CLO3
             OutputFileStream.Close()
             bReturnState = True
         Catch ex As Exception
+            If OutputFileStream IsNot Nothing Then OutputFileStream.Close()
             bReturnState = False
         End Try
 
