@@ -168,6 +168,33 @@ Public Class TFLogoTests
     End Sub
 
     <Fact>
+    Public Sub Plt_Load_ReadsEveryCommandOfALineAfterABarePenChange()
+        Dim f As String = TempPath(".plt")
+        File.WriteAllText(f, "IN;SP1;PU;PA0,0;PD;PA800,0;PA0,400;" & vbCrLf)
+        Try
+            Dim logo As New CPlt
+            Assert.True(logo.Load(f))
+            Assert.Equal(New Point() {New Point(0, 0), New Point(800, 0), New Point(0, 400)}, Pts(logo.Contours(1)))
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Plt_Load_EndingPenUpOnTheLastPointAddsNoContour()
+        Dim f As String = TempPath(".plt")
+        File.WriteAllText(f, "PU10 20;" & vbCrLf & "PD810 20;" & vbCrLf & "PD810 420;" & vbCrLf & "PU810 420;" & vbCrLf)
+        Try
+            Dim logo As New CPlt
+            Assert.True(logo.Load(f))
+            Assert.Equal(1, logo.Contours.Count)
+            Assert.Equal(New Point() {New Point(0, 0), New Point(800, 0), New Point(800, 400)}, Pts(logo.Contours(1)))
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Plt_SaveAs_WritesPenUpPenDownMoves()
         Dim src As String = TempPath(".plt"), dst As String = TempPath(".plt")
         File.WriteAllText(src, "PU0 0;" & vbCrLf & "PD800 0;" & vbCrLf & "PD800 400;" & vbCrLf)

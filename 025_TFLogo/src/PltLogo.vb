@@ -62,7 +62,7 @@ Public Class CPlt
                 ' A line such as "PU;PAx,y;PD;" splits into four parts, the last one empty. The PA
                 ' point is stored with the pen state set before it, and the PD only affects points
                 ' on later lines.
-                If BufferHPGL.Length = 4 Then
+                If BufferHPGL.Length = 4 AndAlso BufferHPGL(0).ToUpper = "PU" AndAlso BufferHPGL(1).ToUpper.StartsWith("PA") AndAlso BufferHPGL(2).ToUpper = "PD" Then
                     If BufferHPGL(0).ToUpper = "PU" Then
                         bPenUp = True
                     End If
@@ -133,12 +133,14 @@ Public Class CPlt
                                     End If
                                 End If
                             End If
+                            J = InStr(sLine, ";")
                             sLine = Right(sLine, Len(sLine) - J)
                         End If
-                    Loop Until J = Len(sLine) Or J = 0
+                    Loop Until J = 0
                 End If
             End While
             FileClose(h)
+            h = 0
 
             XMax = Integer.MinValue
             YMax = Integer.MinValue
@@ -184,8 +186,8 @@ Public Class CPlt
 
                     J = InStr(Trim(CStr(HPGLCommands(I + 1))), " ")
                     If J Then
-                        X = CSng(Mid(HPGLCommands(I + 1), 3, J - 3))
-                        Y = CSng(Mid(HPGLCommands(I + 1), J + 1, Len(HPGLCommands(I + 1)) - J - 1))
+                        X = CSng(Mid(HPGLCommands(I + 1), 3, J - 3)) - MinX
+                        Y = CSng(Mid(HPGLCommands(I + 1), J + 1, Len(HPGLCommands(I + 1)) - J - 1)) - MinY
                         If sPosition = "PD" And Left(CStr(HPGLCommands(I + 1)), 2) = "PU" And sX = X And sY = Y Then
                             I = I + 1
                         End If
@@ -193,7 +195,7 @@ Public Class CPlt
                 End If
             Next
 
-            If HPGLCommands.Count > 0 Then
+            If HPGLCommands.Count > 0 AndAlso I <= HPGLCommands.Count Then
                 sCommand = HPGLCommands(I)
                 sPosition = Left(sCommand, 2)
                 J = InStr(Trim(sCommand), " ")
@@ -233,6 +235,7 @@ Public Class CPlt
             OptimizeScale()
 
         Catch exc As Exception
+            If h <> 0 Then FileClose(h)
             bLoaded = False
         End Try
 
@@ -271,6 +274,7 @@ Public Class CPlt
             FileClose(h)
             SaveAs = True
         Catch ex As Exception
+            If h <> 0 Then FileClose(h)
             SaveAs = False
         End Try
     End Function
@@ -284,8 +288,8 @@ Public Class CPlt
     ''' XMax and YMax go to Integer.MinValue so AddContour grows them from the first point.
     ''' </summary>
     Public Sub Close()
+        Contours = New Collection
         If bLoaded Then
-            Contours = New Collection
             bLoaded = False
             XMax = Integer.MinValue
             YMax = Integer.MinValue
@@ -516,15 +520,18 @@ Public Class CPlt
                 g = Graphics.FromImage(oResult)
                 g.Clear(Color.WhiteSmoke)
 
+                Using oPen As New Pen(Color.Black, 1), oBrush As New SolidBrush(Color.Red)
                 For Each Contour In Contours
                     OldPoint = Contour(1)
                     For I = 2 To Contour.Count
-                        g.DrawLine(New Pen(Color.Black, 1), CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
+                        g.DrawLine(oPen, CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
                         OldPoint = Contour(I)
                     Next
                     ' Red dot marks where each contour starts.
-                    g.FillEllipse(New SolidBrush(Color.Red), (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
+                    g.FillEllipse(oBrush, (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
                 Next
+                End Using
+                g.Dispose()
             End If
         End If
     End Sub
