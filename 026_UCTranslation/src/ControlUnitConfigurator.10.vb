@@ -131,6 +131,7 @@ Partial Public Class ControlUnitConfigurator
         ' answer comes.
         Dim sr As New StreamWriter(strFilePath, False, Encoding.UTF8)
         Dim strAnswers As String
+        Try
         ' The buffers are cleared so that leftover data is not read as part of this answer.
         m_CommunicationPort.ClearInputBuffer()
         m_CommunicationPort.ClearOutputBuffer()
@@ -183,7 +184,9 @@ Partial Public Class ControlUnitConfigurator
 
         'write all line in file
         sr.WriteLine(strAnswers)
+        Finally
         sr.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -214,15 +217,18 @@ Partial Public Class ControlUnitConfigurator
             '==>Creation du fichier Logo
             Dim MyStream As New FileStream(strFilePath, FileMode.Create, FileAccess.Write)
             Dim MyBinaryWriter As New BinaryWriter(MyStream)
+            Try
             ' Two hex digits make one byte, so "4F0A" writes 0x4F and 0x0A. With an odd length the
             ' last digit is ignored; a length of 5 writes 2 bytes.
             For templi = 0 To lngLengthTotalAnswer - 2 Step 2
                 MyBinaryWriter.Write(Convert.ToByte(strAnswer.Substring(templi, 2), 16))
             Next
 
+            Finally
             '==>Fermeture du Fichier
             MyBinaryWriter.Close()
             MyStream.Close()
+            End Try
         End If
     End Sub
 
@@ -245,9 +251,6 @@ Partial Public Class ControlUnitConfigurator
         System.Threading.Thread.Sleep(100)
         strAnswer1 = m_CommunicationPort.ThreadReadUntilCR(15000)
 
-        If strAnswer1.StartsWith("ER ") Then Exit Sub
-        lngLengthTotalAnswer = strAnswer1.Length
-
         If strAnswer1 = "ER 2 12" OrElse strAnswer1 = "ER 1 10" Then
             If File.Exists(strFilePath) Then
                 File.Delete(strFilePath)
@@ -255,17 +258,21 @@ Partial Public Class ControlUnitConfigurator
             Exit Sub
         End If
 
+        If strAnswer1.StartsWith("ER ") Then Exit Sub
+        lngLengthTotalAnswer = strAnswer1.Length
+
         '==>Creation du fichier Font
         Dim MyStream As New FileStream(strFilePath, FileMode.Create, FileAccess.Write)
         Dim MyBinaryWriter As New BinaryWriter(MyStream)
         Try
-            ' A bad hex pair ends the loop, and the file keeps the bytes already written. Finally
+            ' A bad hex pair ends the loop, and the partial file is removed. Finally
             ' closes it either way.
             For templi = 0 To lngLengthTotalAnswer - 2 Step 2
                 MyBinaryWriter.Write(Convert.ToByte(strAnswer1.Substring(templi, 2), 16))
             Next
         Catch ex As Exception
-
+            MyBinaryWriter.Close()
+            File.Delete(strFilePath)
         Finally
             '==>Fermeture du Fichier
             MyBinaryWriter.Close()
@@ -436,9 +443,9 @@ Partial Public Class ControlUnitConfigurator
         Dim strCommand As String
         Dim strAnswers As String
         For iLoop = 0 To m_Machine.Variables.Count - 1
-            ' Column 0 of row iLoop is sent as the value of variable iLoop, so the rows must
+            ' Column 1 of row iLoop is sent as the value of variable iLoop, so the rows must
             ' follow the variable order.
-            strCommand = instrSetVar(iLoop, CType(dtVariablesValues.Rows(iLoop)(0), String))
+            strCommand = instrSetVar(iLoop, CType(dtVariablesValues.Rows(iLoop)(1), String))
             m_CommunicationPort.WriteWithESCAPE_CR(strCommand, strCommand)
 
             strAnswers = m_CommunicationPort.ThreadReadUntilCR(10000)
@@ -544,7 +551,7 @@ Partial Public Class ControlUnitConfigurator
                 Next
                 ' If the answer holds no K lines, the file is requested again with no limit on
                 ' attempts. An exception shows a message and ends the loop.
-                If dtCountersValues.Rows.Count = 0 Then Continue While
+                If Not dtCountersValues Is Nothing AndAlso dtCountersValues.Rows.Count = 0 Then Continue While
             Catch exp As Exception
                 MsgBox("Error while getting counters values " & vbNewLine & exp.ToString)
             End Try
