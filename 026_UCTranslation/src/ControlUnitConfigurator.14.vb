@@ -57,7 +57,7 @@ Partial Public Class ControlUnitConfigurator
                     Case "%"
                         For intCount = 0 To strFileVariableValue.Length - 1
                             If strFileVariableValue.Substring(intCount, 1) <> ChrW(intCharToRemove) Then
-                                intStart = intCount
+                                intStart = intCount + 1
                                 Exit For
                             Else
                                 ' If every character matches, intStart ends one past the length.
