@@ -273,6 +273,19 @@ Public Class UCConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub CounterReset_5GMonthlyResetOnThe20th_OpensOnEveryMonthWithItsDay()
+        Dim uc As New UC5G
+        uc.m_Machine.CUGeneration = CUGeneration.UC5G
+        Using dlg As New frmSetRazDatetime(uc, "1,14,0,1,20,8,30,0")
+            dlg.Show()
+            Application.DoEvents()
+            Assert.True(Find(Of RadioButton)(dlg, "rbEveryMonth").Checked)
+            Assert.Equal(20D, Find(Of NumericUpDown)(dlg, "nudDay").Value)
+            dlg.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CounterReset_EachYearAndEachDay_GiveTheNextResetTime_InAMonthFirstCulture()
         Dim uc As New UC5G
         uc.m_Machine.CUGeneration = CUGeneration.UC5G
