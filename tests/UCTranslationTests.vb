@@ -201,6 +201,15 @@ Public Class UCTranslationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UC5G_CircularCentreBoundsInInches_StartAtMinusTheHeadSize()
+        Dim uc As New UC5G
+        uc.m_Machine.Units = "in"
+        uc.SetBoundsAccordingToUnits()
+        Assert.Equal(-39.331D, uc.m_Machine.XCircularCharacteristics.decMinimum)
+        Assert.Equal(-39.331D, uc.m_Machine.YCircularCharacteristics.decMinimum)
+    End Sub
+
     ''' <summary>
     ''' Runs the unlock exchange against a unit that sends challenge and answers reply to every
     ''' WK line, and gives back the WK lines it received.

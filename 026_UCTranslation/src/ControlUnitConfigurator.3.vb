@@ -62,7 +62,7 @@ Partial Public Class ControlUnitConfigurator
                 .decMinimum = -iHeadWidthHeight
                 .decIncrement = New Decimal(0.1)
             Else
-                .decMinimum = New Decimal(Math.Round(CType(-iHeadWidthHeight, Double) / 25.4, 3))
+                .decMinimum = -iHeadWidthHeight
                 .decIncrement = New Decimal(0.02)
             End If
             ' Circular centres may lie outside the field by up to the head size on either side, so
@@ -77,7 +77,7 @@ Partial Public Class ControlUnitConfigurator
                 .decMinimum = -iHeadWidthHeight
                 .decIncrement = New Decimal(0.1)
             Else
-                .decMinimum = New Decimal(Math.Round(CType(-iHeadWidthHeight, Double) / 25.4, 3))
+                .decMinimum = -iHeadWidthHeight
                 .decIncrement = New Decimal(0.02)
             End If
             .decMaximum = New Decimal(m_Machine.CourseY + CType(iHeadWidthHeight, Single))
@@ -217,8 +217,8 @@ Partial Public Class ControlUnitConfigurator
             swFile.Close()
             For i = 0 To strAnswer.Length - 2
                 ' Only the first two characters are compared, so only single-digit counter numbers
-                ' can match. A trimmed line shorter than two characters throws here.
-                If strAnswer(i).TrimStart.Substring(0, 2) = "K" & iNumCounter Then
+                ' can match. A trimmed line shorter than two characters is skipped.
+                If strAnswer(i).TrimStart.Length >= 2 AndAlso strAnswer(i).TrimStart.Substring(0, 2) = "K" & iNumCounter Then
                     ' Drops the first three characters and the last one, then returns the second
                     ' comma field.
                     strCounter = strAnswer(i).TrimStart.Substring(3, strAnswer(i).TrimStart.Length - 4).Split(","c)(1)
@@ -278,6 +278,7 @@ Partial Public Class ControlUnitConfigurator
             m_Machine.bUC8 = False
             m_Machine.bUC500Legacy = False
             m_Machine.Stylus = ""
+            m_Machine.MacAddress = ""
             ' FOR EACH INFORMATION THE CU HAS SENT, WE TEST IF IT'S AN INTERESTING ONE...
             For i = 0 To strAnswer.GetUpperBound(0)
                 ' Each line is split on ':', so values that contain ':' arrive in several fields.
