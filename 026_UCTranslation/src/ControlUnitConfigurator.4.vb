@@ -242,19 +242,19 @@ Partial Public Class ControlUnitConfigurator
             If strUCCode.Substring(0, 1) Like "H" Then
                 m_CUStatus.strCodeMessage = ("SemanticError")
                 If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then m_CUStatus.iLineError = CInt(strUCCode.Substring(1))
-                Exit Sub
+                GoTo MapLineToBlock
             End If
 
             If strUCCode.Substring(0, 1) Like "L" Then
                 m_CUStatus.strCodeMessage = ("SyntaxError")
                 If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then m_CUStatus.iLineError = CInt(strUCCode.Substring(1))
-                Exit Sub
+                GoTo MapLineToBlock
             End If
 
             If strUCCode.Substring(0, 1) Like "N" Then
                 m_CUStatus.strCodeMessage = ("InvalidOption")
                 If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then m_CUStatus.iLineError = CInt(strUCCode.Substring(1))
-                Exit Sub
+                GoTo MapLineToBlock
             End If
 
             ' Cases are tried top to bottom and the first match wins, so a DataReception code
@@ -305,10 +305,12 @@ Partial Public Class ControlUnitConfigurator
 
             End Select
 
-            If m_CUStatus.iLineError <> -1 Then
-                For n As Integer = m_colBlockIndexation.Count To 1
+MapLineToBlock:
+            If m_CUStatus.iLineError <> -1 AndAlso m_colBlockIndexation IsNot Nothing Then
+                For n As Integer = m_colBlockIndexation.Count To 1 Step -1
                     If m_CUStatus.iLineError >= m_colBlockIndexation(n) Then
                         m_CUStatus.iBlockError = CInt(CStr(n))
+                        Exit For
                     End If
 
                 Next

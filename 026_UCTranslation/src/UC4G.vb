@@ -1038,21 +1038,21 @@ Public Class UC4G
                     If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then
                         m_CUStatus.iLineError = strUCCode.Substring(1)
                     End If
-                    Exit Sub
+                    GoTo MapLineToBlock
                 End If
                 If (strUCCode.Substring(0, 1) Like "L") Then
                     m_CUStatus.strCodeMessage = "SyntaxError"
                     If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then
                         m_CUStatus.iLineError = strUCCode.Substring(1)
                     End If
-                    Exit Sub
+                    GoTo MapLineToBlock
                 End If
                 If (strUCCode.Substring(0, 1) Like "N") Then
                     m_CUStatus.strCodeMessage = "InvalidOption"
                     If strUCCode.Substring(1) <> "" And IsNumeric(strUCCode.Substring(1)) Then
                         m_CUStatus.iLineError = strUCCode.Substring(1)
                     End If
-                    Exit Sub
+                    GoTo MapLineToBlock
                 End If
                 'CU status construction
                 Select Case strUCCode
@@ -1108,11 +1108,13 @@ Public Class UC4G
                     Case Else : m_CUStatus.strCodeMessage = strUCCode
 
                 End Select
+MapLineToBlock:
                 'in error code, look for error block under error line
-                If (m_CUStatus.iLineError <> -1) Then
-                    For i As Integer = m_colBlockIndexation.Count To 1
+                If (m_CUStatus.iLineError <> -1) AndAlso m_colBlockIndexation IsNot Nothing Then
+                    For i As Integer = m_colBlockIndexation.Count To 1 Step -1
                         If m_CUStatus.iLineError >= m_colBlockIndexation(i) Then
                             m_CUStatus.iBlockError = CStr(i)
+                            Exit For
                         End If
                     Next i
                 End If
