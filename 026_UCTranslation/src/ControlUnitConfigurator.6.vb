@@ -51,7 +51,8 @@ Partial Public Class ControlUnitConfigurator
         'File name (without extension) on the file row
         rowFile("FileName") = System.IO.Path.GetFileNameWithoutExtension(strFilePath)
         'Read the file line by line and do the translation
-        With New StreamReader(strFilePath, System.Text.Encoding.UTF8)
+        Using reader As New StreamReader(strFilePath, System.Text.Encoding.UTF8)
+        With reader
             ' ReadLine returns Nothing at end of file, which ends the loop. An empty file leaves
             ' only the path and name on the file row.
             strLine = .ReadLine
@@ -979,9 +980,10 @@ Partial Public Class ControlUnitConfigurator
                 'Read the next line of the file
                 strLine = .ReadLine
             End While
-            ' The reader is closed only after the whole file has been read.
+            ' The reader is closed after the whole file has been read, and Using also closes it if parsing throws.
             .Close()
         End With
+        End Using
     End Sub
 #End Region
 
