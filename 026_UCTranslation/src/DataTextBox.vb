@@ -45,6 +45,8 @@ Public Class DataTextBox
 
     Dim fntBlack As New Font("Arial", 16, FontStyle.Bold)
     Dim fntBlue As New Font("Arial", 16, FontStyle.Bold)
+    Dim penBlue As New Pen(Color.Blue, 1.5)
+    Dim fntInsertHelp As New Font("Arial", 12)
 
     Dim Globalizer As New CGlobalize
 
@@ -320,7 +322,7 @@ Public Class DataTextBox
                                     colDataToMark.Remove(i)
 
                                     If strDataToTreat <> "" Then
-                                        If colDataToMark.Count = 0 Then
+                                        If colDataToMark.Count < i Then
                                             colDataToMark.Add("FreeText" & vbLf & strDataToTreat)
                                         Else
                                             colDataToMark.Add("FreeText" & vbLf & strDataToTreat, , i)
@@ -500,7 +502,9 @@ Public Class DataTextBox
 
             regions(0) = New Region()
 
-            rtfRectangle = Me.CreateGraphics().MeasureCharacterRanges(strDataPart(2), Me.SelectionFont, rtfRectangle, sFormat)(0).GetBounds(Me.CreateGraphics())
+            Using grMeasure As Graphics = Me.CreateGraphics()
+                rtfRectangle = grMeasure.MeasureCharacterRanges(strDataPart(2), Me.SelectionFont, rtfRectangle, sFormat)(0).GetBounds(grMeasure)
+            End Using
 
             _szStringEnd(intStringNumber).Width = rtfRectangle.Width
             _szStringEnd(intStringNumber).Height = rtfRectangle.Height
@@ -564,7 +568,7 @@ Public Class DataTextBox
 
                     colDataToMark.Add(strCode)
 
-                    If objVariantTemp.Length > 1 Then
+                    If objVariantTemp.Length > 1 OrElse Not objVariantTemp(0) Is Nothing Then
 
                         For i = 0 To objVariantTemp.Length - 1
                             colDataToMark.Add(objVariantTemp(i))
@@ -601,7 +605,7 @@ Public Class DataTextBox
                             End If
 
                             colDataToMark.Remove(i)
-                            If colDataToMark.Count = 0 Then
+                            If colDataToMark.Count < i Then
                                 colDataToMark.Add("FreeText" & vbLf & strfirstData)
                                 colDataToMark.Add(strCode)
                                 colDataToMark.Add("FreeText" & vbLf & strSecondData)
@@ -652,7 +656,7 @@ Public Class DataTextBox
 
                 Dim i As Integer
 
-                For i = 0 To m_StringsCut.GetUpperBound(0)
+                For i = 1 To m_StringsCut.GetUpperBound(0)
 
                     If i = m_StringsCut.GetUpperBound(0) And objCaretPosition = m_StringsCut(i) And Not m_StringsBrowsable(i) Then
                         colDataToMark.Add("FreeText" & vbLf & strSymbol)
@@ -672,12 +676,12 @@ Public Class DataTextBox
                                     strDataToChange = Me.Text & strSymbol
                                 End If
                             Else
-                                strDataToChange = Me.Text.Substring(m_StringsCut(i - 1), objCaretPosition) & strSymbol & Me.Text.Substring(objCaretPosition)
+                                strDataToChange = Me.Text.Substring(m_StringsCut(i - 1), objCaretPosition - m_StringsCut(i - 1)) & strSymbol & Me.Text.Substring(objCaretPosition, m_StringsCut(i) - objCaretPosition)
                             End If
 
                             colDataToMark.Remove(i)
 
-                            If colDataToMark.Count = 0 Then
+                            If colDataToMark.Count < i Then
 
                                 colDataToMark.Add("FreeText" & vbLf & strDataToChange)
 
@@ -687,18 +691,10 @@ Public Class DataTextBox
 
                         Else
 
-                            If colDataToMark.Count > 1 Then
-                                strDataToChange = strSymbol & Me.Text.Substring(0, m_StringsCut(i + 1))
+                            If objCaretPosition = m_StringsCut(i - 1) Then
+                                colDataToMark.Add("FreeText" & vbLf & strSymbol, , i)
                             Else
-                                strDataToChange = strSymbol & Me.Text
-                            End If
-
-                            colDataToMark.Remove(1)
-
-                            If colDataToMark.Count = 0 Then
-                                colDataToMark.Add("FreeText" & vbLf & strDataToChange)
-                            Else
-                                colDataToMark.Add("FreeText" & vbLf & strDataToChange, , , i)
+                                colDataToMark.Add("FreeText" & vbLf & strSymbol, , , i)
                             End If
 
                         End If
@@ -727,9 +723,9 @@ Public Class DataTextBox
             For intLoop = 0 To intMaxIndex
                 If Not m_StringsBrowsable(intLoop) Then
                     If intLoop <> intMaxIndex Then
-                        e.Graphics.DrawRectangle(New Pen(Color.Blue, 1.5), sngLength(intLoop), sngHeight(intLoop), sngLength(intLoop + 1) - sngLength(intLoop), _szStringEnd(intLoop).Height - 1)
+                        e.Graphics.DrawRectangle(penBlue, sngLength(intLoop), sngHeight(intLoop), sngLength(intLoop + 1) - sngLength(intLoop), _szStringEnd(intLoop).Height - 1)
                     Else
-                        e.Graphics.DrawRectangle(New Pen(Color.Blue, 1.5), sngLength(intLoop), sngHeight(intLoop), _szStringEnd(intLoop).Width, _szStringEnd(intLoop).Height - 1)
+                        e.Graphics.DrawRectangle(penBlue, sngLength(intLoop), sngHeight(intLoop), _szStringEnd(intLoop).Width, _szStringEnd(intLoop).Height - 1)
                     End If
                 End If
             Next
@@ -743,7 +739,7 @@ Public Class DataTextBox
             ' stays on it.
             sFormat.Alignment = StringAlignment.Far
 
-            e.Graphics.DrawString(Globalizer.GetString("InsertKeyHelp"), New Font("Arial", 12), sbBlack, New RectangleF(0, 0, Me.Width - 15, Me.Height), sFormat)
+            e.Graphics.DrawString(Globalizer.GetString("InsertKeyHelp"), fntInsertHelp, sbBlack, New RectangleF(0, 0, Me.Width - 15, Me.Height), sFormat)
         End If
 
     End Sub
@@ -784,6 +780,7 @@ Public Class DataTextBox
 
         If m_bDoNotTreat Then Exit Sub
 
+        If m_UC Is Nothing OrElse m_UC.m_Machine.CUGeneration <> CUGeneration.UC5G Then Exit Sub
 
         ' The typed character sits just before the caret.
         Dim objCaretPosition As Object = Me.SelectionStart - 1
@@ -800,7 +797,7 @@ Public Class DataTextBox
 
                 Dim i As Integer
 
-                For i = 0 To m_StringsCut.GetUpperBound(0)
+                For i = 1 To m_StringsCut.GetUpperBound(0)
 
                     ' Typing at the end after a trailing protected code starts a new free-text
                     ' item.
@@ -823,12 +820,14 @@ Public Class DataTextBox
                             strDataToChange = Me.Text.Substring(m_StringsCut(i - 1), m_StringsCut(i) - m_StringsCut(i - 1) + 1)
                             colDataToMark.Remove(i)
 
-                            If colDataToMark.Count = 0 Then
+                            If colDataToMark.Count < i Then
                                 colDataToMark.Add("FreeText" & vbLf & strDataToChange)
                             Else
                                 colDataToMark.Add("FreeText" & vbLf & strDataToChange, , i)
                             End If
 
+                        ElseIf objCaretPosition = m_StringsCut(i - 1) Then
+                            colDataToMark.Add("FreeText" & vbLf & strCharPressed, , i)
                         Else
                             ' Typing inside a protected code adds the character as a new free-text
                             ' item after it (After:=i), leaving the code unchanged.
