@@ -64,7 +64,7 @@ Public Class GenericUC
                 Else
                     ' States 1 and 2 get "AM" then "AD"; state 24 gets only "AD". Each is followed
                     ' by a 500 ms read to consume the reply.
-                    If Response.ToUpper.StartsWith("ST 1 ") OrElse Response.StartsWith("ST 2 ") Then
+                    If Response.ToUpper.StartsWith("ST 1 ") OrElse Response.ToUpper.StartsWith("ST 2 ") Then
                         CommunicationPort.WriteWithESCAPE_CR("AM", "", False)
                         CommunicationPort.ThreadReadUntilCR(500)
                         CommunicationPort.WriteWithESCAPE_CR("AD", "", False)
@@ -81,7 +81,7 @@ Public Class GenericUC
                         UCType = New ControlUnitConfigurator(CommunicationPort, oApplicationParameters, byteUnits, CCUName)
                     End If
 
-                    If Response <> "" AndAlso CommonStructure.StatusIO.IndependentMode(Response) = True Then UCType.m_Machine.AutonomousModeActive = True
+                    If Response <> "" AndAlso Not UCType Is Nothing AndAlso CommonStructure.StatusIO.IndependentMode(Response) = True Then UCType.m_Machine.AutonomousModeActive = True
 
                     ' ResetDefault is true whenever "ST 5 " appears anywhere in the reply.
                     If Response <> "" AndAlso Not UCType Is Nothing Then UCType.m_Machine.ResetDefault = (Response.ToUpper.IndexOf("ST 5 ") <> -1)
