@@ -86,15 +86,15 @@ Public Class UC200
         ' is 6 plus day, hour and minute, daily is 8 plus hour and minute, hourly is 10 plus
         ' minute, and ten-minute is 11 plus one digit. Never, above, is twelve nines with an
         ' optional thirteenth.
-        RazSyntax.EachYear = "(#{4})(?<1>[0-1][0-9])(?<2>[0-3][0-9])(?<3>[0-2][0-9])(?<4>[0-5][0-9])^1?"
-        RazSyntax.EachMonth = "(#{6})(?<1>[0-3][0-9])(?<2>[0-2][0-9])(?<3>[0-5][0-9])^1?"
+        RazSyntax.EachYear = "(#{4})(?<1>[0-1][0-9])(?<2>[0-3][0-9])(?<3>[0-2][0-9])(?<4>[0-5][0-9])1?"
+        RazSyntax.EachMonth = "(#{6})(?<1>[0-3][0-9])(?<2>[0-2][0-9])(?<3>[0-5][0-9])1?"
         RazSyntax.EachWeek = "Not Exists"
-        RazSyntax.EachDay = "(#{8})(?<1>[0-2][0-9])(?<2>[0-5][0-9])^1?"
+        RazSyntax.EachDay = "(#{8})(?<1>[0-2][0-9])(?<2>[0-5][0-9])1?"
         ' Shift change accepts any twelve digits or '#' and is told apart only by the trailing
         ' 1.
         RazSyntax.EachShiftChange = "([0-9#]{12})1"
-        RazSyntax.EachHour = "(#{10})(?<1>[0-5][0-9])^1?"
-        RazSyntax.EachTenMinutes = "(#{11})(?<1>[0-9])^1?"
+        RazSyntax.EachHour = "(#{10})(?<1>[0-5][0-9])1?"
+        RazSyntax.EachTenMinutes = "(#{11})(?<1>[0-9])1?"
 
         ' Conversion programme
         FormatSyntax = "(@)(?<1>.*)(@)"
@@ -126,8 +126,8 @@ Public Class UC200
         ' of that form fits both entries 11 and 12.
         ActionSyntaxDescription(11).StringFormat = "CI\((?<1>[0-9.]*),(?<2>[0-9.]*),(?<3>[0-9.]*),(?<4>[0-9.]*),0,360,(?<5>\d*)\)" : ActionSyntaxDescription(11).StringParametersReplace = "CI((?<1>),(?<2>),(?<3>),(?<4>),0,360,(?<5>))"
         ActionSyntaxDescription(12).StringFormat = "CI\((?<1>[0-9.]*),(?<2>[0-9.]*),(?<3>[0-9.]*),(?<4>[0-9.]*),(?<5>[0-9.]*),(?<6>[0-9.]*),(?<7>\d*)\)" : ActionSyntaxDescription(12).StringParametersReplace = "CI((?<1>),(?<2>),(?<3>),(?<4>),(?<5>),(?<6>),(?<7>))"
-        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2])\)" : ActionSyntaxDescription(13).StringParametersReplace = "Z((?<1>);(?<2>))"
-        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2]);(?<3>[0,1])\)" : ActionSyntaxDescription(14).StringParametersReplace = "ZT((?<1>);(?<2>);(?<3>))"
+        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2)\)" : ActionSyntaxDescription(13).StringParametersReplace = "Z((?<1>);(?<2>))"
+        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2);(?<3>[0,1])\)" : ActionSyntaxDescription(14).StringParametersReplace = "ZT((?<1>);(?<2>);(?<3>))"
         ActionSyntaxDescription(15).StringFormat = "ZO\((?<1>[0-9.]*)\)" : ActionSyntaxDescription(15).StringParametersReplace = "ZO((?<1>))"
         ' \s? makes the spaces optional, so this pattern also matches inside ANDN, and the OR
         ' pattern matches inside ORN and XOR.
@@ -306,7 +306,11 @@ Public Class UC200
         End With
         With m_Machine.HeightCharacteristics
             .decMinimum = 0
-            .decMaximum = m_Machine.CourseX
+            If m_Machine.Units = "mm" Then
+                .decMaximum = m_Machine.sngMaxHeightmm
+            Else
+                .decMaximum = Math.Round(m_Machine.sngMaxHeightmm / 25.4, 3)
+            End If
             .decIncrement = 0.1D
             .iDecimalPlaces = m_Machine.NumberOfDecimalPlaces
         End With

@@ -324,7 +324,11 @@ Public Class UC201
 
         With m_Machine.HeightCharacteristics
             .decMinimum = 0
-            .decMaximum = m_Machine.CourseX
+            If m_Machine.Units = "mm" Then
+                .decMaximum = m_Machine.sngMaxHeightmm
+            Else
+                .decMaximum = Math.Round(m_Machine.sngMaxHeightmm / 25.4, 3)
+            End If
             .decIncrement = 0.1
             .iDecimalPlaces = m_Machine.NumberOfDecimalPlaces
         End With

@@ -260,19 +260,19 @@ Public Class UC4G
         'Never
         RazSyntax.Never = "(9{12})9?"
         'EveryYear
-        RazSyntax.EachYear = "(#{4})(?<1>[0-1][0-9])(?<2>[0-3][0-9])(?<3>[0-2][0-9])(?<4>[0-5][0-9])^1?"
+        RazSyntax.EachYear = "(#{4})(?<1>[0-1][0-9])(?<2>[0-3][0-9])(?<3>[0-2][0-9])(?<4>[0-5][0-9])1?"
         'EveryMonth
-        RazSyntax.EachMonth = "(#{6})(?<1>[0-3][0-9])(?<2>[0-2][0-9])(?<3>[0-5][0-9])^1?"
+        RazSyntax.EachMonth = "(#{6})(?<1>[0-3][0-9])(?<2>[0-2][0-9])(?<3>[0-5][0-9])1?"
         'EveryWeek
         RazSyntax.EachWeek = "Not Exists"
         'EveryDay
-        RazSyntax.EachDay = "(#{8})(?<1>[0-2][0-9])(?<2>[0-5][0-9])^1?"
+        RazSyntax.EachDay = "(#{8})(?<1>[0-2][0-9])(?<2>[0-5][0-9])1?"
         'EveryShiftChange
         RazSyntax.EachShiftChange = "([0-9#]{12})1"
         'EveryHour
-        RazSyntax.EachHour = "(#{10})(?<1>[0-5][0-9])^1?"
+        RazSyntax.EachHour = "(#{10})(?<1>[0-5][0-9])1?"
         'EveryTenMinutes
-        RazSyntax.EachTenMinutes = "(#{11})(?<1>[0-9])^1?"
+        RazSyntax.EachTenMinutes = "(#{11})(?<1>[0-9])1?"
 
         'Format(s) Syntax(s)
         FormatSyntax = "(@)(?<1>.*)(@)"
@@ -320,9 +320,9 @@ Public Class UC4G
 
         'Z Axis
         'Move(Z)
-        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2])\)"
+        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2)\)"
         'Move with sensor(ZT)
-        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2]);(?<3>[0,1])\)"
+        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2);(?<3>[0,1])\)"
         'Return to zero(ZO)
         ActionSyntaxDescription(15).StringFormat = "ZO\((?<1>[0-9.]*)\)"
 
@@ -721,8 +721,11 @@ Public Class UC4G
         'Height
         With m_Machine.HeightCharacteristics
             .decMinimum = 0
-            ' The height is capped by the X stroke.
-            .decMaximum = m_Machine.CourseX
+            If m_Machine.Units = "mm" Then
+                .decMaximum = m_Machine.sngMaxHeightmm
+            Else
+                .decMaximum = Math.Round(m_Machine.sngMaxHeightmm / 25.4, 3)
+            End If
             .decIncrement = 0.1
             .iDecimalPlaces = m_Machine.NumberOfDecimalPlaces
         End With
