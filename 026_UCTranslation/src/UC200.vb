@@ -633,10 +633,9 @@ Public Class UC200
         ' ends it.
         Do Until strbuffer = ""
             strparameters = strbuffer.Split(","c)
-            ' Every non-empty reply line must contain a dot. Without one, IndexOf returns -1
-            ' and Substring throws. The type is read after the last dot, so "003.pol" gives
-            ' number "003" and type "pol".
-            strFontNumber = strparameters(0).Substring(0, strparameters(0).IndexOf(".")).Trim
+            ' A line without a dot gives no number and is skipped. The type is read after the
+            ' last dot, so "003.pol" gives number "003" and type "pol".
+            If strparameters(0).IndexOf(".") = -1 Then strFontNumber = "" Else strFontNumber = strparameters(0).Substring(0, strparameters(0).IndexOf(".")).Trim
             ' Lines whose number is empty or contains a NUL, CR, LF or ÿ character are
             ' skipped. Extensions other than pol, log and pgm fall through the Select with no
             ' effect.

@@ -108,8 +108,8 @@ Public Class UC201
         ' and index 12.
         ActionSyntaxDescription(11).StringFormat = "CI\((?<1>[0-9.]*),(?<2>[0-9.]*),(?<3>[0-9.]*),(?<4>[0-9.]*),0,360,(?<5>\d*)\)"
         ActionSyntaxDescription(12).StringFormat = "CI\((?<1>[0-9.]*),(?<2>[0-9.]*),(?<3>[0-9.]*),(?<4>[0-9.]*),(?<5>[0-9.]*),(?<6>[0-9.]*),(?<7>\d*)\)"
-        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2])\)"
-        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>[-1,0,1,2]);(?<3>[0,1])\)"
+        ActionSyntaxDescription(13).StringFormat = "Z\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2)\)"
+        ActionSyntaxDescription(14).StringFormat = "ZT\((?<1>[+,-]*[0-9.]*);(?<2>-1|0|1|2);(?<3>[0,1])\)"
         ActionSyntaxDescription(15).StringFormat = "ZO\((?<1>[0-9.]*)\)"
         ' These operator patterns also match inside longer words: AND inside ANDN, and OR inside
         ' ORN and XOR.
@@ -563,13 +563,13 @@ Public Class UC201
                         Case "" : m_CUStatus.strCodeMessage = "NoAnswer"
                         Case Else : m_CUStatus.strCodeMessage = strUCCode
                     End Select
-                    ' iLineError is compared with each block's start line in m_colBlockIndexation
-                    ' to find the block holding the faulty line.
-                    If m_CUStatus.iLineError <> -1 Then
-                        For i = m_colBlockIndexation.Count To 1
-                            If m_CUStatus.iLineError >= m_colBlockIndexation.Item(i) Then m_CUStatus.iBlockError = i
-                        Next
-                    End If
+                End If
+                ' iLineError is compared with each block's start line in m_colBlockIndexation
+                ' to find the block holding the faulty line.
+                If m_CUStatus.iLineError <> -1 Then
+                    For i = m_colBlockIndexation.Count To 1 Step -1
+                        If m_CUStatus.iLineError >= m_colBlockIndexation.Item(i) Then m_CUStatus.iBlockError = i : Exit For
+                    Next
                 End If
             End If
         End If
@@ -662,7 +662,7 @@ Public Class UC201
 
         Do While strRestAnswer <> ""
             strLine = strRestAnswer.Split(CChar(","))
-            strNumber = strLine(0).Substring(0, strLine(0).IndexOf(".")).Trim
+            If strLine(0).IndexOf(".") = -1 Then strNumber = "" Else strNumber = strLine(0).Substring(0, strLine(0).IndexOf(".")).Trim
             ' Lines whose number contains NUL, CR, LF or character 255 are skipped.
             If (strNumber <> "") And (strNumber.IndexOfAny(Chars) = -1) Then
 

@@ -1111,8 +1111,8 @@ Public Class UC4G
                     Case Else : m_CUStatus.strCodeMessage = strUCCode
 
                 End Select
-MapLineToBlock:
                 'in error code, look for error block under error line
+MapLineToBlock:
                 If (m_CUStatus.iLineError <> -1) AndAlso m_colBlockIndexation IsNot Nothing Then
                     For i As Integer = m_colBlockIndexation.Count To 1 Step -1
                         If m_CUStatus.iLineError >= m_colBlockIndexation(i) Then
