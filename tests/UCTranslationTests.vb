@@ -211,6 +211,18 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A parameter the block leaves empty is written empty, not with the value of the one before.
+    ''' </summary>
+    <Fact>
+    Public Sub UC5G_MoveOfABlockWithoutY_WritesYEmpty()
+        Dim uc As New UC5G
+        Dim block As DataRow = uc.tbBlocks.Clone().NewRow()
+        block("X") = "12.5"
+        block("Y") = DBNull.Value
+        Assert.EndsWith("(12.5,)", uc.ConstructRENRENIAFunctions(RENRENIAFunctions.Move, block))
+    End Sub
+
+    ''' <summary>
     ''' Runs the unlock exchange against a unit that sends challenge and answers reply to every
     ''' WK line, and gives back the WK lines it received.
     ''' </summary>

@@ -80,6 +80,7 @@ Partial Public MustInherit Class UnitController
             End If
             For j = 0 To RENRENIA(RENRENIAFunction).RENRENIAParameters.GetUpperBound(0)
                 ' Put the parameters of the line
+                strRENRENIAParameterValue = ""
                 If IsDBNull(dtrBlock(RENRENIA(RENRENIAFunction).RENRENIAParameters(j))) = False Then
                     ' DirectCast requires the column to hold a String. Any other type throws
                     ' InvalidCastException.
