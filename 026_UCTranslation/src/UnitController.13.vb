@@ -70,20 +70,21 @@ Partial Public MustInherit Class UnitController
                 Case "NOM_POLICE"
                     ' Each NOM_POLICE line opens a new ".po2" file in the series folder, and any
                     ' existing file with that name is overwritten.
+                    If reader IsNot Nothing Then reader.Close()
                     reader = New StreamWriter(FilePathInFolder(path, parts(1) & ".po2"), False)
 
                 Case "TAILLE"
                     Convert.ToInt64(parts(1))
 
                 Case Else
-                    ' For data lines, only the text before the first "=" is written, and the
-                    ' writer is closed right after.
+                    ' For data lines, only the text before the first "=" is written to the
+                    ' current font file.
                     reader.Write(parts(0))
-                    reader.Close()
             End Select
             Line = m_CommunicationPort.ThreadReadUntilCR(1000)
 
         End While
+        If reader IsNot Nothing Then reader.Close()
     End Sub
     Public Overridable Sub ImportFontFromCU(ByVal strNumber As String, ByVal strFilePath As String)
 
@@ -136,7 +137,7 @@ Partial Public MustInherit Class UnitController
                 Line = m_CommunicationPort.ThreadReadUntilCR(1000)
             End If
         End While
-        reader.Close()
+        If reader IsNot Nothing Then reader.Close()
     End Sub
 
     ''' <summary>
@@ -181,7 +182,7 @@ Partial Public MustInherit Class UnitController
     Public Overridable Sub GetCountersValues(Optional ByRef dtCountersValues As DataTable = Nothing, Optional ByVal iCounters() As Integer = Nothing)
         Dim i As Integer
         Dim iCount As Integer
-        Dim CounterArray(m_Machine.Counters.Count - 1)
+        Dim CounterArray(7)
 
         Dim strReponse() As String
 
@@ -392,7 +393,7 @@ Partial Public MustInherit Class UnitController
     ''' <param name="dtVariablesValues">datatable of the new variables values</param>
     ''' <remarks>By CU</remarks>
     Public Overridable Sub SetVariablesValues(ByVal dtVariablesValues As DataTable)
-        For i As Integer = 0 To 0
+        For i As Integer = 0 To dtVariablesValues.Rows.Count - 1
             Dim instr As String
             instr = Me.instrSetVar(i, dtVariablesValues.Rows(i).Item(0))
             m_CommunicationPort.WriteWithESCAPE_CR(Me.UnicodeToCCUCode(instr), instr, False)
