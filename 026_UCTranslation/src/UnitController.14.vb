@@ -134,6 +134,7 @@ Partial Public MustInherit Class UnitController
 
         Dim ansiFont As System.IO.FileStream
         ansiFont = New System.IO.FileStream(m_FileToTransfer.FilePath, FileMode.Open, FileAccess.Read)
+        Try
 
         m_CommunicationPort.WriteWithESCAPE_CR("DT" & m_FileToTransfer.Number & " 1", "", False) ' Says file transfer
         m_CommunicationPort.Write(Chr(27) & "NT", True, False, "")       ' Confirm NT and lock UC
@@ -184,7 +185,9 @@ Partial Public MustInherit Class UnitController
         ' The stream must be unlocked and closed before StockFont, which opens and locks the same
         ' file again.
         ansiFont.Unlock(0, nSizeOfFont)
+        Finally
         ansiFont.Close()
+        End Try
 
         StockFont()
 
@@ -196,14 +199,15 @@ Partial Public MustInherit Class UnitController
     ''' <remarks></remarks>
     Public Overridable Sub StockFont()
         Dim strReg As String
-        Dim srFile As FileStream, swFile As FileStream
+        Dim srFile As FileStream, swFile As FileStream = Nothing
         Dim strPath As String
         Dim i As Integer
 
         strReg = CStr(Registry.LocalMachine.OpenSubKey("SOFTWARE", False).OpenSubKey("Microsoft", False).OpenSubKey("Windows", False).OpenSubKey("CurrentVersion", False).GetValue("CommonFilesDir"))
         srFile = New System.IO.FileStream(m_FileToTransfer.FilePath, FileMode.Open, FileAccess.Read)
+        Try
 
-        strPath = "C:\Fonts"
+        strPath = strReg & "\Qualavik\Common\Fonts\"
         If Directory.Exists(strPath) = False Then
             Directory.CreateDirectory(strPath)
         End If
@@ -221,8 +225,10 @@ Partial Public MustInherit Class UnitController
 
         srFile.Unlock(0, srFile.Length)
 
+        Finally
         srFile.Close()
-        swFile.Close()
+        If swFile IsNot Nothing Then swFile.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -238,6 +244,7 @@ Partial Public MustInherit Class UnitController
         m_CommunicationPort.WriteWithESCAPE_CR("DT" & m_FileToTransfer.Number & " 2 " & strCommentary, "", False) ' Says file transfer
         m_CommunicationPort.Write(Chr(27) & "NT", True, True, "") ' Confirm NT and lock UC
         objStreamReader = File.OpenText(m_FileToTransfer.FilePath)
+        Try
         textLine = objStreamReader.ReadLine()
 
         Do While Not (textLine Is Nothing)
@@ -255,7 +262,9 @@ Partial Public MustInherit Class UnitController
 
         CatchAnswersRaiseEvents(20000, True)
 
+        Finally
         objStreamReader.Close()
+        End Try
 
         StockLogo()
     End Sub
@@ -345,7 +354,7 @@ Partial Public MustInherit Class UnitController
                     ' that line.
                     For nOptCom = 0 To strDatamatrixDimensions.GetUpperBound(0)
                         If (strSplitted(1) = strDatamatrixDimensions(nOptCom)) Then
-                            m_CommunicationPort.Write("DIMDATA=" & Convert.ToString(nOptCom), True, True, "")
+                            m_CommunicationPort.Write("DIMDATA=" & Convert.ToString(nOptCom) & vbCr, True, True, "")
                             Exit For
                         End If
                     Next
@@ -502,12 +511,17 @@ Partial Public MustInherit Class UnitController
             i = 0
             strReceived = m_CommunicationPort.ThreadReadUntilCR(5000)
             ' Each line is appended until "/RB" arrives, and the array grows by one per line.
-            While strReceived <> "/RB"
+            While strReceived <> "/RB" AndAlso strReceived <> ""
                 ReDim Preserve strHisto(i)
                 strHisto(i) = strReceived
                 strReceived = m_CommunicationPort.ThreadReadUntilCR(5000)
                 i += 1
             End While
+            If strReceived = "" Then   'No answer
+                m_CUStatus.strCodeMessage = "NoAnswer"
+                RaiseEvents()
+                Return False
+            End If
         End If
 
         Return True
