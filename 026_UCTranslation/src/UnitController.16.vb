@@ -22,9 +22,9 @@ Partial Public MustInherit Class UnitController
             If File.Exists(strFile) Then
                 Dim objStreamReader As New StreamReader(strFile)
                 strLine = objStreamReader.ReadLine()
-                ' Nothing compares equal to an empty string here, so reading stops at the
-                ' first blank line as well as at end of file.
-                Do While strLine <> Nothing
+                ' ReadLine returns Nothing only at end of file, so blank lines do not stop
+                ' the reading.
+                Do While strLine IsNot Nothing
                     ' The whole line must equal the VIN. Lines are not trimmed or split.
                     If strLine = strVIN Then
                         VINAlreadyMarked = True
