@@ -516,11 +516,11 @@ Partial Public MustInherit Class UnitController
     End Function
 
     Public Overridable Function instrSetDate(ByVal iYear As Integer, ByVal byteMonth As Byte, ByVal byteDay As Byte) As String
-        Return "DD " & String.Format(iYear.ToString, "0000") & " " & String.Format(byteMonth.ToString, "00") & " " & String.Format(byteDay.ToString, "00")
+        Return "DD " & iYear.ToString("0000") & " " & byteMonth.ToString("00") & " " & byteDay.ToString("00")
     End Function
 
     Public Overridable Function instrSetHour(ByVal byteHours As Byte, ByVal byteMinutes As Byte, ByVal byteSeconds As Byte) As String
-        Return "IH " & String.Format(byteHours.ToString, "00") & " " & String.Format(byteMinutes.ToString, "00") & " " & String.Format(byteSeconds.ToString, "00")
+        Return "IH " & byteHours.ToString("00") & " " & byteMinutes.ToString("00") & " " & byteSeconds.ToString("00")
     End Function
 
 #End Region
