@@ -287,6 +287,42 @@ Public Class UCTranslationTests
             typeForm.Close()
         End Using
     End Sub
+    ''' <summary>
+    ''' Two-key database: the operator types a key already used where that is forbidden, is told
+    ''' so, and cancels the key box asked again; the text is then built without a third box.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_UsedKeyRefusedThenCancelled_EndsTheKeyEntry()
+        Dim profiles() As DatabaseProfileStruct = {New DatabaseProfileStruct With {.Name = "line1", .SequentialMode = False, .DoubleKeyForbidden = True, .KeysUsed = {"K1"}, .ConditionnalFieldName = "KEY"}}
+        Dim machine As New Machine
+        machine.Units = "mm"
+        Dim uc As New UC4G(machine)
+        uc.DatabaseProfiles = profiles
+        uc.SetDatabaseProfile = "line1"
+        Dim data As New Collection
+        data.Add("Database" & vbLf & "1")
+        Dim handled As New List(Of Form)
+        Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso Not handled.Contains(o))
+                                     If f Is Nothing Then Exit Sub
+                                     handled.Add(f)
+                                     If f.GetType.Name = "MessageBoxForm" Then
+                                         f.Controls.OfType(Of Button).First().PerformClick()
+                                     ElseIf handled.Count = 1 Then
+                                         f.Controls.Find("txtValue", True)(0).Text = "K1"
+                                         DirectCast(f.Controls.Find("btnOk", True)(0), Button).PerformClick()
+                                     Else
+                                         ' A key box asked a third time lets the key through, so that the test fails rather than hangs.
+                                         If handled.Count > 3 Then profiles(0).DoubleKeyForbidden = False
+                                         DirectCast(f.Controls.Find("btnCancel", True)(0), Button).PerformClick()
+                                     End If
+                                 End Sub
+            tmr.Start()
+            uc.DataCollectionToString(data, True)
+        End Using
+        Assert.Equal({"frmKeyValue", "MessageBoxForm", "frmKeyValue"}, handled.Select(Function(f) f.GetType.Name).ToArray())
+    End Sub
     <Theory>
     <InlineData("REV=FF", "", 2)>
     <InlineData("REV=0", "", 1)>

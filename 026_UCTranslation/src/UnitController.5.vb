@@ -159,7 +159,9 @@ Partial Public MustInherit Class UnitController
                                         ' Cancelling leaves the key empty. The check below then
                                         ' ends the loop, and the marking order is flagged blank.
                                         bUserStopDatabaseAccess = True
+                                        bDoubleKey = False
                                     End If
+                                    dlgKeyEntry.Dispose()
                                 End If
 
                                 ' A forbidden duplicate skips the lookup; the cleared key brings
@@ -201,8 +203,9 @@ Partial Public MustInherit Class UnitController
 
                     Catch ex As Exception
                         ' Any failure (bad column number, row out of range) is only shown. strTemp
-                        ' then keeps whatever it held before.
+                        ' then holds an empty quoted field.
                         MsgBox(ex.Message)
+                        strTemp = Chr(34) & Chr(34)
                     End Try
 
                 ElseIf TextSyntaxDescription(j).FormatCode = "Production" Then
@@ -331,6 +334,7 @@ Partial Public MustInherit Class UnitController
                         Case "RS"
                             strTemp = """" & Chr(30) & """"
                         Case Else
+                            strTemp = ""
 
                     End Select
                 Else
@@ -349,7 +353,7 @@ Partial Public MustInherit Class UnitController
                                         Dim iTmp As Integer
                                         ' "@DB3" selects column 3 of the current record.
                                         iTmp = CType(strBuffer(iIndex).Substring(3), Integer)
-                                        If iTmp <= m_ZodiacConf.RecordInformations.Length Then
+                                        If iTmp <= m_ZodiacConf.RecordInformations.GetLength(1) Then
                                             strTemp = strTemp.Replace("(?<" & Convert.ToString(iIndex) & ">)", m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, iTmp - 1))
                                         Else
                                             strTemp = strTemp.Replace("(?<" & Convert.ToString(iIndex) & ">)", strBuffer(iIndex))
@@ -373,6 +377,10 @@ Partial Public MustInherit Class UnitController
 
                                 Case "YT509170 / YT641978"
                                     ' Managing tag fields
+                                    If strBuffer(iIndex).Length = 0 Then
+                                        strTemp = strTemp.Replace("(?<" & Convert.ToString(iIndex) & ">)", strBuffer(iIndex))
+                                        Continue For
+                                    End If
 
                                     Dim strData As String = ""
                                     Dim strReplace As String = ""
