@@ -254,7 +254,7 @@ Partial Public MustInherit Class UnitController
                 Select Case Operation
                     Case MachineOperationType.MarkAllParams, MachineOperationType.MarkParamIndex1
                         colSimulSequence.Add(instrBackToOriginFromX)
-                        If Not actionrow.RowState = DataRowState.Deleted And actionrow("STATE") = "ON" Then
+                        If Not actionrow.RowState = DataRowState.Deleted AndAlso actionrow("STATE") = "ON" Then
                             colSimulSequence.Add("BB") : colSimulSequence.Add("MN")
                             Select Case actionrow("BLOCKTYPE")
                                 Case BLOCKTYPE.LINEAR
