@@ -202,7 +202,7 @@ Public Class CTCPIP
                 Else
                     System.Windows.Forms.Application.DoEvents()
                     bInput = ReadByte()
-                    bTimeOut = Not bInput And (DateAndTime.Timer - tstart) * 1000 > db_Tempo
+                    bTimeOut = Not bInput And ((DateAndTime.Timer - tstart + 86400) Mod 86400) * 1000 > db_Tempo
                 End If
             Loop Until bTimeOut = True Or bInput = True
 
@@ -244,7 +244,7 @@ Public Class CTCPIP
             ' Busy-waits. When GO_M_AlreadyReceived is set, the wait ends at once, and "" is
             ' returned if no data has arrived.
             Do
-                bTimeOut = (DateAndTime.Timer - StartDate) * 1000 > db_Tempo
+                bTimeOut = ((DateAndTime.Timer - StartDate + 86400) Mod 86400) * 1000 > db_Tempo
             Loop Until TcpClient.GetStream.DataAvailable = True OrElse (bTimeOut = True OrElse GO_M_AlreadyReceived = True OrElse StopReadingThread = True)
 
             If bTimeOut = True Then
@@ -320,7 +320,7 @@ Public Class CTCPIP
             StartDate = DateAndTime.Timer
 
             Do
-                bTimeOut = (DateAndTime.Timer - StartDate) * 1000 > db_Tempo
+                bTimeOut = ((DateAndTime.Timer - StartDate + 86400) Mod 86400) * 1000 > db_Tempo
             Loop Until TcpClient.GetStream.DataAvailable = True OrElse bTimeOut = True
 
             If bTimeOut = True Then
@@ -407,7 +407,7 @@ Public Class CTCPIP
             Do
                 Dim tstart As Double = DateAndTime.Timer 'Compteur
                 Do
-                    bTimeOut = (DateAndTime.Timer - tstart) * 1000 > 1000
+                    bTimeOut = ((DateAndTime.Timer - tstart + 86400) Mod 86400) * 1000 > 1000
                 Loop Until mConnection.GetStream.DataAvailable = True Or bTimeOut = True
 
                 If mConnection.GetStream.DataAvailable = True Then
@@ -445,7 +445,7 @@ Public Class CTCPIP
                 bByteRead = False
                 Dim tstart As Double = DateAndTime.Timer 'Compteur
                 Do
-                    bTimeOut = (DateAndTime.Timer - tstart) * 1000 > 1000
+                    bTimeOut = ((DateAndTime.Timer - tstart + 86400) Mod 86400) * 1000 > 1000
                 Loop Until mConnection.GetStream.DataAvailable = True Or bTimeOut = True
 
                 If mConnection.GetStream.DataAvailable = True Then
@@ -497,7 +497,7 @@ Public Class CTCPIP
                     ' longest allowed gap between bytes.
                     Dim tstart As Double = DateAndTime.Timer 'Compteur
                     Do
-                        bTimeOut = (DateAndTime.Timer - tstart) * 1000 > TimeOut_ms
+                        bTimeOut = ((DateAndTime.Timer - tstart + 86400) Mod 86400) * 1000 > TimeOut_ms
                     Loop Until mConnection.GetStream.DataAvailable = True Or bTimeOut = True
                 End If
             Loop Until bTimeOut = True Or bStringFound = True
@@ -552,7 +552,7 @@ Public Class CTCPIP
                 Else
                     Dim tstart As Double = DateAndTime.Timer 'Compteur
                     Do
-                        bTimeOut = (DateAndTime.Timer - tstart) * 1000 > TimeOut_ms
+                        bTimeOut = ((DateAndTime.Timer - tstart + 86400) Mod 86400) * 1000 > TimeOut_ms
                         ' Stopping through bstop returns "" and discards any bytes already read.
                         If bstop Then Return ""
                     Loop Until mConnection.GetStream.DataAvailable = True Or bTimeOut = True

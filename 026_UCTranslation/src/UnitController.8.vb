@@ -74,10 +74,10 @@ Partial Public MustInherit Class UnitController
             While m_CUStatus.strCodeMessage = "ReadyToMark" Or m_CUStatus.strCodeMessage = "StatusReadyToMark"
                 ' Pumps UI messages for about 100 ms so the handlers that set bPCMarkOrder or
                 ' bPCCancelOrder can run before the flags are checked.
-                Dim startTime As Double = Microsoft.VisualBasic.Timer
+                Dim startTime As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
                 Do
                     Application.DoEvents()
-                Loop Until ((Microsoft.VisualBasic.Timer - startTime) * 1000) > 100
+                Loop Until startTime.ElapsedMilliseconds > 100
 
                 If bPCMarkOrder Then
                     bPCMarkOrder = False
@@ -137,8 +137,11 @@ Partial Public MustInherit Class UnitController
                 Select Case m_CUStatus.strCodeMessage
                     Case "PauseFromMarking"
                         ' After a pause from the controller, answers are read every 50 ms until it
-                        ' signals a resume.
-                        While m_CUStatus.strCodeMessage <> "ResumeMarkingSignal"
+                        ' signals a resume or reports a stop, abort or reset.
+                        While m_CUStatus.strCodeMessage <> "ResumeMarkingSignal" AndAlso _
+                              m_CUStatus.strCodeMessage <> "MarkingStopped" AndAlso _
+                              m_CUStatus.strCodeMessage <> "AnswerAborted" AndAlso _
+                              m_CUStatus.strCodeMessage <> "ResetOpened"
                             CatchAnswersRaiseEvents(50, True)
                         End While
                         bPCMarkOrder = False
@@ -193,10 +196,10 @@ Partial Public MustInherit Class UnitController
                     'first step is to read the cumarkingfeedback (ready to mark) and to mark on CU, second to catch answer
                     SetCUReadyToMark(999)
                     While m_CUStatus.strCodeMessage = "ReadyToMark" Or m_CUStatus.strCodeMessage = "StatusReadyToMark"
-                        Dim startTime As Double = Microsoft.VisualBasic.Timer
+                        Dim startTime As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
                         Do
                             Application.DoEvents()
-                        Loop Until ((Microsoft.VisualBasic.Timer - startTime) * 1000) > 100
+                        Loop Until startTime.ElapsedMilliseconds > 100
 
                         If bPCMarkOrder Then
                             bPCMarkOrder = False
