@@ -69,7 +69,7 @@ Partial Public MustInherit Class UnitController
                                     StoreMarkingTimeStamp(m_ApplicationParameters.DatabaseProfiles(inbr).CurrentRow)
                                 End If
                                 ' The end test compares CurrentRow with
-                                ' iExternalDatabaseNumberOfRows rather than with the last index.
+                                ' iExternalDatabaseNumberOfRows, which holds the last row index.
                                 ' Below it the row is advanced by one and saved to the registry,
                                 ' so the position survives a restart.
                                 If m_ApplicationParameters.DatabaseProfiles(inbr).CurrentRow = iExternalDatabaseNumberOfRows Then
@@ -81,6 +81,8 @@ Partial Public MustInherit Class UnitController
                                         MsgBox("Last record for this job number reached", MsgBoxStyle.Information, "Last record reached")
                                         RaiseEvent MarkingStopped()
                                         Me.m_CUStatus.strCodeMessage = "MarkingStopped"
+                                        DBKeysUsed.Close()
+                                        DBProfiles.Close()
                                         Exit Sub
                                     End If
                                     If m_ApplicationParameters.DatabaseProfiles(inbr).Rollback Then
@@ -124,6 +126,8 @@ Partial Public MustInherit Class UnitController
                                 Me.strCurrentDatabaseKeyValue = ""
                             End If
                         End If
+                        DBKeysUsed.Close()
+                        DBProfiles.Close()
                     End If
                 End If
                 ' This is raised only after the database bookkeeping, so handlers see the row or
