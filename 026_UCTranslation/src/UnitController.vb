@@ -92,7 +92,7 @@ Partial Public MustInherit Class UnitController
     ''' Each size list starts with "Auto" at index 0, so a stored index of 0 always means automatic
     ''' sizing.
     ''' </summary>
-    Public strQRCodeDimensions() As String = {"Auto", "21 * 21", "25 * 25", "29 * 29", "33 * 33", "37 * 37", "41 * 41", "45 * 45", "49 * 49", "53 * 53", "61 * 61", "65 * 65", "69 * 69", "73 * 73", "77 * 77", "81 * 81", "85 * 85", "89 * 89", "93 * 93", "97 * 97", "101 * 101", "105 * 105", "109 * 109", "113 * 113", "117 * 117", "121 * 121", "125 * 125", "129 * 129", "133 * 133", "137 * 137", "141 * 141", "145 * 145", "149 * 149", "153 * 153", "157 * 157", "161 * 161", "165 * 165", "169 * 169", "173 * 173", "177 * 177"}
+    Public strQRCodeDimensions() As String = {"Auto", "21 * 21", "25 * 25", "29 * 29", "33 * 33", "37 * 37", "41 * 41", "45 * 45", "49 * 49", "53 * 53", "57 * 57", "61 * 61", "65 * 65", "69 * 69", "73 * 73", "77 * 77", "81 * 81", "85 * 85", "89 * 89", "93 * 93", "97 * 97", "101 * 101", "105 * 105", "109 * 109", "113 * 113", "117 * 117", "121 * 121", "125 * 125", "129 * 129", "133 * 133", "137 * 137", "141 * 141", "145 * 145", "149 * 149", "153 * 153", "157 * 157", "161 * 161", "165 * 165", "169 * 169", "173 * 173", "177 * 177"}
     Public strMQRCodeDimensions() As String = {"Auto", "11 * 11", "13 * 13", "15 * 15", "17 * 17"}
     Public striQRCodeDimensions() As String = {"Auto"}
     Public strGridMatrixCodeDimensions() As String = {"Auto"}
@@ -260,6 +260,9 @@ Partial Public MustInherit Class UnitController
             If iProfileIndex <> -1 Then
                 Exit Do
             End If
+            If strProfile = "Default" Then
+                Return False
+            End If
             strProfile = "Default"
         Loop
 
@@ -311,6 +314,10 @@ Partial Public MustInherit Class UnitController
                 ' 4, and an empty table gives -1.
                 iExternalDatabaseNumberOfRows = m_dtExternalDatabase.Rows.Count - 1
             Catch ex As Exception
+                m_dtExternalDatabase.Reset()
+                m_dtExternalDatabase.EndLoadData()
+                iExternalDatabaseNumberOfRows = -1
+                Return False
             End Try
             Return True
         End If
