@@ -26,6 +26,8 @@ Partial Public Class frmKeyValue
         tb.Columns.Remove("DatabaseProfile")
         tb.Columns.Remove("DatabaseColumn")
         Dim dv As New System.Data.DataView(tb)
+        lbKeysUsed.DisplayMember = "DatabaseKeyValue"
+        lbKeysUsed.DataSource = dv
         ' Runs before the key is appended, so the key follows the translated label text.
         SetInterfaceLanguage()
         ' With no rows the label keeps only its translated text.
