@@ -108,6 +108,7 @@ Partial Public Class CCUControl
             RaiseEvent FilePathChange(colDtrFilesInformations.Item(iSelectedFile).Item("FilePath") & colDtrFilesInformations.Item(iSelectedFile).Item("FileName") & "." & m_UC.m_Machine.FileExtension, False)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
