@@ -373,7 +373,7 @@ CloseLauncherAndRefreshParamaters:
                 frmZodiac.PrintLabels(m_ZodiacConf.iNbLabels, m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 2), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 0), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 74), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75) & " " & m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 76))
             End If
             ' West Marine records get an extra set of labels in addition to the standard ones.
-            If m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75) = "WEST MARINE" Then
+            If m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75).ToUpper = "WEST MARINE" Then
                 frmZodiac.PrintWMLabels(m_ZodiacConf.iNbLabels, m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 1), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 70), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 71))
             End If
 
@@ -384,7 +384,7 @@ CloseLauncherAndRefreshParamaters:
                     Case "ZODIAC ESPAGNE YT479710"
                         frmZodiac.PrintDeclarationZBA(True)
                     Case "ZODIAC"
-                        Select Case m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75)
+                        Select Case m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75).ToUpper
                             Case "ZODIAC", "BOMBARD", "AVON"
                                 frmZodiac.PrintDeclarationZBA(False)
                             Case "WEST MARINE"

@@ -208,7 +208,7 @@ Partial Public Class CCUControl : Inherits UserControl
         End If
 
         ' West Marine labels are printed in addition to the standard labels.
-        If m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75) = "WEST MARINE" Then
+        If m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75).ToUpper = "WEST MARINE" Then
 
             frmZodiac.PrintWMLabels(m_ZodiacConf.iNbLabels, m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 1),
             m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 70), m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 71))
@@ -221,7 +221,7 @@ Partial Public Class CCUControl : Inherits UserControl
             If strSpecName = "ZODIAC ESPAGNE YT479710" Then
                 frmZodiac.PrintDeclarationZBA(True)
             ElseIf strSpecName = "ZODIAC" Then
-                Dim strEquipementType As String = m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75)
+                Dim strEquipementType As String = m_ZodiacConf.RecordInformations(m_ZodiacConf.iCurrentRecord, 75).ToUpper
                 If strEquipementType = "ZODIAC" OrElse strEquipementType = "BOMBARD" OrElse strEquipementType = "AVON" Then
                     frmZodiac.PrintDeclarationZBA(False)
                 ElseIf strEquipementType = "WEST MARINE" Then
