@@ -335,7 +335,7 @@ Partial Public Class CCUControl
                     Next
                     ' Menus are restored and the sheet closed however the loop ended.
                     mnuMivazaDemarrerCycle.Enabled = True
-                    mnuMivazaStopperCycle.Enabled = False
+                    mnuMivazaStopperCycle.Visible = False
                     mnuClose.Enabled = True
                     mnuCloseAll.Enabled = True
                     CloseFile()
