@@ -433,8 +433,14 @@ Partial Public Class CCUControl
                     ' The first line is the column header. The serial number is the first field of
                     ' the second line, so "123;ABC" gives "123".
                     srFile.ReadLine()
-                    Dim smNumSerie As String() = srFile.ReadLine().Split(";")
+                    Dim strDataLine As String = srFile.ReadLine()
                     srFile.Close()
+                    If strDataLine Is Nothing Then
+                        MsgBox(DataFilePath, MsgBoxStyle.Exclamation, "Arquivo sem dados")
+                        mnuStopCycleRalnoTiaBrazil.PerformClick()
+                        Exit Do
+                    End If
+                    Dim smNumSerie As String() = strDataLine.Split(";")
                     Dim sNumSerie As String = smNumSerie(0)
                     'Find the SYMERIO root path
                     If m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath.IndexOf("\Exe\") < 0 Then
@@ -467,7 +473,7 @@ Partial Public Class CCUControl
                         Loop While bActiveProcess
                         ' Removing the processed file lets the wait loop move on to the next one.
                         ' A file left in place would be marked again.
-                        File.Delete(Directory.GetFiles(m_ApplicationParameters.RalnoTiaBrazil.DataFilePath, "*.txt")(0))
+                        File.Delete(DataFilePath)
                         Continue Do
                     Else
                         MsgBox(RootPath + "\ShapeScript\SymerioLs.bat", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Este arquivo não existe")

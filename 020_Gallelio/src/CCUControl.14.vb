@@ -39,16 +39,19 @@ Partial Public Class CCUControl
 
                         OpenSpecificStartFile(filesToBeMarked(i))
                         ' These handlers set the flags that end the wait loop below. They are
-                        ' attached after the file is opened and before the wait starts.
+                        ' attached after the file is opened and before the wait starts, and
+                        ' detached once it ends.
                         AddHandler m_UC.MarkingComplete, AddressOf ObtanixMarkingCompleted
                         AddHandler m_UC.MarkingStopAcquited, AddressOf ObtanixMarkingStopped
 
                         ' The wait runs on the UI thread, and DoEvents lets the marking events,
-                        ' the stop button and Disposed reach the flags. It ends only when marking
-                        ' completes or is stopped.
+                        ' the stop button and Disposed reach the flags. It ends when marking
+                        ' completes or is stopped, or when the scan is stopped.
                         Do
                             Application.DoEvents()
-                        Loop Until bObtanixYT612906MarkingCompleted = True OrElse bObtanixYT612906MarkingStopped = True
+                        Loop Until bObtanixYT612906MarkingCompleted = True OrElse bObtanixYT612906MarkingStopped = True OrElse bObtanixYT612906ScanStopped = True
+                        RemoveHandler m_UC.MarkingComplete, AddressOf ObtanixMarkingCompleted
+                        RemoveHandler m_UC.MarkingStopAcquited, AddressOf ObtanixMarkingStopped
 
                         ' After a stop, the two commands are sent in this order, each followed by
                         ' a read of up to 1000 before the next is written.

@@ -151,13 +151,17 @@ Partial Public Class CCUControl
                 If bPLTFExist Then
                     Dim perId As Integer
                     ' The first line is the header, so the command comes from the first field of
-                    ' the second line. A file with only a header makes line Nothing, and Split
-                    ' then throws.
+                    ' the second line. A file with only a header stops the cycle.
                     Dim reader As StreamReader = New StreamReader(stFileName)
                     reader.ReadLine()
                     Dim line As String = reader.ReadLine()
-                    Dim values As String() = line.Split(New Char() {";"c})
                     reader.Close()
+                    If line Is Nothing Then
+                        MsgBox(stFileName, MsgBoxStyle.Exclamation, "Arquivo sem dados")
+                        mnuStopCycleRalnoTiaBrazil.PerformClick()
+                        Exit Do
+                    End If
+                    Dim values As String() = line.Split(New Char() {";"c})
                     Dim commande As String
                     commande = values(0)
                     ' The command is appended unquoted to a Shell command line, so any space,
@@ -203,7 +207,7 @@ Partial Public Class CCUControl
                     mnuStopCycleRalnoTiaBrazil.PerformClick()
                     Exit Do
                 End If
-                System.IO.File.Delete(System.IO.Directory.GetFiles(m_ApplicationParameters.RalnoTiaBrazil.DataFilePath, "*.txt")(0))
+                System.IO.File.Delete(stFileName)
             Else
                 mnuStopCycleRalnoTiaBrazil.PerformClick()
             End If
@@ -356,12 +360,15 @@ Partial Public Class CCUControl
                         Me.bObtanixYT612906MarkingFileFound = True
                         Me.OpenSpecificStartFile(listOfFiles(i))
                         ' Handlers are attached once per marking file found. The wait below ends
-                        ' only when one of them sets its flag, or when disposal sets both.
+                        ' only when one of them sets its flag, when the scan is stopped, or when
+                        ' disposal sets both. They are detached once the wait ends.
                         AddHandler Me.m_UC.MarkingComplete, AddressOf Me.ObtanixMarkingCompleted
                         AddHandler Me.m_UC.MarkingStopAcquited, AddressOf Me.ObtanixMarkingStopped
                         Do
                             System.Windows.Forms.Application.DoEvents()
-                        Loop While Not Me.bObtanixYT612906MarkingCompleted AndAlso Not Me.bObtanixYT612906MarkingStopped
+                        Loop While Not Me.bObtanixYT612906MarkingCompleted AndAlso Not Me.bObtanixYT612906MarkingStopped AndAlso Not Me.bObtanixYT612906ScanStopped
+                        RemoveHandler Me.m_UC.MarkingComplete, AddressOf Me.ObtanixMarkingCompleted
+                        RemoveHandler Me.m_UC.MarkingStopAcquited, AddressOf Me.ObtanixMarkingStopped
 
                         If Me.bObtanixYT612906MarkingStopped Then
                             Dim strResponse As String = ""
@@ -417,8 +424,8 @@ Partial Public Class CCUControl
     End Sub
 
     Private Sub ObtanixMarkingCompleted()
-        ' Completion is ignored in simulation modes, so simulated marking never ends the wait and
-        ' never deletes the file.
+        ' Completion is ignored in simulation modes, so simulated marking ends the wait only when
+        ' the scan is stopped and never deletes the file.
         If Me.m_UC.SimulationMode = SimulationEnum.No Then
             Me.bObtanixYT612906MarkingCompleted = True
         End If
