@@ -286,6 +286,19 @@ Public Class UCConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub Counter_SavedThenPutBack_AsASimulatedMarkingDoes_KeepsTheSavedValue()
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            Assert.Equal("0", uc.GetCounter(1))
+            uc.SetCounter(1, "", "42", "", "", 1, "", "")
+            Assert.Equal("42", uc.GetCounter(1))
+            Assert.Equal("0", uc.GetCounter(2))
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CounterReset_EachYearAndEachDay_GiveTheNextResetTime_InAMonthFirstCulture()
         Dim uc As New UC5G
         uc.m_Machine.CUGeneration = CUGeneration.UC5G

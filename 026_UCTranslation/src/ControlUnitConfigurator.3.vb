@@ -211,6 +211,7 @@ Partial Public Class ControlUnitConfigurator
             ' The file is overwritten on each call and holds every answer line except the last
             ' one.
             Dim swFile As New StreamWriter(Application.StartupPath + "\variables.conf", False, System.Text.Encoding.UTF8)
+            swFile.NewLine = vbCrLf
             For i = 0 To strAnswer.Length - 2
                 swFile.WriteLine(strAnswer(i))
             Next

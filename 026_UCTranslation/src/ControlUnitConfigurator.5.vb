@@ -10,11 +10,11 @@ Partial Public Class ControlUnitConfigurator
     ''' -----------------------------------------------------------------------------
     Overrides Function SetCounter(ByVal iNumCounter As Integer, ByVal CounterType As String, ByVal Encours As String, ByVal Debut As String, ByVal Fin As String, ByVal Increment As Integer, ByVal Lot As String, ByVal RAZDateTime As String) As String
 
-        Dim objReader As System.IO.StreamReader
+        Dim objReader As System.IO.StreamReader = Nothing
         Dim arrText As String()
         Dim intStart As Integer = Nothing
         Dim strConfig As String = Nothing
-        Dim objWriter As System.IO.StreamWriter
+        Dim objWriter As System.IO.StreamWriter = Nothing
         Dim arrChar() As Char
         Dim tmp As String
         Dim strModifiedLine As String = Nothing  ' ligne modifiée du counter
@@ -32,20 +32,21 @@ Partial Public Class ControlUnitConfigurator
             objReader.Close()
 
             objWriter = New System.IO.StreamWriter(Application.StartupPath & "\_variables.conf", False, System.Text.Encoding.UTF8)
+            objWriter.NewLine = vbCrLf
 
             ' Split on carriage return leaves the text after the last CR as the final element, and
             ' that element is not copied.
             For intStart = 0 To arrText.Length - 2
                 ' TrimStart drops the line feed that starts each element after the first, so the
                 ' key sits at the start.
-                If arrText(intStart).TrimStart.Substring(0, 2) = "K" & iNumCounter Then
+                If arrText(intStart).TrimStart.StartsWith("K" & iNumCounter & "(") Then
 
                     ' Keeps the text up to and including the first comma; the new current value
                     ' follows it.
                     strModifiedLine += arrText(intStart).TrimStart.Substring(0, arrText(intStart).TrimStart.IndexOf(",") + 1)
 
                     ' récupération de la partie qui n'a pas changé
-                    tmp = arrText(intStart).TrimStart.Substring(arrText(intStart).IndexOf(","))
+                    tmp = arrText(intStart).TrimStart.Substring(arrText(intStart).TrimStart.IndexOf(",", arrText(intStart).TrimStart.IndexOf(",") + 1))
 
                     ' ajout des nouvelles valeurs
                     strModifiedLine += Encours
@@ -68,7 +69,7 @@ Partial Public Class ControlUnitConfigurator
             objReader = New System.IO.StreamReader(Application.StartupPath & "\_variables.conf", System.Text.Encoding.UTF8)
             ' read until !
             Do
-                objReader.Read(arrChar, 0, 1)
+                If objReader.Read(arrChar, 0, 1) = 0 Then Throw New System.IO.EndOfStreamException("'!' not found in _variables.conf")
             Loop While arrChar(0) <> "!"
             ' The loop consumed the '!', so it is added back as the first converted character.
             strConfig = strConfig & ConvertFromAsciiToHexadecimal(Asc("!"), 2)
@@ -79,7 +80,7 @@ Partial Public Class ControlUnitConfigurator
                 objReader.Read(arrChar, 0, 1)
 
                 'lecture de tous les caractères excepté les caractères de fin de ligne (0D 0A)
-                If arrChar(0) <> " " And arrChar(0) <> "" Then
+                If arrChar(0) <> "" Then
                     ' A line feed directly after one already converted is dropped, collapsing the
                     ' doubled line feeds into one.
                     If New String(arrChar) <> Chr(10) OrElse strConfig.Substring(strConfig.Length - 2) <> "0A" Then
@@ -97,6 +98,9 @@ Partial Public Class ControlUnitConfigurator
 
         Catch ex As Exception
             MsgBox("Error while setting K" & iNumCounter & " value : " & ex.Message)
+            If objReader IsNot Nothing Then objReader.Close()
+            If objWriter IsNot Nothing Then objWriter.Close()
+            If System.IO.File.Exists(Application.StartupPath & "\_variables.conf") Then System.IO.File.Delete(Application.StartupPath & "\_variables.conf")
 
         End Try
 ExitFunction:
