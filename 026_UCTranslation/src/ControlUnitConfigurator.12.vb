@@ -57,7 +57,7 @@ Partial Public Class ControlUnitConfigurator
                             ' example, "@DB2" gives i = 2 and reads column 1 of row 0.
                             Dim i As Integer = CInt(strData(1).Substring(3))
 
-                            If i < m_ZodiacConf.RecordInformations.Length Then
+                            If i >= 1 AndAlso i <= m_ZodiacConf.RecordInformations.GetLength(1) Then
                                 aResult(idx) = m_ZodiacConf.RecordInformations(0, i - 1)
                             End If
                         End If
@@ -260,9 +260,9 @@ Partial Public Class ControlUnitConfigurator
                         GetShiftsCodesValues(dtShiftCodes, index)
 
                         ' Each day owns a block of 5 rows. The loop bound is inclusive, so Tuesday
-                        ' (index 2) scans rows 10 through 15.
+                        ' (index 2) scans rows 10 through 14.
                         Dim startShift As Integer = index * 5 ''5 lines for each days
-                        Dim endShift As Integer = index * 5 + 5
+                        Dim endShift As Integer = index * 5 + 4
 
                         Dim n As Integer
                         For n = startShift To endShift
@@ -511,7 +511,7 @@ Partial Public Class ControlUnitConfigurator
                         If m_ApplicationParameters.DatabaseProfiles(iProfileIndex).SequentialMode Then
 
                             'Automatic incrementation
-                            If m_dtExternalDatabase.Rows.Count > 0 AndAlso m_dtExternalDatabase.Rows.Count >= m_ApplicationParameters.DatabaseProfiles(iProfileIndex).CurrentRow Then
+                            If m_dtExternalDatabase.Rows.Count > 0 AndAlso m_dtExternalDatabase.Rows.Count > m_ApplicationParameters.DatabaseProfiles(iProfileIndex).CurrentRow Then
                                 ' CurrentRow is used directly as a row index. The field number in
                                 ' strData(1) is 1-based, hence the - 1.
                                 aResult(idx) = m_dtExternalDatabase.Rows(m_ApplicationParameters.DatabaseProfiles(iProfileIndex).CurrentRow).Item(Convert.ToInt32(strData(1)) - 1).ToString
@@ -555,6 +555,7 @@ Partial Public Class ControlUnitConfigurator
                                     Else
                                         ' Cancel marks the item "###" and leaves the key empty.
                                         aResult(idx) = "###"
+                                        bDoubleKey = False
                                     End If
 
                                 End If
