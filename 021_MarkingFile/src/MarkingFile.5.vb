@@ -531,137 +531,137 @@ Partial Public Class MarkingFile
                                         Try
 
 
-                                        Dim strUpdate, strSet, strWhere As String
-                                        Dim iNumber As Integer
-                                        Dim lstParameters As New List(Of Object)
+                                            Dim strUpdate, strSet, strWhere As String
+                                            Dim iNumber As Integer
+                                            Dim lstParameters As New List(Of Object)
 
 
-                                        ' Table and field names are joined into the SQL text,
-                                        ' and only values go through parameters. Field names
-                                        ' are bracketed so names with spaces still work.
-                                        strUpdate = "UPDATE " & .strAccessTableName & " "
-                                        strSet = "SET "
+                                            ' Table and field names are joined into the SQL text,
+                                            ' and only values go through parameters. Field names
+                                            ' are bracketed so names with spaces still work.
+                                            strUpdate = "UPDATE " & .strAccessTableName & " "
+                                            strSet = "SET "
 
-                                        If .iAccessDateTimeFieldIndex <> -1 Then
-                                            strSet = strSet & "[" & .strAccessFields(.iAccessDateTimeFieldIndex) & "]=?"
-                                            ' The time stamp is sent as text in the current
-                                            ' culture's format.
-                                            lstParameters.Add(System.DateTime.Now.ToString)
-                                        End If
-                                        If .iAccessMarkingFilenameFieldIndex <> -1 Then
-                                            If strSet <> "SET " Then strSet = strSet & ", "
-                                            strSet = strSet & "[" & .strAccessFields(.iAccessMarkingFilenameFieldIndex) & "]=?"
-                                            ' The file name comes from the mask column of the
-                                            ' current row, which is again 1-based.
-                                            lstParameters.Add("" & .dtMarkingDataTable.Rows(.iAccessCurrentRow - 1)(CInt(.iAccessMaskFieldIndex)))
-                                        End If
-                                        If .iAccessMarkingNumberFieldIndex <> -1 Then
-                                            If strSet <> "SET " Then strSet = strSet & ", "
-                                            strSet = strSet & "[" & .strAccessFields(.iAccessMarkingNumberFieldIndex) & "]=?"
-                                            ' This is the number of this marking within the run,
-                                            ' from 1 to iNumberOfMarkings.
-                                            lstParameters.Add(i.ToString)
-                                        End If
+                                            If .iAccessDateTimeFieldIndex <> -1 Then
+                                                strSet = strSet & "[" & .strAccessFields(.iAccessDateTimeFieldIndex) & "]=?"
+                                                ' The time stamp is sent as text in the current
+                                                ' culture's format.
+                                                lstParameters.Add(System.DateTime.Now.ToString)
+                                            End If
+                                            If .iAccessMarkingFilenameFieldIndex <> -1 Then
+                                                If strSet <> "SET " Then strSet = strSet & ", "
+                                                strSet = strSet & "[" & .strAccessFields(.iAccessMarkingFilenameFieldIndex) & "]=?"
+                                                ' The file name comes from the mask column of the
+                                                ' current row, which is again 1-based.
+                                                lstParameters.Add("" & .dtMarkingDataTable.Rows(.iAccessCurrentRow - 1)(CInt(.iAccessMaskFieldIndex)))
+                                            End If
+                                            If .iAccessMarkingNumberFieldIndex <> -1 Then
+                                                If strSet <> "SET " Then strSet = strSet & ", "
+                                                strSet = strSet & "[" & .strAccessFields(.iAccessMarkingNumberFieldIndex) & "]=?"
+                                                ' This is the number of this marking within the run,
+                                                ' from 1 to iNumberOfMarkings.
+                                                lstParameters.Add(i.ToString)
+                                            End If
 
-                                        strWhere = ""
-                                        If Not .bSemiAutoProduction OrElse Not .bFreeSelection Then
-                                            ' In auto mode the match uses the row being
-                                            ' produced. iAccessCurrentRow is 1-based, so row 3
-                                            ' is index 2. Semi-auto mode always matches row 0.
-                                            iNumber = IIf(.bSemiAutoProduction = False, .iAccessCurrentRow - 1, 0)
-                                            For j = 0 To .dtMarkingDataTable.Columns.Count - 1
+                                            strWhere = ""
+                                            If Not .bSemiAutoProduction OrElse Not .bFreeSelection Then
+                                                ' In auto mode the match uses the row being
+                                                ' produced. iAccessCurrentRow is 1-based, so row 3
+                                                ' is index 2. Semi-auto mode always matches row 0.
+                                                iNumber = IIf(.bSemiAutoProduction = False, .iAccessCurrentRow - 1, 0)
+                                                For j = 0 To .dtMarkingDataTable.Columns.Count - 1
 
-                                                ' The three columns being written are left out of
-                                                ' the match, and so are null cells, because
-                                                ' "[Field]=?" with a null value never matches a row
-                                                ' in SQL.
-                                                If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
-
-
-                                                    ' The first condition opens with WHERE, and later
-                                                    ' ones with AND.
-                                                    strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                    strWhere = strWhere & "[" & .strAccessFields(j) & "]="
-
-                                                    Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
-                                                        Case "system.string"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                        Case "system.int32", "system.decimal", "system.boolean"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                        Case "system.datetime"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                        Case Else
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-                                                    End Select
+                                                    ' The three columns being written are left out of
+                                                    ' the match, and so are null cells, because
+                                                    ' "[Field]=?" with a null value never matches a row
+                                                    ' in SQL.
+                                                    If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
 
 
-                                                End If
+                                                        ' The first condition opens with WHERE, and later
+                                                        ' ones with AND.
+                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                        strWhere = strWhere & "[" & .strAccessFields(j) & "]="
+
+                                                        Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
+                                                            Case "system.string"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+
+                                                            Case "system.int32", "system.decimal", "system.boolean"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+
+                                                            Case "system.datetime"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+                                                        End Select
+
+
+                                                    End If
+                                                Next
+
+                                            Else
+                                                ' The free selection data must be an Object() laid
+                                                ' out in the same order as strAccessFields, since j
+                                                ' indexes both.
+                                                For j = 0 To CType(.strFreeSelectionData, Object()).Length - 1
+                                                    If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex Then
+
+                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                        strWhere = strWhere & "[" & .strAccessFields(j) & "]="
+
+                                                        Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
+                                                            Case "system.string"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case "system.int32", "system.decimal", "system.boolean"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case "system.datetime"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+                                                        End Select
+
+                                                    End If
+                                                Next
+                                            End If
+
+
+                                            ' Example: "UPDATE Parts SET [Date]=?, [Qty]=? WHERE
+                                            ' [Ref]=? AND [Lot]=?" with four parameters in that
+                                            ' order. If no column qualifies, strWhere stays empty
+                                            ' and the UPDATE applies to every row of the table.
+                                            strUpdate = strUpdate & strSet & strWhere
+                                            Dim MyAccessCommand As New OleDbCommand(strUpdate, .MyAccessConnection)
+                                            For Each objParameter As Object In lstParameters
+                                                ' OLE DB binds "?" placeholders by position, not by
+                                                ' name, so parameters must be added in the exact
+                                                ' order the placeholders appear: the SET values
+                                                ' first, then the WHERE values. The "?" name passed
+                                                ' here plays no part in binding.
+                                                Dim prmAccess As OleDbParameter = MyAccessCommand.Parameters.AddWithValue("?", objParameter)
+                                                ' AddWithValue infers DBTimeStamp for a DateTime, so
+                                                ' the type is set to Date, the type Jet uses for its
+                                                ' date columns. The time stamp in the SET clause is
+                                                ' a string and is not affected.
+                                                If TypeOf objParameter Is Date Then prmAccess.OleDbType = OleDbType.Date
                                             Next
 
-                                        Else
-                                            ' The free selection data must be an Object() laid
-                                            ' out in the same order as strAccessFields, since j
-                                            ' indexes both.
-                                            For j = 0 To CType(.strFreeSelectionData, Object()).Length - 1
-                                                If j <> .iAccessDateTimeFieldIndex AndAlso j <> .iAccessMarkingFilenameFieldIndex AndAlso j <> .iAccessMarkingNumberFieldIndex Then
-
-                                                    strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                    strWhere = strWhere & "[" & .strAccessFields(j) & "]="
-
-                                                    Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
-                                                        Case "system.string"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case "system.int32", "system.decimal", "system.boolean"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case "system.datetime"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case Else
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-                                                    End Select
-
-                                                End If
-                                            Next
-                                        End If
-
-
-                                        ' Example: "UPDATE Parts SET [Date]=?, [Qty]=? WHERE
-                                        ' [Ref]=? AND [Lot]=?" with four parameters in that
-                                        ' order. If no column qualifies, strWhere stays empty
-                                        ' and the UPDATE applies to every row of the table.
-                                        strUpdate = strUpdate & strSet & strWhere
-                                        Dim MyAccessCommand As New OleDbCommand(strUpdate, .MyAccessConnection)
-                                        For Each objParameter As Object In lstParameters
-                                            ' OLE DB binds "?" placeholders by position, not by
-                                            ' name, so parameters must be added in the exact
-                                            ' order the placeholders appear: the SET values
-                                            ' first, then the WHERE values. The "?" name passed
-                                            ' here plays no part in binding.
-                                            Dim prmAccess As OleDbParameter = MyAccessCommand.Parameters.AddWithValue("?", objParameter)
-                                            ' AddWithValue infers DBTimeStamp for a DateTime, so
-                                            ' the type is set to Date, the type Jet uses for its
-                                            ' date columns. The time stamp in the SET clause is
-                                            ' a string and is not affected.
-                                            If TypeOf objParameter Is Date Then prmAccess.OleDbType = OleDbType.Date
-                                        Next
-
-                                        MyAccessCommand.ExecuteNonQuery()
+                                            MyAccessCommand.ExecuteNonQuery()
 
                                         Finally
-                                        .MyAccessConnection.Close()
+                                            .MyAccessConnection.Close()
                                         End Try
                                     End If
 
@@ -676,105 +676,105 @@ Partial Public Class MarkingFile
                                         Try
 
 
-                                        Dim strUpdate, strSet, strWhere As String
-                                        Dim iNumber As Integer
-                                        Dim lstParameters As New List(Of Object)
+                                            Dim strUpdate, strSet, strWhere As String
+                                            Dim iNumber As Integer
+                                            Dim lstParameters As New List(Of Object)
 
 
-                                        ' Jet addresses a whole worksheet as "[Name$]", so a
-                                        ' sheet named Data becomes [Data$].
-                                        strUpdate = "UPDATE [" & .strExcelTableName & "$] "
-                                        strSet = "SET "
+                                            ' Jet addresses a whole worksheet as "[Name$]", so a
+                                            ' sheet named Data becomes [Data$].
+                                            strUpdate = "UPDATE [" & .strExcelTableName & "$] "
+                                            strSet = "SET "
 
-                                        If .iExcelDateTimeFieldIndex <> -1 Then
-                                            strSet = strSet & "[" & .strExcelFields(.iExcelDateTimeFieldIndex) & "]=?"
-                                            lstParameters.Add(System.DateTime.Now.ToString)
-                                        End If
-                                        If .iExcelMarkingFilenameFieldIndex <> -1 Then
-                                            If strSet <> "SET " Then strSet = strSet & ", "
-                                            strSet = strSet & "[" & .strExcelFields(.iExcelMarkingFilenameFieldIndex) & "]=?"
-                                            lstParameters.Add("" & .dtMarkingDataTable.Rows(.iExcelCurrentRow - 1)(CInt(.iExcelMaskFieldIndex)))
-                                        End If
-                                        If .iExcelMarkingNumberFieldIndex <> -1 Then
-                                            If strSet <> "SET " Then strSet = strSet & ", "
-                                            strSet = strSet & "[" & .strExcelFields(.iExcelMarkingNumberFieldIndex) & "]=?"
-                                            lstParameters.Add(i.ToString)
-                                        End If
+                                            If .iExcelDateTimeFieldIndex <> -1 Then
+                                                strSet = strSet & "[" & .strExcelFields(.iExcelDateTimeFieldIndex) & "]=?"
+                                                lstParameters.Add(System.DateTime.Now.ToString)
+                                            End If
+                                            If .iExcelMarkingFilenameFieldIndex <> -1 Then
+                                                If strSet <> "SET " Then strSet = strSet & ", "
+                                                strSet = strSet & "[" & .strExcelFields(.iExcelMarkingFilenameFieldIndex) & "]=?"
+                                                lstParameters.Add("" & .dtMarkingDataTable.Rows(.iExcelCurrentRow - 1)(CInt(.iExcelMaskFieldIndex)))
+                                            End If
+                                            If .iExcelMarkingNumberFieldIndex <> -1 Then
+                                                If strSet <> "SET " Then strSet = strSet & ", "
+                                                strSet = strSet & "[" & .strExcelFields(.iExcelMarkingNumberFieldIndex) & "]=?"
+                                                lstParameters.Add(i.ToString)
+                                            End If
 
-                                        strWhere = ""
+                                            strWhere = ""
 
-                                        If Not .bSemiAutoProduction OrElse Not .bFreeSelection Then
-                                            iNumber = IIf(.bSemiAutoProduction = False, .iExcelCurrentRow - 1, 0)
+                                            If Not .bSemiAutoProduction OrElse Not .bFreeSelection Then
+                                                iNumber = IIf(.bSemiAutoProduction = False, .iExcelCurrentRow - 1, 0)
 
-                                            For j = 0 To .dtMarkingDataTable.Columns.Count - 1
+                                                For j = 0 To .dtMarkingDataTable.Columns.Count - 1
 
-                                                If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
+                                                    If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex AndAlso .dtMarkingDataTable.Rows(iNumber)(j) IsNot System.DBNull.Value Then
 
-                                                    strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                    strWhere = strWhere & "[" & .strExcelFields(j) & "]="
+                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                        strWhere = strWhere & "[" & .strExcelFields(j) & "]="
 
-                                                    Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
-                                                        Case "system.string"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+                                                        Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
+                                                            Case "system.string"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
 
-                                                        Case "system.int32", "system.decimal", "system.boolean", "system.double"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+                                                            Case "system.int32", "system.decimal", "system.boolean", "system.double"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
 
-                                                        Case "system.datetime"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+                                                            Case "system.datetime"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
 
-                                                        Case Else
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-                                                    End Select
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
+                                                        End Select
 
-                                                End If
+                                                    End If
+                                                Next
+
+                                            Else
+                                                For j = 0 To CType(.strFreeSelectionData, Object()).Length - 1
+                                                    If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex Then
+
+                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                        strWhere = strWhere & "[" & .strExcelFields(j) & "]="
+
+                                                        Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
+                                                            Case "system.string"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case "system.int32", "system.decimal", "system.boolean", "system.double"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case "system.datetime"
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+
+                                                            Case Else
+                                                                strWhere = strWhere & "?"
+                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
+                                                        End Select
+
+                                                    End If
+                                                Next
+                                            End If
+
+
+                                            strUpdate = strUpdate & strSet & strWhere
+                                            Dim MyExcelCommand As New OleDbCommand(strUpdate, .MyExcelConnection)
+                                            For Each objParameter As Object In lstParameters
+                                                Dim prmExcel As OleDbParameter = MyExcelCommand.Parameters.AddWithValue("?", objParameter)
+                                                If TypeOf objParameter Is Date Then prmExcel.OleDbType = OleDbType.Date
                                             Next
 
-                                        Else
-                                            For j = 0 To CType(.strFreeSelectionData, Object()).Length - 1
-                                                If j <> .iExcelDateTimeFieldIndex AndAlso j <> .iExcelMarkingFilenameFieldIndex AndAlso j <> .iExcelMarkingNumberFieldIndex Then
-
-                                                    strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                    strWhere = strWhere & "[" & .strExcelFields(j) & "]="
-
-                                                    Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
-                                                        Case "system.string"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case "system.int32", "system.decimal", "system.boolean", "system.double"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case "system.datetime"
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                        Case Else
-                                                            strWhere = strWhere & "?"
-                                                            lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-                                                    End Select
-
-                                                End If
-                                            Next
-                                        End If
-
-
-                                        strUpdate = strUpdate & strSet & strWhere
-                                        Dim MyExcelCommand As New OleDbCommand(strUpdate, .MyExcelConnection)
-                                        For Each objParameter As Object In lstParameters
-                                            Dim prmExcel As OleDbParameter = MyExcelCommand.Parameters.AddWithValue("?", objParameter)
-                                            If TypeOf objParameter Is Date Then prmExcel.OleDbType = OleDbType.Date
-                                        Next
-
-                                        MyExcelCommand.ExecuteNonQuery()
+                                            MyExcelCommand.ExecuteNonQuery()
 
                                         Finally
-                                        .MyExcelConnection.Close()
+                                            .MyExcelConnection.Close()
                                         End Try
                                     End If
 

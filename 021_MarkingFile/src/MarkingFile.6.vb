@@ -645,128 +645,128 @@ Partial Class MarkingFile
                                             .MyAccessConnection.Open()
                                             Try
 
-                                            Dim strCommand As String
-                                            Dim strSet As String
-                                            Dim strWhere As String
-                                            Dim AccessCommand As New OleDb.OleDbCommand()
+                                                Dim strCommand As String
+                                                Dim strSet As String
+                                                Dim strWhere As String
+                                                Dim AccessCommand As New OleDb.OleDbCommand()
 
-                                            ' OLE DB binds "?" placeholders by position, so
-                                            ' parameters must be added in the order the
-                                            ' placeholders appear. The SET fields come first, in
-                                            ' date, file name, number order, followed by the WHERE
-                                            ' fields in column order.
-                                            strCommand = "UPDATE " & .strAccessTableName & " "
+                                                ' OLE DB binds "?" placeholders by position, so
+                                                ' parameters must be added in the order the
+                                                ' placeholders appear. The SET fields come first, in
+                                                ' date, file name, number order, followed by the WHERE
+                                                ' fields in column order.
+                                                strCommand = "UPDATE " & .strAccessTableName & " "
 
-                                            strSet = "SET "
-                                            If .iAccessDateTimeFieldIndex <> -1 Then
-                                                strSet = strSet & "[" & .strAccessFields(.iAccessDateTimeFieldIndex) & "]=?"
-                                                ' The date is stored as text in the current
-                                                ' culture's format.
-                                                AccessCommand.Parameters.AddWithValue("?", System.DateTime.Now.ToString)
-                                            End If
-                                            If .iAccessMarkingFilenameFieldIndex <> -1 Then
-                                                If strSet <> "SET " Then
-                                                    strSet = strSet & ", "
+                                                strSet = "SET "
+                                                If .iAccessDateTimeFieldIndex <> -1 Then
+                                                    strSet = strSet & "[" & .strAccessFields(.iAccessDateTimeFieldIndex) & "]=?"
+                                                    ' The date is stored as text in the current
+                                                    ' culture's format.
+                                                    AccessCommand.Parameters.AddWithValue("?", System.DateTime.Now.ToString)
                                                 End If
-                                                strSet = strSet & "[" & .strAccessFields(.iAccessMarkingFilenameFieldIndex) & "]=?"
-                                                ' The file name written comes from the mask column
-                                                ' of the current row. iAccessCurrentRow is 1-based,
-                                                ' hence the -1.
-                                                AccessCommand.Parameters.AddWithValue("?", Convert.ToString(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).Item(CInt(.iAccessMaskFieldIndex))))
-                                            End If
-                                            If .iAccessMarkingNumberFieldIndex <> -1 Then
-                                                If strSet <> "SET " Then
-                                                    strSet = strSet & ", "
+                                                If .iAccessMarkingFilenameFieldIndex <> -1 Then
+                                                    If strSet <> "SET " Then
+                                                        strSet = strSet & ", "
+                                                    End If
+                                                    strSet = strSet & "[" & .strAccessFields(.iAccessMarkingFilenameFieldIndex) & "]=?"
+                                                    ' The file name written comes from the mask column
+                                                    ' of the current row. iAccessCurrentRow is 1-based,
+                                                    ' hence the -1.
+                                                    AccessCommand.Parameters.AddWithValue("?", Convert.ToString(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).Item(CInt(.iAccessMaskFieldIndex))))
                                                 End If
-                                                strSet = strSet & "[" & .strAccessFields(.iAccessMarkingNumberFieldIndex) & "]=?"
-                                                ' The marking number stored is the 1-based pass
-                                                ' number within this session.
-                                                AccessCommand.Parameters.AddWithValue("?", jjj.ToString)
-                                            End If
+                                                If .iAccessMarkingNumberFieldIndex <> -1 Then
+                                                    If strSet <> "SET " Then
+                                                        strSet = strSet & ", "
+                                                    End If
+                                                    strSet = strSet & "[" & .strAccessFields(.iAccessMarkingNumberFieldIndex) & "]=?"
+                                                    ' The marking number stored is the 1-based pass
+                                                    ' number within this session.
+                                                    AccessCommand.Parameters.AddWithValue("?", jjj.ToString)
+                                                End If
 
-                                            strWhere = ""
-                                            ' The row is identified by every non-null column of
-                                            ' the data row except the three written fields. The
-                                            ' column index kkk must equal that field's index in
-                                            ' strAccessFields. Every table row holding the same
-                                            ' values is updated, not just one. Semi-auto mode
-                                            ' compares against row 0; otherwise the current row is
-                                            ' used.
-                                            If .bSemiAutoProduction = False OrElse
-                                               .bFreeSelection = False Then
-                                                Dim iRow As Integer = IIf(.bSemiAutoProduction = False,
-                                                  .iAccessCurrentRow - 1,
-                                                  0)
-                                                For kkk = 0 To .dtMarkingDataTable.Columns.Count - 1
-                                                    If kkk <> .iAccessDateTimeFieldIndex AndAlso
-                                                       kkk <> .iAccessMarkingFilenameFieldIndex AndAlso
-                                                       kkk <> .iAccessMarkingNumberFieldIndex Then
+                                                strWhere = ""
+                                                ' The row is identified by every non-null column of
+                                                ' the data row except the three written fields. The
+                                                ' column index kkk must equal that field's index in
+                                                ' strAccessFields. Every table row holding the same
+                                                ' values is updated, not just one. Semi-auto mode
+                                                ' compares against row 0; otherwise the current row is
+                                                ' used.
+                                                If .bSemiAutoProduction = False OrElse
+                                                   .bFreeSelection = False Then
+                                                    Dim iRow As Integer = IIf(.bSemiAutoProduction = False,
+                                                      .iAccessCurrentRow - 1,
+                                                      0)
+                                                    For kkk = 0 To .dtMarkingDataTable.Columns.Count - 1
+                                                        If kkk <> .iAccessDateTimeFieldIndex AndAlso
+                                                           kkk <> .iAccessMarkingFilenameFieldIndex AndAlso
+                                                           kkk <> .iAccessMarkingNumberFieldIndex Then
 
-                                                        If .dtMarkingDataTable.Rows(iRow).Item(kkk) IsNot System.DBNull.Value Then
-                                                            ' The first condition opens with WHERE and each
-                                                            ' further one with AND.
+                                                            If .dtMarkingDataTable.Rows(iRow).Item(kkk) IsNot System.DBNull.Value Then
+                                                                ' The first condition opens with WHERE and each
+                                                                ' further one with AND.
+                                                                strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                                strWhere = strWhere & "[" & .strAccessFields(kkk) & "]="
+
+                                                                Select Case .dtMarkingDataTable.Rows(iRow).Item(kkk).GetType().FullName.ToLower()
+                                                                    Case "system.string"
+                                                                        strWhere = strWhere & "?"
+                                                                        AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+
+                                                                    Case "system.int32",
+                                                                         "system.decimal",
+                                                                         "system.boolean"
+                                                                        strWhere = strWhere & "?"
+                                                                        AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+
+                                                                    Case "system.datetime"
+                                                                        strWhere = strWhere & "?"
+                                                                        AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                    Case Else
+                                                                        strWhere = strWhere & "?"
+                                                                        AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+                                                                End Select
+                                                            End If
+                                                        End If
+                                                    Next
+                                                Else
+                                                    ' With free selection in semi-auto mode, the WHERE
+                                                    ' clause uses the free selection values in field
+                                                    ' order. These values are not checked for null.
+                                                    For kkk = 0 To DirectCast(.strFreeSelectionData, Object()).Length - 1
+                                                        If kkk <> .iAccessDateTimeFieldIndex AndAlso
+                                                           kkk <> .iAccessMarkingFilenameFieldIndex AndAlso
+                                                           kkk <> .iAccessMarkingNumberFieldIndex Then
+
                                                             strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                             strWhere = strWhere & "[" & .strAccessFields(kkk) & "]="
 
-                                                            Select Case .dtMarkingDataTable.Rows(iRow).Item(kkk).GetType().FullName.ToLower()
+                                                            Select Case DirectCast(.strFreeSelectionData, Object())(kkk).GetType.FullName.ToLower
                                                                 Case "system.string"
                                                                     strWhere = strWhere & "?"
-                                                                    AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
-
+                                                                    AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                                 Case "system.int32",
                                                                      "system.decimal",
                                                                      "system.boolean"
                                                                     strWhere = strWhere & "?"
-                                                                    AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
-
+                                                                    AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                                 Case "system.datetime"
                                                                     strWhere = strWhere & "?"
-                                                                    AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                    AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
                                                                 Case Else
                                                                     strWhere = strWhere & "?"
-                                                                    AccessCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+                                                                    AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                             End Select
                                                         End If
-                                                    End If
-                                                Next
-                                            Else
-                                                ' With free selection in semi-auto mode, the WHERE
-                                                ' clause uses the free selection values in field
-                                                ' order. These values are not checked for null.
-                                                For kkk = 0 To DirectCast(.strFreeSelectionData, Object()).Length - 1
-                                                    If kkk <> .iAccessDateTimeFieldIndex AndAlso
-                                                       kkk <> .iAccessMarkingFilenameFieldIndex AndAlso
-                                                       kkk <> .iAccessMarkingNumberFieldIndex Then
+                                                    Next
+                                                End If
 
-                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                        strWhere = strWhere & "[" & .strAccessFields(kkk) & "]="
-
-                                                        Select Case DirectCast(.strFreeSelectionData, Object())(kkk).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                            Case "system.int32",
-                                                                 "system.decimal",
-                                                                 "system.boolean"
-                                                                strWhere = strWhere & "?"
-                                                                AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                AccessCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                AccessCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                        End Select
-                                                    End If
-                                                Next
-                                            End If
-
-                                            strCommand = strCommand & strSet & strWhere
-                                            AccessCommand.CommandText = strCommand
-                                            AccessCommand.Connection = .MyAccessConnection
-                                            AccessCommand.ExecuteNonQuery()
+                                                strCommand = strCommand & strSet & strWhere
+                                                AccessCommand.CommandText = strCommand
+                                                AccessCommand.Connection = .MyAccessConnection
+                                                AccessCommand.ExecuteNonQuery()
                                             Finally
-                                            .MyAccessConnection.Close()
+                                                .MyAccessConnection.Close()
                                             End Try
                                         End If
 
@@ -779,107 +779,107 @@ Partial Class MarkingFile
                                             .MyExcelConnection.Open()
                                             Try
 
-                                            Dim strCommand As String
-                                            Dim strSet As String
-                                            Dim strWhere As String
-                                            Dim ExcelCommand As New OleDb.OleDbCommand()
+                                                Dim strCommand As String
+                                                Dim strSet As String
+                                                Dim strWhere As String
+                                                Dim ExcelCommand As New OleDb.OleDbCommand()
 
-                                            ' Jet addresses an Excel worksheet as [name$].
-                                            strCommand = "UPDATE [" & .strExcelTableName & "$] "
+                                                ' Jet addresses an Excel worksheet as [name$].
+                                                strCommand = "UPDATE [" & .strExcelTableName & "$] "
 
-                                            strSet = "SET "
-                                            If .iExcelDateTimeFieldIndex <> -1 Then
-                                                strSet = strSet & "[" & .strExcelFields(.iExcelDateTimeFieldIndex) & "]=?"
-                                                ExcelCommand.Parameters.AddWithValue("?", System.DateTime.Now.ToString)
-                                            End If
-                                            If .iExcelMarkingFilenameFieldIndex <> -1 Then
-                                                If strSet <> "SET " Then
-                                                    strSet = strSet & ", "
+                                                strSet = "SET "
+                                                If .iExcelDateTimeFieldIndex <> -1 Then
+                                                    strSet = strSet & "[" & .strExcelFields(.iExcelDateTimeFieldIndex) & "]=?"
+                                                    ExcelCommand.Parameters.AddWithValue("?", System.DateTime.Now.ToString)
                                                 End If
-                                                strSet = strSet & "[" & .strExcelFields(.iExcelMarkingFilenameFieldIndex) & "]=?"
-                                                ' iExcelCurrentRow is 1-based, like the Access row.
-                                                ExcelCommand.Parameters.AddWithValue("?", Convert.ToString(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).Item(CInt(.iExcelMaskFieldIndex))))
-                                            End If
-                                            If .iExcelMarkingNumberFieldIndex <> -1 Then
-                                                If strSet <> "SET " Then
-                                                    strSet = strSet & ", "
+                                                If .iExcelMarkingFilenameFieldIndex <> -1 Then
+                                                    If strSet <> "SET " Then
+                                                        strSet = strSet & ", "
+                                                    End If
+                                                    strSet = strSet & "[" & .strExcelFields(.iExcelMarkingFilenameFieldIndex) & "]=?"
+                                                    ' iExcelCurrentRow is 1-based, like the Access row.
+                                                    ExcelCommand.Parameters.AddWithValue("?", Convert.ToString(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).Item(CInt(.iExcelMaskFieldIndex))))
                                                 End If
-                                                strSet = strSet & "[" & .strExcelFields(.iExcelMarkingNumberFieldIndex) & "]=?"
-                                                ExcelCommand.Parameters.AddWithValue("?", jjj.ToString)
-                                            End If
+                                                If .iExcelMarkingNumberFieldIndex <> -1 Then
+                                                    If strSet <> "SET " Then
+                                                        strSet = strSet & ", "
+                                                    End If
+                                                    strSet = strSet & "[" & .strExcelFields(.iExcelMarkingNumberFieldIndex) & "]=?"
+                                                    ExcelCommand.Parameters.AddWithValue("?", jjj.ToString)
+                                                End If
 
-                                            strWhere = ""
-                                            If .bSemiAutoProduction = False OrElse
-                                               .bFreeSelection = False Then
-                                                Dim iRow As Integer = IIf(.bSemiAutoProduction = False,
-                                                  .iExcelCurrentRow - 1,
-                                                  0)
-                                                For kkk = 0 To .dtMarkingDataTable.Columns.Count - 1
-                                                    If kkk <> .iExcelDateTimeFieldIndex AndAlso
-                                                       kkk <> .iExcelMarkingFilenameFieldIndex AndAlso
-                                                       kkk <> .iExcelMarkingNumberFieldIndex Then
+                                                strWhere = ""
+                                                If .bSemiAutoProduction = False OrElse
+                                                   .bFreeSelection = False Then
+                                                    Dim iRow As Integer = IIf(.bSemiAutoProduction = False,
+                                                      .iExcelCurrentRow - 1,
+                                                      0)
+                                                    For kkk = 0 To .dtMarkingDataTable.Columns.Count - 1
+                                                        If kkk <> .iExcelDateTimeFieldIndex AndAlso
+                                                           kkk <> .iExcelMarkingFilenameFieldIndex AndAlso
+                                                           kkk <> .iExcelMarkingNumberFieldIndex Then
 
-                                                        If .dtMarkingDataTable.Rows(iRow).Item(kkk) IsNot System.DBNull.Value Then
+                                                            If .dtMarkingDataTable.Rows(iRow).Item(kkk) IsNot System.DBNull.Value Then
+                                                                strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
+                                                                strWhere = strWhere & "[" & .strExcelFields(kkk) & "]="
+
+                                                                Select Case .dtMarkingDataTable.Rows(iRow).Item(kkk).GetType().FullName.ToLower()
+                                                                    Case "system.string"
+                                                                        strWhere = strWhere & "?"
+                                                                        ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+
+                                                                    Case "system.int32",
+                                                                         "system.decimal",
+                                                                         "system.boolean",
+                                                                         "system.double"
+                                                                        strWhere = strWhere & "?"
+                                                                        ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+
+                                                                    Case "system.datetime"
+                                                                        strWhere = strWhere & "?"
+                                                                        ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                    Case Else
+                                                                        strWhere = strWhere & "?"
+                                                                        ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+                                                                End Select
+                                                            End If
+                                                        End If
+                                                    Next
+                                                Else
+                                                    For kkk = 0 To DirectCast(.strFreeSelectionData, Object()).Length - 1
+                                                        If kkk <> .iExcelDateTimeFieldIndex AndAlso
+                                                           kkk <> .iExcelMarkingFilenameFieldIndex AndAlso
+                                                           kkk <> .iExcelMarkingNumberFieldIndex Then
                                                             strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                             strWhere = strWhere & "[" & .strExcelFields(kkk) & "]="
 
-                                                            Select Case .dtMarkingDataTable.Rows(iRow).Item(kkk).GetType().FullName.ToLower()
+                                                            Select Case DirectCast(.strFreeSelectionData, Object())(kkk).GetType.FullName.ToLower
                                                                 Case "system.string"
                                                                     strWhere = strWhere & "?"
-                                                                    ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
-
+                                                                    ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                                 Case "system.int32",
                                                                      "system.decimal",
                                                                      "system.boolean",
                                                                      "system.double"
                                                                     strWhere = strWhere & "?"
-                                                                    ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
-
+                                                                    ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                                 Case "system.datetime"
                                                                     strWhere = strWhere & "?"
-                                                                    ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = .dtMarkingDataTable.Rows(iRow).Item(kkk)
+                                                                    ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
                                                                 Case Else
                                                                     strWhere = strWhere & "?"
-                                                                    ExcelCommand.Parameters.AddWithValue("?", .dtMarkingDataTable.Rows(iRow).Item(kkk))
+                                                                    ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
                                                             End Select
                                                         End If
-                                                    End If
-                                                Next
-                                            Else
-                                                For kkk = 0 To DirectCast(.strFreeSelectionData, Object()).Length - 1
-                                                    If kkk <> .iExcelDateTimeFieldIndex AndAlso
-                                                       kkk <> .iExcelMarkingFilenameFieldIndex AndAlso
-                                                       kkk <> .iExcelMarkingNumberFieldIndex Then
-                                                        strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
-                                                        strWhere = strWhere & "[" & .strExcelFields(kkk) & "]="
+                                                    Next
+                                                End If
 
-                                                        Select Case DirectCast(.strFreeSelectionData, Object())(kkk).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                            Case "system.int32",
-                                                                 "system.decimal",
-                                                                 "system.boolean",
-                                                                 "system.double"
-                                                                strWhere = strWhere & "?"
-                                                                ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                ExcelCommand.Parameters.Add("?", OleDb.OleDbType.Date).Value = DirectCast(.strFreeSelectionData, Object())(kkk)
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                ExcelCommand.Parameters.AddWithValue("?", DirectCast(.strFreeSelectionData, Object())(kkk))
-                                                        End Select
-                                                    End If
-                                                Next
-                                            End If
-
-                                            strCommand = strCommand & strSet & strWhere
-                                            ExcelCommand.CommandText = strCommand
-                                            ExcelCommand.Connection = .MyExcelConnection
-                                            ExcelCommand.ExecuteNonQuery()
+                                                strCommand = strCommand & strSet & strWhere
+                                                ExcelCommand.CommandText = strCommand
+                                                ExcelCommand.Connection = .MyExcelConnection
+                                                ExcelCommand.ExecuteNonQuery()
                                             Finally
-                                            .MyExcelConnection.Close()
+                                                .MyExcelConnection.Close()
                                             End Try
                                         End If
                                 End Select

@@ -367,19 +367,19 @@ Partial Public Class Visualization
             If Not BlockTracker Is Nothing And m_FileStatus.iBlockPosition <> -1 Then
 
                 Using gTracker As Graphics = Graphics.FromHwnd(Me.Handle)
-                If BlockTracker.MouseDown(gTracker, sender, e) Then
+                    If BlockTracker.MouseDown(gTracker, sender, e) Then
 
-                    bMouseDown = True
+                        bMouseDown = True
 
-                    ' OldPoint and OldMousePoint both start at the press position.
-                    OldPoint.X = e.X
-                    OldPoint.Y = e.Y
+                        ' OldPoint and OldMousePoint both start at the press position.
+                        OldPoint.X = e.X
+                        OldPoint.Y = e.Y
 
-                    OldMousePoint = OldPoint
+                        OldMousePoint = OldPoint
 
-                    Exit Sub
+                        Exit Sub
 
-                End If
+                    End If
                 End Using
 
             End If
@@ -576,44 +576,44 @@ Partial Public Class Visualization
                     BlockTracker = SelectedBlocksTrackers(i)
 
                     Using gTracker As Graphics = Graphics.FromHwnd(Me.Handle)
-                    Select Case BlockTracker.MouseMove(gTracker, bMouseDown, sender, e)
+                        Select Case BlockTracker.MouseMove(gTracker, bMouseDown, sender, e)
 
-                        Case CTracker.CTracker.ActualActionEnumeration.None
+                            Case CTracker.CTracker.ActualActionEnumeration.None
 
-                            Me.Cursor = MyCursors.cursorArrow
+                                Me.Cursor = MyCursors.cursorArrow
 
-                        Case CTracker.CTracker.ActualActionEnumeration.MoveBlock
+                            Case CTracker.CTracker.ActualActionEnumeration.MoveBlock
 
-                            Me.Cursor = MyCursors.cursorMoveBlock
-                            Exit Sub
+                                Me.Cursor = MyCursors.cursorMoveBlock
+                                Exit Sub
 
-                        Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockHeight, CTracker.CTracker.ActualActionEnumeration.BlockRadiusChange
+                            Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockHeight, CTracker.CTracker.ActualActionEnumeration.BlockRadiusChange
 
-                            Me.Cursor = MyCursors.cursorChangeBlockHeight
+                                Me.Cursor = MyCursors.cursorChangeBlockHeight
 
-                            Exit Sub
+                                Exit Sub
 
-                        Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockHeightandLength
+                            Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockHeightandLength
 
-                            Me.Cursor = MyCursors.cursorChangeBlockHeightLength
-                            Exit Sub
+                                Me.Cursor = MyCursors.cursorChangeBlockHeightLength
+                                Exit Sub
 
-                        Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockLength
+                            Case CTracker.CTracker.ActualActionEnumeration.ChangeBlockLength
 
-                            Me.Cursor = MyCursors.cursorChangeBlockLength
-                            Exit Sub
+                                Me.Cursor = MyCursors.cursorChangeBlockLength
+                                Exit Sub
 
-                        Case CTracker.CTracker.ActualActionEnumeration.BlockRotation, CTracker.CTracker.ActualActionEnumeration.LineAngleBeginChange, CTracker.CTracker.ActualActionEnumeration.LineAngleEndChange
+                            Case CTracker.CTracker.ActualActionEnumeration.BlockRotation, CTracker.CTracker.ActualActionEnumeration.LineAngleBeginChange, CTracker.CTracker.ActualActionEnumeration.LineAngleEndChange
 
-                            Me.Cursor = MyCursors.cursorChangeBlockAngle
-                            Exit Sub
+                                Me.Cursor = MyCursors.cursorChangeBlockAngle
+                                Exit Sub
 
-                        Case CTracker.CTracker.ActualActionEnumeration.BlockStartPosition
+                            Case CTracker.CTracker.ActualActionEnumeration.BlockStartPosition
 
-                            Me.Cursor = MyCursors.cursorChangeBlockHeight
-                            Exit Sub
+                                Me.Cursor = MyCursors.cursorChangeBlockHeight
+                                Exit Sub
 
-                    End Select
+                        End Select
                     End Using
 
                 End If

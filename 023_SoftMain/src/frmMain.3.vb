@@ -202,13 +202,13 @@ Partial Public Class frmMain
         fLogin = New UsersManagement.frmLoginV2(m_ApplicationParameters)
         'fermer les fichier ouverts avant le changement d'utilisateur
         If Not CCUControl Is Nothing Then
-        For idxCCU = 0 To CCUControl.GetUpperBound(0)
-            ' For the spec name compared here, open files stay open across a change of user.
-            If m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173" Then
-                Me.CCUControl(idxCCU).mnuCloseAll.PerformClick()
-            End If
+            For idxCCU = 0 To CCUControl.GetUpperBound(0)
+                ' For the spec name compared here, open files stay open across a change of user.
+                If m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173" Then
+                    Me.CCUControl(idxCCU).mnuCloseAll.PerformClick()
+                End If
 
-        Next idxCCU
+            Next idxCCU
         End If
         Login(True)
 
@@ -216,9 +216,9 @@ Partial Public Class frmMain
         ' Access rights are reapplied on every machine after login, so the menus follow the new
         ' user.
         If Not CCUControl Is Nothing Then
-        For idxCCU = 0 To CCUControl.GetUpperBound(0)
-            Me.CCUControl(idxCCU).AccessManagement(m_ApplicationParameters)
-        Next
+            For idxCCU = 0 To CCUControl.GetUpperBound(0)
+                Me.CCUControl(idxCCU).AccessManagement(m_ApplicationParameters)
+            Next
         End If
 
     End Sub

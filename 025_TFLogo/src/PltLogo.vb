@@ -521,15 +521,15 @@ Public Class CPlt
                 g.Clear(Color.WhiteSmoke)
 
                 Using oPen As New Pen(Color.Black, 1), oBrush As New SolidBrush(Color.Red)
-                For Each Contour In Contours
-                    OldPoint = Contour(1)
-                    For I = 2 To Contour.Count
-                        g.DrawLine(oPen, CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
-                        OldPoint = Contour(I)
+                    For Each Contour In Contours
+                        OldPoint = Contour(1)
+                        For I = 2 To Contour.Count
+                            g.DrawLine(oPen, CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
+                            OldPoint = Contour(I)
+                        Next
+                        ' Red dot marks where each contour starts.
+                        g.FillEllipse(oBrush, (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
                     Next
-                    ' Red dot marks where each contour starts.
-                    g.FillEllipse(oBrush, (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
-                Next
                 End Using
                 g.Dispose()
             End If

@@ -132,60 +132,60 @@ Partial Public Class ControlUnitConfigurator
         Dim sr As New StreamWriter(strFilePath, False, Encoding.UTF8)
         Dim strAnswers As String
         Try
-        ' The buffers are cleared so that leftover data is not read as part of this answer.
-        m_CommunicationPort.ClearInputBuffer()
-        m_CommunicationPort.ClearOutputBuffer()
+            ' The buffers are cleared so that leftover data is not read as part of this answer.
+            m_CommunicationPort.ClearInputBuffer()
+            m_CommunicationPort.ClearOutputBuffer()
 
-        'send GF message 
-        m_CommunicationPort.WriteWithESCAPE_CR("gf """ & strNumber & ".renrenia"" r")
+            'send GF message 
+            m_CommunicationPort.WriteWithESCAPE_CR("gf """ & strNumber & ".renrenia"" r")
 
-        'to avoid the BUG T500W
-        If m_CommunicationPort.CommunicationType = CommonStructure.CommType.TCPIP Then System.Threading.Thread.Sleep(100)
+            'to avoid the BUG T500W
+            If m_CommunicationPort.CommunicationType = CommonStructure.CommType.TCPIP Then System.Threading.Thread.Sleep(100)
 
-        'get all answer s
-        m_CommunicationPort.ThreadReadUntilCR(20000)
-        strAnswers = m_CommunicationPort.UC5GTotalAnswer
+            'get all answer s
+            m_CommunicationPort.ThreadReadUntilCR(20000)
+            strAnswers = m_CommunicationPort.UC5GTotalAnswer
 
-        'remove the first '!'
-        strAnswers = strAnswers.Remove(0, 1)
+            'remove the first '!'
+            strAnswers = strAnswers.Remove(0, 1)
 
-        'Ajout des Paramètres additionnels au fichier
-        If Not dtrFile Is Nothing Then
-            Dim strImageInfoToAdd As String = ""
-            Dim strBBDInfoToAdd As String = ""
-            ' These "!" lines stay on the PC side: SendProgram drops every line starting with "!"
-            ' before sending. The image fields are separated by Chr(1).
-            If dtrFile("Image") <> "" Then
-                strImageInfoToAdd = "!T500WImage:" & dtrFile("Image") & Chr(1) & dtrFile("imgX") & Chr(1) & dtrFile("imgY") & Chr(1) & dtrFile("imgWidth") & Chr(1) & dtrFile("imgHeight") & Chr(1) & dtrFile("imgOpacity") & vbCrLf
+            'Ajout des Paramètres additionnels au fichier
+            If Not dtrFile Is Nothing Then
+                Dim strImageInfoToAdd As String = ""
+                Dim strBBDInfoToAdd As String = ""
+                ' These "!" lines stay on the PC side: SendProgram drops every line starting with "!"
+                ' before sending. The image fields are separated by Chr(1).
+                If dtrFile("Image") <> "" Then
+                    strImageInfoToAdd = "!T500WImage:" & dtrFile("Image") & Chr(1) & dtrFile("imgX") & Chr(1) & dtrFile("imgY") & Chr(1) & dtrFile("imgWidth") & Chr(1) & dtrFile("imgHeight") & Chr(1) & dtrFile("imgOpacity") & vbCrLf
+                End If
+                If dtrFile("DatabaseProfile") <> "" Then
+                    strBBDInfoToAdd = "!T500WDatabaseProfile:" & dtrFile("DatabaseProfile") & vbCrLf
+                End If
+
+                Try
+                    Select Case m_CommunicationPort.CommunicationType
+                        Case CommonStructure.CommType.RS232
+                            ' On a serial link the extra lines go right after the first line feed, and
+                            ' that line feed is dropped. On TCP/IP the first carriage return is kept
+                            ' and the lines follow it.
+                            strAnswers = strAnswers.Substring(0, strAnswers.IndexOf(Chr(10))) & _
+                                 strImageInfoToAdd & strBBDInfoToAdd & strAnswers.Substring(strAnswers.IndexOf(Chr(10)) + 1)
+                        Case CommonStructure.CommType.TCPIP
+                            strAnswers = strAnswers.Substring(0, strAnswers.IndexOf(Chr(13))) & Chr(13) & _
+                                        strImageInfoToAdd & strBBDInfoToAdd & strAnswers.Substring(strAnswers.IndexOf(Chr(13)) + 1)
+                    End Select
+
+                Catch ex As Exception
+                    ' If the separator is missing, IndexOf gives -1 and Substring throws. The file is
+                    ' then written without the extra lines.
+                    Beep()
+                End Try
             End If
-            If dtrFile("DatabaseProfile") <> "" Then
-                strBBDInfoToAdd = "!T500WDatabaseProfile:" & dtrFile("DatabaseProfile") & vbCrLf
-            End If
 
-            Try
-                Select Case m_CommunicationPort.CommunicationType
-                    Case CommonStructure.CommType.RS232
-                        ' On a serial link the extra lines go right after the first line feed, and
-                        ' that line feed is dropped. On TCP/IP the first carriage return is kept
-                        ' and the lines follow it.
-                        strAnswers = strAnswers.Substring(0, strAnswers.IndexOf(Chr(10))) & _
-                             strImageInfoToAdd & strBBDInfoToAdd & strAnswers.Substring(strAnswers.IndexOf(Chr(10)) + 1)
-                    Case CommonStructure.CommType.TCPIP
-                        strAnswers = strAnswers.Substring(0, strAnswers.IndexOf(Chr(13))) & Chr(13) & _
-                                    strImageInfoToAdd & strBBDInfoToAdd & strAnswers.Substring(strAnswers.IndexOf(Chr(13)) + 1)
-                End Select
-
-            Catch ex As Exception
-                ' If the separator is missing, IndexOf gives -1 and Substring throws. The file is
-                ' then written without the extra lines.
-                Beep()
-            End Try
-        End If
-
-        'write all line in file
-        sr.WriteLine(strAnswers)
+            'write all line in file
+            sr.WriteLine(strAnswers)
         Finally
-        sr.Close()
+            sr.Close()
         End Try
     End Sub
 
@@ -218,16 +218,16 @@ Partial Public Class ControlUnitConfigurator
             Dim MyStream As New FileStream(strFilePath, FileMode.Create, FileAccess.Write)
             Dim MyBinaryWriter As New BinaryWriter(MyStream)
             Try
-            ' Two hex digits make one byte, so "4F0A" writes 0x4F and 0x0A. With an odd length the
-            ' last digit is ignored; a length of 5 writes 2 bytes.
-            For templi = 0 To lngLengthTotalAnswer - 2 Step 2
-                MyBinaryWriter.Write(Convert.ToByte(strAnswer.Substring(templi, 2), 16))
-            Next
+                ' Two hex digits make one byte, so "4F0A" writes 0x4F and 0x0A. With an odd length the
+                ' last digit is ignored; a length of 5 writes 2 bytes.
+                For templi = 0 To lngLengthTotalAnswer - 2 Step 2
+                    MyBinaryWriter.Write(Convert.ToByte(strAnswer.Substring(templi, 2), 16))
+                Next
 
             Finally
-            '==>Fermeture du Fichier
-            MyBinaryWriter.Close()
-            MyStream.Close()
+                '==>Fermeture du Fichier
+                MyBinaryWriter.Close()
+                MyStream.Close()
             End Try
         End If
     End Sub

@@ -136,57 +136,57 @@ Partial Public MustInherit Class UnitController
         ansiFont = New System.IO.FileStream(m_FileToTransfer.FilePath, FileMode.Open, FileAccess.Read)
         Try
 
-        m_CommunicationPort.WriteWithESCAPE_CR("DT" & m_FileToTransfer.Number & " 1", "", False) ' Says file transfer
-        m_CommunicationPort.Write(Chr(27) & "NT", True, False, "")       ' Confirm NT and lock UC
-        Dim nSizeOfFont As Integer
-        Dim ansiFontBuff() As Byte
-        Dim pourcentageTransfert As Integer = 0
+            m_CommunicationPort.WriteWithESCAPE_CR("DT" & m_FileToTransfer.Number & " 1", "", False) ' Says file transfer
+            m_CommunicationPort.Write(Chr(27) & "NT", True, False, "")       ' Confirm NT and lock UC
+            Dim nSizeOfFont As Integer
+            Dim ansiFontBuff() As Byte
+            Dim pourcentageTransfert As Integer = 0
 
-        ' An empty file gives an empty buffer and no loop, so the division below is never reached.
-        nSizeOfFont = ansiFont.Length
-        ReDim ansiFontBuff(nSizeOfFont - 1)
-        ansiFont.Lock(0, nSizeOfFont)
-        nSizeOfFont = ansiFont.Read(ansiFontBuff, 0, nSizeOfFont)
+            ' An empty file gives an empty buffer and no loop, so the division below is never reached.
+            nSizeOfFont = ansiFont.Length
+            ReDim ansiFontBuff(nSizeOfFont - 1)
+            ansiFont.Lock(0, nSizeOfFont)
+            nSizeOfFont = ansiFont.Read(ansiFontBuff, 0, nSizeOfFont)
 
-        ' The checksum covers only the bytes actually read. Each byte is XORed in and then shifted
-        ' right eight times, with 40961 XORed in whenever a set bit drops out, so the value never
-        ' exceeds 16 bits.
-        For nCount = 0 To nSizeOfFont - 1
-            nCheckSum = nCheckSum Xor ansiFontBuff(nCount)
-            For i = 0 To 7
-                If (nCheckSum Mod 2) = 1 Then
-                    nCheckSum = (nCheckSum \ 2) Xor 40961
-                Else
-                    nCheckSum = nCheckSum \ 2
+            ' The checksum covers only the bytes actually read. Each byte is XORed in and then shifted
+            ' right eight times, with 40961 XORed in whenever a set bit drops out, so the value never
+            ' exceeds 16 bits.
+            For nCount = 0 To nSizeOfFont - 1
+                nCheckSum = nCheckSum Xor ansiFontBuff(nCount)
+                For i = 0 To 7
+                    If (nCheckSum Mod 2) = 1 Then
+                        nCheckSum = (nCheckSum \ 2) Xor 40961
+                    Else
+                        nCheckSum = nCheckSum \ 2
+                    End If
+                Next
+
+                'Send the file byte by byte
+                m_CommunicationPort.Write(ChrW(ansiFontBuff(nCount)), True, False, "")
+
+                ' At most one progress event per byte. For a 400-byte file this fires every 4 bytes,
+                ' 100 times in all. For files under 100 bytes the counter lags and fires on every
+                ' byte.
+                If ((nCount + 1) * 100) \ nSizeOfFont > pourcentageTransfert Then
+                    pourcentageTransfert += 1
+                    RaiseEvent DownloadProgress()
                 End If
             Next
 
-            'Send the file byte by byte
-            m_CommunicationPort.Write(ChrW(ansiFontBuff(nCount)), True, False, "")
+            ' For example 4660 gives LSB 52 and MSB 18. The low byte goes first, right after the CR
+            ' that ends the data.
+            Dim LSB As Integer = nCheckSum And 255 '&HFF
+            Dim MSB As Integer = (nCheckSum And 65280) \ 256 ' &HFF00
 
-            ' At most one progress event per byte. For a 400-byte file this fires every 4 bytes,
-            ' 100 times in all. For files under 100 bytes the counter lags and fires on every
-            ' byte.
-            If ((nCount + 1) * 100) \ nSizeOfFont > pourcentageTransfert Then
-                pourcentageTransfert += 1
-                RaiseEvent DownloadProgress()
-            End If
-        Next
+            m_CommunicationPort.Write(Chr(13) & ChrW(LSB) & ChrW(MSB), True, False, "")
+            m_CommunicationPort.WriteWithESCAPE_CR("AT" & m_FileToTransfer.Number, "", False)
+            CatchAnswersRaiseEvents(2000, True)
 
-        ' For example 4660 gives LSB 52 and MSB 18. The low byte goes first, right after the CR
-        ' that ends the data.
-        Dim LSB As Integer = nCheckSum And 255 '&HFF
-        Dim MSB As Integer = (nCheckSum And 65280) \ 256 ' &HFF00
-
-        m_CommunicationPort.Write(Chr(13) & ChrW(LSB) & ChrW(MSB), True, False, "")
-        m_CommunicationPort.WriteWithESCAPE_CR("AT" & m_FileToTransfer.Number, "", False)
-        CatchAnswersRaiseEvents(2000, True)
-
-        ' The stream must be unlocked and closed before StockFont, which opens and locks the same
-        ' file again.
-        ansiFont.Unlock(0, nSizeOfFont)
+            ' The stream must be unlocked and closed before StockFont, which opens and locks the same
+            ' file again.
+            ansiFont.Unlock(0, nSizeOfFont)
         Finally
-        ansiFont.Close()
+            ansiFont.Close()
         End Try
 
         StockFont()
@@ -207,27 +207,27 @@ Partial Public MustInherit Class UnitController
         srFile = New System.IO.FileStream(m_FileToTransfer.FilePath, FileMode.Open, FileAccess.Read)
         Try
 
-        strPath = strReg & "\Qualavik\Common\Fonts\"
-        If Directory.Exists(strPath) = False Then
-            Directory.CreateDirectory(strPath)
-        End If
+            strPath = strReg & "\Qualavik\Common\Fonts\"
+            If Directory.Exists(strPath) = False Then
+                Directory.CreateDirectory(strPath)
+            End If
 
-        ' FileMode.Create overwrites any font already stored under this number.
-        swFile = New System.IO.FileStream(strReg & "\Qualavik\Common\Fonts\" & m_FileToTransfer.Number & ".pol", FileMode.Create, FileAccess.Write)
+            ' FileMode.Create overwrites any font already stored under this number.
+            swFile = New System.IO.FileStream(strReg & "\Qualavik\Common\Fonts\" & m_FileToTransfer.Number & ".pol", FileMode.Create, FileAccess.Write)
 
-        srFile.Lock(0, srFile.Length)
+            srFile.Lock(0, srFile.Length)
 
-        For i = 1 To srFile.Length / 2
-            ' The source is read as hex text, two characters per output byte, for example "4A"
-            ' becomes 74.
-            swFile.WriteByte(CByte("&H" & ChrW(srFile.ReadByte()) & ChrW(srFile.ReadByte())))
-        Next
+            For i = 1 To srFile.Length / 2
+                ' The source is read as hex text, two characters per output byte, for example "4A"
+                ' becomes 74.
+                swFile.WriteByte(CByte("&H" & ChrW(srFile.ReadByte()) & ChrW(srFile.ReadByte())))
+            Next
 
-        srFile.Unlock(0, srFile.Length)
+            srFile.Unlock(0, srFile.Length)
 
         Finally
-        srFile.Close()
-        If swFile IsNot Nothing Then swFile.Close()
+            srFile.Close()
+            If swFile IsNot Nothing Then swFile.Close()
         End Try
     End Sub
 
@@ -245,25 +245,25 @@ Partial Public MustInherit Class UnitController
         m_CommunicationPort.Write(Chr(27) & "NT", True, True, "") ' Confirm NT and lock UC
         objStreamReader = File.OpenText(m_FileToTransfer.FilePath)
         Try
-        textLine = objStreamReader.ReadLine()
-
-        Do While Not (textLine Is Nothing)
-            m_CommunicationPort.Write(textLine & vbCr, True, True, "")
-
-            If (objStreamReader.BaseStream.Position * 100 \ objStreamReader.BaseStream.Length) > pourcentageProgressBar Then
-                pourcentageProgressBar += 1
-                RaiseEvent DownloadProgress()
-            End If
-
             textLine = objStreamReader.ReadLine()
-        Loop
 
-        m_CommunicationPort.WriteWithESCAPE_CR("AT" & m_FileToTransfer.Number, "", False)
+            Do While Not (textLine Is Nothing)
+                m_CommunicationPort.Write(textLine & vbCr, True, True, "")
 
-        CatchAnswersRaiseEvents(20000, True)
+                If (objStreamReader.BaseStream.Position * 100 \ objStreamReader.BaseStream.Length) > pourcentageProgressBar Then
+                    pourcentageProgressBar += 1
+                    RaiseEvent DownloadProgress()
+                End If
+
+                textLine = objStreamReader.ReadLine()
+            Loop
+
+            m_CommunicationPort.WriteWithESCAPE_CR("AT" & m_FileToTransfer.Number, "", False)
+
+            CatchAnswersRaiseEvents(20000, True)
 
         Finally
-        objStreamReader.Close()
+            objStreamReader.Close()
         End Try
 
         StockLogo()
