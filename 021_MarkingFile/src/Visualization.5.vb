@@ -172,60 +172,56 @@ Partial Public Class Visualization
 
                         If logoExist AndAlso Not CurrentLogo.LogoFileName = sLogoFilename Then
 
-                            If logoExist Then
+                            Dim bLogoAlreadyLoaded As Boolean = False
 
-                                Dim bLogoAlreadyLoaded As Boolean = False
+                            Dim iLogoInstance As Integer
 
-                                Dim iLogoInstance As Integer
+                            If Not LogosLoaded Is Nothing Then
 
-                                If Not LogosLoaded Is Nothing Then
+                                Dim iLastLogoNumber As Integer = LogosLoaded.GetUpperBound(0)
 
-                                    Dim iLastLogoNumber As Integer = LogosLoaded.GetUpperBound(0)
+                                Dim iLogoCounter As Integer
 
-                                    Dim iLogoCounter As Integer
+                                For iLogoCounter = 0 To iLastLogoNumber
 
-                                    For iLogoCounter = 0 To iLastLogoNumber
+                                    If LogosLoaded(iLogoCounter).LogoFileName = sLogoFilename Then
+                                        bLogoAlreadyLoaded = True
 
-                                        If LogosLoaded(iLogoCounter).LogoFileName = sLogoFilename Then
-                                            bLogoAlreadyLoaded = True
-
-                                            iLogoInstance = iLogoCounter
-                                            Exit For
-                                        End If
-
-                                    Next
-
-                                    If Not bLogoAlreadyLoaded Then
-
-                                        iLogoInstance = iLastLogoNumber + 1
-                                        ReDim Preserve LogosLoaded(iLogoInstance)
-
+                                        iLogoInstance = iLogoCounter
+                                        Exit For
                                     End If
 
-                                Else
-
-                                    iLogoInstance = 0
-                                    ReDim LogosLoaded(iLogoInstance)
-
-                                End If
+                                Next
 
                                 If Not bLogoAlreadyLoaded Then
 
-                                    ' Only the UC5G generation creates a logo instance here.
-                                    Select Case m_UC.m_Machine.CUGeneration
-
-                                        Case CommonStructure.CUGeneration.UC5G
-                                            LogosLoaded(iLogoInstance) = New TFLogo.CLO3
-
-                                    End Select
-
-                                    LogosLoaded(iLogoInstance).Load(sLogoFilename)
+                                    iLogoInstance = iLastLogoNumber + 1
+                                    ReDim Preserve LogosLoaded(iLogoInstance)
 
                                 End If
 
-                                CurrentLogo = LogosLoaded(iLogoInstance)
+                            Else
+
+                                iLogoInstance = 0
+                                ReDim LogosLoaded(iLogoInstance)
 
                             End If
+
+                            If Not bLogoAlreadyLoaded Then
+
+                                ' Only the UC5G generation creates a logo instance here.
+                                Select Case m_UC.m_Machine.CUGeneration
+
+                                    Case CommonStructure.CUGeneration.UC5G
+                                        LogosLoaded(iLogoInstance) = New TFLogo.CLO3
+
+                                End Select
+
+                                LogosLoaded(iLogoInstance).Load(sLogoFilename)
+
+                            End If
+
+                            CurrentLogo = LogosLoaded(iLogoInstance)
 
                         End If
 

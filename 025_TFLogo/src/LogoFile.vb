@@ -619,8 +619,6 @@ Public Class CLO3
             End If
             oResult = New System.Drawing.Bitmap(PreviewSize + 1, PreviewSize + 1)
             Dim gr As System.Drawing.Graphics = Graphics.FromImage(oResult)
-            Dim BlackPen As New Pen(System.Drawing.Color.Black, 1)
-            Dim RedBrush As New SolidBrush(System.Drawing.Color.Red)
             gr.Clear(System.Drawing.Color.WhiteSmoke)
             Dim LastPoint As Point
             Dim iSeg As Integer
@@ -628,16 +626,14 @@ Public Class CLO3
                 ' Item(1) needs a non-empty contour; Load and DotPerDot never store an empty one.
                 LastPoint = contour.Item(1)
                 For iSeg = 2 To contour.Count
-                    gr.DrawLine(BlackPen, CInt((LastPoint.x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((LastPoint.y * PreviewSize) / CInt(Me.YMax)), CInt((contour.Item(iSeg).x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((contour.Item(iSeg).y * PreviewSize) / CInt(Me.YMax)))
+                    gr.DrawLine(Pens.Black, CInt((LastPoint.x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((LastPoint.y * PreviewSize) / CInt(Me.YMax)), CInt((contour.Item(iSeg).x * PreviewSize) / CInt(Me.XMax)), PreviewSize - CInt((contour.Item(iSeg).y * PreviewSize) / CInt(Me.YMax)))
                     LastPoint = contour.Item(iSeg)
                     ' DoEvents after every segment keeps the window responsive on large logos.
                     System.Windows.Forms.Application.DoEvents()
                 Next
                 ' set Pen red
-                gr.FillEllipse(RedBrush, CInt(contour.Item(1).X * PreviewSize / CInt(Me.XMax)) - 1, PreviewSize - CInt(contour.Item(1).Y * PreviewSize / CInt(Me.YMax)) - 1, 2, 2)
+                gr.FillEllipse(Brushes.Red, CInt(contour.Item(1).X * PreviewSize / CInt(Me.XMax)) - 1, PreviewSize - CInt(contour.Item(1).Y * PreviewSize / CInt(Me.YMax)) - 1, 2, 2)
             Next contour
-            RedBrush.Dispose()
-            BlackPen.Dispose()
             gr.Dispose()
         End If
     End Sub
@@ -666,7 +662,6 @@ Public Class CLO3
                 sLogoname = sLogoname.Substring(0, index)
             End If
             InputBinaryReader.Close()
-            InputFileStream.Close()
             Return sLogoname
         Finally
             InputFileStream.Close()

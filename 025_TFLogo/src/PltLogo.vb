@@ -63,30 +63,19 @@ Public Class CPlt
                 ' point is stored with the pen state set before it, and the PD only affects points
                 ' on later lines.
                 If BufferHPGL.Length = 4 AndAlso BufferHPGL(0).ToUpper = "PU" AndAlso BufferHPGL(1).ToUpper.StartsWith("PA") AndAlso BufferHPGL(2).ToUpper = "PD" Then
-                    If BufferHPGL(0).ToUpper = "PU" Then
-                        bPenUp = True
+                    J = InStr(BufferHPGL(1), ",")
+                    If J Then
+                        ' For "PA120,45" the comma is at 6, so X is the 3 characters from
+                        ' position 3 ("120") and Y is everything after the comma ("45").
+                        sX = CSng(Mid(BufferHPGL(1), 3, J - 3))
+                        sY = CSng(Mid(BufferHPGL(1), J + 1, Len(BufferHPGL(1)) - J))
+                        If sX < MinX Then MinX = sX
+                        If sY < MinY Then MinY = sY
                     End If
-                    If BufferHPGL(1).ToUpper.StartsWith("PA") Then
-                        J = InStr(BufferHPGL(1), ",")
-                        If J Then
-                            ' For "PA120,45" the comma is at 6, so X is the 3 characters from
-                            ' position 3 ("120") and Y is everything after the comma ("45").
-                            sX = CSng(Mid(BufferHPGL(1), 3, J - 3))
-                            sY = CSng(Mid(BufferHPGL(1), J + 1, Len(BufferHPGL(1)) - J))
-                            If sX < MinX Then MinX = sX
-                            If sY < MinY Then MinY = sY
-                        End If
-                        If bPenUp Then
-                            ' Commands are stored as "PUx y;" with integer coordinates and a
-                            ' single blank, which is what the second pass searches for.
-                            HPGLCommands.Add("PU" & CLng(sX) & " " & CLng(sY) & ";")
-                        Else
-                            HPGLCommands.Add("PD" & CLng(sX) & " " & CLng(sY) & ";")
-                        End If
-                    End If
-                    If BufferHPGL(2).ToUpper = "PD" Then
-                        bPenUp = False
-                    End If
+                    ' Commands are stored as "PUx y;" with integer coordinates and a
+                    ' single blank, which is what the second pass searches for.
+                    HPGLCommands.Add("PU" & CLng(sX) & " " & CLng(sY) & ";")
+                    bPenUp = False
                 Else
                     Do
                         J = InStr(sLine, ";")
@@ -520,17 +509,15 @@ Public Class CPlt
                 g = Graphics.FromImage(oResult)
                 g.Clear(Color.WhiteSmoke)
 
-                Using oPen As New Pen(Color.Black, 1), oBrush As New SolidBrush(Color.Red)
-                    For Each Contour In Contours
-                        OldPoint = Contour(1)
-                        For I = 2 To Contour.Count
-                            g.DrawLine(oPen, CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
-                            OldPoint = Contour(I)
-                        Next
-                        ' Red dot marks where each contour starts.
-                        g.FillEllipse(oBrush, (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
+                For Each Contour In Contours
+                    OldPoint = Contour(1)
+                    For I = 2 To Contour.Count
+                        g.DrawLine(Pens.Black, CInt(OldPoint.X * PreviewWidth / XMax), HPreview - CInt(OldPoint.Y * HPreview / YMax), CInt(Contour(I).x * PreviewWidth / XMax), HPreview - CInt(Contour(I).y * HPreview / YMax))
+                        OldPoint = Contour(I)
                     Next
-                End Using
+                    ' Red dot marks where each contour starts.
+                    g.FillEllipse(Brushes.Red, (CInt(Contour(1).X * PreviewWidth / XMax) - 1), HPreview - CInt(Contour(1).Y * HPreview / YMax) - 1, 2, 2)
+                Next
                 g.Dispose()
             End If
         End If

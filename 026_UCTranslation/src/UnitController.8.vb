@@ -74,10 +74,10 @@ Partial Public MustInherit Class UnitController
             While m_CUStatus.strCodeMessage = "ReadyToMark" Or m_CUStatus.strCodeMessage = "StatusReadyToMark"
                 ' Pumps UI messages for about 100 ms so the handlers that set bPCMarkOrder or
                 ' bPCCancelOrder can run before the flags are checked.
-                Dim startTime As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+                Dim startTime As Double = Microsoft.VisualBasic.Timer
                 Do
                     Application.DoEvents()
-                Loop Until startTime.ElapsedMilliseconds > 100
+                Loop Until (((Microsoft.VisualBasic.Timer - startTime + 86400) Mod 86400) * 1000) > 100
 
                 If bPCMarkOrder Then
                     bPCMarkOrder = False
@@ -196,10 +196,10 @@ Partial Public MustInherit Class UnitController
                     'first step is to read the cumarkingfeedback (ready to mark) and to mark on CU, second to catch answer
                     SetCUReadyToMark(999)
                     While m_CUStatus.strCodeMessage = "ReadyToMark" Or m_CUStatus.strCodeMessage = "StatusReadyToMark"
-                        Dim startTime As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+                        Dim startTime As Double = Microsoft.VisualBasic.Timer
                         Do
                             Application.DoEvents()
-                        Loop Until startTime.ElapsedMilliseconds > 100
+                        Loop Until (((Microsoft.VisualBasic.Timer - startTime + 86400) Mod 86400) * 1000) > 100
 
                         If bPCMarkOrder Then
                             bPCMarkOrder = False
