@@ -6,7 +6,7 @@ Public Class frmMain
     Dim MemEditIndex As Integer
     Dim bCancel As Boolean
     Dim bLoading As Boolean
-    Dim bPreviewSize As Short = 150
+    Dim PreviewSize As Short = 150
     Dim bLO3 As Boolean = True
     Public sFilename As String = ""
     ''' <summary>
@@ -16,7 +16,7 @@ Public Class frmMain
         MyBase.New()
         InitializeComponent()
         Dim sGroups() As String = {"lo3", "plt"}
-        ImageList2.ImageSize = New System.Drawing.Size(bPreviewSize + 1, bPreviewSize + 1)
+        ImageList2.ImageSize = New System.Drawing.Size(PreviewSize + 1, PreviewSize + 1)
         Select Case strFormat
             Case "lo3"
                 rdbPlt.Visible = False
@@ -45,7 +45,7 @@ Public Class frmMain
         bLoading = False
     End Sub
 
-    Private Sub ThreadRefreshListBox()
+    Private Sub FillListBox()
         ' Virtual shell folders and paths that no longer exist only empty the list. They are never
         ' scanned.
         If Not (ShellTreeView1.SelectedFolder.IsFileSystem AndAlso Directory.Exists(ShellTreeView1.SelectedFolder.FileSystemPath)) Then
@@ -60,9 +60,9 @@ Public Class frmMain
         ImageList2.Images.Clear()
         ListView1.Items.Clear()
         ListView1.Refresh()
-        Dim pct As Integer
+        Dim iFile As Integer
         ListView1.LargeImageList = ImageList2
-        ListView1.LargeImageList.ImageSize = New System.Drawing.Size(bPreviewSize, bPreviewSize)
+        ListView1.LargeImageList.ImageSize = New System.Drawing.Size(PreviewSize, PreviewSize)
         If bLO3 Then
             Dim sList() As String
             Try
@@ -80,20 +80,20 @@ Public Class frmMain
                 ListView1.LargeImageList = Nothing
             End If
             ' If GetFiles finds nothing, UBound returns -1 and the loop body never runs.
-            For pct = 0 To UBound(sList)
+            For iFile = 0 To UBound(sList)
                 If chkPreview.Checked Then
-                    If LogoLO3.Load(sList(pct)) Then
+                    If LogoLO3.Load(sList(iFile)) Then
                         Dim bmp As New Bitmap(1, 1)
-                        LogoLO3.GetPreview(bmp, bPreviewSize)
+                        LogoLO3.GetPreview(bmp, PreviewSize)
                         ImageList2.Images.Add(bmp)
                         ' Once its handle exists the list keeps a copy; before that it keeps bmp.
                         If ImageList2.HandleCreated Then bmp.Dispose()
                         ' Count - 1 is the bitmap just added, which keeps each item paired with
                         ' its preview. A file that fails Load gets no item in preview mode.
-                        ListView1.Items.Add(Path.GetFileName(sList(pct)), ImageList2.Images.Count - 1)
+                        ListView1.Items.Add(Path.GetFileName(sList(iFile)), ImageList2.Images.Count - 1)
                     End If
                 Else
-                    ListView1.Items.Add(Path.GetFileName(sList(pct)))
+                    ListView1.Items.Add(Path.GetFileName(sList(iFile)))
                 End If
                 ' DoEvents lets the UI handle input between files, and bCancel is checked once per
                 ' file.
@@ -116,17 +116,17 @@ Public Class frmMain
             Else
                 ListView1.LargeImageList = Nothing
             End If
-            For pct = 0 To UBound(sList)
+            For iFile = 0 To UBound(sList)
                 If chkPreview.Checked Then
-                    If Logo.Load(sList(pct)) Then
+                    If Logo.Load(sList(iFile)) Then
                         Dim bmp As New Bitmap(1, 1)
-                        Logo.GetPreview(bmp, bPreviewSize)
+                        Logo.GetPreview(bmp, PreviewSize)
                         ImageList2.Images.Add(bmp)
                         If ImageList2.HandleCreated Then bmp.Dispose()
-                        ListView1.Items.Add(Path.GetFileName(sList(pct)), ImageList2.Images.Count - 1)
+                        ListView1.Items.Add(Path.GetFileName(sList(iFile)), ImageList2.Images.Count - 1)
                     End If
                 Else
-                    ListView1.Items.Add(Path.GetFileName(sList(pct)))
+                    ListView1.Items.Add(Path.GetFileName(sList(iFile)))
                 End If
                 Application.DoEvents()
                 If bCancel Then Exit For
@@ -145,7 +145,7 @@ Public Class frmMain
         ' Reset before every load so a cancel from an earlier load cannot stop this one.
         Do
             bCancel = False
-            ThreadRefreshListBox()
+            FillListBox()
         Loop While bCancel
     End Sub
 
