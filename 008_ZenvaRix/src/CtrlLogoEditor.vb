@@ -9,7 +9,7 @@ Public Class CtrlLogoEditor
     Inherits TFDrawingEditor.CtrlDrawingEditor
 
     Public Sub ImportLogoLO3(ByVal Logo As CLO3)
-        ImportContours(Logo.Contours, CInt(Logo.YMax))
+        ImportContours(Logo.Contours, Logo.YMax)
     End Sub
 
     Public Sub ImportLogo(ByVal Logo As CPlt)
