@@ -287,7 +287,7 @@ Partial Public Class frmCycleZodiac
     Public Sub PrintLabels(ByVal NumberOfLabels As Integer, ByVal LogoName As String, ByVal NomBateau As String, ByVal CodeArticle As String, ByVal Pays As String, ByVal NomAdresse As String)
 
         Dim strPrintableContent As String = ""
-        Dim iCAR As Integer
+        Dim iLabel As Integer
 
         ' The port may have been closed by a previous print or by btnFermer.
         If Not Me.m_PrinterCommunication.IsOpen Then
@@ -301,7 +301,7 @@ Partial Public Class frmCycleZodiac
 
         ' All copies are concatenated and sent in a single Write. With zero labels the loop is
         ' skipped and an empty string is still written.
-        For iCAR = 1 To NumberOfLabels
+        For iLabel = 1 To NumberOfLabels
             strPrintableContent &= "^LH0,0"
             strPrintableContent &= "^XA"
 
@@ -361,7 +361,7 @@ Partial Public Class frmCycleZodiac
     Public Sub PrintLabelsZodiacEspagne(ByVal NumberOfLabels As Integer, ByVal LogoName As String, ByVal NomBateau As String, ByVal CodeArticle As String, ByVal Pays As String, ByVal NomAdresse As String)
 
         Dim strPrintableContent As String = ""
-        Dim iCAR As Integer
+        Dim iLabel As Integer
         Dim sNomBateauSize As Single
 
         If Not Me.m_PrinterCommunication.IsOpen Then
@@ -373,7 +373,7 @@ Partial Public Class frmCycleZodiac
             Exit Sub
         End If
 
-        For iCAR = 1 To NumberOfLabels
+        For iLabel = 1 To NumberOfLabels
             strPrintableContent &= "^LH0,0"
             strPrintableContent &= "^XA"
 
@@ -422,7 +422,7 @@ Partial Public Class frmCycleZodiac
     Public Sub PrintWMLabels(ByVal NumberOfLabels As Integer, ByVal Part As String, ByVal SKU As String, ByVal UPC As String)
 
         Dim strPrintableContent As String = ""
-        Dim iCAR As Integer
+        Dim iLabel As Integer
 
         If Not Me.m_SecondPrinterCommunication.IsOpen Then
             InitializeSecondPrinterCommunication()
@@ -433,7 +433,7 @@ Partial Public Class frmCycleZodiac
             Exit Sub
         End If
 
-        For iCAR = 1 To NumberOfLabels
+        For iLabel = 1 To NumberOfLabels
 
             strPrintableContent &= "^LH0,0"
             strPrintableContent &= "^XA"
@@ -474,7 +474,7 @@ Partial Public Class frmCycleZodiac
     Public Sub PrintAccessoireLabels(ByVal NumberOfLabels As Integer, ByVal Modele As String, ByVal Part As String)
 
         Dim strPrintableContent As String = ""
-        Dim iCAR As Integer
+        Dim iLabel As Integer
 
         If Not Me.m_SecondPrinterCommunication.IsOpen Then
             InitializeSecondPrinterCommunication()
@@ -485,7 +485,7 @@ Partial Public Class frmCycleZodiac
             Exit Sub
         End If
 
-        For iCAR = 1 To NumberOfLabels
+        For iLabel = 1 To NumberOfLabels
 
             strPrintableContent &= "^LH0,0"
             strPrintableContent &= "^XA"
@@ -518,7 +518,7 @@ Partial Public Class frmCycleZodiac
         Dim objWBs As Microsoft.Office.Interop.Excel.Workbooks
         Dim objWS As Microsoft.Office.Interop.Excel._Worksheet
         Dim objWB As Microsoft.Office.Interop.Excel._Workbook
-        Dim iEtiquette As Integer
+        Dim iDeclaration As Integer
         ' Both templates are opened on a sheet named "DEC_ZBA", so DEC_MILPRO.xls must contain a
         ' sheet with that name.
         Dim strFilename As String = CStr(IIf(bMILPRO, Application.StartupPath & "\DEC_MILPRO.xls", Application.StartupPath & "\DEC_ZBA.xls"))
@@ -530,7 +530,7 @@ Partial Public Class frmCycleZodiac
 
         ' Each copy opens its own Excel instance and workbook and prints one copy. An
         ' iNbDeclarations of 0 prints nothing.
-        For iEtiquette = 1 To m_ZalvivoConf.iNbDeclarations
+        For iDeclaration = 1 To m_ZalvivoConf.iNbDeclarations
             Try
 
                 ' Step 1 : Create an instance of Excel
@@ -633,7 +633,7 @@ Partial Public Class frmCycleZodiac
         Dim objWBs As Microsoft.Office.Interop.Excel.Workbooks
         Dim objWS As Microsoft.Office.Interop.Excel._Worksheet
         Dim objWB As Microsoft.Office.Interop.Excel._Workbook
-        Dim iEtiquette As Integer
+        Dim iDeclaration As Integer
         Dim strFilename As String = Application.StartupPath & "\DEC_WM.xls"
 
         ' btnDEC_Click calls this only under the ZODIAC spec, so the messages here are French
@@ -643,7 +643,7 @@ Partial Public Class frmCycleZodiac
             Exit Sub
         End If
 
-        For iEtiquette = 1 To m_ZalvivoConf.iNbDeclarations
+        For iDeclaration = 1 To m_ZalvivoConf.iNbDeclarations
             Try
                 ' Step 1 : Create an instance of Excel
                 objXL = New Microsoft.Office.Interop.Excel.Application
