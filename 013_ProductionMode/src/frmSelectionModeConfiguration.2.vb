@@ -1,4 +1,0 @@
-Partial Public Class frmSelectionModeConfiguration
-    Inherits System.Windows.Forms.Form
-
-End Class
