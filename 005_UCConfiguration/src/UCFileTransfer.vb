@@ -507,23 +507,23 @@ Suivant:
                     sLogoNumber2 = InputBox(sLogoNumber, Globalizer.GetString("EnterLogoFilenamePC"), IO.Path.GetFileNameWithoutExtension(sLogoNumber))
                     If sLogoNumber2.Trim = String.Empty Then Continue For
                 Loop Until Not IO.File.Exists(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3")
-                Dim iLogoSize99 As Integer = sLogo.Length
-                Dim fsLogo99 As New IO.FileStream(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3", IO.FileMode.Create)
-                Dim bwLogo99 As New IO.BinaryWriter(fsLogo99)
+                Dim iLogoHexLength As Integer = sLogo.Length
+                Dim fsLogoFile As New IO.FileStream(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3", IO.FileMode.Create)
+                Dim bwLogoFile As New IO.BinaryWriter(fsLogoFile)
                 ' Each pair of hex characters becomes one byte, so "0A1F" writes 0x0A then 0x1F. A
                 ' trailing odd character is ignored, and a non-hex pair drops the partial file.
                 Try
-                    For j As Integer = 0 To iLogoSize99 - 2 Step 2
-                        bwLogo99.Write(System.Convert.ToByte(sLogo.Substring(j, 2), 16))
+                    For j As Integer = 0 To iLogoHexLength - 2 Step 2
+                        bwLogoFile.Write(System.Convert.ToByte(sLogo.Substring(j, 2), 16))
                     Next
                 Catch ex As Exception
-                    bwLogo99.Close()
-                    fsLogo99.Close()
+                    bwLogoFile.Close()
+                    fsLogoFile.Close()
                     IO.File.Delete(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3")
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation, sLogoNumber)
                 Finally
-                    bwLogo99.Close()
-                    fsLogo99.Close()
+                    bwLogoFile.Close()
+                    fsLogoFile.Close()
                 End Try
                 pbLogo.Increment(1)
                 pbLogo.Refresh()
@@ -722,23 +722,23 @@ Suivant:
                     sFontNumber2 = InputBox(sFontNumber, Globalizer.GetString("EnterFontFilenamePC"), IO.Path.GetFileNameWithoutExtension(sFontNumber))
                     If sFontNumber2.Trim = String.Empty Then Continue For
                 Loop Until Not IO.File.Exists(txtFontFolder.Text & "\" & sFontNumber2 & ".po3")
-                Dim iFontSize99 As Integer = sFont.Length
-                Dim fsFont99 As New IO.FileStream(txtFontFolder.Text & "\" & sFontNumber2 & ".po3", IO.FileMode.Create)
-                Dim bwFont99 As New IO.BinaryWriter(fsFont99)
+                Dim iFontHexLength As Integer = sFont.Length
+                Dim fsFontFile As New IO.FileStream(txtFontFolder.Text & "\" & sFontNumber2 & ".po3", IO.FileMode.Create)
+                Dim bwFontFile As New IO.BinaryWriter(fsFontFile)
                 ' Same decoding as for logos: two hex characters per byte, trailing odd character
                 ' ignored.
                 Try
-                    For j As Integer = 0 To iFontSize99 - 2 Step 2
-                        bwFont99.Write(System.Convert.ToByte(sFont.Substring(j, 2), 16))
+                    For j As Integer = 0 To iFontHexLength - 2 Step 2
+                        bwFontFile.Write(System.Convert.ToByte(sFont.Substring(j, 2), 16))
                     Next
                 Catch ex As Exception
-                    bwFont99.Close()
-                    fsFont99.Close()
+                    bwFontFile.Close()
+                    fsFontFile.Close()
                     IO.File.Delete(txtFontFolder.Text & "\" & sFontNumber2 & ".po3")
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation, sFontNumber)
                 Finally
-                    bwFont99.Close()
-                    fsFont99.Close()
+                    bwFontFile.Close()
+                    fsFontFile.Close()
                 End Try
                 pbFont.Increment(1)
                 pbFont.Refresh()
