@@ -494,9 +494,9 @@ Public Class UCShiftsCodesConfiguration
 
         If index >= 0 Then
             index = Encoding.UTF8.GetByteCount(newstring.Substring(0, index))
-            For Zx As Integer = index To arr.Length - 1
+            For iByte As Integer = index To arr.Length - 1
                 ' Each byte becomes two uppercase hex digits. Example: "T" becomes "54".
-                asciistring.AppendFormat("{0:X2}", arr(Zx))
+                asciistring.AppendFormat("{0:X2}", arr(iByte))
             Next
 
             ' Update file
