@@ -4,7 +4,6 @@ Imports ClearCore.Implementation
 Partial Public Class frmUIDWizard
     Inherits System.Windows.Forms.Form
 
-    'RQM 806
 #Region "Identifier And Data Element Section Events"
 
     ''' <summary>
@@ -16,11 +15,8 @@ Partial Public Class frmUIDWizard
     ''' Labels, lengths and visibility then stay as the previous identifier left them.
     ''' </summary>
     Private Sub cmbDataIdentifier_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDataIdentifier.SelectedIndexChanged
-        'RQM 841
-        'RQM 842
 
-        'Rqm 845
-        'SCR 676 OP#1 only clear data element values for key strokes... data type combo clears map of cmbDataElement
+        'only clear data element values for key strokes... data type combo clears map of cmbDataElement
         '--------------------------------------------------------------
         RemoveHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
         ' Together with the removal just above, these calls take both key filters off all three
@@ -558,8 +554,7 @@ Partial Public Class frmUIDWizard
                         txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
-                        'Rqm 845
-                        'SCR #676 OP#1 add missing handlers for custom identifiers
+                        'add missing handlers for custom identifiers
                     Case CUSTOM1
                         ' These custom cases mirror the HRI ones line for line, except that the
                         ' captions read UID06Custom. An edit to one group has to be repeated in

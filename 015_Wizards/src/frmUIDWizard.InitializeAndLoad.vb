@@ -341,7 +341,6 @@ Partial Public Class frmUIDWizard
     Private Sub frmUIDWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Populate data element (data type) combo boxes
-        '*** PROG_D853 ***
         strDataTypes = New String() {Globalizer.GetString("btnKeyboardData"), _
                                      Globalizer.GetString("btnCCUVariable"), _
                                      Globalizer.GetString("btnCCUCounter"), _
