@@ -150,50 +150,50 @@ Partial Public Class frmUIDWizard
         ' cmbDataElement1, refilled with the codes of that type. An index outside 0 to 11,
         ' including -1 when the selection is cleared, leaves both controls as they are.
         Select Case cmbDataType1.SelectedIndex
-            Case 0 ' None
+            Case DataTypes.KeyboardData
                 txtDataElement1.Visible = True
                 cmbDataElement1.Visible = False
-            Case 1 ' UC Variable
+            Case DataTypes.CCUVariable
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillCCUVariables(cmbDataElement1)
-            Case 2 ' Counter
+            Case DataTypes.CCUCounter
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillCCUCounters(cmbDataElement1)
-            Case 3 ' File Variable
+            Case DataTypes.FileVariable
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillFileVariables(cmbDataElement1)
-            Case 4 ' File Counter
+            Case DataTypes.FileCounter
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillFileCounters(cmbDataElement1)
-            Case 5 ' Shift 
+            Case DataTypes.Shift
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillShift(cmbDataElement1)
-            Case 6 ' DateTime Codes
+            Case DataTypes.DateTimeCode
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillDateTimeCodes(cmbDataElement1)
-            Case 7 ' DateTime
+            Case DataTypes.DateTime
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillDateTime(cmbDataElement1)
-            Case 8 ' Database
+            Case DataTypes.Database
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillDatabase(cmbDataElement1)
-            Case 9 ' Production
+            Case DataTypes.Production
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillProduction(cmbDataElement1)
-            Case 10 'Marking Data
+            Case DataTypes.MarkingData
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillMarkingData(cmbDataElement1)
-            Case 11 'Machine
+            Case DataTypes.Machine
                 txtDataElement1.Visible = False
                 cmbDataElement1.Visible = True
                 FillMachine(cmbDataElement1)
@@ -215,50 +215,50 @@ Partial Public Class frmUIDWizard
         ' Same layout rules as cmbDataType1_SelectedIndexChanged, for element 2. The index order
         ' must match EvaluateDataElement2.
         Select Case cmbDataType2.SelectedIndex
-            Case 0 ' None
+            Case DataTypes.KeyboardData
                 txtDataElement2.Visible = True
                 cmbDataElement2.Visible = False
-            Case 1 ' UC Variable
+            Case DataTypes.CCUVariable
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillCCUVariables(cmbDataElement2)
-            Case 2 ' Counter
+            Case DataTypes.CCUCounter
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillCCUCounters(cmbDataElement2)
-            Case 3 ' File Variable
+            Case DataTypes.FileVariable
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillFileVariables(cmbDataElement2)
-            Case 4 ' File Counter
+            Case DataTypes.FileCounter
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillFileCounters(cmbDataElement2)
-            Case 5 ' Shift 
+            Case DataTypes.Shift
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillShift(cmbDataElement2)
-            Case 6 ' DateTime Codes
+            Case DataTypes.DateTimeCode
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillDateTimeCodes(cmbDataElement2)
-            Case 7 ' DateTime
+            Case DataTypes.DateTime
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillDateTime(cmbDataElement2)
-            Case 8 ' Database
+            Case DataTypes.Database
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillDatabase(cmbDataElement2)
-            Case 9 ' Production
+            Case DataTypes.Production
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillProduction(cmbDataElement2)
-            Case 10 'Marking Data
+            Case DataTypes.MarkingData
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillMarkingData(cmbDataElement2)
-            Case 11 'Machine
+            Case DataTypes.Machine
                 txtDataElement2.Visible = False
                 cmbDataElement2.Visible = True
                 FillMachine(cmbDataElement2)
@@ -279,50 +279,50 @@ Partial Public Class frmUIDWizard
 
         ' Same layout rules as cmbDataType1_SelectedIndexChanged, for element 3.
         Select Case cmbDataType3.SelectedIndex
-            Case 0 ' None
+            Case DataTypes.KeyboardData
                 txtDataElement3.Visible = True
                 cmbDataElement3.Visible = False
-            Case 1 ' UC Variable
+            Case DataTypes.CCUVariable
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillCCUVariables(cmbDataElement3)
-            Case 2 ' Counter
+            Case DataTypes.CCUCounter
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillCCUCounters(cmbDataElement3)
-            Case 3 ' File Variable
+            Case DataTypes.FileVariable
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillFileVariables(cmbDataElement3)
-            Case 4 ' File Counter
+            Case DataTypes.FileCounter
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillFileCounters(cmbDataElement3)
-            Case 5 ' Shift 
+            Case DataTypes.Shift
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillShift(cmbDataElement3)
-            Case 6 ' DateTime Codes
+            Case DataTypes.DateTimeCode
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillDateTimeCodes(cmbDataElement3)
-            Case 7 ' DateTime
+            Case DataTypes.DateTime
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillDateTime(cmbDataElement3)
-            Case 8 ' Database
+            Case DataTypes.Database
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillDatabase(cmbDataElement3)
-            Case 9 ' Production
+            Case DataTypes.Production
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillProduction(cmbDataElement3)
-            Case 10 'Marking Data
+            Case DataTypes.MarkingData
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillMarkingData(cmbDataElement3)
-            Case 11 'Machine
+            Case DataTypes.Machine
                 txtDataElement3.Visible = False
                 cmbDataElement3.Visible = True
                 FillMachine(cmbDataElement3)
@@ -687,27 +687,27 @@ Partial Public Class frmUIDWizard
         ' item order of cmbDataType1 and the cases in cmbDataType1_SelectedIndexChanged. The combo
         ' filled for one type is read here by the index of the type list.
         Select Case cmbDataType1.SelectedIndex
-            Case 0 ' String
+            Case DataTypes.KeyboardData
                 Return txtDataElement1.Text
-            Case 1 ' CCU Variable 
+            Case DataTypes.CCUVariable
                 ' Each non-text element is encoded as Chr(12), a keyword, Chr(10), then an
                 ' argument. Substring(1, 1) keeps exactly one character after the prefix, which
                 ' holds the whole index only because FillCCUVariables lists single digits: "V3"
                 ' gives Chr(12) & "UCVariable" & Chr(10) & "3".
                 Return (Chr(12) & "UCVariable" & Chr(10) & cmbDataElement1.Text.Substring(1, 1))
-            Case 2 ' Counter
+            Case DataTypes.CCUCounter
                 Return (Chr(12) & "Counter" & Chr(10) & cmbDataElement1.Text.Substring(1, 1))
-            Case 3 ' File Variable
+            Case DataTypes.FileVariable
                 Return (Chr(12) & "FileVariable" & Chr(10) & cmbDataElement1.Text.Substring(1, 1))
-            Case 4 ' File Counter
+            Case DataTypes.FileCounter
                 ' File counters use Substring(1) rather than Substring(1, 1), so every character
                 ' after the "k" is kept: "k4" gives Chr(12) & "FileCounter" & Chr(10) & "4".
                 Return (Chr(12) & "FileCounter" & Chr(10) & cmbDataElement1.Text.Substring(1))
-            Case 5 ' Shift
+            Case DataTypes.Shift
                 ' The combo only ever holds "Q", so this always yields Chr(12) & "Q" & Chr(10) &
                 ' "Q".
                 Return (Chr(12) & "Q" & Chr(10) & cmbDataElement1.Text)
-            Case 6 ' Datetime code
+            Case DataTypes.DateTimeCode
                 ' If the combo text matches none of these codes, no Return runs and the function
                 ' ends returning Nothing. The same holds for the datetime and machine lists below,
                 ' and for a SelectedIndex outside 0 to 11.
@@ -723,7 +723,7 @@ Partial Public Class frmUIDWizard
                     Case "HS"
                         Return (Chr(12) & "HS" & Chr(10) & cmbDataElement1.Text)
                 End Select
-            Case 7 ' Datetime
+            Case DataTypes.DateTime
                 Select Case cmbDataElement1.Text
                     Case "DD"
                         Return (Chr(12) & "DD" & Chr(10) & cmbDataElement1.Text)
@@ -753,19 +753,19 @@ Partial Public Class frmUIDWizard
                     Case "CCC"
                         Return (Chr(12) & "CCC" & Chr(10) & cmbDataElement1.Text)
                 End Select
-            Case 8 ' Database
+            Case DataTypes.Database
                 ' Substring(1) keeps all digits after the "F", which matters because database
                 ' entries run up to three digits: "F57" gives "57" and "F100" gives "100".
                 Return (Chr(12) & "Database" & Chr(10) & cmbDataElement1.Text.Substring(1))
-            Case 9 ' Production
+            Case DataTypes.Production
                 ' Same rule as the database case for "P1" to "P100": "P100" gives Chr(12) &
                 ' "Production" & Chr(10) & "100".
                 Return (Chr(12) & "Production" & Chr(10) & cmbDataElement1.Text.Substring(1))
-            Case 10 ' Marking Data
+            Case DataTypes.MarkingData
                 ' Marking data carries no argument. The string ends at Chr(10) and the combo text
                 ' is not appended.
                 Return (Chr(12) & "MD" & Chr(10))
-            Case 11 ' Machine
+            Case DataTypes.Machine
                 Select Case cmbDataElement1.Text
                     Case "MAC"
                         Return (Chr(12) & "MAC" & Chr(10) & cmbDataElement1.Text)
@@ -797,19 +797,19 @@ Partial Public Class frmUIDWizard
         ' Mirrors EvaluateDataElement1 for element 2. Any change to the encoding there has to be
         ' repeated here.
         Select Case cmbDataType2.SelectedIndex
-            Case 0 ' String
+            Case DataTypes.KeyboardData
                 Return txtDataElement2.Text
-            Case 1 ' CCU Variable 
+            Case DataTypes.CCUVariable
                 Return (Chr(12) & "UCVariable" & Chr(10) & cmbDataElement2.Text.Substring(1, 1))
-            Case 2 ' Counter
+            Case DataTypes.CCUCounter
                 Return (Chr(12) & "Counter" & Chr(10) & cmbDataElement2.Text.Substring(1, 1))
-            Case 3 ' File Variable
+            Case DataTypes.FileVariable
                 Return (Chr(12) & "FileVariable" & Chr(10) & cmbDataElement2.Text.Substring(1, 1))
-            Case 4 ' File Counter
+            Case DataTypes.FileCounter
                 Return (Chr(12) & "FileCounter" & Chr(10) & cmbDataElement2.Text.Substring(1))
-            Case 5 ' Shift 
+            Case DataTypes.Shift
                 Return (Chr(12) & "Q" & Chr(10) & cmbDataElement2.Text)
-            Case 6 ' Datetime code
+            Case DataTypes.DateTimeCode
                 Select Case cmbDataElement2.Text
                     Case "YS"
                         Return (Chr(12) & "YS" & Chr(10) & cmbDataElement2.Text)
@@ -822,7 +822,7 @@ Partial Public Class frmUIDWizard
                     Case "HS"
                         Return (Chr(12) & "HS" & Chr(10) & cmbDataElement2.Text)
                 End Select
-            Case 7 ' Datetime
+            Case DataTypes.DateTime
                 Select Case cmbDataElement2.Text
                     Case "DD"
                         Return (Chr(12) & "DD" & Chr(10) & cmbDataElement2.Text)
@@ -847,13 +847,13 @@ Partial Public Class frmUIDWizard
                     Case "CCC"
                         Return (Chr(12) & "CCC" & Chr(10) & cmbDataElement2.Text)
                 End Select
-            Case 8 ' Database
+            Case DataTypes.Database
                 Return (Chr(12) & "Database" & Chr(10) & cmbDataElement2.Text.Substring(1))
-            Case 9 ' Production
+            Case DataTypes.Production
                 Return (Chr(12) & "Production" & Chr(10) & cmbDataElement2.Text.Substring(1))
-            Case 10 ' Marking Data
+            Case DataTypes.MarkingData
                 Return (Chr(12) & "MD" & Chr(10))
-            Case 11 ' Machine
+            Case DataTypes.Machine
                 Select Case cmbDataElement2.Text
                     Case "MAC"
                         Return (Chr(12) & "MAC" & Chr(10) & cmbDataElement2.Text)
