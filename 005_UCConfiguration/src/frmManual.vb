@@ -21,7 +21,7 @@ Partial Public Class frmManual
 
     Public Sub SetInterfaceLanguage()
         Dim oTFLang As New NorteDor.CGlobalize
-        oTFLang.Globalize(CType(Me, Control))
+        oTFLang.Globalize(Me)
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click

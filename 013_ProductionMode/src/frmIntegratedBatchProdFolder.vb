@@ -48,7 +48,7 @@ Public Class frmIntegratedBatchProdFolder
     End Sub
 
     Private Sub SetInterfaceLanguage()
-        Globalizer.Globalize(CType(Me, Control))
+        Globalizer.Globalize(Me)
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOk.Click

@@ -73,7 +73,7 @@ Public Class frmManualAutomatedProduction
     Private Sub SetInterfaceLanguage()
 
         'Multilanguage Form
-        Globalizer.Globalize(CType(Me, Control))
+        Globalizer.Globalize(Me)
 
     End Sub
 
