@@ -141,7 +141,7 @@ Public Class frmNoConnections
             ' empty entry.
             ReDim .Fonts.Name(.Fonts.Number.GetUpperBound(0))
             ReDim .Fonts.Dpd(.Fonts.Number.GetUpperBound(0))
-            For Idx As Integer = 0 To CInt(.Fonts.Name.GetUpperBound(0))
+            For Idx As Integer = 0 To .Fonts.Name.GetUpperBound(0)
                 .Fonts.Name(Idx) = ValsaRia.CFontPO3.GetFontName(m_ApplicationParameters.DataPath & "Fonts\PO3\" & .Fonts.Number(Idx) & ".PO3").Trim
                 Dim newFont As New ValsaRia.CFontPO3
                 If Machine.Fonts.Number(Idx) <> "0" Then
@@ -154,7 +154,7 @@ Public Class frmNoConnections
             ' gestion des logos
             .Logos.Number = MachineKey.GetValue("Logos", "").Split(",")
             ReDim .Logos.Name(.Logos.Number.GetUpperBound(0))
-            For Idx As Integer = 0 To CInt(.Logos.Name.GetUpperBound(0))
+            For Idx As Integer = 0 To .Logos.Name.GetUpperBound(0)
                 .Logos.Name(Idx) = TFLogo.CLO3.GetLogoName(m_ApplicationParameters.DataPath & "Logos\LO3\" & .Logos.Number(Idx) & ".lo3").Trim
             Next
 
