@@ -49,7 +49,7 @@ Public Class frmVirtualMachine
         Dim strXPath As String
         Dim strYPath As String
         Dim strStylus As String
-        Dim GroupNotFound As Boolean = False
+        Dim GroupFound As Boolean = False
 
         For Each SousCle As String In SousCles
             Using rSubKey As RegistryKey = RegEdit.keyMachines.OpenSubKey(SousCle)
@@ -57,20 +57,20 @@ Public Class frmVirtualMachine
                 strYPath = CType(rSubKey.GetValue("YPath"), String)
                 strStylus = CType(rSubKey.GetValue("Stylus"), String)
             End Using
-            GroupNotFound = False
+            GroupFound = False
 
             For i As Integer = 0 To Me.lvVirtualMachines.Groups.Count - 1 Step 1
                 ' The Stylus value must equal a group Tag ("Pn", "Em" or "Sr"). An entry with
                 ' another or missing value is added below without a group.
                 If strStylus = Me.lvVirtualMachines.Groups.Item(i).Tag Then
                     lvVirtualMachines.Items.Add(New ListViewItem(New String() {SousCle, strXPath, strYPath}, -1, lvVirtualMachines.Groups(i)))
-                    GroupNotFound = True
+                    GroupFound = True
                     Exit For
                 End If
             Next
 
 
-            If Not GroupNotFound Then
+            If Not GroupFound Then
                 lvVirtualMachines.Items.Add(New ListViewItem(New String() {SousCle, strXPath, strYPath}, -1))
             End If
         Next
