@@ -218,15 +218,15 @@ Public Class frmMarkingFilesSelection
 
             If sfdMarkingFilesLibrary.ShowDialog() = DialogResult.OK Then
 
-                Dim srLibraryFile As New StreamWriter(sfdMarkingFilesLibrary.FileName)
+                Dim swLibraryFile As New StreamWriter(sfdMarkingFilesLibrary.FileName)
 
                 For i As Integer = 0 To GridMarkingFiles.RowsCount - 1
                     ' Only paths are written, without the "|" flag, so a library reloaded later
                     ' always starts as not processed.
-                    srLibraryFile.WriteLine(GridMarkingFiles.Cell(i, 1).Text)
+                    swLibraryFile.WriteLine(GridMarkingFiles.Cell(i, 1).Text)
                 Next
 
-                srLibraryFile.Close()
+                swLibraryFile.Close()
 
             End If
 
