@@ -292,7 +292,6 @@ Public Class frmWaitingData
         Dim MyStreamReader As StreamReader
         Dim strData As String
         Dim iNbData As Integer
-        Dim strLine As String
         Dim strFiles As String()
 
         While (bExit = False)
@@ -342,9 +341,8 @@ Public Class frmWaitingData
 
                     MyStreamReader.Close()
 
-                    strLine = strData
                     ' The line is split on one character. "A;B;C" with ';' gives three fields.
-                    m_ProductionModeConfig.strASCIIData = strLine.Split(m_ProductionModeConfig.cASCIISeparator)
+                    m_ProductionModeConfig.strASCIIData = strData.Split(m_ProductionModeConfig.cASCIISeparator)
 
                     CloseWindow()
 
