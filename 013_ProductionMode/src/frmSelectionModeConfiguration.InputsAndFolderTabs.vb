@@ -139,10 +139,10 @@ Partial Public Class frmSelectionModeConfiguration
     Private Sub LoadTabFolderScanning()
         txtFolderPath.Text = m_ProductionModeConfig.strFolderPath
         ' A value outside 0 to 3 leaves all four buttons unchecked.
-        rdbAZ.Checked = m_ProductionModeConfig.iFolderSelectionOrder = 0 'From A to Z
-        rdbZA.Checked = m_ProductionModeConfig.iFolderSelectionOrder = 1 'From Z to A
-        rdbNewerToOlder.Checked = m_ProductionModeConfig.iFolderSelectionOrder = 2 'From newer to older
-        rdbOlderToNewer.Checked = m_ProductionModeConfig.iFolderSelectionOrder = 3 'From older to newer
+        rdbAZ.Checked = m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.ProductionByFolderSelectionOrderEnum.AZ 'From A to Z
+        rdbZA.Checked = m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.ProductionByFolderSelectionOrderEnum.ZA 'From Z to A
+        rdbNewerToOlder.Checked = m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.ProductionByFolderSelectionOrderEnum.NewerToOlder 'From newer to older
+        rdbOlderToNewer.Checked = m_ProductionModeConfig.iFolderSelectionOrder = CommonStructure.ProductionByFolderSelectionOrderEnum.OlderToNewer 'From older to newer
 
         'Recover values
         'ComboBox "Separator of ASCII .ID File"
