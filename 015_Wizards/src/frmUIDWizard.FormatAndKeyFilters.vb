@@ -17,19 +17,19 @@ Partial Public Class frmUIDWizard
         ' Cleared first so identifiers from the previously chosen format never remain in the list.
         cmbDataIdentifier.Items.Clear()
         Select Case cmbFormat.SelectedIndex  'Unique Identification Framework Format
-            Case 0  'Format05 - ISO 7064
+            Case iFormat05  'Format05 - ISO 7064
                 If Format05DI IsNot Nothing Then
                     cmbDataIdentifier.Items.AddRange(Format05DI)
                 End If
-            Case 1  'Format06 - Two Numeric Characters
+            Case iFormat06  'Format06 - Two Numeric Characters
                 If Format06DI IsNot Nothing Then
                     cmbDataIdentifier.Items.AddRange(Format06DI)
                 End If
-            Case 2  'FormatDDD - DDDDDDMMMMMMYY2
+            Case iFormatDD  'FormatDDD - DDDDDDMMMMMMYY2
                 If FormatDDDI IsNot Nothing Then
                     cmbDataIdentifier.Items.AddRange(FormatDDDI)
                 End If
-            Case 3  'Format12 - UID for Marked Items
+            Case iFormat12  'Format12 - UID for Marked Items
                 If Format12DI IsNot Nothing Then
                     cmbDataIdentifier.Items.AddRange(Format12DI)
                 End If

@@ -35,7 +35,7 @@ Partial Public Class frmUIDWizard
         ' previous run, the tail below is appended to it, and the display shows only [RS][EOT].
         Select Case m_UIDFormat
 
-            Case 0
+            Case FormatEnum.HRI
 
                 ' Format 0 starts directly with the RS item and has no [)> free text item in
                 ' front, unlike formats 1 to 3. For DI_8002 with a first element shown as A, the
@@ -83,7 +83,7 @@ Partial Public Class frmUIDWizard
 
             ' Format 1 uses 06 as its header item. Its identifiers carry no trailing space, so the
             ' element value follows the identifier directly, as in 1B then element 1.
-            Case 1
+            Case FormatEnum.UID
 
                 Select Case cmbDataIdentifier.Text
 
@@ -142,7 +142,7 @@ Partial Public Class frmUIDWizard
 
             ' Format 2 uses DD as its header item and, like format 3, writes each fixed identifier
             ' with a trailing space.
-            Case 2
+            Case FormatEnum.CAGEDIDUN
 
                 Select Case cmbDataIdentifier.Text
 
@@ -215,7 +215,7 @@ Partial Public Class frmUIDWizard
 
             ' Format 3 lists the same identifiers as format 2 plus PNR alone and USN with PNR. Its
             ' custom entries read UID12Custom, and its header item is 12.
-            Case 3
+            Case FormatEnum.CAGEDIUID
 
                 Select Case cmbDataIdentifier.Text
 
