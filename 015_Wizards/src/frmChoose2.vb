@@ -81,7 +81,7 @@ Public Class frmChoose2
     Public Sub SetInterfaceLanguage()
         Dim ML As New NorteDor.CGlobalize
 
-        ML.Globalize(CType(Me, Control))
+        ML.Globalize(Me)
     End Sub
 #End Region
 
