@@ -63,7 +63,7 @@ Partial Public Class frmUIDWizard
                         ' one of the text box and the element combo is shown. The text box shows
                         ' only when the row's data type combo is at index 0. Any other index shows
                         ' the element combo, including -1 when no data type is selected.
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         ' Unused rows are blanked by emptying the label text, not by hiding the
                         ' label. The label keeps whatever Visible state an earlier multi-row
@@ -90,7 +90,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatened UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -114,7 +114,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatened UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -137,7 +137,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "01"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -148,7 +148,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "21"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -171,7 +171,7 @@ Partial Public Class frmUIDWizard
                         ' captions come from UID05Custom.
                         lblDataElement1.Text = m_ApplicationsParameters.UID05Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -194,7 +194,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = m_ApplicationsParameters.UID05Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -202,7 +202,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = m_ApplicationsParameters.UID05Custom.Custom2.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom2.Title
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -221,7 +221,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = m_ApplicationsParameters.UID05Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -229,7 +229,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = m_ApplicationsParameters.UID05Custom.Custom2.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom2.Title
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 256
@@ -237,7 +237,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = m_ApplicationsParameters.UID05Custom.Custom3.Content & " - " & m_ApplicationsParameters.UID05Custom.Custom3.Title
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                 End Select
@@ -258,7 +258,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Data String"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -281,7 +281,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Data String"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -307,7 +307,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatenated UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -328,7 +328,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "UII not including IAC"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -349,7 +349,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatenated UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -370,7 +370,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatenated UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -394,7 +394,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "3V - Entreprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -402,7 +402,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "1P - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 20
@@ -410,7 +410,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "S - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_12V1PS
@@ -423,7 +423,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "12V - Entreprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -431,7 +431,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "1P - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 20
@@ -439,7 +439,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "S - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_12VS
@@ -452,7 +452,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "12V - Entreprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -460,7 +460,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "S - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -479,7 +479,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "17V - Entreprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -487,7 +487,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "1P - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 20
@@ -495,7 +495,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "S - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_17VS
@@ -508,7 +508,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "17V - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -516,7 +516,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "S - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -535,7 +535,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "18V - Entreprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 20
@@ -543,7 +543,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "1P - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 20
@@ -551,7 +551,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "S - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                         'add missing handlers for custom identifiers
@@ -567,7 +567,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = m_ApplicationsParameters.UID06Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -587,7 +587,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = m_ApplicationsParameters.UID06Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -595,7 +595,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = m_ApplicationsParameters.UID06Custom.Custom2.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom2.Title
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -611,7 +611,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = m_ApplicationsParameters.UID06Custom.Custom1.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom1.Title
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -619,7 +619,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = m_ApplicationsParameters.UID06Custom.Custom2.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom2.Title
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 256
@@ -627,7 +627,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = m_ApplicationsParameters.UID06Custom.Custom3.Content & " - " & m_ApplicationsParameters.UID06Custom.Custom3.Title
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                 End Select
@@ -651,7 +651,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "CAG - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -659,7 +659,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNO - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -667,7 +667,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SEQ - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_CAGSER
@@ -680,7 +680,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "CAG - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Visible = True
                         txtDataElement2.Tag = 1
@@ -689,7 +689,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "SER - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -706,7 +706,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "CAG - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -714,7 +714,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "UCN - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -734,7 +734,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "DUN - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -742,7 +742,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNO - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -750,7 +750,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SEQ - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_DUNSER
@@ -763,7 +763,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "DUN - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -771,7 +771,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "SER - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -788,7 +788,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "DUN - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -796,7 +796,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "UCN - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -813,7 +813,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "MFR - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -821,7 +821,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNO - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -829,7 +829,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SEQ - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_MFRPNRSER
@@ -842,7 +842,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "MFR - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -850,7 +850,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNR - Current Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -858,7 +858,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SER - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_MFRSER
@@ -871,7 +871,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "MFR - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -879,7 +879,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "SER - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -896,7 +896,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "SPL - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -904,7 +904,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNO - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -912,7 +912,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SEQ - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_SPLUCN
@@ -925,7 +925,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "SPL - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -933,7 +933,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "UCN - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -952,7 +952,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "EUC - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -960,7 +960,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "PNO - Original Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 15
@@ -968,7 +968,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement3.Visible = True
                         lblDataElement3.Text = "SEQ - Serial Number"
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                     Case DI_EUCSER
@@ -981,7 +981,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "EUC - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -989,7 +989,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "SER - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -1006,7 +1006,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf NumericKeyPressOnly
                         lblDataElement1.Text = "EUC - Enterprise Identifier"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 15
@@ -1014,7 +1014,7 @@ Partial Public Class frmUIDWizard
                         lblDataElement2.Visible = True
                         lblDataElement2.Text = "UCN - Serial Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -1031,7 +1031,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "Concatened UIIs"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -1054,7 +1054,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "UII not including IAC"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -1074,7 +1074,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "UII not including IAC"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -1095,7 +1095,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "PNR - Part Number"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -1115,7 +1115,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement1.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement1.Text = "UII not including IAC"
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         ' The second row repeats the first row's 6/20 sizing and filter.
                         txtDataElement2.Tag = 6
@@ -1123,7 +1123,7 @@ Partial Public Class frmUIDWizard
                         AddHandler txtDataElement2.KeyPress, AddressOf AlphaNumericKeyPressOnly
                         lblDataElement2.Text = "PNR - Part Number"
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -1156,7 +1156,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         lblDataElement2.Text = ""
                         cmbDataType2.Visible = False
@@ -1185,7 +1185,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -1199,7 +1199,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         lblDataElement3.Text = ""
                         cmbDataType3.Visible = False
@@ -1222,7 +1222,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType1.Visible = True
-                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = 0
+                        txtDataElement1.Visible = cmbDataType1.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement1.Visible = Not txtDataElement1.Visible
                         txtDataElement2.Tag = 1
                         txtDataElement2.MaxLength = 256
@@ -1236,7 +1236,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType2.Visible = True
-                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = 0
+                        txtDataElement2.Visible = cmbDataType2.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement2.Visible = Not txtDataElement2.Visible
                         txtDataElement3.Tag = 1
                         txtDataElement3.MaxLength = 256
@@ -1250,7 +1250,7 @@ Partial Public Class frmUIDWizard
                         End If
 
                         cmbDataType3.Visible = True
-                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = 0
+                        txtDataElement3.Visible = cmbDataType3.SelectedIndex = DataTypes.KeyboardData
                         cmbDataElement3.Visible = Not txtDataElement3.Visible
 
                 End Select
