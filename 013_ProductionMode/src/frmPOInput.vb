@@ -65,9 +65,9 @@ Public Class frmPOInput
         ' 0 means Access and 1 means Excel. Any other value leaves the label empty, and OK does
         ' nothing.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case 0
+            Case CommonStructure.SelectionModeEnum.Access
                 Me.lblPOFieldName.Text = m_ProductionModeConfig.strAccessFields(m_ProductionModeConfig.iAccessPOFieldIndex)
-            Case 1
+            Case CommonStructure.SelectionModeEnum.Excel
                 Me.lblPOFieldName.Text = m_ProductionModeConfig.strExcelFields(m_ProductionModeConfig.iExcelPOFieldIndex)
         End Select
 
@@ -84,9 +84,9 @@ Public Class frmPOInput
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case 0
+            Case CommonStructure.SelectionModeEnum.Access
                 SearchAccessPO()
-            Case 1
+            Case CommonStructure.SelectionModeEnum.Excel
                 SearchExcelPO()
         End Select
     End Sub

@@ -40,7 +40,7 @@ Public Class frmSemiAutomatedTableSelection
         ' Mode 0 reads the Access fields and mode 1 the Excel fields. Any other value leaves the
         ' placeholder labels and an empty list.
         Select Case m_ProductionModeConfig.iSelectionMode
-            Case 0
+            Case CommonStructure.SelectionModeEnum.Access
                 ' display selection mode
                 lblDatabasePath.Text = m_ProductionModeConfig.strAccessDatabasePath
                 lblSelectedTableName.Text = m_ProductionModeConfig.strAccessTableName
@@ -63,7 +63,7 @@ Public Class frmSemiAutomatedTableSelection
                     cmbTables.SelectedIndex = 0
                 End If
 
-            Case 1
+            Case CommonStructure.SelectionModeEnum.Excel
                 ' display selection mode
                 lblDatabasePath.Text = m_ProductionModeConfig.strExcelFilePath
                 lblSelectedTableName.Text = m_ProductionModeConfig.strExcelTableName
