@@ -490,7 +490,7 @@ Suivant:
         pbLogo.Value = 0
         pbLogo.Refresh()
 
-        Dim sLogo As String = "", sLogoNumber As String = "", sLogoNumber2 As String = ""
+        Dim sLogo As String = "", sLogoNumber As String = "", sPCLogoName As String = ""
         If chklbCCULogo.CheckedItems.Count > 0 Then
             Me.Cursor = Cursors.WaitCursor
 
@@ -504,11 +504,11 @@ Suivant:
                 Do
                     ' Repeats until the name is free in the PC folder. The default offered is the
                     ' number without its extension, and a blank answer or Cancel skips this logo.
-                    sLogoNumber2 = InputBox(sLogoNumber, Globalizer.GetString("EnterLogoFilenamePC"), IO.Path.GetFileNameWithoutExtension(sLogoNumber))
-                    If sLogoNumber2.Trim = String.Empty Then Continue For
-                Loop Until Not IO.File.Exists(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3")
+                    sPCLogoName = InputBox(sLogoNumber, Globalizer.GetString("EnterLogoFilenamePC"), IO.Path.GetFileNameWithoutExtension(sLogoNumber))
+                    If sPCLogoName.Trim = String.Empty Then Continue For
+                Loop Until Not IO.File.Exists(txtLogoFolder.Text & "\" & sPCLogoName & ".lo3")
                 Dim iLogoHexLength As Integer = sLogo.Length
-                Dim fsLogoFile As New IO.FileStream(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3", IO.FileMode.Create)
+                Dim fsLogoFile As New IO.FileStream(txtLogoFolder.Text & "\" & sPCLogoName & ".lo3", IO.FileMode.Create)
                 Dim bwLogoFile As New IO.BinaryWriter(fsLogoFile)
                 ' Each pair of hex characters becomes one byte, so "0A1F" writes 0x0A then 0x1F. A
                 ' trailing odd character is ignored, and a non-hex pair drops the partial file.
@@ -519,7 +519,7 @@ Suivant:
                 Catch ex As Exception
                     bwLogoFile.Close()
                     fsLogoFile.Close()
-                    IO.File.Delete(txtLogoFolder.Text & "\" & sLogoNumber2 & ".lo3")
+                    IO.File.Delete(txtLogoFolder.Text & "\" & sPCLogoName & ".lo3")
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation, sLogoNumber)
                 Finally
                     bwLogoFile.Close()
@@ -708,7 +708,7 @@ Suivant:
         pbFont.Value = 0
         pbFont.Refresh()
 
-        Dim sFont As String = "", sFontNumber As String = "", sFontNumber2 As String = ""
+        Dim sFont As String = "", sFontNumber As String = "", sPCFontName As String = ""
         If chklbCCUFont.CheckedItems.Count > 0 Then
             pbFont.Maximum = chklbCCUFont.CheckedItems.Count
             Me.Cursor = Cursors.WaitCursor
@@ -719,11 +719,11 @@ Suivant:
                 Do
                     ' Repeats until the name is free in the PC folder. A blank answer or Cancel
                     ' skips this font.
-                    sFontNumber2 = InputBox(sFontNumber, Globalizer.GetString("EnterFontFilenamePC"), IO.Path.GetFileNameWithoutExtension(sFontNumber))
-                    If sFontNumber2.Trim = String.Empty Then Continue For
-                Loop Until Not IO.File.Exists(txtFontFolder.Text & "\" & sFontNumber2 & ".po3")
+                    sPCFontName = InputBox(sFontNumber, Globalizer.GetString("EnterFontFilenamePC"), IO.Path.GetFileNameWithoutExtension(sFontNumber))
+                    If sPCFontName.Trim = String.Empty Then Continue For
+                Loop Until Not IO.File.Exists(txtFontFolder.Text & "\" & sPCFontName & ".po3")
                 Dim iFontHexLength As Integer = sFont.Length
-                Dim fsFontFile As New IO.FileStream(txtFontFolder.Text & "\" & sFontNumber2 & ".po3", IO.FileMode.Create)
+                Dim fsFontFile As New IO.FileStream(txtFontFolder.Text & "\" & sPCFontName & ".po3", IO.FileMode.Create)
                 Dim bwFontFile As New IO.BinaryWriter(fsFontFile)
                 ' Same decoding as for logos: two hex characters per byte, trailing odd character
                 ' ignored.
@@ -734,7 +734,7 @@ Suivant:
                 Catch ex As Exception
                     bwFontFile.Close()
                     fsFontFile.Close()
-                    IO.File.Delete(txtFontFolder.Text & "\" & sFontNumber2 & ".po3")
+                    IO.File.Delete(txtFontFolder.Text & "\" & sPCFontName & ".po3")
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation, sFontNumber)
                 Finally
                     bwFontFile.Close()
