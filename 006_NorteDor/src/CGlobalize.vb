@@ -7,7 +7,7 @@ Public Class CGlobalize
     ''' The base name must match the string resources embedded in the assembly that holds this
     ''' class.
     ''' </summary>
-    Dim Strings As New ResourceManager("NorteDor.T500WStrings", System.Type.GetType(Me.GetType.ToString).Assembly)
+    Dim Strings As New ResourceManager("NorteDor.T500WStrings", Me.GetType.Assembly)
     Public Sub GlobalizeForm(ByRef MyResource As ResourceManager, ByRef myForm As Form)
         ' In VB a Nothing string compares equal to "", so a missing key and an empty value both
         ' leave the current text in place.
