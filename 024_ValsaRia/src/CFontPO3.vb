@@ -23,7 +23,7 @@ Public Class CFontPO3
 
     '** constants
     Public IDPO3 As Byte() = {186, 11, 171}
-    Public DEFAULT_FONT_HEADER_SIZE As UInt16 = Convert.ToUInt16(43)
+    Public DEFAULT_FONT_HEADER_SIZE As UInt16 = Convert.ToUInt16(DEFAULTHEADERSIZE)
     ''' <summary>
     ''' Six bytes: a UInt16 character code and a UInt32 offset to its data.
     ''' </summary>
@@ -570,8 +570,8 @@ Public Class CFontPO3
             '** write character at calculated offset
             oStream.Seek(Convert.ToInt64(uiOffset), IO.SeekOrigin.Begin)
             WriteBigEndian(c.HeaderSize, oWriter)
-            WriteBigEndian(Convert.ToInt16(c.XMax), oWriter)
-            WriteBigEndian(Convert.ToInt16(c.YMax), oWriter)
+            WriteBigEndian(c.XMax, oWriter)
+            WriteBigEndian(c.YMax, oWriter)
             WriteBigEndian(c.XRef, oWriter)
             WriteBigEndian(c.YRef, oWriter)
             ' Load reads exactly this many vectors for the character, so this count has to
