@@ -663,7 +663,7 @@ Public Class CFontPO2
         Dim FileType As String
         Dim Figure As Collection
 
-        Dim CollectionTMPPO2(31) As Byte
+        Dim CommentBytes(31) As Byte
 
         Dim ASCIIencoding As System.Text.Encoding = New System.Text.ASCIIEncoding()
 
@@ -672,7 +672,7 @@ Public Class CFontPO2
         Dim RetourNTailleASCII As Integer
 
         Dim j As Short ' ne sert à obtenir l'offset du premier caractere de la fonte...
-        Dim FileTailleFontAvantConversionOrApresZoom_SelonQZ As System.IO.FileInfo
+        Dim SavedFileInfo As System.IO.FileInfo
 
         FileType = UCase(Right(sFilename, 3))
         ' This check runs before any prompt or write. An unknown extension throws here, whereas
@@ -776,15 +776,15 @@ Public Class CFontPO2
 
         ' An empty comment gives an empty array (UBound -1), which the loop pads to 32 spaces.
         ' Only bytes 0-31 are written, so a longer comment is cut.
-        CollectionTMPPO2 = ASCIIencoding.GetBytes(Commentaire)
+        CommentBytes = ASCIIencoding.GetBytes(Commentaire)
 
-        While (UBound(CollectionTMPPO2) < 31)
-            ReDim Preserve CollectionTMPPO2(UBound(CollectionTMPPO2) + 1)
-            CollectionTMPPO2(UBound(CollectionTMPPO2)) = &H20
+        While (UBound(CommentBytes) < 31)
+            ReDim Preserve CommentBytes(UBound(CommentBytes) + 1)
+            CommentBytes(UBound(CommentBytes)) = &H20
         End While
 
         For i = 0 To 31
-            PutOctet(Position, 14 + i, FileType, CollectionTMPPO2(i))
+            PutOctet(Position, 14 + i, FileType, CommentBytes(i))
         Next
 
         Dim DebutOffset As Long
@@ -1132,16 +1132,16 @@ Public Class CFontPO2
         ' even when it is too large.
         FileClose(Position)
 
-        FileTailleFontAvantConversionOrApresZoom_SelonQZ = New System.IO.FileInfo(sFilename)
+        SavedFileInfo = New System.IO.FileInfo(sFilename)
         If FileType = "PO2" Then
             ' Table offsets are 16-bit, so the logical size must stay within 65535 bytes. A PO2
             ' file spends two characters per logical byte, hence the doubled limit.
-            If FileTailleFontAvantConversionOrApresZoom_SelonQZ.Length > 2 * (64 * 1024 - 1) Then
+            If SavedFileInfo.Length > 2 * (64 * 1024 - 1) Then
                 MsgBox("Attention ! Le fichier PO2 généré a une taille supérieure à 128 ko. Vous ne pourrez pas le télécharger dans l'UC", _
                             MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
             End If
         ElseIf FileType = "POL" Then
-            If FileTailleFontAvantConversionOrApresZoom_SelonQZ.Length > 64 * 1024 - 1 Then
+            If SavedFileInfo.Length > 64 * 1024 - 1 Then
                 MsgBox("Attention ! Le fichier POL généré a une taille supérieure à 64 ko. Vous ne pourrez pas le télécharger dans l'UC", _
                             MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
             End If
@@ -1161,9 +1161,9 @@ Public Class CFontPO2
         Dim i As Integer
         Dim iPlusPetit As Integer
         Dim iPointeurPlusPetitCar As Integer
-        Dim HorsForumLeCollection As Collection
+        Dim SortedCharacters As Collection
 
-        HorsForumLeCollection = New Collection()
+        SortedCharacters = New Collection()
         ' This is a selection sort by code, O(n²): it repeatedly moves the smallest remaining code
         ' into a new collection. On equal codes the earlier character goes first.
         While Characters.Count <> 0
@@ -1177,11 +1177,11 @@ Public Class CFontPO2
                 End If
             Next
             If iPointeurPlusPetitCar <> -1 Then
-                HorsForumLeCollection.Add(Characters(iPointeurPlusPetitCar))
+                SortedCharacters.Add(Characters(iPointeurPlusPetitCar))
                 Characters.Remove(iPointeurPlusPetitCar)
             End If
         End While
-        Characters = HorsForumLeCollection
+        Characters = SortedCharacters
     End Sub
 
     ''' <summary>Returns maximal number of characters in PO2 fonts</summary>
@@ -2187,7 +2187,7 @@ Public Class CFontPO2
         Dim i As Integer
         Dim j As Integer
         Dim iCharacterHeight As Integer
-        Dim Result2 As Collection
+        Dim Figure As Collection
         Dim Points As Short
         Dim BeginPoint As Point
         Dim EndPoint As Point
@@ -2203,7 +2203,7 @@ Public Class CFontPO2
         Dim PenStylusUp As System.Drawing.Pen
         PenStylusDown = New System.Drawing.Pen(System.Drawing.Color.Black)
         PenStylusUp = New System.Drawing.Pen(System.Drawing.Color.Red)
-        Dim ptListeDesPointDuCaractere As Integer = 0
+        Dim iPointNumber As Integer = 0
         PenStylusDown.Width = 1
         PenStylusUp.Width = 1
         PenStylusUp.DashStyle = Drawing2D.DashStyle.Dot
@@ -2224,18 +2224,18 @@ Public Class CFontPO2
 
             ' Ajout de toutes les figures que comprend le caractere
             For i = 1 To Characters(ASCIICode - CodeASCIIpremiercaractere + 1).Contours.Count
-                Result2 = Characters(ASCIICode - CodeASCIIpremiercaractere + 1).Contours(i)
+                Figure = Characters(ASCIICode - CodeASCIIpremiercaractere + 1).Contours(i)
                 ' Ajout de tous les points de la figure
                 If TypePolice = 0 Then
 
-                    BeginPoint.X = Region.X + CInt(Result2.Item(1).x * Region.Width / Characters(ASCIICode.ToString()).Largeur)
-                    BeginPoint.Y = Region.Y + CInt(Region.Height - (Result2.Item(1).y * Region.Height / iCharacterHeight))
+                    BeginPoint.X = Region.X + CInt(Figure.Item(1).x * Region.Width / Characters(ASCIICode.ToString()).Largeur)
+                    BeginPoint.Y = Region.Y + CInt(Region.Height - (Figure.Item(1).y * Region.Height / iCharacterHeight))
 
                     ' Si on veut obtenir l'ordre dans lequel sont place les points
                     If bDrawPointNumber Then
                         'On ajoute un element au nombre de points
-                        ptListeDesPointDuCaractere += 1
-                        Result.DrawString(CStr(ptListeDesPointDuCaractere), New System.Drawing.Font("Courier New", 6), New System.Drawing.SolidBrush(System.Drawing.Color.Blue), BeginPoint.X, BeginPoint.Y)
+                        iPointNumber += 1
+                        Result.DrawString(CStr(iPointNumber), New System.Drawing.Font("Courier New", 6), New System.Drawing.SolidBrush(System.Drawing.Color.Blue), BeginPoint.X, BeginPoint.Y)
                     End If
 
                     ' On dessine le déplacement stylo haut
@@ -2246,16 +2246,16 @@ Public Class CFontPO2
                         Result.DrawLine(PenStylusUp, EndPoint, BeginPoint)
                     End If
 
-                    For j = 2 To Result2.Count
+                    For j = 2 To Figure.Count
 
-                        EndPoint.X = Region.X + CInt(Result2.Item(j).x * Region.Width / Characters(ASCIICode.ToString()).Largeur)
-                        EndPoint.Y = Region.Y + CInt(Region.Height - (Result2.Item(j).y * Region.Height / iCharacterHeight))
+                        EndPoint.X = Region.X + CInt(Figure.Item(j).x * Region.Width / Characters(ASCIICode.ToString()).Largeur)
+                        EndPoint.Y = Region.Y + CInt(Region.Height - (Figure.Item(j).y * Region.Height / iCharacterHeight))
 
                         ' Si on veut obtenir l'ordre dans lequel sont place les points
                         If bDrawPointNumber Then
                             'On ajoute un element au nombre de points
-                            ptListeDesPointDuCaractere += 1
-                            Result.DrawString(CStr(ptListeDesPointDuCaractere), New System.Drawing.Font("Courier New", 6), New System.Drawing.SolidBrush(System.Drawing.Color.Blue), EndPoint.X, EndPoint.Y)
+                            iPointNumber += 1
+                            Result.DrawString(CStr(iPointNumber), New System.Drawing.Font("Courier New", 6), New System.Drawing.SolidBrush(System.Drawing.Color.Blue), EndPoint.X, EndPoint.Y)
                         End If
 
                         ' Tracé
@@ -2268,12 +2268,12 @@ Public Class CFontPO2
 
                 Else
                     ' Cas d'un vecteur stylo bas
-                    For j = 2 To Result2.Count
+                    For j = 2 To Figure.Count
                         ' Dot mode marks points from the second point of each contour on; the
                         ' first point is not drawn.
                         Result.FillEllipse(New SolidBrush(Color.Black), _
-                                Region.X + CInt(Result2.Item(j).X * Region.Width / Characters(ASCIICode.ToString()).Largeur - Points / 2), _
-                                Region.Y + CInt(Region.Height - (Result2.Item(j).Y * Region.Height / iCharacterHeight) - Points / 2), _
+                                Region.X + CInt(Figure.Item(j).X * Region.Width / Characters(ASCIICode.ToString()).Largeur - Points / 2), _
+                                Region.Y + CInt(Region.Height - (Figure.Item(j).Y * Region.Height / iCharacterHeight) - Points / 2), _
                                 Points, Points)
                     Next
                 End If
@@ -2301,7 +2301,7 @@ Public Class CFontPO2
         Dim iCharacterHeight As Integer = HauteurMajuscule + HauteurAccent + HauteurJambage ' Hauteur majuscule + Hauteur accent + Hauteur Jambage
         Dim g As System.Drawing.Graphics
 
-        Dim charaction As CCharacter
+        Dim Character As CCharacter
         Dim currentfigure As Integer
         Dim ptDrawingStartPoint As Point
         Dim ptDrawingEndPoint As Point
@@ -2330,18 +2330,18 @@ Public Class CFontPO2
             Gr = Graphics.FromImage(Bm)
 
             'Dessin des figures
-            charaction = CType(Characters(ASCIICode.ToString()), CCharacter)
+            Character = CType(Characters(ASCIICode.ToString()), CCharacter)
             'Dessin d'une lettre
-            For currentfigure = 1 To charaction.Contours.Count
+            For currentfigure = 1 To Character.Contours.Count
 
                 ' Ajout de tous les points de la figure
                 If TypePolice = 0 Then
 
                     ' Y is flipped against the total character height. The +1 matches the bitmap
                     ' margin.
-                    ptDrawingStartPoint = CType(charaction.Contours.Item(currentfigure).Item(1), Point)
-                    For i = 2 To charaction.Contours.Item(currentfigure).Count
-                        ptDrawingEndPoint = CType(charaction.Contours.Item(currentfigure).item(i), Point)
+                    ptDrawingStartPoint = CType(Character.Contours.Item(currentfigure).Item(1), Point)
+                    For i = 2 To Character.Contours.Item(currentfigure).Count
+                        ptDrawingEndPoint = CType(Character.Contours.Item(currentfigure).item(i), Point)
 
                         'trace densité points
                         Gr.DrawLine(New Pen(Color.Black, iThickness), _
@@ -2352,15 +2352,15 @@ Public Class CFontPO2
 
 
                         'On affecte le point d'arrivée au point aller
-                        ptDrawingStartPoint = CType(charaction.Contours.Item(currentfigure).Item(i), Point)
+                        ptDrawingStartPoint = CType(Character.Contours.Item(currentfigure).Item(i), Point)
                     Next
                 Else
                     ' Cas d'un vecteur stylo bas
-                    If charaction.PenDown(currentfigure) Then
+                    If Character.PenDown(currentfigure) Then
                         ' Dot mode draws only contours marked pen down. This needs PenDown to hold
                         ' one entry per contour, in the same order, as Load fills it.
-                        For i = 1 To charaction.Contours.Item(currentfigure).Count
-                            ptDrawingStartPoint = CType(charaction.Contours.Item(currentfigure).item(i), Point)
+                        For i = 1 To Character.Contours.Item(currentfigure).Count
+                            ptDrawingStartPoint = CType(Character.Contours.Item(currentfigure).item(i), Point)
                             Gr.FillEllipse(New SolidBrush(Color.Black), _
                                     (ptDrawingStartPoint.X * iScale) + 1 - iThickness, _
                                     ((iCharacterHeight - ptDrawingStartPoint.Y) * iScale) + 1 - iThickness, _
