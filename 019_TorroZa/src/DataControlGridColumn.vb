@@ -414,32 +414,32 @@ Public Class DataControlGridColumn
     ''' </summary>
     Private Sub UC4GBatchKeyPressOnly(ByVal sender As Object, _
                                     ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim UatGrid As TextBox = DirectCast(sender, TextBox)
-        Dim CaretPosition As Integer = UatGrid.SelectionStart
-        Dim iText As String = UatGrid.Text
+        Dim txtCell As TextBox = DirectCast(sender, TextBox)
+        Dim CaretPosition As Integer = txtCell.SelectionStart
+        Dim strText As String = txtCell.Text
         e.Handled = True
         If e.KeyChar = ChrW(Keys.Back) Then e.Handled = False
         ' "I" is accepted only at the first position, and only if the text does not already start
         ' with one.
         If e.KeyChar = "I" And CaretPosition = 0 Then
-            If Not iText.StartsWith("I") Then
+            If Not strText.StartsWith("I") Then
                 e.Handled = False
             End If
         End If
         ' A comma is accepted only at position 2, after "I" and one digit.
         If e.KeyChar = "," And CaretPosition = 2 Then
-            If iText.StartsWith("I") Then
-                If iText.Length > CaretPosition Then
+            If strText.StartsWith("I") Then
+                If strText.Length > CaretPosition Then
                     DirectCast(sender, TextBox).SelectionLength = 1
                 End If
                 e.Handled = False
             End If
         End If
         If Char.IsDigit(e.KeyChar) Then
-            If iText.StartsWith("I") Then
+            If strText.StartsWith("I") Then
                 ' After a leading "I", digits are accepted only at positions 1 and 3.
                 If CaretPosition = 1 Or CaretPosition = 3 Then
-                    If iText.Length > CaretPosition Then
+                    If strText.Length > CaretPosition Then
                         DirectCast(sender, TextBox).SelectionLength = 1
                     End If
                     e.Handled = False

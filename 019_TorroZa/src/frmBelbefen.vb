@@ -218,26 +218,26 @@ Public Class frmBelbefen
     End Sub
 
     Private Sub btnBrowseMarkingFilesFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseMarkingFilesFolder.Click
-        Dim resultSelectFolder As New FolderBrowserDialog
+        Dim fbdMarkingFilesFolder As New FolderBrowserDialog
 
-        resultSelectFolder.Description = "Select the marking files folder..."
-        If resultSelectFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Me.lblMarkingFilesFolder.Text = resultSelectFolder.SelectedPath
+        fbdMarkingFilesFolder.Description = "Select the marking files folder..."
+        If fbdMarkingFilesFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Me.lblMarkingFilesFolder.Text = fbdMarkingFilesFolder.SelectedPath
             Call LoadMarkingFiles()
         End If
-        resultSelectFolder.Dispose()
+        fbdMarkingFilesFolder.Dispose()
     End Sub
 
     Private Sub btnBrowseExcelFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseExcelFile.Click
-        Dim resultSelectFile As New OpenFileDialog
+        Dim ofdDatabaseFile As New OpenFileDialog
 
-        resultSelectFile.Title = "Select your database file (CSV or XLS)..."
+        ofdDatabaseFile.Title = "Select your database file (CSV or XLS)..."
         ' The dialog offers only *.csv and *.xls, although the loader also accepts a path ending
         ' in "xlsx".
-        resultSelectFile.Filter = "CSV file|*.csv|Excel file|*.xls"
-        resultSelectFile.Multiselect = False
-        If resultSelectFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Me.lblExcelFilePath.Text = resultSelectFile.FileName
+        ofdDatabaseFile.Filter = "CSV file|*.csv|Excel file|*.xls"
+        ofdDatabaseFile.Multiselect = False
+        If ofdDatabaseFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Me.lblExcelFilePath.Text = ofdDatabaseFile.FileName
             If Me.lblExcelFilePath.Text.EndsWith("xls") OrElse Me.lblExcelFilePath.Text.EndsWith("xlsx") Then
                 Call LoadExcelFile()
             ElseIf Me.lblExcelFilePath.Text.EndsWith("csv") Then

@@ -17,7 +17,7 @@ Public Class frmSN
 
     Private Sub frmBladesLength_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitGrid()
-        LoadBladesLength()
+        LoadSN()
     End Sub
 #Region " SN data "
     ''' <summary>
@@ -34,7 +34,7 @@ Public Class frmSN
             gdSN.Col(iCtr).Width = CInt(gdSN.Width / gdSN.ColsCount - 5)
         Next
     End Sub
-    Private Sub LoadBladesLength()
+    Private Sub LoadSN()
         Dim strBuffer As String = Nothing
         ' Data rows start at 1 because row 0 holds the headers.
         Dim iCtr As String = 1
@@ -74,7 +74,7 @@ Public Class frmSN
         Dim iCtr As Integer
         For iCtr = 1 To gdSN.RowsCount - 1
             If CheckValidLine(iCtr) Then
-                ' Order and comma separator must match the split in LoadBladesLength.
+                ' Order and comma separator must match the split in LoadSN.
                 writer.WriteLine(gdSN(iCtr, 0).Text & "," & gdSN(iCtr, 1).Text _
                     & "," & gdSN(iCtr, 2).Text & "," & gdSN(iCtr, 3).Text & "," _
                     & gdSN(iCtr, 4).Text)

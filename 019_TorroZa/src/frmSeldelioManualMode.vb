@@ -98,11 +98,11 @@ Public Class frmSeldelioManualMode
                 ' the placeholder is gone afterwards.
                 m_tbBlock.Rows(CType(txtField(i).Tag, Integer)).Item("TEXT") = "FreeText" & vbLf & txtField(i).Text & Chr(12)
             Else
-                Dim sPosOrLenght As String() = txtField(i).AccessibleName.Split(New Char() {";"c})
+                Dim sPosAndLength As String() = txtField(i).AccessibleName.Split(New Char() {";"c})
                 ' With "2;4" and text "AB123456" (length 8), 2+4=6 fits and "1234" is stored.
                 ' Shorter text is stored whole.
-                If CType(sPosOrLenght(0), Integer) + CType(sPosOrLenght(1), Integer) <= txtField(i).Text.Length Then
-                    m_tbBlock.Rows(CType(txtField(i).Tag, Integer)).Item("TEXT") = "FreeText" & vbLf & txtField(i).Text.Substring(CType(sPosOrLenght(0), Integer), CType(sPosOrLenght(1), Integer)) & Chr(12)
+                If CType(sPosAndLength(0), Integer) + CType(sPosAndLength(1), Integer) <= txtField(i).Text.Length Then
+                    m_tbBlock.Rows(CType(txtField(i).Tag, Integer)).Item("TEXT") = "FreeText" & vbLf & txtField(i).Text.Substring(CType(sPosAndLength(0), Integer), CType(sPosAndLength(1), Integer)) & Chr(12)
                 Else
                     m_tbBlock.Rows(CType(txtField(i).Tag, Integer)).Item("TEXT") = "FreeText" & vbLf & txtField(i).Text & Chr(12)
                 End If

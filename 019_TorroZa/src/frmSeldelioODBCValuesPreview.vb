@@ -29,9 +29,9 @@ Public Class frmSeldelioODBCValuesPreview
     Private Sub InitForm()
         Dim iCount As Integer = 0
         Dim strTmp As String = ""
-        Dim strTagForPrevRom As String = ""
+        Dim strStartAndLength As String = ""
         For i = 0 To m_tbBlock.Rows.Count - 1
-            strTagForPrevRom = ""
+            strStartAndLength = ""
             strTmp = m_tbBlock.Rows(i)("TEXT")
             ' For "x@@SERIAL{2;5}@@y" the field is "SERIAL" and the tag "2;5"; rows without both
             ' markers get no field.
@@ -40,7 +40,7 @@ Public Class frmSeldelioODBCValuesPreview
                 If Not strTmp.IndexOf("@@") = -1 Then
                     strTmp = strTmp.Substring(0, strTmp.IndexOf("@@"))
                     If strTmp.IndexOf("{") <> -1 Then
-                        strTagForPrevRom = strTmp.Substring(strTmp.IndexOf("{") + 1).Trim("}")
+                        strStartAndLength = strTmp.Substring(strTmp.IndexOf("{") + 1).Trim("}")
                         strTmp = strTmp.Substring(0, strTmp.IndexOf("{"))
                     End If
 
@@ -70,7 +70,7 @@ Public Class frmSeldelioODBCValuesPreview
                     txtField(iCount).Tag = i
                     txtField(iCount).Location = New Point(165, 10 + 26 * iCount)
 
-                    txtField(iCount).AccessibleName = strTagForPrevRom
+                    txtField(iCount).AccessibleName = strStartAndLength
                     AddHandler txtField(iCount).Enter, AddressOf SelectAllText
                     AddHandler txtField(iCount).KeyDown, AddressOf GoToNextValue
 
