@@ -76,7 +76,7 @@ Public Class CMidalinCombobox
 
     Private Sub CalculatePaths()
 
-        Dim m_ArrowPoints(3) As System.Drawing.Point
+        Dim ArrowPoints(3) As System.Drawing.Point
 
         ' This method is called to calculate the various regions for the control
         ' we call it whenever our size changed.
@@ -90,13 +90,13 @@ Public Class CMidalinCombobox
         m_ArrowRectangle = New Rectangle(XSep, 0, Me.Width - XSep - 1, Me.Height - 1)
         ' The fourth point repeats the first so the line path closes the triangle. At 52x32 the
         ' points are (38,8), (43,20) and (48,8).
-        m_ArrowPoints(0) = New System.Drawing.Point(XSep + 4, 8)
-        m_ArrowPoints(1) = New System.Drawing.Point(CInt((Me.Width - XSep - 4) / 2 + XSep + 2), Me.Height - 12)
-        m_ArrowPoints(2) = New System.Drawing.Point(Me.Width - 4, 8)
-        m_ArrowPoints(3) = New System.Drawing.Point(XSep + 4, 8)
+        ArrowPoints(0) = New System.Drawing.Point(XSep + 4, 8)
+        ArrowPoints(1) = New System.Drawing.Point(CInt((Me.Width - XSep - 4) / 2 + XSep + 2), Me.Height - 12)
+        ArrowPoints(2) = New System.Drawing.Point(Me.Width - 4, 8)
+        ArrowPoints(3) = New System.Drawing.Point(XSep + 4, 8)
         If m_TrianglePath IsNot Nothing Then m_TrianglePath.Dispose()
         m_TrianglePath = New Drawing2D.GraphicsPath
-        m_TrianglePath.AddLines(m_ArrowPoints)
+        m_TrianglePath.AddLines(ArrowPoints)
     End Sub
 
     ' *************** PROTECTED METHODS THAT WE OVERRIDE (TO HANDLE EVENTS) ***************************

@@ -383,22 +383,22 @@ Public Class DataControlGrid
 
     Public Sub AddColumn(ByVal Caption As String, ByVal Type As ColumnType, Optional ByVal ComboItemsList() As String = Nothing)
 
-        Dim RowSelectorWidth As Single = 0
+        Dim ColumnOffset As Single = 0
 
         ' ShowRowSelector must be set before columns are added, because the offset is computed
         ' here.
         If Me.m_RowSelector Then
-            RowSelectorWidth = m_RowSelectorWidth
+            ColumnOffset = m_RowSelectorWidth
         End If
 
         For Each Col As DataControlGridColumn In Me.Columns
-            RowSelectorWidth += Col.CellWidth
+            ColumnOffset += Col.CellWidth
         Next Col
 
 
         ' X is the selector width plus the widths of existing columns. For example, a selector of
         ' 20 and two columns of 100 place the new column at Panel.Left+220.
-        Dim c As DataControlGridColumn = New DataControlGridColumn(Panel.Left + RowSelectorWidth, Panel.Top, Caption, CType(Type, TorroZa.DataControlGridColumn.ColumnType), Panel, Columns.Count)
+        Dim c As DataControlGridColumn = New DataControlGridColumn(Panel.Left + ColumnOffset, Panel.Top, Caption, CType(Type, TorroZa.DataControlGridColumn.ColumnType), Panel, Columns.Count)
 
         If m_bAdjustWidth Then
             c.FixedSize = True

@@ -6,7 +6,7 @@ Public Class ImgComboBox
     Private m_imgList As ImageList
     Public Property ImageList() As ImageList
         Get
-            Return CType(m_imgList, ImageList)
+            Return m_imgList
         End Get
         Set(ByVal Value As ImageList)
             m_imgList = Value

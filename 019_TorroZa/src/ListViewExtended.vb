@@ -22,20 +22,20 @@ Partial Public Class ListViewExtended
     ''' MyBase is not called, so the picture drawn here is the whole background.
     ''' </summary>
     Protected Overrides Sub OnPaintBackground(ByVal pevent As System.Windows.Forms.PaintEventArgs)
-        Dim Matrix00 As ColorMatrix = New ColorMatrix()
+        Dim matrix As ColorMatrix = New ColorMatrix()
         Dim gr As Image
         Dim matraux As Bitmap
         Dim att As ImageAttributes = New ImageAttributes()
 
-        Matrix00.Matrix00 = 1 / 1
-        Matrix00.Matrix11 = 1 / 1
-        Matrix00.Matrix22 = 1 / 1
+        matrix.Matrix00 = 1 / 1
+        matrix.Matrix11 = 1 / 1
+        matrix.Matrix22 = 1 / 1
         ' Matrix33 scales alpha, so the picture is drawn at one fifth opacity. The other diagonal
         ' entries leave colour unchanged.
-        Matrix00.Matrix33 = 1 / 5
-        Matrix00.Matrix44 = 1 / 1
+        matrix.Matrix33 = 1 / 5
+        matrix.Matrix44 = 1 / 1
 
-        att.SetColorMatrix(Matrix00)
+        att.SetColorMatrix(matrix)
         gr = New Bitmap("C:\Computer2.bmp")
         ' The whole bitmap is stretched to the control's current size on each paint, without
         ' keeping its aspect ratio.
