@@ -141,14 +141,14 @@ Public Class CountersConvertFunctions
     ''' throws OverflowException. Empty input gives "0".
     ''' </summary>
     Public Shared Function FromAlphabeticToInt(ByVal strValue As String) As String
-        Dim iDivision As Integer
+        Dim iDigitsLeft As Integer
         Dim strChar As String
         Dim iResult As Integer
         Dim i As Integer
         Dim iIndexDigit As Integer
         Dim iLastDigitValue As Integer
 
-        iDivision = strValue.Length
+        iDigitsLeft = strValue.Length
         iResult = 0
         For i = 0 To strValue.Length - 1
             strChar = strValue.Substring(i, 1)
@@ -158,8 +158,8 @@ Public Class CountersConvertFunctions
                     Exit For
                 End If
             Next
-            iResult = iResult + iLastDigitValue * (strAlphabeticCharacters.Length ^ (iDivision - 1))
-            iDivision = iDivision - 1
+            iResult = iResult + iLastDigitValue * (strAlphabeticCharacters.Length ^ (iDigitsLeft - 1))
+            iDigitsLeft = iDigitsLeft - 1
         Next
 
         Return iResult
@@ -170,14 +170,14 @@ Public Class CountersConvertFunctions
     ''' "2S" gives 2 × 36 + 28 = 100. The result is computed as Integer but returned as a String.
     ''' </summary>
     Public Shared Function FromAlphanumericToInt(ByVal strValue As String) As String
-        Dim iDivision As Integer
+        Dim iDigitsLeft As Integer
         Dim strChar As String
         Dim iResult As Integer
         Dim i As Integer
         Dim iIndexDigit As Integer
         Dim iLastDigitValue As Integer
 
-        iDivision = strValue.Length
+        iDigitsLeft = strValue.Length
         iResult = 0
         For i = 0 To strValue.Length - 1
             strChar = strValue.Substring(i, 1)
@@ -187,8 +187,8 @@ Public Class CountersConvertFunctions
                     Exit For
                 End If
             Next
-            iResult = iResult + iLastDigitValue * (strAlphanumericCharacters.Length ^ (iDivision - 1))
-            iDivision = iDivision - 1
+            iResult = iResult + iLastDigitValue * (strAlphanumericCharacters.Length ^ (iDigitsLeft - 1))
+            iDigitsLeft = iDigitsLeft - 1
         Next
 
         Return iResult
@@ -200,14 +200,14 @@ Public Class CountersConvertFunctions
     ''' and any other character throws a FormatException.
     ''' </summary>
     Public Shared Function FromHexadecimalToInt(ByVal strValue As String) As String
-        Dim iDivision As Integer
+        Dim iDigitsLeft As Integer
         Dim strChar As String
         Dim iResult As Integer
         Dim i As Integer
         Dim iIndexDigit As Integer
         Dim iLastDigitValue As Integer
 
-        iDivision = strValue.Length
+        iDigitsLeft = strValue.Length
         iResult = 0
         For i = 0 To strValue.Length - 1
             strChar = strValue.Substring(i, 1).ToUpper
@@ -220,8 +220,8 @@ Public Class CountersConvertFunctions
             If iIndexDigit > strHexadecimalCharacters.GetUpperBound(0) Then
                 Throw New System.FormatException("Invalid hexadecimal character: " & strChar)
             End If
-            iResult = iResult + iLastDigitValue * (strHexadecimalCharacters.Length ^ (iDivision - 1))
-            iDivision = iDivision - 1
+            iResult = iResult + iLastDigitValue * (strHexadecimalCharacters.Length ^ (iDigitsLeft - 1))
+            iDigitsLeft = iDigitsLeft - 1
         Next
 
         Return iResult

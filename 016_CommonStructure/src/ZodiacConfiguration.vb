@@ -143,17 +143,17 @@ Public Class ZodiacConfiguration
             ' HDR=Yes takes column names from the first row, so CODLANC must be a header there.
             ' IMEX=1 makes Jet read mixed-type columns as text.
             Dim MyConnection As OleDb.OleDbConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\GRAVURE.xls;Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1""")
-            Dim MyCommand As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter()
+            Dim MyAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter()
 
             ' The worksheet must be named Data; "$" marks a sheet, and brackets quote the name.
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * FROM [Data$]", MyConnection)
             cmd.CommandTimeout = 30
-            MyCommand.SelectCommand = cmd
-            MyCommand.MissingSchemaAction = MissingSchemaAction.AddWithKey
-            MyCommand.MissingMappingAction = MissingMappingAction.Passthrough
+            MyAdapter.SelectCommand = cmd
+            MyAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            MyAdapter.MissingMappingAction = MissingMappingAction.Passthrough
             ' BeginLoadData suspends notifications, index upkeep and constraints while Fill runs.
             dtExcel.BeginLoadData()
-            MyCommand.Fill(dtExcel)
+            MyAdapter.Fill(dtExcel)
             dtExcel.EndLoadData()
 
             ' Sélection des enregistrements
@@ -211,15 +211,15 @@ Public Class ZodiacConfiguration
 
         Try
             Dim MyConnection As OleDb.OleDbConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\ACCESSOIRES.xls;Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1""")
-            Dim MyCommand As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter()
+            Dim MyAdapter As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter()
 
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * FROM [Data$]", MyConnection)
             cmd.CommandTimeout = 30
-            MyCommand.SelectCommand = cmd
-            MyCommand.MissingSchemaAction = MissingSchemaAction.AddWithKey
-            MyCommand.MissingMappingAction = MissingMappingAction.Passthrough
+            MyAdapter.SelectCommand = cmd
+            MyAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            MyAdapter.MissingMappingAction = MissingMappingAction.Passthrough
             dtExcel.BeginLoadData()
-            MyCommand.Fill(dtExcel)
+            MyAdapter.Fill(dtExcel)
             dtExcel.EndLoadData()
 
             ' Sélection des enregistrements
