@@ -116,10 +116,6 @@ Public Class frmLoginV2
 
   Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
-    Dim dtOperators As New DataTable
-    Dim dtProduct As New DataTable
-    Dim dtLot As New DataTable
-
     'We keep the last application access mode
     strUserName = cmbUsers.Text
 
