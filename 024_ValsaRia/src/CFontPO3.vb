@@ -222,7 +222,7 @@ Public Class CFontPO3
                         If x_size_bytes = 2 Then
                             Dim tByte As Byte
                             tByte = ReadBigEndian(GetType(Byte), oReader)
-                            mPoint.X = CInt(tByte)
+                            mPoint.X = tByte
                         ElseIf x_size_bytes = 3 Then
                             Dim tI As Integer
                             tI = Convert.ToInt32(ReadBigEndian(GetType(UInt16), oReader))
@@ -232,7 +232,7 @@ Public Class CFontPO3
                         If y_size_bytes = 2 Then
                             Dim tByte As Byte
                             tByte = ReadBigEndian(GetType(Byte), oReader)
-                            mPoint.Y = CInt(tByte)
+                            mPoint.Y = tByte
 
                         ElseIf y_size_bytes = 3 Then
 
@@ -1304,7 +1304,7 @@ Public Class CFontPO3
         If strText = "" Then
             strText = dtrBlock("TEXT")
         End If
-        Dim tt As Integer = strText.Length - 1
+        Dim iLastCharIndex As Integer = strText.Length - 1
 
         Dim Xmaxfid As Short
         Dim Ymaxfid As Short
@@ -1321,7 +1321,7 @@ Public Class CFontPO3
         ibasenbsegment = -1
         curcharnb = 0
 
-        For curcharnb = 0 To tt
+        For curcharnb = 0 To iLastCharIndex
             oCurrentSymbol = New CCharacterPO3
             charindex = AscW(strText.Substring(curcharnb, 1))
             Try
@@ -1343,15 +1343,15 @@ Public Class CFontPO3
                     Segmentreal(iSegment).type = oCurrentSymbol.Segments(iSegment).type
                 Next iSegment
 
-                Xmaxfid = CShort(oCurrentSymbol.XMax)
-                Ymaxfid = CShort(oCurrentSymbol.YMax)
+                Xmaxfid = oCurrentSymbol.XMax
+                Ymaxfid = oCurrentSymbol.YMax
                 XRefTmp = CShort(oCurrentSymbol.XRef * -1)
                 YRefTmp = CShort(oCurrentSymbol.YRef * -1)
 
                 sngAngle = CircularVector(Segmentreal, dtrBlock, Xmaxfid, Ymaxfid, sngAngle, XRefTmp, YRefTmp)
 
                 '* add offset
-                If curcharnb < tt Then
+                If curcharnb < iLastCharIndex Then
                     sngAngle = sngAngle - Yoffset
                 End If
 
@@ -1406,7 +1406,7 @@ Public Class CFontPO3
         If strText = "" Then
             strText = dtrBlock("TEXT")
         End If
-        Dim tt As Integer = strText.Length - 1
+        Dim iLastCharIndex As Integer = strText.Length - 1
 
         Dim Xmaxfid As Short
         Dim Ymaxfid As Short
@@ -1423,7 +1423,7 @@ Public Class CFontPO3
         ibasenbsegment = -1
         curcharnb = 0
 
-        For curcharnb = 0 To tt
+        For curcharnb = 0 To iLastCharIndex
             oCurrentSymbol = New CCharacterPO3
             charindex = AscW(strText.Substring(curcharnb, 1))
             Try
@@ -1442,15 +1442,15 @@ Public Class CFontPO3
                     Segmentreal(iSegment).type = oCurrentSymbol.Segments(iSegment).type
                 Next iSegment
 
-                Xmaxfid = CShort(oCurrentSymbol.XMax)
-                Ymaxfid = CShort(oCurrentSymbol.YMax)
+                Xmaxfid = oCurrentSymbol.XMax
+                Ymaxfid = oCurrentSymbol.YMax
                 XRefTmp = CShort(oCurrentSymbol.XRef * -1)
                 YRefTmp = CShort(oCurrentSymbol.YRef * -1)
 
                 sngAngle = CircularVector(Segmentreal, dtrBlock, Xmaxfid, Ymaxfid, sngAngle, XRefTmp, YRefTmp)
 
                 '* add offset
-                If curcharnb < tt Then
+                If curcharnb < iLastCharIndex Then
                     sngAngle = sngAngle - Yoffset
                 End If
 
@@ -1506,7 +1506,7 @@ Public Class CFontPO3
         indexDernierPointVectCourant = -1
         lgVect = Segments.GetUpperBound(0)
 
-        ratio = Math.Tan(((CSng(-sngAngle) * Math.PI) / 180))
+        ratio = Math.Tan(((-sngAngle * Math.PI) / 180))
 
         If sngAngle > 0 Or bRadialBlock Then
             indexDernierPointVectCourant = 0
