@@ -170,9 +170,7 @@ Public Class CGlobalize
         Next
     End Sub
     Public Sub GlobalizeMenuItem(ByRef MyResource As ResourceManager, ByRef MyMenuItem As MenuItem, ByVal MenuItemName As String)
-        Dim strTmp As String
-        strTmp = MenuItemName
-        If MyResource.GetString(strTmp) <> "" Then MyMenuItem.Text = MyResource.GetString(strTmp)
+        If MyResource.GetString(MenuItemName) <> "" Then MyMenuItem.Text = MyResource.GetString(MenuItemName)
     End Sub
     Public Sub GlobalizeToolBarButton(ByRef MyResource As ResourceManager, ByRef MyToolBarButton As ToolBarButton, ByVal ToolBarButtonName As String)
         Dim strTmp As String
@@ -250,9 +248,7 @@ Public Class CGlobalize
         Next
     End Sub
     Public Sub GlobalizeMenuItem(ByRef MyMenuItem As MenuItem, ByVal MenuItemName As String)
-        Dim strTmp As String
-        strTmp = MenuItemName
-        If Strings.GetString(strTmp) <> "" Then MyMenuItem.Text = Strings.GetString(strTmp)
+        If Strings.GetString(MenuItemName) <> "" Then MyMenuItem.Text = Strings.GetString(MenuItemName)
     End Sub
     Public Sub GlobalizeToolBarButton(ByRef MyToolBarButton As ToolBarButton, ByVal ToolBarButtonName As String)
         Dim strTmp As String
