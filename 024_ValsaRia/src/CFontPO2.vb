@@ -900,25 +900,25 @@ Public Class CFontPO2
                             If System.Math.Abs(dYAvant) > 127 Then
                                 'Max = (127*cos(angle),127*sin(angle)) angle=arctan(y/x)
                                 If System.Math.Abs(dXAvant) > System.Math.Abs(dYAvant) Then
-                                    dxReel = CInt(System.Math.Sign(dXAvant)) * 127
+                                    dxReel = System.Math.Sign(dXAvant) * 127
                                     dyReel = CSng(dxReel * System.Math.Tan(AngleRadian))
                                 Else
                                     If System.Math.Abs(dXAvant) < System.Math.Abs(dYAvant) Then
-                                        dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                        dyReel = System.Math.Sign(dYAvant) * 127
                                         dxReel = CSng(dyReel / System.Math.Tan(AngleRadian))
                                     Else
-                                        dxReel = CInt(System.Math.Sign(dXAvant)) * 127
-                                        dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                        dxReel = System.Math.Sign(dXAvant) * 127
+                                        dyReel = System.Math.Sign(dYAvant) * 127
                                     End If
                                 End If
                             Else
-                                dxReel = CInt(System.Math.Sign(dXAvant)) * 127
+                                dxReel = System.Math.Sign(dXAvant) * 127
                                 dyReel = CSng(dxReel * System.Math.Tan(AngleRadian))
                             End If
                         Else
                             If System.Math.Abs(dYAvant) > 127 Then
                                 decalh = 16
-                                dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                dyReel = System.Math.Sign(dYAvant) * 127
                                 dxReel = CSng(dyReel / System.Math.Tan(AngleRadian))
                             Else
                                 dxReel = dXAvant
@@ -1026,25 +1026,25 @@ Public Class CFontPO2
                                 If System.Math.Abs(dYAvant) > 127 Then
                                     'Max = (127*cos(angle),127*sin(angle)) angle=arctan(y/x)
                                     If System.Math.Abs(dXAvant) > System.Math.Abs(dYAvant) Then
-                                        dxReel = CInt(System.Math.Sign(dXAvant)) * 127
+                                        dxReel = System.Math.Sign(dXAvant) * 127
                                         dyReel = CSng(dxReel * System.Math.Tan(AngleRadian))
                                     Else
                                         If System.Math.Abs(dXAvant) < System.Math.Abs(dYAvant) Then
-                                            dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                            dyReel = System.Math.Sign(dYAvant) * 127
                                             dxReel = CSng(dyReel / System.Math.Tan(AngleRadian))
                                         Else
-                                            dxReel = CInt(System.Math.Sign(dXAvant)) * 127
-                                            dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                            dxReel = System.Math.Sign(dXAvant) * 127
+                                            dyReel = System.Math.Sign(dYAvant) * 127
                                         End If
                                     End If
                                 Else
-                                    dxReel = CInt(System.Math.Sign(dXAvant)) * 127
+                                    dxReel = System.Math.Sign(dXAvant) * 127
                                     dyReel = CSng(dxReel * System.Math.Tan(AngleRadian))
                                 End If
                             Else
                                 If System.Math.Abs(dYAvant) > 127 Then
                                     decalh = 16
-                                    dyReel = CInt(System.Math.Sign(dYAvant)) * 127
+                                    dyReel = System.Math.Sign(dYAvant) * 127
                                     dxReel = CSng(dyReel / System.Math.Tan(AngleRadian))
                                 Else
                                     dxReel = dXAvant
@@ -2734,19 +2734,18 @@ Public Class CFontPO2
     ''' <remarks>Gets a byte at <paramref name="Position"></paramref> in the font file <paramref name="FileNumber"></paramref></remarks>
     Private Function GetOctet(ByVal FileNumber As Integer, _
                               ByVal Position As Long, _
-                              ByVal TypePolice As String) As Integer
+                              ByVal FileType As String) As Integer
         ' POL reads the byte at the given 1-based position. PO2 stores each logical byte as two
         ' characters, so logical position P reads file bytes 2P - 1 and 2P (P = 4 reads 7 and 8),
         ' and the pair goes through Convertdecimal. Any read error returns -1 instead of throwing,
-        ' and any other type string returns 0. The TypePolice parameter is the file type string
-        ' and hides the field of the same name.
+        ' and any other type string returns 0.
         Dim octet1 As Byte
         Dim highoctet As Byte, LowOctet As Byte
 
         Try
-            If TypePolice = "POL" Then
+            If FileType = "POL" Then
                 FileGet(FileNumber, octet1, Position)
-            ElseIf TypePolice = "PO2" Then
+            ElseIf FileType = "PO2" Then
                 FileGet(FileNumber, highoctet, 2 * Position - 1)
                 FileGet(FileNumber, LowOctet, 2 * Position)
 
@@ -2763,12 +2762,12 @@ Public Class CFontPO2
     ''' <summary>Put a byte in the font file at position <paramref name="Position">Position</paramref></summary>
     ''' <param name="FileNumber">Font file in which we write the byte</param>
     ''' <param name="Position">Byte's writing position in font file</param>
-    ''' <param name="TypePolice">Defines if font is PO2 or POL</param>
+    ''' <param name="FileType">Defines if font is PO2 or POL</param>
     ''' <param name="value">Byte to write</param>
     ''' <remarks>Puts one char</remarks>
     Private Sub PutOctet(ByVal FileNumber As Integer, _
                          ByVal Position As Long, _
-                         ByVal TypePolice As String, _
+                         ByVal FileType As String, _
                          ByVal value As Byte)
         ' POL writes the byte itself. PO2 writes Hex(value) as two upper-case ASCII characters at
         ' file positions 2P - 1 and 2P, so 10 becomes "0A". A Byte never gives more than two hex
@@ -2776,9 +2775,9 @@ Public Class CFontPO2
         Dim tempo As String
         Dim ascii As New System.Text.ASCIIEncoding()
 
-        If TypePolice = "POL" Then
+        If FileType = "POL" Then
             FilePut(FileNumber, value, Position)
-        ElseIf TypePolice = "PO2" Then
+        ElseIf FileType = "PO2" Then
             tempo = Hex(value)
 
             If Len(tempo) = 1 Then tempo = "0" & tempo
