@@ -3,7 +3,7 @@ Imports CommonStructure
 
 ''' <summary>
 ''' File, marking, edit and view menu handlers and the file tab change, as 023's CCUControl has
-''' them (CCUControl.3.vb and CCUControl.4.vb there).
+''' them (CCUControl.FileMarkingEditMenus.vb and CCUControl.ToolsAndFileTabs.vb there).
 ''' </summary>
 Partial Public Class CCUControl
     Inherits System.Windows.Forms.UserControl

@@ -2,7 +2,8 @@ Imports CommonStructure
 
 ''' <summary>
 ''' Marking data input, plugins, about and stylus movement menu handlers, as 023's CCUControl has
-''' them (CCUControl.4.vb and CCUControl.16.vb there), and the shortcuts button.
+''' them (CCUControl.ToolsAndFileTabs.vb and CCUControl.ToolbarAndMenuBar.vb there), and the
+''' shortcuts button.
 ''' </summary>
 Partial Public Class CCUControl
     Inherits System.Windows.Forms.UserControl
