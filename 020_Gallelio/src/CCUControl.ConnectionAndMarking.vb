@@ -414,7 +414,7 @@ Partial Public Class CCUControl
 
         ' Ajout de code pour éviter que le  bloc en cours d'édition ne soit pas
         ' recu lors de la sauvegarde
-        ' Description partie pour le bug #1444, enregistrement pas du dernier bloc en cours d'édition.
+        ' Description partie : enregistrement pas du dernier bloc en cours d'édition.
 
         If (Not CurrentMarkingFileControl Is Nothing) Then
             ' Moving to the next block commits the block being edited, so its row shows as changed

@@ -143,7 +143,7 @@ Partial Public Class frmMain
         ' Files are closed on every panel, not only the current one, except under one
         ' configured SpecName where they stay open across a login.
         For iIndex As Integer = 0 To CCUControl.GetUpperBound(0)
-            'Issue 202749 : add historical for all time
+            'add historical for all time
             If m_ApplicationParameters.SpecName <> "OBTANIX YT612906 / YT639173" Then
                 Me.CCUControl(iIndex).mnuCloseAll.PerformClick()
             End If
