@@ -93,9 +93,9 @@ NextAccessRow:
                                     ' restart from here on also begins at the new row, with no
                                     ' resume prompt.
                                     .iAccessCurrentRow += 1
-                                    CommonStructure.RegEdit.keyProductionAccess.SetValue("CurrentRow", CType(.iAccessCurrentRow, Integer))
+                                    CommonStructure.RegEdit.keyProductionAccess.SetValue("CurrentRow", .iAccessCurrentRow)
                                     .iAccessIntegratedBatchCurrentValue = 0
-                                    CommonStructure.RegEdit.keyProductionAccess.SetValue("IntegratedBatchCurrentValue", CType(.iAccessIntegratedBatchCurrentValue, Integer))
+                                    CommonStructure.RegEdit.keyProductionAccess.SetValue("IntegratedBatchCurrentValue", .iAccessIntegratedBatchCurrentValue)
                                     ' The file opened for the skipped row is closed here because
                                     ' the jump back opens the next row's file.
                                     Me.CloseProductionMarkingFile()
@@ -144,9 +144,9 @@ NextExcelRow:
                                     Me.MarkingParameters.Total = CType(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(.iExcelBatchFieldIndex), Integer)
                                 Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iExcelCurrentRow += 1
-                                    CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", CType(.iExcelCurrentRow, Integer))
+                                    CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", .iExcelCurrentRow)
                                     .iExcelIntegratedBatchCurrentValue = 0
-                                    CommonStructure.RegEdit.keyProductionExcel.SetValue("IntegratedBatchCurrentValue", CType(.iExcelIntegratedBatchCurrentValue, Integer))
+                                    CommonStructure.RegEdit.keyProductionExcel.SetValue("IntegratedBatchCurrentValue", .iExcelIntegratedBatchCurrentValue)
                                     Me.CloseProductionMarkingFile()
                                     GoTo NextExcelRow
                             End Select
@@ -189,9 +189,9 @@ NextASCIIRow:
                                     Me.MarkingParameters.Total = CType(.strASCIIData(.iASCIIBatchFieldIndex), Integer)
                                 Case CommonStructure.ResumeProductionEnum.GoToNextRecord
                                     .iASCIICurrentRow += 1
-                                    CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", CType(.iASCIICurrentRow, Integer))
+                                    CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", .iASCIICurrentRow)
                                     .iASCIIIntegratedBatchCurrentValue = 0
-                                    CommonStructure.RegEdit.keyProductionASCII.SetValue("IntegratedBatchCurrentValue", CType(.iASCIIIntegratedBatchCurrentValue, Integer))
+                                    CommonStructure.RegEdit.keyProductionASCII.SetValue("IntegratedBatchCurrentValue", .iASCIIIntegratedBatchCurrentValue)
                                     Me.CloseProductionMarkingFile()
                                     GoTo NextASCIIRow
                             End Select
@@ -309,13 +309,13 @@ NextASCIIRow:
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessBatchFieldIndex = frmSelection.FieldIndex
-                    CommonStructure.RegEdit.keyProductionAccess.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
+                    CommonStructure.RegEdit.keyProductionAccess.SetValue("BatchFieldIndex", frmSelection.FieldIndex)
                 Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelBatchFieldIndex = frmSelection.FieldIndex
-                    CommonStructure.RegEdit.keyProductionExcel.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
+                    CommonStructure.RegEdit.keyProductionExcel.SetValue("BatchFieldIndex", frmSelection.FieldIndex)
                 Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIIBatchFieldIndex = frmSelection.FieldIndex
-                    CommonStructure.RegEdit.keyProductionASCII.SetValue("BatchFieldIndex", CType(frmSelection.FieldIndex, Integer))
+                    CommonStructure.RegEdit.keyProductionASCII.SetValue("BatchFieldIndex", frmSelection.FieldIndex)
             End Select
             Me.RefreshProductionMenu()
         End If
@@ -331,7 +331,7 @@ NextASCIIRow:
             Me.m_ApplicationParameters.ProductionMode.bBarcodeBatchAtRight = frmBatchCharacters.AtRightBarcode
             Me.m_ApplicationParameters.ProductionMode.iBarcodeBatchNumberCharacters = frmBatchCharacters.NumberOfCharacters
             CommonStructure.RegEdit.keyProductionBarcode.SetValue("BatchAtRight", Me.m_ApplicationParameters.ProductionMode.bBarcodeBatchAtRight)
-            CommonStructure.RegEdit.keyProductionBarcode.SetValue("BatchNumberCharacters", CType(Me.m_ApplicationParameters.ProductionMode.iBarcodeBatchNumberCharacters, Integer))
+            CommonStructure.RegEdit.keyProductionBarcode.SetValue("BatchNumberCharacters", Me.m_ApplicationParameters.ProductionMode.iBarcodeBatchNumberCharacters)
         End If
 
     End Sub
@@ -348,13 +348,13 @@ NextASCIIRow:
             Select Case Me.m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case CommonStructure.SelectionModeEnum.Access
                     Me.m_ApplicationParameters.ProductionMode.iAccessCurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProductionAccess.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionAccess.SetValue("CurrentRow", 1)
                 Case CommonStructure.SelectionModeEnum.Excel
                     Me.m_ApplicationParameters.ProductionMode.iExcelCurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionExcel.SetValue("CurrentRow", 1)
                 Case CommonStructure.SelectionModeEnum.ASCII
                     Me.m_ApplicationParameters.ProductionMode.iASCIICurrentRow = 1  '1.2.1
-                    CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", CType(1, Integer))
+                    CommonStructure.RegEdit.keyProductionASCII.SetValue("CurrentRow", 1)
             End Select
         End If
 
