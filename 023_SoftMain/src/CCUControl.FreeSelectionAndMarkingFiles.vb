@@ -388,13 +388,13 @@ Partial Public Class CCUControl
         If FieldSelectionForm.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case 0
-                    m_ApplicationParameters.ProductionMode.iAccessFreeSelectionIntegratedBatchFieldIndex = CInt(FieldSelectionForm.FieldIndex)
+                    m_ApplicationParameters.ProductionMode.iAccessFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
                 Case 1
-                    m_ApplicationParameters.ProductionMode.iExcelFreeSelectionIntegratedBatchFieldIndex = CInt(FieldSelectionForm.FieldIndex)
+                    m_ApplicationParameters.ProductionMode.iExcelFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
                 Case 2
-                    m_ApplicationParameters.ProductionMode.iASCIIFreeSelectionIntegratedBatchFieldIndex = CInt(FieldSelectionForm.FieldIndex)
+                    m_ApplicationParameters.ProductionMode.iASCIIFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
             End Select
             RefreshProductionMenu()
@@ -410,10 +410,10 @@ Partial Public Class CCUControl
         If FieldSelectionForm.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
                 Case 0
-                    m_ApplicationParameters.ProductionMode.iAccessFreeSelectionDuplicateFieldIndex = CInt(FieldSelectionForm.FieldIndex)
+                    m_ApplicationParameters.ProductionMode.iAccessFreeSelectionDuplicateFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionDuplicateFieldIndex", FieldSelectionForm.FieldIndex)
                 Case 1
-                    m_ApplicationParameters.ProductionMode.iExcelFreeSelectionDuplicateFieldIndex = CInt(FieldSelectionForm.FieldIndex)
+                    m_ApplicationParameters.ProductionMode.iExcelFreeSelectionDuplicateFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionDuplicateFieldIndex", FieldSelectionForm.FieldIndex)
             End Select
             RefreshProductionMenu()

@@ -167,7 +167,7 @@ NextExcelRecord:
                         frmResume = New frmResumeProduction(True)
                         frmResume.ShowDialog()
 
-                        Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
+                        Select Case frmResume.ResumeMode
                             Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit While
@@ -242,7 +242,7 @@ NextASCIIRecord:
                         frmResume = New frmResumeProduction(True)
                         frmResume.ShowDialog()
 
-                        Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
+                        Select Case frmResume.ResumeMode
                             Case CommonStructure.ResumeProductionEnum.StopProduction
                                 CloseProductionMarkingFile()
                                 Exit While
@@ -332,7 +332,7 @@ NextASCIIRecord:
                         frmResume = New frmResumeProduction(False)
                         frmResume.ShowDialog()
 
-                        Select Case CType(frmResume.ResumeMode, ResumeProductionEnum)
+                        Select Case frmResume.ResumeMode
                             Case CommonStructure.ResumeProductionEnum.CurrentPosition
                                 ' For example, a barcode batch of 10 with 4 already counted leaves
                                 ' a Total of 6.

@@ -91,7 +91,7 @@ Partial Public Class CCUControl
                 Thread.CurrentThread.CurrentUICulture = New CultureInfo(strLanguage)
                 ' Codes not listed in GetCultureLCID are saved as &H809.
                 m_ApplicationParameters.Language = GetCultureLCID(strLanguage)
-                RegEdit.keyConfiguration.SetValue("Language", CType(m_ApplicationParameters.Language, Integer))  'machine d'état
+                RegEdit.keyConfiguration.SetValue("Language", m_ApplicationParameters.Language)  'machine d'état
             End If
         End If
         ' These separators are forced on every call, even with "NoChange", so numbers use '.' for
