@@ -39,11 +39,11 @@ Partial Public Class frmMain
         Dim objLogin As New UsersManagement.frmLoginV2(m_ApplicationParameters)
         ' This is 0 only for the listed SpecName when no dialog is asked for. Login then takes the
         ' Else branch and connects as "OP" without a dialog.
-        Dim NoPassword2 As Integer = If(m_ApplicationParameters.SpecName = "GALTATO D13186" AndAlso Not bShowInterface, 0, 1)
+        Dim iStandardLogin As Integer = If(m_ApplicationParameters.SpecName = "GALTATO D13186" AndAlso Not bShowInterface, 0, 1)
 
         Dim bPasswordForOperators As Boolean
 
-        If NoPassword2 Then
+        If iStandardLogin Then
             bPasswordForOperators = False
             If Not bShowInterface Then
                 Select Case m_ApplicationParameters.StartupAccessMode
