@@ -45,7 +45,7 @@ Partial Public Class CCUControl
         ' uses strASCIIData, 3 uses the scanned barcode, and 6 uses strFolderScanningASCIIData.
         ' Any other value returns without marking.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case 4
+            Case SelectionModeEnum.Inputs
                 frmManualReceiving.UC = m_UC
                 ' One pass marks one batch. The loop repeats only while the operator answers OK
                 ' and the last marking reported "MarkingComplete".
@@ -117,7 +117,7 @@ Partial Public Class CCUControl
                     End If
 
                 End While
-            Case 5
+            Case SelectionModeEnum.Manual
                 ' This dialog is built from ProductionMode itself and returns a full path, not a
                 ' name inside strMarkingFilesFolder.
                 Dim frmManualProduction As New frmManualAutomatedProduction(m_ApplicationParameters.ProductionMode, False)
@@ -173,7 +173,7 @@ Partial Public Class CCUControl
                     End If
 
                 End While
-            Case 0
+            Case SelectionModeEnum.Access
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
@@ -269,7 +269,7 @@ Partial Public Class CCUControl
                 End While
 
 
-            Case 1
+            Case SelectionModeEnum.Excel
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
@@ -348,7 +348,7 @@ Partial Public Class CCUControl
                 End While
 
 
-            Case 2
+            Case SelectionModeEnum.ASCII
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
@@ -428,7 +428,7 @@ Partial Public Class CCUControl
                 End While
 
 
-            Case 3
+            Case SelectionModeEnum.Barcode
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
@@ -493,7 +493,7 @@ Partial Public Class CCUControl
 
                 End While
 
-            Case 6
+            Case SelectionModeEnum.FolderScanning
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
