@@ -40,7 +40,7 @@ Partial Public Class CCUControl
         MarkingParameters.Actual = 1
 
         Select Case ProductionMode.iSelectionMode
-            Case 0  'Production via Free selection in an Access marking file
+            Case SelectionModeEnum.Access  'Production via Free selection in an Access marking file
                 myData = New DataTable
                 myCommand = New OleDb.OleDbCommand("SELECT * FROM " & ProductionMode.strAccessTableName, ProductionMode.MyAccessConnection)
                 myCommand.CommandTimeout = 30
@@ -169,7 +169,7 @@ Partial Public Class CCUControl
                     Case 2
                         Me.mnuReinitSelection.PerformClick()
                 End Select
-            Case 1 'Production via Free selection in an Excel marking file
+            Case SelectionModeEnum.Excel 'Production via Free selection in an Excel marking file
                 myData = New DataTable
                 ' The Excel OLE DB provider addresses a worksheet as [name$], so a table name of
                 ' "Sheet1" becomes "[Sheet1$]".
@@ -272,7 +272,7 @@ Partial Public Class CCUControl
                     Case 2
                         Me.mnuReinitSelection.PerformClick()
                 End Select
-            Case 2 'Production via Free selection in an ASCII marking file
+            Case SelectionModeEnum.ASCII 'Production via Free selection in an ASCII marking file
                 iCharCount = 0
                 strReadLine = Nothing
                 SR = New StreamReader(ProductionMode.strASCIIFilePath)
@@ -365,13 +365,13 @@ Partial Public Class CCUControl
 
         If RecordsSelectionForm.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.strAccessFreeSelectionRecords = RecordsSelectionForm.Records
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionRecords", RecordsSelectionForm.Records)
-                Case 1
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.strExcelFreeSelectionRecords = RecordsSelectionForm.Records
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionRecords", RecordsSelectionForm.Records)
-                Case 2
+                Case SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.strASCIIFreeSelectionRecords = RecordsSelectionForm.Records
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionRecords", RecordsSelectionForm.Records)
             End Select
@@ -387,13 +387,13 @@ Partial Public Class CCUControl
 
         If FieldSelectionForm.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
-                Case 1
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
-                Case 2
+                Case SelectionModeEnum.ASCII
                     m_ApplicationParameters.ProductionMode.iASCIIFreeSelectionIntegratedBatchFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionIntegratedBatchFieldIndex", FieldSelectionForm.FieldIndex)
             End Select
@@ -409,10 +409,10 @@ Partial Public Class CCUControl
 
         If FieldSelectionForm.ShowDialog = DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessFreeSelectionDuplicateFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionDuplicateFieldIndex", FieldSelectionForm.FieldIndex)
-                Case 1
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelFreeSelectionDuplicateFieldIndex = FieldSelectionForm.FieldIndex
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionDuplicateFieldIndex", FieldSelectionForm.FieldIndex)
             End Select
@@ -427,13 +427,13 @@ Partial Public Class CCUControl
     Private Sub mnuReinitSelection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuReinitSelection.Click
         With m_ApplicationParameters.ProductionMode
             Select Case .iSelectionMode
-                Case 0
+                Case SelectionModeEnum.Access
                     .strAccessFreeSelectionRecords = .strAccessFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionAccess.SetValue("FreeSelectionRecords", .strAccessFreeSelectionRecords)
-                Case 1
+                Case SelectionModeEnum.Excel
                     .strExcelFreeSelectionRecords = .strExcelFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionExcel.SetValue("FreeSelectionRecords", .strExcelFreeSelectionRecords)
-                Case 2
+                Case SelectionModeEnum.ASCII
                     .strASCIIFreeSelectionRecords = .strASCIIFreeSelectionRecords.Replace("*", "")
                     RegEdit.keyProductionASCII.SetValue("FreeSelectionRecords", .strASCIIFreeSelectionRecords)
             End Select

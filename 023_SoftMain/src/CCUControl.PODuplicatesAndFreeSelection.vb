@@ -39,7 +39,7 @@ Partial Public Class CCUControl
         ' Modes other than 0 or 1 do nothing beyond setting the flags and counts above.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
 
-            Case 0 'Access
+            Case SelectionModeEnum.Access
                 With m_ApplicationParameters.ProductionMode
                     ' The dialog only opens when no rows are left pending from an earlier run.
                     ' While leftover rows remain, this click marks nothing.
@@ -134,7 +134,7 @@ Partial Public Class CCUControl
 
             ' Same flow as the Access case, but it uses the Excel settings and clears or sets the
             ' Excel pending table.
-            Case 1 'Excel
+            Case SelectionModeEnum.Excel
                 With m_ApplicationParameters.ProductionMode
                     If (.dtExcelPODataTable Is Nothing) Then
                         While ProductionPOConfiguration.ShowDialog() = Windows.Forms.DialogResult.OK ' As soon as a valid order is selected
@@ -222,10 +222,10 @@ Partial Public Class CCUControl
         If SelectionPONumberForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' For modes other than 0 or 1 nothing is saved, but the menu is still refreshed.
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0 'Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOFieldIndex = SelectionPONumberForm.FieldIndex
                     keyProductionAccess.SetValue("POFieldIndex", SelectionPONumberForm.FieldIndex)
-                Case 1 'Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOFieldIndex = SelectionPONumberForm.FieldIndex
                     keyProductionExcel.SetValue("POFieldIndex", SelectionPONumberForm.FieldIndex)
             End Select
@@ -242,10 +242,10 @@ Partial Public Class CCUControl
         Dim SelectionPOIntegratedBatchForm As New ProductionMode.frmFieldSelection(m_ApplicationParameters.ProductionMode, mnuSelectionPOIntegratedBatch.Text, False)
         If SelectionPOIntegratedBatchForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0 'Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPOIntegratedBatchFieldIndex = SelectionPOIntegratedBatchForm.FieldIndex
                     keyProductionAccess.SetValue("POIntegratedBatchFieldIndex", SelectionPOIntegratedBatchForm.FieldIndex)
-                Case 1 'Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPOIntegratedBatchFieldIndex = SelectionPOIntegratedBatchForm.FieldIndex
                     keyProductionExcel.SetValue("POIntegratedBatchFieldIndex", SelectionPOIntegratedBatchForm.FieldIndex)
             End Select
@@ -261,10 +261,10 @@ Partial Public Class CCUControl
         Dim SelectionPODuplicateForm As New ProductionMode.frmFieldSelection(m_ApplicationParameters.ProductionMode, mnuSelectionPODuplicate.Text, False)
         If SelectionPODuplicateForm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0 'Access
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.iAccessPODuplicateFieldIndex = SelectionPODuplicateForm.FieldIndex
                     keyProductionAccess.SetValue("PODuplicateFieldIndex", SelectionPODuplicateForm.FieldIndex)
-                Case 1 'Excel
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.iExcelPODuplicateFieldIndex = SelectionPODuplicateForm.FieldIndex
                     keyProductionExcel.SetValue("PODuplicateFieldIndex", SelectionPODuplicateForm.FieldIndex)
             End Select

@@ -21,12 +21,12 @@ Partial Public Class CCUControl
             ' Any iSelectionMode other than 0 or 1 stores nothing, neither in memory nor in the
             ' registry, even after OK.
             Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-                Case 0 ' ACCESS MODE
+                Case SelectionModeEnum.Access
                     m_ApplicationParameters.ProductionMode.strAccessSemiAutomatedTable = formSelectionTable.SemiAutomatedTable
                     ' The registry value keeps the choice across restarts; the field above serves
                     ' the running session.
                     CommonStructure.RegEdit.keyProductionAccess.SetValue("SemiAutomatedTable", formSelectionTable.SemiAutomatedTable)
-                Case 1 ' EXCEL MODE
+                Case SelectionModeEnum.Excel
                     m_ApplicationParameters.ProductionMode.strExcelSemiAutomatedTable = formSelectionTable.SemiAutomatedTable
                     ' The Excel choice is a sheet name, saved under "SemiAutomatedSheet" rather
                     ' than "SemiAutomatedTable".

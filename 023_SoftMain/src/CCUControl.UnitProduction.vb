@@ -65,7 +65,7 @@ Partial Public Class CCUControl
         ' iSelectionMode picks where the marking file name comes from, from 0 to 6. Any other
         ' value does nothing, and no dialog is shown.
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
-            Case 0
+            Case SelectionModeEnum.Access
                 While PFDProduction.ShowDialog = Windows.Forms.DialogResult.OK
 
                     With m_ApplicationParameters.ProductionMode
@@ -108,7 +108,7 @@ Partial Public Class CCUControl
                         Exit While
                     End If
                 End While
-            Case 1
+            Case SelectionModeEnum.Excel
 
                 While PFDProduction.ShowDialog = Windows.Forms.DialogResult.OK
 
@@ -143,7 +143,7 @@ Partial Public Class CCUControl
                         Exit While
                     End If
                 End While
-            Case 2
+            Case SelectionModeEnum.ASCII
                 ' For this spec name, the work folder must be set and must exist before any data
                 ' is requested. Otherwise the method returns without showing the dialog.
                 If m_ApplicationParameters.SpecName = "WELVEDEX YT605661" Then
@@ -216,7 +216,7 @@ Partial Public Class CCUControl
                     End If
 
                 End While
-            Case 3
+            Case SelectionModeEnum.Barcode
                 While PFDProduction.ShowDialog = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' The barcode is read from the dialog after it closes, then cut to the
@@ -252,7 +252,7 @@ Partial Public Class CCUControl
                 End While
 
 
-            Case 4
+            Case SelectionModeEnum.Inputs
                 ' The dialog receives the interface object before the first ShowDialog call.
                 PFDProduction.UC = Me.m_UC
 
@@ -284,7 +284,7 @@ Partial Public Class CCUControl
                 End While
                 Exit Select
 
-            Case 5
+            Case SelectionModeEnum.Manual
                 ' Production file selection
                 Dim MAP As frmManualAutomatedProduction
                 ' This mode uses its own selection form, which returns a full path instead of a
@@ -318,7 +318,7 @@ Partial Public Class CCUControl
                         Exit While
                     End If
                 End While
-            Case 6
+            Case SelectionModeEnum.FolderScanning
 
                 ' The scanned folder is checked once, before the first dialog. If it is missing,
                 ' the method returns.
