@@ -39,7 +39,7 @@ Partial Public Class frmMain
                 Select Case m_ApplicationParameters.StartupAccessMode
                     ' With last-access mode an admin is restored without a dialog; otherwise the
                     ' operator rules of mode 1 apply.
-                    Case 2  'Last access  
+                    Case StartupAccessModeEnum.Last
                         If m_ApplicationParameters.AccessParameters.LastAccessAdmin Then
                             m_ApplicationParameters.AdminMode = True
                         Else
@@ -59,9 +59,9 @@ Partial Public Class frmMain
                                 GoTo SkipLogin
                             End If
                         End If
-                    Case 0  'Admin mode
+                    Case StartupAccessModeEnum.Admin
                         m_ApplicationParameters.AdminMode = True
-                    Case 1  'Operator mode
+                    Case StartupAccessModeEnum.[Operator]
                         m_ApplicationParameters.AdminMode = False
                         If m_ApplicationParameters.AccessParameters.PasswordForOperators Then
                             bShowInterface = True
