@@ -78,18 +78,18 @@ Partial Public Class CCUControl
                             ' 2 also requires the admin password.
                             If ProductionMode.strFreeSelectionData(ProductionMode.iAccessFreeSelectionDuplicateFieldIndex) IsNot DBNull.Value AndAlso ProductionMode.strFreeSelectionData(ProductionMode.iAccessFreeSelectionDuplicateFieldIndex) <> "" Then
                                 Select Case ProductionMode.iAccessDuplicateCheckingProductionConfiguration
-                                    Case 0
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                         ' A While loop does not advance by itself, so every skip
                                         ' must increment the counter before Continue While or the
                                         ' same record would be shown again forever.
                                         i = i + 1
                                         Continue While
-                                    Case 1 'Ask if user wishes to mark
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest 'Ask if user wishes to mark
                                         If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, ProductionMode.strFreeSelectionData(ProductionMode.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No Then
                                             i = i + 1
                                             Continue While
                                         End If
-                                    Case 2 'Ask if user wishes to mark must know admin pass
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput 'Ask if user wishes to mark must know admin pass
                                         If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, ProductionMode.strFreeSelectionData(ProductionMode.iAccessFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No Then
                                             i = i + 1
                                             Continue While
@@ -164,9 +164,9 @@ Partial Public Class CCUControl
                 ' 1 reopens record selection for a new choice, and 2 clears every star so the same
                 ' selection can be produced again.
                 Select Case ProductionMode.iAccessFreeSelectionProductionConfiguration
-                    Case 1
+                    Case ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                         Me.mnuSelectionRecords.PerformClick()
-                    Case 2
+                    Case ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                         Me.mnuReinitSelection.PerformClick()
                 End Select
             Case SelectionModeEnum.Excel 'Production via Free selection in an Excel marking file
@@ -198,15 +198,15 @@ Partial Public Class CCUControl
                         If bDuplicate Then
                             If ProductionMode.strFreeSelectionData(ProductionMode.iExcelFreeSelectionDuplicateFieldIndex) <> "" Then
                                 Select Case ProductionMode.iExcelDuplicateCheckingProductionConfiguration
-                                    Case 0
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                         k = k + 1
                                         Continue While
-                                    Case 1 'Ask if user wishes to mark
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest 'Ask if user wishes to mark
                                         If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, ProductionMode.strFreeSelectionData(ProductionMode.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No Then
                                             k = k + 1
                                             Continue While
                                         End If
-                                    Case 2 'Ask if user wishes to mark must know admin pass
+                                    Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput 'Ask if user wishes to mark must know admin pass
                                         If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnywayPassword"), MsgBoxStyle.YesNo, ProductionMode.strFreeSelectionData(ProductionMode.iExcelFreeSelectionDuplicateFieldIndex)) = MsgBoxResult.No Then
                                             k = k + 1
                                             Continue While
@@ -267,9 +267,9 @@ Partial Public Class CCUControl
                     k = k + 1
                 End While
                 Select Case ProductionMode.iExcelFreeSelectionProductionConfiguration
-                    Case 1
+                    Case ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                         Me.mnuSelectionRecords.PerformClick()
-                    Case 2
+                    Case ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                         Me.mnuReinitSelection.PerformClick()
                 End Select
             Case SelectionModeEnum.ASCII 'Production via Free selection in an ASCII marking file
@@ -348,9 +348,9 @@ Partial Public Class CCUControl
                     m = m + 1
                 End While
                 Select Case ProductionMode.iASCIIFreeSelectionProductionConfiguration
-                    Case 1
+                    Case ProductionByFreeSelectionConfigurationEnum.DisplayRecordsSelectionBox
                         Me.mnuSelectionRecords.PerformClick()
-                    Case 2
+                    Case ProductionByFreeSelectionConfigurationEnum.AutomaticReinitializationOfSelection
                         Me.mnuReinitSelection.PerformClick()
                 End Select
         End Select

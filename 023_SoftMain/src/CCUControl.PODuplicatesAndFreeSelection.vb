@@ -54,15 +54,15 @@ Partial Public Class CCUControl
                                 ' mark the duplicate without asking.
                                 If ProductionPOConfiguration.Duplicate(iPO) Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
-                                        Case 0 ' Do Nothing
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
-                                        Case 1 'Warning Message and Mark Anyway
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest 'Warning Message and Mark Anyway
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
                                                 .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             End If
-                                        Case 2 'Warning Message and Admin Password
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput 'Warning Message and Admin Password
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
                                                 .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
@@ -146,15 +146,15 @@ Partial Public Class CCUControl
                                 ' requires the admin password.
                                 If ProductionPOConfiguration.Duplicate(iPO) Then
                                     Select Case .iExcelDuplicateCheckingProductionConfiguration
-                                        Case 0 ' Do Nothing
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             .dtMarkingDataTable.Rows.RemoveAt(0)
                                             Continue For
-                                        Case 1 'Warning Message and Mark Anyway
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithValidationRequest 'Warning Message and Mark Anyway
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
                                                 .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
                                             End If
-                                        Case 2 'Warning Message and Admin Password
+                                        Case ProductionWithDuplicateCheckingConfigurationEnum.AllowMarkingWithPasswordInput 'Warning Message and Admin Password
                                             If MsgBox(Globalizer.GetString("DuplicateFieldEmptyMarkAnyway"), MsgBoxStyle.YesNo, mnuProductionPODuplicates.Text) = MsgBoxResult.No Then
                                                 .dtMarkingDataTable.Rows.RemoveAt(0)
                                                 Continue For
