@@ -42,13 +42,13 @@ Partial Public Class CCUControl
             ' 0 targets every block, 1 targets only the block at the current position, and 2
             ' targets the blocks typed in Range. An empty Range selects nothing.
             Select Case frmBulkModifications.ModificationsOn
-                Case 0
+                Case MarkingFile.frmBulkModifications.ModificationsOnEnum.All
                     For i As Integer = 0 To CurrentMarkingFileControl.tbBlock.Rows.Count - 1
                         Blocks.Add(i)
                     Next
-                Case 1
+                Case MarkingFile.frmBulkModifications.ModificationsOnEnum.Selected
                     Blocks.Add(CurrentMarkingFileControl.FileStatus.iBlockPosition)
-                Case 2
+                Case MarkingFile.frmBulkModifications.ModificationsOnEnum.Range
                     If frmBulkModifications.Range <> String.Empty Then
                         ' Range forms are "a-b", a comma list, or a single block number, all
                         ' 1-based as shown to the user. A dash range is clamped to 1..row count.
