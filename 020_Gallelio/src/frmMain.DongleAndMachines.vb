@@ -503,7 +503,7 @@ Partial Public Class frmMain
 
 
     End Sub
-    Private Sub SetSeldelioModeSetSeldelioMode()
+    Private Sub SetSeldelioMode()
         Me.CCUControl(Me.m_iCurrentCCU).mnuSeldelioStandardT500W.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.StandardGallelio
         Me.CCUControl(Me.m_iCurrentCCU).mnuSeldelioManualMode.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.Manual
         Me.CCUControl(m_iCurrentCCU).mnuSeldelioODBCMode.Checked = CommonStructure.Seldelio_SP19074.Mode = CommonStructure.SeldelioSP19074Modes.ODBC

@@ -322,7 +322,7 @@ Partial Public Class frmMain
             CCUControl(m_iCurrentCCU).btnStartExchangeFolderScan.PerformClick()
         End If
         If m_ApplicationParameters.SpecName = "SELDELIO FENNOTOR [SP 19074]" Then
-            SetSeldelioModeSetSeldelioMode()
+            SetSeldelioMode()
         End If
 
 
