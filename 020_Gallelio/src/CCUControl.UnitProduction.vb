@@ -34,46 +34,46 @@ Partial Public Class CCUControl
     Private Sub mnuConfigurationSelectionModes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConfigurationSelectionModes.Click
         ' The dialog edits the live ProductionMode, so this snapshot is taken first and put back
         ' when the dialog is not confirmed.
-        Dim testConfig As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode.ShallowCopy()
-        Dim frmTest As ProductionMode.frmSelectionModeConfiguration
+        Dim productionConf As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode.ShallowCopy()
+        Dim objSelectionMode As ProductionMode.frmSelectionModeConfiguration
 
-        frmTest = New ProductionMode.frmSelectionModeConfiguration(m_ApplicationParameters.ProductionMode, m_UC.m_Machine.Entrees, CType(-1, SelectionModeEnum))
-        If frmTest.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+        objSelectionMode = New ProductionMode.frmSelectionModeConfiguration(m_ApplicationParameters.ProductionMode, m_UC.m_Machine.Entrees, CType(-1, SelectionModeEnum))
+        If objSelectionMode.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ' The menu is rebuilt only after OK, since the selection mode may have changed.
             RefreshProductionMenu()
         Else
-            m_ApplicationParameters.ProductionMode = testConfig
+            m_ApplicationParameters.ProductionMode = productionConf
         End If
     End Sub
 
     Private Sub mnuResetConfigurationData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuResetConfigurationData.Click
-        Dim frmTest As ProductionMode.frmResetProductionData
+        Dim objResetData As ProductionMode.frmResetProductionData
 
-        frmTest = New ProductionMode.frmResetProductionData(m_ApplicationParameters.ProductionMode)
-        If frmTest.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+        objResetData = New ProductionMode.frmResetProductionData(m_ApplicationParameters.ProductionMode)
+        If objResetData.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             RefreshProductionMenu()
         End If
     End Sub
 
     Private Sub mnuProductionModeLogFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuProductionModeLogFile.Click
-        Dim frmTest As ProductionMode.frmProductionLogFile
+        Dim prodLogFileParam As ProductionMode.frmProductionLogFile
 
-        frmTest = New ProductionMode.frmProductionLogFile(m_ApplicationParameters)
-        frmTest.ShowDialog(Me)
+        prodLogFileParam = New ProductionMode.frmProductionLogFile(m_ApplicationParameters)
+        prodLogFileParam.ShowDialog(Me)
     End Sub
 
     Private Sub mnuConfigurationLogFileTypes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConfigurationLogFileTypes.Click
-        Dim frmTest As ProductionMode.frmConfigLogFileTypes
+        Dim prodConfLogFile As ProductionMode.frmConfigLogFileTypes
 
-        frmTest = New ProductionMode.frmConfigLogFileTypes(m_ApplicationParameters.ProductionMode)
-        frmTest.ShowDialog(Me)
+        prodConfLogFile = New ProductionMode.frmConfigLogFileTypes(m_ApplicationParameters.ProductionMode)
+        prodConfLogFile.ShowDialog(Me)
     End Sub
 
     Private Sub mnuConfigurationMarkingCycle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuConfigurationMarkingCycle.Click
-        Dim frmTest As ProductionMode.frmMarkingCycleConfiguration
+        Dim prodMarkingCycleConf As ProductionMode.frmMarkingCycleConfiguration
 
-        frmTest = New ProductionMode.frmMarkingCycleConfiguration(m_ApplicationParameters.ProductionMode)
-        frmTest.ShowDialog()
+        prodMarkingCycleConf = New ProductionMode.frmMarkingCycleConfiguration(m_ApplicationParameters.ProductionMode)
+        prodMarkingCycleConf.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -100,12 +100,12 @@ Partial Public Class CCUControl
     ''' "MarkingComplete".
     ''' </summary>
     Private Sub mnuUnitModeProduction_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuUnitModeProduction.Click
-        Dim frmTest As ProductionMode.frmWaitingData
+        Dim frmWaitData As ProductionMode.frmWaitingData
         Dim strFileName As String
 
         SetProductionFlags(False, False, False)
 
-        frmTest = New ProductionMode.frmWaitingData(m_ApplicationParameters)
+        frmWaitData = New ProductionMode.frmWaitingData(m_ApplicationParameters)
         ' Each pass marks a single unit, and Total is what the validation box receives.
         MarkingParameters.Total = 1
         MarkingParameters.Actual = 1
@@ -114,7 +114,7 @@ Partial Public Class CCUControl
         Select Case m_ApplicationParameters.ProductionMode.iSelectionMode
             Case CInt(SelectionModeEnum.Access)
                 ' The same waiting dialog is shown again for every unit.
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' iAccessCurrentRow is 1-based, hence the -1 on the row index.
                         strFileName = GetProductionMarkingFileName(CStr(.dtMarkingDataTable.Rows(.iAccessCurrentRow - 1).ItemArray(CInt(.iAccessMaskFieldIndex))), .bAccessRetrieveAllText, .iAccessRetrieveFirstChar, .iAccessRetrieveLastChar)
@@ -150,7 +150,7 @@ Partial Public Class CCUControl
                     End If
                 End If
 
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         strFileName = GetProductionMarkingFileName(.strASCIIData(CInt(.iASCIIMaskFieldIndex)), .bASCIIRetrieveAllText, .iASCIIRetrieveFirstChar, .iASCIIRetrieveLastChar)
                         If File.Exists(.strMarkingFilesFolder & "\" & strFileName) = True Then
@@ -193,7 +193,7 @@ Partial Public Class CCUControl
                 End While
 
             Case CInt(SelectionModeEnum.Excel)
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' iExcelCurrentRow is 1-based, like the Access row.
                         strFileName = GetProductionMarkingFileName(CStr(.dtMarkingDataTable.Rows(.iExcelCurrentRow - 1).ItemArray(CInt(.iExcelMaskFieldIndex))), .bExcelRetrieveAllText, .iExcelRetrieveFirstChar, .iExcelRetrieveLastChar)
@@ -211,11 +211,11 @@ Partial Public Class CCUControl
                 End While
 
             Case CInt(SelectionModeEnum.BarCode)
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' The name comes from the barcode read by the waiting dialog, not from
                         ' stored data.
-                        strFileName = GetProductionMarkingFileName(frmTest.Barcode, .bBarcodeRetrieveAllText, .iBarcodeRetrieveFirstChar, .iBarcodeRetrieveLastChar)
+                        strFileName = GetProductionMarkingFileName(frmWaitData.Barcode, .bBarcodeRetrieveAllText, .iBarcodeRetrieveFirstChar, .iBarcodeRetrieveLastChar)
                         If File.Exists(.strMarkingFilesFolder & "\" & strFileName) = True Then
                             OpenSpecificStartFile(.strMarkingFilesFolder & "\" & strFileName)
                         Else
@@ -232,9 +232,9 @@ Partial Public Class CCUControl
             Case CInt(SelectionModeEnum.Inputs)
                 ' The waiting dialog needs the machine to read its inputs. The name it returns is
                 ' used as is: no extraction and no ".renrenia" is added.
-                frmTest.UC = m_UC
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
-                    strFileName = frmTest.MarkingFile
+                frmWaitData.UC = m_UC
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
+                    strFileName = frmWaitData.MarkingFile
                     If File.Exists(m_ApplicationParameters.ProductionMode.strMarkingFilesFolder & "\" & strFileName) = True Then
                         OpenSpecificStartFile(m_ApplicationParameters.ProductionMode.strMarkingFilesFolder & "\" & strFileName)
                     Else
@@ -274,7 +274,7 @@ Partial Public Class CCUControl
                     Exit Sub
                 End If
 
-                While frmTest.ShowDialog() = Windows.Forms.DialogResult.OK
+                While frmWaitData.ShowDialog() = Windows.Forms.DialogResult.OK
                     With m_ApplicationParameters.ProductionMode
                         ' The whole field is used, with no character range applied, and ".renrenia" is
                         ' appended.
