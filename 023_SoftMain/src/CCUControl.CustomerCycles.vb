@@ -231,11 +231,9 @@ Partial Public Class CCUControl
         Dim frm = New frmDataFilePath()
         frm.DataFilePath = m_ApplicationParameters.RalnoTiaBrazil.DataFilePath
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim temp As RegEdit.RalnoTiaBrazilValues = New RegEdit.RalnoTiaBrazilValues()
             m_ApplicationParameters.RalnoTiaBrazil.DataFilePath = frm.DataFilePath
             RegEdit.keyRalnoTiaBrazil.SetValue("DataFilePath", frm.DataFilePath)
 
-            Dim temp2 As RegEdit.DatabaseProfileValues = New RegEdit.DatabaseProfileValues()
             Dim index As Integer = 0
             For idx As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
                 If m_ApplicationParameters.DatabaseProfiles(idx).Name = "SYMERIOCaminhoesBrasil" Then

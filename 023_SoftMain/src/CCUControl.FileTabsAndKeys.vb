@@ -141,7 +141,6 @@ Partial Public Class CCUControl
     End Sub
 
     Private Sub DataTabControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataTabControl.KeyDown
-        Dim objResponse As MsgBoxResult
         Try
             With e
                 If .Control Then

@@ -27,7 +27,6 @@ Partial Public Class CCUControl
         Dim myData As DataTable
         Dim myCommand As OleDb.OleDbCommand
         Dim myAdapter As New OleDb.OleDbDataAdapter()
-        Dim bValidSelection As Boolean
         Dim strFileName As String
         Dim strRecords() As String
         Dim AdminPasswordAskingForm As frmAdminPasswordAsking

@@ -486,7 +486,6 @@ NextASCIIRecord:
     Private Sub mnuProductionPO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProductionPO.Click
 
         Dim strMarkingFile As String
-        Dim frmResume As ProductionMode.frmResumeProduction
 
         SetProductionFlags(False, True, False)
 

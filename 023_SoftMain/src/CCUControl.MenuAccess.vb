@@ -33,7 +33,6 @@ Partial Public Class CCUControl
     ''' Manage access to menus and buttons
     ''' </summary>
     Public Sub MenuAccess()
-        Dim TMA As New CommonStructure.TMenuAccess
         Dim oLoop As ToolStripItem
 
         ' Everything up to the end of this If runs only when access management is active.

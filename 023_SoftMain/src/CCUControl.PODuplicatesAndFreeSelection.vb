@@ -31,7 +31,6 @@ Partial Public Class CCUControl
         MarkingParameters.Total = 1
         MarkingParameters.Actual = 1
 
-        Dim resumeProduction As ProductionMode.frmResumeProduction
 
         Dim iPO As Integer
         Dim strCurrentMarkingFileName As String = ""

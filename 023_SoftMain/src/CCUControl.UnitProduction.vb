@@ -60,7 +60,6 @@ Partial Public Class CCUControl
         MarkingParameters.Actual = 1
 
         Dim produit As String = ""
-        Dim Ligne As Integer
 
         ' iSelectionMode picks where the marking file name comes from, from 0 to 6. Any other
         ' value does nothing, and no dialog is shown.

@@ -64,7 +64,6 @@ Partial Public Class frmMain
         Dim i As Integer
         Dim sOldUnits As String
         Dim iOldMaxRecentFiles As Integer
-        Dim iResponse As Integer
         Dim defresult As System.Windows.Forms.DialogResult
         Dim bResponse As Boolean
         'Si des fichiers sont ouverts : demander leur fermeture
