@@ -509,10 +509,8 @@ Partial Public Class CCUControl
         Dim newSYMERIOCaminhoesBrasilValues As New TorroZa.frmDataFilePath
         newSYMERIOCaminhoesBrasilValues.DataFilePath = m_ApplicationParameters.RalnoTiaBrazil.DataFilePath
         If newSYMERIOCaminhoesBrasilValues.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim uSYMERIOCaminhoesBrasilValues As New RegEdit.RalnoTiaBrazilValues
             m_ApplicationParameters.RalnoTiaBrazil.DataFilePath = newSYMERIOCaminhoesBrasilValues.DataFilePath
             RegEdit.keyRalnoTiaBrazil.SetValue("DataFilePath", newSYMERIOCaminhoesBrasilValues.DataFilePath)
-            Dim uDatabaseProfileValues As New RegEdit.DatabaseProfileValues
             Dim dbIndex As Int32 = 0
             For i As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
                 If m_ApplicationParameters.DatabaseProfiles(i).Name = "SYMERIOCaminhoesBrasil" Then
@@ -531,7 +529,6 @@ Partial Public Class CCUControl
         Dim newGravoStylePathValues As New TorroZa.frmLaserStylePath
         newGravoStylePathValues.LaserStylePath = m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath
         If newGravoStylePathValues.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim uLaserStylePathValues As New RegEdit.RalnoTiaBrazilValues
             m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath = newGravoStylePathValues.LaserStylePath
             RegEdit.keyRalnoTiaBrazil.SetValue("GravoStylePath", newGravoStylePathValues.LaserStylePath)
         End If

@@ -100,10 +100,8 @@ Partial Public Class CCUControl
         Dim OpenedFileName As String
         Dim TmpDataRow As DataRow
         Dim UC_1 As UCTranslation.UC4G
-        Dim sNewFileName As String
 
 
-        Dim tbTempFileInformations As DataTable
         Dim tbTempBlocks As DataTable
         Dim tbTempCounters As DataTable
         Dim tbTempVariables As DataTable
@@ -113,13 +111,6 @@ Partial Public Class CCUControl
         Dim NbTotalFilesOpened As Integer
 
 
-        Dim l_tmp1 As DataRow
-        Dim l_colTbFilesBlocks As BlocksDataTablesCollection
-        Dim l_itemTbFilesBlocks As DataTable
-        Dim l_colTbFilesCounters As BlocksDataTablesCollection
-        Dim l_itemTbFilesCounters As DataTable
-        Dim l_colTbFilesVariables As BlocksDataTablesCollection
-        Dim l_itemTbFilesVariables As DataTable
 
 
         ' ultimo formato letto

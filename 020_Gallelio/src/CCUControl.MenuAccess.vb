@@ -14,7 +14,6 @@ Partial Public Class CCUControl
     ''' </summary>
     Public Sub MenuAccess()
 
-        Dim MenuAccess As New TMenuAccess
 
         ' When management is off, this whole block is skipped and these items keep whatever state
         ' they already had.

@@ -193,7 +193,6 @@ Partial Public Class CCUControl
 
 		Dim iWidth As Integer
 		Dim iTextWidth As Integer
-		Dim iUpperBound As Integer
 		Dim iCount As Integer
 		Dim iRchTxtShortCutsHeightInPixel As Integer
 

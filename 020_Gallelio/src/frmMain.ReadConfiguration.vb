@@ -56,7 +56,6 @@ Partial Public Class frmMain
 #Region " READ CONNECTIONS CONFIGURATION "
 
     Private Sub ReadConnections()
-        Dim ConnectionsValues As New RegEdit.ConnectionsValues
         Dim MyKey As RegistryKey
         Dim ListOfEntries() As String
 
@@ -168,7 +167,6 @@ Partial Public Class frmMain
 
     Private Sub ReadUIDCustom()
 
-        Dim UIDCustomValues As New RegEdit.UIDCustomValues
 
         ' All four groups are cleared first. Every Title and Content absent from its key reads as
         ' an empty string.
@@ -236,7 +234,6 @@ Partial Public Class frmMain
 #Region " BELBEFEN "
 
     Private Sub ReadBelbefen()
-        Dim BelbefenValues As New RegEdit.BelbefenValues
 
         m_ApplicationParameters.Belbefen = Nothing
         m_ApplicationParameters.Belbefen.MarkingFilesFolder = CStr(RegEdit.keyBelbefen.GetValue("MarkingFilesFolder", ""))
@@ -248,7 +245,6 @@ Partial Public Class frmMain
 #Region " SYMERIO Trucks Brazil "
 
     Private Sub ReadRalnoTiaBrazil()
-        Dim RALNOTIA As New RegEdit.RalnoTiaBrazilValues
 
         m_ApplicationParameters.RalnoTiaBrazil = Nothing
         m_ApplicationParameters.RalnoTiaBrazil.DataFilePath = CStr(RegEdit.keyRalnoTiaBrazil.GetValue("DataFilePath", ""))
@@ -261,7 +257,6 @@ Partial Public Class frmMain
 #Region " OBTANIX YT612906 / YT639173 "
 
     Private Sub ReadObtanixYT612906()
-        Dim OBTANIX612906VALUES As New RegEdit.ObtanixYT612906Values
 
         m_ApplicationParameters.ObtanixYT612906 = Nothing
         ' Both values come from the Obtanix helper reads, not from a registry key opened here.
@@ -274,7 +269,6 @@ Partial Public Class frmMain
 #Region " WELVEDEX YT605661 "
 
     Private Sub ReadAGCOYT605661()
-        Dim AGCOYT605661Values As New RegEdit.AGCOYT605661Values
 
         m_ApplicationParameters.AGCOYT605661 = Nothing
         m_ApplicationParameters.AGCOYT605661.WorkFolderPath = CStr(RegEdit.keyAGCOYT605661.GetValue("WorkFolderPath", ""))
@@ -285,7 +279,6 @@ Partial Public Class frmMain
 #Region " PRIDERIO READ WET AG/CE/CO ON 48805 "
 
     Private Sub ReadJALDANIA48805()
-        Dim JALDANIA48805Values As New RegEdit.JALDANIA48805Values
 
         m_ApplicationParameters.JALDANIA48805 = Nothing
         ' The template path is fixed beside the executable and is not read from the registry.

@@ -19,7 +19,6 @@ Partial Public Class frmMain
         ' This is a fresh object, so every field not assigned in this method is back at its type
         ' default. That includes the connections and the table and field lists.
         m_ApplicationParameters.ProductionMode = New ProductionModeConfiguration
-        Dim currentValues As New RegEdit.ProductionValues
 
         ' Selection mode
         m_ApplicationParameters.ProductionMode.iSelectionMode = CInt(IIf(m_ApplicationParameters.SpecName = "WELVEDEX YT605661", _
