@@ -14,7 +14,7 @@ Partial Public Class CCUControl
     Private Sub mnuNew_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNew.Click
 
         ' Create new blocks, counters and variables tables
-        Dim tbTempVariables1 As New DataTable
+        Dim tbTempVariables As New DataTable
         Dim iVarIndex As Integer
 
         'ultimo formato letto
@@ -39,11 +39,11 @@ Partial Public Class CCUControl
 
         ' create the thw new file
         ' tbTempVariables is a copy of tbVariables
-        tbTempVariables1 = m_UC.tbVariables.Clone
+        tbTempVariables = m_UC.tbVariables.Clone
 
         ' Clone copies only the schema, so this table is always empty here and every new file
         ' gets the five variables FV0 to FV4 with empty values.
-        If tbTempVariables1.Rows.Count = 0 Then
+        If tbTempVariables.Rows.Count = 0 Then
 
             ' Each row gets the variable name in column 0 and an empty value in column 1, so
             ' the table needs at least two columns.
@@ -51,7 +51,7 @@ Partial Public Class CCUControl
             For iVarIndex = 0 To 4
                 sValues(0) = "FV" & iVarIndex.ToString
                 sValues(1) = ""
-                tbTempVariables1.Rows.Add(sValues)
+                tbTempVariables.Rows.Add(sValues)
 
             Next
         End If
@@ -67,7 +67,7 @@ Partial Public Class CCUControl
         'nuove tabelle per salvare i dati del file aperto
         colTbFilesBlocks.Add(m_UC.tbBlocks.Clone)
         colTbFilesCounters.Add(m_UC.tbCounters.Clone)
-        colTbFilesVariables.Add(tbTempVariables1)
+        colTbFilesVariables.Add(tbTempVariables)
         ' The row comes from a cloned table, so it is detached and carries the defaults set
         ' above: FilePath "" and FileName "FileN". An empty FilePath later makes SaveFile show
         ' the dialog.
