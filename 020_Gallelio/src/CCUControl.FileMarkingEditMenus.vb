@@ -99,7 +99,7 @@ Partial Public Class CCUControl
 
         Dim OpenedFileName As String
         Dim TmpDataRow As DataRow
-        Dim UC_1 As UCTranslation.UC4G
+        Dim UC4GConverter As UCTranslation.UC4G
 
 
         Dim tbTempBlocks As DataTable
@@ -170,7 +170,7 @@ Partial Public Class CCUControl
                     tbTempCounters = New DataTable
                     tbTempVariables = New DataTable
 
-                    UC_1 = New UCTranslation.UC4G
+                    UC4GConverter = New UCTranslation.UC4G
 
                     TmpDataRow = m_UC.tbFilesInformations.Copy.NewRow
 
@@ -179,9 +179,9 @@ Partial Public Class CCUControl
                     tbTempCounters = m_UC.tbCounters.Copy
                     tbTempVariables = m_UC.tbVariables.Copy
                     If m_ApplicationParameters.SpecName = "BRARITIA YT731256" Then
-                        UC_1.Cn21xSp = True
+                        UC4GConverter.Cn21xSp = True
                     End If
-                    UC_1.ConvertToDatabaseFormat(OpenedFileName, TmpDataRow, tbTempBlocks, tbTempCounters, tbTempVariables)
+                    UC4GConverter.ConvertToDatabaseFormat(OpenedFileName, TmpDataRow, tbTempBlocks, tbTempCounters, tbTempVariables)
 
 
                     m_UC.m_Mode = 0
