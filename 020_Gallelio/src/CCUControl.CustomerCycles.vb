@@ -506,11 +506,11 @@ Partial Public Class CCUControl
     End Sub
 
     Private Sub mnuDataFilePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDataFilePath.Click
-        Dim newSYMERIOCaminhoesBrasilValues As New TorroZa.frmDataFilePath
-        newSYMERIOCaminhoesBrasilValues.DataFilePath = m_ApplicationParameters.RalnoTiaBrazil.DataFilePath
-        If newSYMERIOCaminhoesBrasilValues.ShowDialog = Windows.Forms.DialogResult.OK Then
-            m_ApplicationParameters.RalnoTiaBrazil.DataFilePath = newSYMERIOCaminhoesBrasilValues.DataFilePath
-            RegEdit.keyRalnoTiaBrazil.SetValue("DataFilePath", newSYMERIOCaminhoesBrasilValues.DataFilePath)
+        Dim frm As New TorroZa.frmDataFilePath
+        frm.DataFilePath = m_ApplicationParameters.RalnoTiaBrazil.DataFilePath
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            m_ApplicationParameters.RalnoTiaBrazil.DataFilePath = frm.DataFilePath
+            RegEdit.keyRalnoTiaBrazil.SetValue("DataFilePath", frm.DataFilePath)
             Dim dbIndex As Int32 = 0
             For i As Integer = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
                 If m_ApplicationParameters.DatabaseProfiles(i).Name = "SYMERIOCaminhoesBrasil" Then
@@ -520,17 +520,17 @@ Partial Public Class CCUControl
             Next
             ' The database profile gets the same folder, so the text driver reads from the folder
             ' the cycle watches. dbIndex stays 0 when the profile name is not found.
-            m_ApplicationParameters.DatabaseProfiles(dbIndex).FilePath = newSYMERIOCaminhoesBrasilValues.DataFilePath
-            RegEdit.keyRalnoTiaBrazilDBProfile.SetValue("FilePath", newSYMERIOCaminhoesBrasilValues.DataFilePath)
+            m_ApplicationParameters.DatabaseProfiles(dbIndex).FilePath = frm.DataFilePath
+            RegEdit.keyRalnoTiaBrazilDBProfile.SetValue("FilePath", frm.DataFilePath)
         End If
     End Sub
 
     Private Sub mnuGravoStylePath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGravoStylePath.Click
-        Dim newGravoStylePathValues As New TorroZa.frmLaserStylePath
-        newGravoStylePathValues.LaserStylePath = m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath
-        If newGravoStylePathValues.ShowDialog = Windows.Forms.DialogResult.OK Then
-            m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath = newGravoStylePathValues.LaserStylePath
-            RegEdit.keyRalnoTiaBrazil.SetValue("GravoStylePath", newGravoStylePathValues.LaserStylePath)
+        Dim frm As New TorroZa.frmLaserStylePath
+        frm.LaserStylePath = m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath
+        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+            m_ApplicationParameters.RalnoTiaBrazil.GravoSTylePath = frm.LaserStylePath
+            RegEdit.keyRalnoTiaBrazil.SetValue("GravoStylePath", frm.LaserStylePath)
         End If
     End Sub
 
