@@ -181,62 +181,62 @@ Public Class CSetOutputBlock
     ''' </summary>
     Private Sub OutputValueChanged(ByVal strType As String)
         Dim strNewValue As String
-        Dim sng1 As Single = 0
-        Dim sng2 As Single = 0
-        Dim sng3 As Single = 0
+        Dim sngDrivenMask As Single = 0
+        Dim sngHighMask As Single = 0
+        Dim sngInvertMask As Single = 0
 
         Select Case CMidalinCmbIO0.CurrentType
             Case strPossibleValue(0)
                 'Do Nothing 
             Case strPossibleValue(1)
-                sng1 += 1
+                sngDrivenMask += 1
             Case strPossibleValue(2)
-                sng1 += 1
-                sng2 += 1
+                sngDrivenMask += 1
+                sngHighMask += 1
             Case strPossibleValue(3)
-                sng1 += 1
-                sng3 += 1
+                sngDrivenMask += 1
+                sngInvertMask += 1
         End Select
 
         Select Case CMidalinCmbIO1.CurrentType
             Case strPossibleValue(0)
                 'Do Nothing 
             Case strPossibleValue(1)
-                sng1 += 2
+                sngDrivenMask += 2
             Case strPossibleValue(2)
-                sng1 += 2
-                sng2 += 2
+                sngDrivenMask += 2
+                sngHighMask += 2
             Case strPossibleValue(3)
-                sng1 += 2
-                sng3 += 2
+                sngDrivenMask += 2
+                sngInvertMask += 2
         End Select
 
         Select Case CMidalinCmbIO2.CurrentType
             Case strPossibleValue(0)
                 'Do Nothing 
             Case strPossibleValue(1)
-                sng1 += 4
+                sngDrivenMask += 4
             Case strPossibleValue(2)
-                sng1 += 4
-                sng2 += 4
+                sngDrivenMask += 4
+                sngHighMask += 4
             Case strPossibleValue(3)
-                sng1 += 4
-                sng3 += 4
+                sngDrivenMask += 4
+                sngInvertMask += 4
         End Select
         Select Case CMidalinCmbIO3.CurrentType
             Case strPossibleValue(0)
                 'Do Nothing 
             Case strPossibleValue(1)
-                sng1 += 8
+                sngDrivenMask += 8
             Case strPossibleValue(2)
-                sng1 += 8
-                sng2 += 8
+                sngDrivenMask += 8
+                sngHighMask += 8
             Case strPossibleValue(3)
-                sng1 += 8
-                sng3 += 8
+                sngDrivenMask += 8
+                sngInvertMask += 8
         End Select
 
-        strNewValue = Convert.ToString(sng1) & "," & Convert.ToString(sng2) & "," & Convert.ToString(sng3)
+        strNewValue = Convert.ToString(sngDrivenMask) & "," & Convert.ToString(sngHighMask) & "," & Convert.ToString(sngInvertMask)
         PropertyValueChanged("IOOUT", strNewValue)
     End Sub
 
