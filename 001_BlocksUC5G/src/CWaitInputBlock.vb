@@ -181,12 +181,12 @@ Public Class CWaitInputBlock
     ''' </summary>
     Private Function AnalyzeData(ByVal sngValue As Single) As String
         Dim i As Integer
-        Dim chaine2 As String = ""
+        Dim strBits As String = ""
         Do While (True)
             If (CLng(sngValue) And CLng(Math.Pow(2, i))) Then
-                chaine2 = chaine2 + "1"
+                strBits = strBits + "1"
             Else
-                chaine2 = chaine2 + "0"
+                strBits = strBits + "0"
             End If
             i = i + 1
             ' Stops once 2^i exceeds the value, so the loop always emits at least one digit, even
@@ -195,7 +195,7 @@ Public Class CWaitInputBlock
                 Exit Do
             End If
         Loop
-        Return String.Format("{0,-8}", chaine2).Replace(" ", "0")
+        Return String.Format("{0,-8}", strBits).Replace(" ", "0")
     End Function
 
     ''' <summary>
@@ -251,16 +251,16 @@ Public Class CWaitInputBlock
     ''' </summary>
     Private Sub EvaluateInputs()
         Dim i As Integer
-        Dim iValue As Integer = 0, iValue2 As Integer = 0
+        Dim iMask As Integer = 0, iLevels As Integer = 0
 
         For i = 0 To iNumberOfInputs - 1
             Select Case btnInput(i).Text
                 Case "X"
                 Case "0"
-                    iValue = iValue + Math.Pow(2, i)
+                    iMask = iMask + Math.Pow(2, i)
                 Case "1"
-                    iValue = iValue + Math.Pow(2, i)
-                    iValue2 = iValue2 + Math.Pow(2, i)
+                    iMask = iMask + Math.Pow(2, i)
+                    iLevels = iLevels + Math.Pow(2, i)
                 Case Else
 
             End Select
@@ -270,9 +270,9 @@ Public Class CWaitInputBlock
         If chkTimeOut.Checked Then
             ' Example: I0 = "1", I2 = "0", the rest "X" gives mask 1 + 4 = 5 and levels 1, so
             ' "5,1,0,0" when the timeout is off.
-            PropertyValueChanged("IOWAIT", Convert.ToString(iValue) & "," & Convert.ToString(iValue2) & "," & nudTimeOut.Value.ToString & "," & cmbGoTo.Text)
+            PropertyValueChanged("IOWAIT", Convert.ToString(iMask) & "," & Convert.ToString(iLevels) & "," & nudTimeOut.Value.ToString & "," & cmbGoTo.Text)
         Else
-            PropertyValueChanged("IOWAIT", Convert.ToString(iValue) & "," & Convert.ToString(iValue2) & ",0,0")
+            PropertyValueChanged("IOWAIT", Convert.ToString(iMask) & "," & Convert.ToString(iLevels) & ",0,0")
         End If
     End Sub
 
