@@ -119,28 +119,28 @@ Partial Public Class CLineBlockDetailsUC5G
     Dim strPoints() As String
 
     Private Sub GeneratePoints()
-        Dim i, rPoints, iPoint, iPair As Integer
+        Dim i, rPoints, iPoint, iCoordinateCount As Integer
 
         ' LINES is a flat list "x1,y1,x2,y2,...". It needs an even count and at least two points,
         ' for example "0,0,10,5". On failure the previous controls and arrays stay as they were.
-        iPair = strPoints.GetUpperBound(0) + 1
-        iPoint = iPair \ 2
-        rPoints = iPair Mod 2
+        iCoordinateCount = strPoints.GetUpperBound(0) + 1
+        iPoint = iCoordinateCount \ 2
+        rPoints = iCoordinateCount Mod 2
         If iPoint < 2 OrElse rPoints <> 0 Then
             MsgBox("Wrong definition of your lines!")
             Exit Sub
         End If
-        ReDim lblNumber(iPair \ 2 - 1)
-        ReDim nupX(iPair \ 2 - 1)
-        ReDim nupY(iPair \ 2 - 1)
-        ReDim Points(iPair \ 2 - 1)
+        ReDim lblNumber(iCoordinateCount \ 2 - 1)
+        ReDim nupX(iCoordinateCount \ 2 - 1)
+        ReDim nupY(iCoordinateCount \ 2 - 1)
+        ReDim Points(iCoordinateCount \ 2 - 1)
         Dim oldControls(pnlCoordinates.Controls.Count - 1) As Control
         pnlCoordinates.Controls.CopyTo(oldControls, 0)
         pnlCoordinates.Controls.Clear()
         For Each oldControl As Control In oldControls
             oldControl.Dispose()
         Next
-        For i = 0 To iPair \ 2 - 1
+        For i = 0 To iCoordinateCount \ 2 - 1
             lblNumber(i) = New Label
             ' Labels show 1-based point numbers.
             lblNumber(i).Text = Convert.ToString(i) + 1
