@@ -238,9 +238,9 @@ Public Class CVarOutBlock
 
     Private Sub nudBatch_ValueChanged(sender As Object, e As EventArgs) Handles nudBatch.ValueChanged
         strBatch = nudBatch.Value
-        Dim vv As String
-        vv = strPort & "," & strBatch & "," & strCR & "," & strVar
-        PropertyValueChanged("VAROUT", vv)
+        Dim VariableValue As String
+        VariableValue = strPort & "," & strBatch & "," & strCR & "," & strVar
+        PropertyValueChanged("VAROUT", VariableValue)
     End Sub
 
 End Class
