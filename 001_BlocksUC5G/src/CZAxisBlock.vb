@@ -183,8 +183,8 @@ Public Class CZAxisBlock
         ' The sensor flag wins over the absolute flag. Scanning always uses a relative 0 to 3
         ' distance with a selectable direction.
         If m_row.Item("ZUSESENSOR") = "Y" OrElse m_row.Item("ZUSESENSOR") = "YES" Then 'Scanning
-            nudMovement.Minimum = 0
-            nudMovement.Maximum = 3
+            nudMovement.Minimum = MinScanningValue
+            nudMovement.Maximum = MaxScanningValue
             cmbDistance.Enabled = False
             cmbDistance.Image = mnuRelative.Image
             cmbUpDown.Visible = True
@@ -233,8 +233,8 @@ Public Class CZAxisBlock
             PropertyValueChanged("ZABSOLUTEMOVE", "Y")
             PropertyValueChanged("ZUSESENSOR", "N")
         Else
-            nudMovement.Minimum = 0
-            nudMovement.Maximum = 3
+            nudMovement.Minimum = MinScanningValue
+            nudMovement.Maximum = MaxScanningValue
             cmbDistance.Enabled = False
             cmbDistance.Image = mnuRelative.Image
             ' A new scan always starts downward.
