@@ -81,7 +81,7 @@ Public Class CDefaultBlock
         PropertyValueChanged("DEFAULTBLOCK", """" & txtDefault.Text & """")
     End Sub
 
-    'PTU 45957   Bug on selection blocks in acquisition case
+    'Bug on selection blocks in acquisition case
     Private Sub txtDefault_Click(sender As Object, e As EventArgs) Handles txtDefault.Click
         ' The first click on an unselected block selects it, then focus is set back so typing
         ' lands in the text box.

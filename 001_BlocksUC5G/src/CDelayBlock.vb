@@ -80,7 +80,7 @@ Public Class CDelayBlock
         PropertyValueChanged("DELAY", nupDelay.Value.ToString)
     End Sub
 
-    'PTU 45957   Bug on selection blocks in acquisition case
+    'Bug on selection blocks in acquisition case
     Private Sub nupDelay_Click(sender As Object, e As EventArgs) Handles nupDelay.Click
         If Selected = False Then
             GenBlock_Click(sender, e)

@@ -95,7 +95,7 @@ Public Class CDialogYesNoBlock
         PropertyValueChanged("DIALOGYESNO", cmbBlockNumber.Text)
     End Sub
 
-    'PTU 45957   Bug on selection blocks in acquisition case
+    'Bug on selection blocks in acquisition case
     Private Sub cmbBlockNumber_GotFocus(sender As Object, e As EventArgs) Handles cmbBlockNumber.GotFocus
         ' The first focus on an unselected block selects it, then focus is set back on the combo
         ' box.
@@ -106,7 +106,7 @@ Public Class CDialogYesNoBlock
     End Sub
 
     Private Sub btnQuestion_GotFocus(sender As Object, e As EventArgs) Handles btnQuestion.GotFocus
-        'PTU 45957   Bug on selection blocks in acquisition case
+        'Bug on selection blocks in acquisition case
         If Selected = False Then
             ' The button only selects the block; focus is not set back here.
             GenBlock_Click(sender, e)

@@ -92,7 +92,7 @@ Public Class CFTPGetFileBlock
             End If
         Next
 
-        ' Ticket M291 : Si le système ne supporte pas cette fonctionneltié
+        ' Si le système ne supporte pas cette fonctionneltié
         If m_UC.m_Machine.Connected AndAlso Not m_UC.m_Machine.bUC8 AndAlso Not m_UC.m_Machine.AvailableOptions.FTP Then
             ' A machine that is not connected never marks the block unavailable here.
             Me.SetBlockNotAvalaible()

@@ -142,7 +142,6 @@ Public Class CVarInPcBlock
         txtComment.Focus()
     End Sub
 
-    'HHH1064
     Public Overrides Sub ManageAccess(ByVal ApplicationParam As CommonStructure.ApplicationParameters)
         For i As Integer = 0 To Me.Controls.Count - 1
             ' Applies to every child control, inherited ones included.
