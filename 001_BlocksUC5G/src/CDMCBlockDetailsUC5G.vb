@@ -477,7 +477,7 @@ Public Class CDMCBlockDetailsUC5G
     Public Sub CDMCBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' Two frames are drawn: one around the font through delay fields and one around the four
         ' image combos.
-        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, CInt(CDbl(nudTempo.Left.ToString) + nudTempo.Width + 25), tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, nudTempo.Left + nudTempo.Width + 25, tbStrength.Height + lblStrength.Height + 5))
         e.Graphics.DrawRectangle(Pens.Black, New Rectangle(cmbTextOrientation.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbTextOrientation.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
 
     End Sub

@@ -135,9 +135,9 @@ Public Class CIfBlock
 
         ' The block is marked unavailable only on a connected machine that is not a bUC8 and lacks
         ' the IF option. Offline, it stays editable.
-        If CBool(m_UC.m_Machine.Connected) Then
+        If m_UC.m_Machine.Connected Then
             If Not m_UC.m_Machine.bUC8 Then
-                If CBool(Not m_UC.m_Machine.AvailableOptions.IfFunction) Then
+                If Not m_UC.m_Machine.AvailableOptions.IfFunction Then
                     SetBlockNotAvalaible()
                 End If
             End If
@@ -209,7 +209,7 @@ Public Class CIfBlock
         ' 256 flag.
         cmbSign.SelectedIndex = 0
         chkTailleEnChiffres.Checked = False
-        sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
+        sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text
 
         PropertyValueChanged("IFFUNCTION", sProp)
     End Sub
@@ -220,9 +220,9 @@ Public Class CIfBlock
         If chkTailleEnChiffres.Checked Then
             ' Adds the same 256 offset that LoadData removes, so the flag and the sign index share
             ' one field.
-            sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + 256).ToString & "," & cmbBlockNumber.Text.ToString
+            sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + 256).ToString & "," & cmbBlockNumber.Text
         Else
-            sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
+            sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text
         End If
         PropertyValueChanged("IFFUNCTION", sProp)
 
@@ -230,7 +230,7 @@ Public Class CIfBlock
 
     Private Sub cmbBlockNumber_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbBlockNumber.SelectedIndexChanged
         Dim sProp As String
-        sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + If(chkTailleEnChiffres.Visible AndAlso chkTailleEnChiffres.Checked, 256, 0)).ToString & "," & cmbBlockNumber.Text.ToString
+        sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + If(chkTailleEnChiffres.Visible AndAlso chkTailleEnChiffres.Checked, 256, 0)).ToString & "," & cmbBlockNumber.Text
         PropertyValueChanged("IFFUNCTION", sProp)
     End Sub
 
@@ -241,12 +241,12 @@ Public Class CIfBlock
         ' condition is LENGTH.
         If chkTailleEnChiffres.Visible Then
             If chkTailleEnChiffres.Checked Then
-                sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + 256).ToString & "," & cmbBlockNumber.Text.ToString
+                sProp = cmbCondition.SelectedIndex.ToString & "," & (cmbSign.SelectedIndex + 256).ToString & "," & cmbBlockNumber.Text
             Else
-                sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
+                sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text
             End If
         Else
-            sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text.ToString
+            sProp = cmbCondition.SelectedIndex.ToString & "," & cmbSign.SelectedIndex.ToString & "," & cmbBlockNumber.Text
         End If
         PropertyValueChanged("IFFUNCTION", sProp)
     End Sub

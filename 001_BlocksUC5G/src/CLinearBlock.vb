@@ -159,11 +159,11 @@ Public Class CLinearBlock
         For Each c As Control In Me.Controls
             ' AccessibleName doubles as the translation key for the tool tip.
             If (Not c.AccessibleName Is Nothing) Then
-                HelpTips.SetToolTip(c, Globalizer.GetString(CStr(c.AccessibleName)))
+                HelpTips.SetToolTip(c, Globalizer.GetString(c.AccessibleName))
             End If
             ' ComboBoxWithImage also needs the translated tip on its own Tips property.
             If c.GetType.FullName = "BlocksUC5G.ComboBoxWithImage" Then
-                DirectCast(c, ComboBoxWithImage).Tips = Globalizer.GetString(CStr(c.AccessibleName))
+                DirectCast(c, ComboBoxWithImage).Tips = Globalizer.GetString(c.AccessibleName)
             End If
         Next
         ManageAccess(m_ApplicationParameters)

@@ -162,7 +162,7 @@ Public Class CLinearBlockDetailsUC5G
         tbStrength.Value = IIf(m_Machine.EM, RowOfData.Item("STRENGTH"), RowOfData.Item("STRENGTH") / 25)
         lblStrength.Text = RowOfData.Item("STRENGTH")
 
-        Dim bDisplayed As Boolean = CBool(m_Machine.StylusType <> "Sr" AndAlso ((m_Machine.Tete <> "Impact p")))
+        Dim bDisplayed As Boolean = m_Machine.StylusType <> "Sr" AndAlso ((m_Machine.Tete <> "Impact p"))
 
         tbStrength.Visible = bDisplayed
         pctStrength.Visible = bDisplayed
@@ -356,7 +356,7 @@ Public Class CLinearBlockDetailsUC5G
 
         ' This frames the font, strength and angle group, then the effect, justification and
         ' direction buttons.
-        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, nupAngle.Left + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
         e.Graphics.DrawRectangle(Pens.Black, New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
 
     End Sub

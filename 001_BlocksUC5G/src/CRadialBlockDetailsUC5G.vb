@@ -368,7 +368,7 @@ Partial Public Class CRadialBlockDetailsUC5G
     Private m_iBlockPosition As Integer
 
     Public Sub CRadialBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, CDbl(nupAngle.Left.ToString) + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(Pens.Black, New Rectangle(3, tbStrength.Top - 5, nupAngle.Left + nupAngle.Width + 5, tbStrength.Height + lblStrength.Height + 5))
         e.Graphics.DrawRectangle(Pens.Black, New Rectangle(cmbEffect.Left - 5, 0, cmbMarkingSense.Left + cmbMarkingSense.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
     End Sub
 

@@ -107,7 +107,7 @@ Public Class CVarXYBlock
         End If
 
         ' A stored applied-on count above the total number of blocks throws when assigned.
-        nudAppliedOn.Maximum = CInt(m_iTotalNumberOfBlocks)
+        nudAppliedOn.Maximum = m_iTotalNumberOfBlocks
         nudAppliedOn.Value = CInt(strAppliedOn)
 
         AddHandler chkX.CheckedChanged, AddressOf Me.chkX_CheckedChanged

@@ -522,7 +522,7 @@ Partial Public Class GenBlock
         ' Convert.ToString uses the current culture, so a value written with a comma separator
         ' still gets "." and the digit count appended.
         If strText.IndexOf(".") = -1 AndAlso nupControl.DecimalPlaces <> 0 Then
-            strText = strText & "." & CStr(nupControl.DecimalPlaces)
+            strText = strText & "." & nupControl.DecimalPlaces
         End If
         nupControl.Width = CInt(g.MeasureString(strText, nupControl.Font).Width + 25.0F + NearMargin)
         g.Dispose()
