@@ -102,11 +102,11 @@ Public Class CTecIT
 
         charArray = strCurrentLine.ToCharArray
         For i = 0 To strCurrentLine.Length - 1
-            m_strData(i, iCurrentDim) = CStr(charArray(i))
+            m_strData(i, iCurrentDim) = charArray(i)
         Next
 
         ' The value 0 is returned for every row.
-        Return CUInt(0)
+        Return 0
     End Function
     ''' <summary>
     ''' Builds the dot grid for the block's code type, lays each dot out as an ellipse in
