@@ -183,8 +183,8 @@ Public Class CDatamatrixBlockDetailsUC5G
             nupCellSize.Maximum = intMax
         End If
 
-        Dim d As Integer
-        d = 10
+        Dim iHeightDivisor As Integer
+        iHeightDivisor = 10
 
         If Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
             If Not IsDBNull(RowOfData("CELLSIZE")) Then
@@ -203,10 +203,10 @@ Public Class CDatamatrixBlockDetailsUC5G
                 ' When no cell size is stored, it is derived from the block height divided by 10
                 ' and capped at Maximum. For example, a HEIGHT of 4 gives 0.4, and a HEIGHT of 80
                 ' gives 8, capped to 5 in mm.
-                If RowOfData("HEIGHT") / d > nupCellSize.Maximum Then
+                If RowOfData("HEIGHT") / iHeightDivisor > nupCellSize.Maximum Then
                     nupCellSize.Value = nupCellSize.Maximum
                 Else
-                    nupCellSize.Value = RowOfData("HEIGHT") / (d)
+                    nupCellSize.Value = RowOfData("HEIGHT") / (iHeightDivisor)
                 End If
             End If
         Else
