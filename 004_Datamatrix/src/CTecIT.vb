@@ -139,8 +139,8 @@ Public Class CTecIT
         Dim sngRight As Single
         Dim sngYOffset As Single
         Dim sngTop As Single
-        Dim sngOrigin_X As Double
-        Dim sngOrigin_Y As Double
+        Dim dblOrigin_X As Double
+        Dim dblOrigin_Y As Double
         Dim sngObjectRelativeX As Single
         Dim sngObjectRelativeY As Single
         Dim sngCurentPixelCell As Single
@@ -753,11 +753,11 @@ Public Class CTecIT
 
         '3-->Translation du segment
         ' ----------------------------------------------------------------
-        TranslateSegment(FlexSegments, CSng(sngXOffset + (Convert.ToSingle(dtrBlock("X")) * AxisConfiguration.sngPixelConversion) + sngOrigin_X), CSng(sngYOffset + (Convert.ToSingle(dtrBlock("Y")) * AxisConfiguration.sngPixelConversion) + sngOrigin_Y))
+        TranslateSegment(FlexSegments, CSng(sngXOffset + (Convert.ToSingle(dtrBlock("X")) * AxisConfiguration.sngPixelConversion) + dblOrigin_X), CSng(sngYOffset + (Convert.ToSingle(dtrBlock("Y")) * AxisConfiguration.sngPixelConversion) + dblOrigin_Y))
 
         '3.2--> Translation des diagonales
         ' ----------------------------------------------------------------
-        TranslateSegment(StructureSegments, CSng(sngXOffset + (Convert.ToSingle(dtrBlock("X")) * AxisConfiguration.sngPixelConversion) + sngOrigin_X), CSng(sngYOffset + (Convert.ToSingle(dtrBlock("Y")) * AxisConfiguration.sngPixelConversion) + sngOrigin_Y))
+        TranslateSegment(StructureSegments, CSng(sngXOffset + (Convert.ToSingle(dtrBlock("X")) * AxisConfiguration.sngPixelConversion) + dblOrigin_X), CSng(sngYOffset + (Convert.ToSingle(dtrBlock("Y")) * AxisConfiguration.sngPixelConversion) + dblOrigin_Y))
 
         ' A new array is assigned, so the caller's earlier array is not written to.
         ReDim ExtremPoints(3)
