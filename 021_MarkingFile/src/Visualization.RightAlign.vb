@@ -25,7 +25,7 @@ Partial Public Class Visualization
 
 #Region "Variables Declaration"
 
-    'TP475 - Add flag to detect the sequence of file's Modification
+    'Add flag to detect the sequence of file's Modification
 
 #End Region 'Variables Declaration
 
@@ -329,7 +329,7 @@ Partial Public Class Visualization
                     ElseIf sBlockType = BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
                     End If
 
-                    ' TP 399 : adding some modifications in selected blocks
+                    ' Adding some modifications in selected blocks
 
                     ' check if the block is not left of the machine out
 
