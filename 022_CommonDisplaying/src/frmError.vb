@@ -1,12 +1,12 @@
 Public Class frmError
 
-    Public Sub New(ByVal strCUName As String, ByVal strError As String, ByVal strDiagnostic() As String, ByVal strSolutions() As String, ByVal iBlockNumber As String)
+    Public Sub New(ByVal strCUName As String, ByVal strError As String, ByVal strDiagnostic() As String, ByVal strSolutions() As String, ByVal strBlockNumber As String)
         MyBase.New()
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         Me.Text = strCUName
         Me.lblError.Text = strError
-        Me.lblBlockNumber.Text = iBlockNumber
+        Me.lblBlockNumber.Text = strBlockNumber
         Me.txtDiagnostic.Text = ""
         If Not strDiagnostic Is Nothing Then
             ' A non-Nothing array needs at least one element, because index 0 is always read.
