@@ -11,7 +11,6 @@ Public Class CPO3Element
     ''' small crosses.
     ''' </summary>
     Public Overrides Sub Draw(ByVal Destination As Graphics, ByVal Origin As Point, ByVal InversY As Boolean, ByVal VisibleRegion As Rectangle, ByVal ZoomFactor As Single, ByVal bShowPenUp As Boolean, ByVal PenUpsPen As Pen)
-        Dim tempLoopVar_lIndex As Integer
         Dim oControlPts() As Point
         Dim oCurPoint As Point
         Dim lIndex As Integer
@@ -34,28 +33,26 @@ Public Class CPO3Element
                     ' segment links a point to the one before it. A one-point path shows only this
                     ' dot.
                     Destination.FillEllipse(oBrush, oControlPts(0).X - 2, oControlPts(0).Y - 2, 4, 4)
-                    For tempLoopVar_lIndex = 1 To UBound(oControlPts)
-                        lIndex = tempLoopVar_lIndex
+                    For lIndex = 1 To UBound(oControlPts)
                         Destination.FillEllipse(oBrush, oControlPts(lIndex).X - 2, oControlPts(lIndex).Y - 2, 4, 4)
                         Destination.DrawLine(PenUpsPen, oCurPoint, oControlPts(lIndex))
                         oCurPoint = oControlPts(lIndex)
-                    Next tempLoopVar_lIndex
+                    Next lIndex
                 Else
                     Destination.DrawLines(SelectedContourPen, oControlPts)
 
                     If Me.Selected Then
 
-                        For tempLoopVar_lIndex = 0 To UBound(oControlPts)
+                        For lIndex = 0 To UBound(oControlPts)
 
-                            Destination.DrawRectangle(UnSelectedTrackerPen, New Rectangle(oControlPts(tempLoopVar_lIndex).X - 2, oControlPts(tempLoopVar_lIndex).Y - 2, 4, 4))
+                            Destination.DrawRectangle(UnSelectedTrackerPen, New Rectangle(oControlPts(lIndex).X - 2, oControlPts(lIndex).Y - 2, 4, 4))
 
-                        Next tempLoopVar_lIndex
+                        Next lIndex
 
                     End If
                 End If
                 If Not (m_oSelectedIndex Is Nothing) Then
-                    For tempLoopVar_lIndex = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
-                        lIndex = tempLoopVar_lIndex
+                    For lIndex = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
                         ' Entries of m_oSelectedIndex are indexes into oControlPts and must stay
                         ' within 0 to UBound(oControlPts). Drawing them last puts the markers on
                         ' top of the path.
@@ -64,7 +61,7 @@ Public Class CPO3Element
                         ' to 250.
                         Destination.DrawLine(SelectedTrackerCrossPen, -VisibleRegion.X, oControlPts(m_oSelectedIndex(lIndex)).Y, -VisibleRegion.X + VisibleRegion.Width, oControlPts(m_oSelectedIndex(lIndex)).Y)
                         Destination.DrawLine(SelectedTrackerCrossPen, oControlPts(m_oSelectedIndex(lIndex)).X, -VisibleRegion.Y, oControlPts(m_oSelectedIndex(lIndex)).X, -VisibleRegion.Y + VisibleRegion.Height)
-                    Next tempLoopVar_lIndex
+                    Next lIndex
                 End If
             Else
                 If Selected Then
@@ -72,12 +69,11 @@ Public Class CPO3Element
                 Else
                     oPen = UnSelectedContourPen
                 End If
-                For tempLoopVar_lIndex = 0 To UBound(oControlPts)
-                    lIndex = tempLoopVar_lIndex
+                For lIndex = 0 To UBound(oControlPts)
                     ' Arms of 4 each way: (10, 20) yields (6, 16)-(14, 24) and (6, 24)-(14, 16).
                     Destination.DrawLine(oPen, oControlPts(lIndex).X - 4, oControlPts(lIndex).Y - 4, oControlPts(lIndex).X + 4, oControlPts(lIndex).Y + 4)
                     Destination.DrawLine(oPen, oControlPts(lIndex).X - 4, oControlPts(lIndex).Y + 4, oControlPts(lIndex).X + 4, oControlPts(lIndex).Y - 4)
-                Next tempLoopVar_lIndex
+                Next lIndex
             End If
         End If
     End Sub
