@@ -36,7 +36,7 @@ Public Class CBaseElement
     'pinceau vers le bas pour la méthode point par point
     Protected m_bPenDown As Boolean
     'Desssin contrôles point
-    Protected m_iRefefenceIndex As Integer
+    Protected m_iControlPointIndex As Integer
 
     'gestion des événement de la souris
     Protected m_oMemoMouseDownPosition As Point
@@ -625,7 +625,7 @@ Public Class CBaseElement
                     a = Me.DetectClickTracker(m_oControlsPoint, Position, 1)
                     If a >= 0 Then 'clic sur controlpointtracker
                         m_oMemoMouseDownPosition = Position
-                        m_iRefefenceIndex = a
+                        m_iControlPointIndex = a
                         m_bMouseDownOnControlPoint = True
                         Exit Sub
                     End If
@@ -703,8 +703,8 @@ Public Class CBaseElement
 
         ElseIf m_bMouseDownOnControlPoint Then
             'déplacement d'un point de control
-            m_oControlsPoint(m_iRefefenceIndex).X += DeltaX
-            m_oControlsPoint(m_iRefefenceIndex).Y += DeltaY
+            m_oControlsPoint(m_iControlPointIndex).X += DeltaX
+            m_oControlsPoint(m_iControlPointIndex).Y += DeltaY
             RaiseEvent AppearanceChanged()
 
         ElseIf m_bMouseDownOnContour Then

@@ -79,20 +79,20 @@ Public Class CBezier
     Public Sub GetPoints(ByRef TabPoints() As PointF)
         ' Retourne les points de la courbe de Bezier sans les dessiner
         Dim t As Double
-        Dim To1 As Integer = UBound(TabPoints)
+        Dim iFirst As Integer = UBound(TabPoints)
         ' The old last element is overwritten with Point1, so the array gains nbPoints entries; an
         ' upper bound of 4 with 16 points becomes 20.
-        ReDim Preserve TabPoints(To1 + nbPoints)
-        TabPoints(To1).X = P(0).X
-        TabPoints(To1).Y = P(0).Y
+        ReDim Preserve TabPoints(iFirst + nbPoints)
+        TabPoints(iFirst).X = P(0).X
+        TabPoints(iFirst).Y = P(0).Y
         For t = 1 To nbPoints - 1 Step 1
-            Calcul(t / nbPoints, TabPoints(To1 + t).X, TabPoints(To1 + t).Y)
+            Calcul(t / nbPoints, TabPoints(iFirst + t).X, TabPoints(iFirst + t).Y)
             ' Rounds halves upward (2.5 to 3, -2.5 to -2); the copied ends keep their fractions.
-            TabPoints(To1 + t).X = Int(TabPoints(To1 + t).X + 0.5)
-            TabPoints(To1 + t).Y = Int(TabPoints(To1 + t).Y + 0.5)
+            TabPoints(iFirst + t).X = Int(TabPoints(iFirst + t).X + 0.5)
+            TabPoints(iFirst + t).Y = Int(TabPoints(iFirst + t).Y + 0.5)
         Next
-        TabPoints(To1 + nbPoints).X = P(Degré).X
-        TabPoints(To1 + nbPoints).Y = P(Degré).Y
+        TabPoints(iFirst + nbPoints).X = P(Degré).X
+        TabPoints(iFirst + nbPoints).Y = P(Degré).Y
     End Sub
 
     Private Sub Calcul(ByVal t As Double, ByRef X As Double, ByRef Y As Double)

@@ -511,7 +511,7 @@ Imports System.Runtime.Serialization
     ''' </summary>
     Sub DeleteSelected()
         Dim i As Integer
-        Dim I2 As Integer
+        Dim iRemovedIndex As Integer
         Dim ArrPoints() As Point = GetPoints()
         Dim LastDeleted As Integer = -1
         If m_oSelectedIndex IsNot Nothing Then
@@ -544,10 +544,10 @@ Imports System.Runtime.Serialization
 
             ' Remaining selection entries at or above the removed index are lowered by one so they
             ' still name the same points. With a selection of 2,5, removing 2 turns 5 into 4.
-            I2 = m_oSelectedIndex(0)
+            iRemovedIndex = m_oSelectedIndex(0)
             For i = 0 To UBound(m_oSelectedIndex) - 1
                 m_oSelectedIndex(i) = m_oSelectedIndex(i + 1)
-                If m_oSelectedIndex(i) >= I2 Then
+                If m_oSelectedIndex(i) >= iRemovedIndex Then
                     m_oSelectedIndex(i) -= 1
                 End If
             Next i
@@ -698,7 +698,7 @@ Imports System.Runtime.Serialization
         Return TrackerIndex
 
     End Function
-    Private m_iRefefenceIndex As Integer
+    Private m_iControlPointIndex As Integer
     Private m_oMemoMouseDownPosition As Point
     Private m_bMouseDownOnTracker As Boolean = False
     Private m_bMouseDownOnControlPoint As Boolean = False
@@ -741,7 +741,7 @@ Imports System.Runtime.Serialization
 
                     If TrackerIndex >= 0 Then
                         m_oMemoMouseDownPosition = Position
-                        m_iRefefenceIndex = TrackerIndex
+                        m_iControlPointIndex = TrackerIndex
                         m_bMouseDownOnControlPoint = True
                         Exit Sub
                     End If
@@ -776,10 +776,10 @@ Imports System.Runtime.Serialization
                 End If
             End If
         Else
-            Dim PPP As Point
+            Dim SinglePoint As Point
             If m_oPath.PointCount = 1 Then
-                PPP = Me.GetPoints(0)
-                If PPP.Equals(Position) Then
+                SinglePoint = Me.GetPoints(0)
+                If SinglePoint.Equals(Position) Then
                     Selected = True
                     RaiseEvent AppearanceChanged()
                 End If
@@ -827,8 +827,8 @@ Imports System.Runtime.Serialization
                 m_oPath.AddLines(ArrPoints)
                 RaiseEvent AppearanceChanged()
             ElseIf m_bMouseDownOnControlPoint Then
-                m_oControlsPoint(m_iRefefenceIndex).X += DeltaX
-                m_oControlsPoint(m_iRefefenceIndex).Y += DeltaY
+                m_oControlsPoint(m_iControlPointIndex).X += DeltaX
+                m_oControlsPoint(m_iControlPointIndex).Y += DeltaY
                 RaiseEvent AppearanceChanged()
             ElseIf m_bMouseDownOnContour Then
                 Translate(DeltaX, DeltaY)
