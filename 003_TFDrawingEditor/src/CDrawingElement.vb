@@ -95,7 +95,7 @@ Imports System.Runtime.Serialization
     ''' </summary>
     Property BezierPointsCount()
         Get
-            Return CInt(m_iBezierPointsCount)
+            Return m_iBezierPointsCount
         End Get
         Set(ByVal value)
             m_iBezierPointsCount = CInt(value)
@@ -672,7 +672,7 @@ Imports System.Runtime.Serialization
         End If
     End Sub
     Private Function Distance(ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double) As Double
-        Return CDbl((System.Math.Sqrt((System.Math.Abs((Y2 - Y1)) ^ 2) + (System.Math.Abs((X2 - X1)) ^ 2))))
+        Return System.Math.Sqrt((System.Math.Abs((Y2 - Y1)) ^ 2) + (System.Math.Abs((X2 - X1)) ^ 2))
     End Function
     ''' <summary>
     ''' Returns the index of the nearest point whose distance is strictly below Delta, or -1. With

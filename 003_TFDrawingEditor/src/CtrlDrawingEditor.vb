@@ -847,7 +847,7 @@ Public Class CtrlDrawingEditor
     End Sub
 
     Private Sub HandleTextChanged()
-        If CType(MyTextWindow.MyFont, CFont).FontLoaded Then
+        If MyTextWindow.MyFont.FontLoaded Then
             ' Refresh wipes the previous preview. The text is painted straight onto the screen and
             ' becomes contours only when the window closes.
             PictureBox1.Refresh()
@@ -1054,13 +1054,13 @@ Public Class CtrlDrawingEditor
 
     ''' <summary>
     ''' Adds the scroll position, removes the margin and divides by Zoom. At x = 120, scroll 0 and
-    ''' Zoom 2, the drawing x is (120 − 20) / 2 = 50. The literal 5 matches OffsetHeight.
+    ''' Zoom 2, the drawing x is (120 − 20) / 2 = 50.
     ''' </summary>
     Protected Overridable Function ScreenToDrawing(ByVal XPosition As Integer, ByVal YPosition As Integer) As Point
         Dim DeltaPoint As Point
 
         DeltaPoint.X = ((XPosition + HScrollBar1.Value - OffsetWidth) / Zoom)
-        DeltaPoint.Y = ((YPosition + VScrollBar1.Value - 5) / Zoom)
+        DeltaPoint.Y = ((YPosition + VScrollBar1.Value - OffsetHeight) / Zoom)
         Return DeltaPoint
     End Function
 
