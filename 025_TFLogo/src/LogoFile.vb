@@ -161,7 +161,7 @@ Public Class CLO3
                     Me.YMax = ReadBigEndian(GetType(UShort), FileData, i + 2)
                     Me.NbSeg = ReadBigEndian(GetType(UShort), FileData, i + 4)
                     Dim vertex As Point, PrevVertex As Point
-                    Dim nbCount As Integer = CInt(Me.NbSeg)
+                    Dim nbCount As Integer = Me.NbSeg
                     Dim StatBytePtr As Integer
                     StatBytePtr = i + 6
                     Dim contour As New Collection
@@ -309,12 +309,12 @@ Public Class CLO3
         'eventually change the x stretch coeff if the effect is mirrored
         Select Case DirectCast(dtrBlock.Item("EFFECT"), String)
             ' Any EFFECT value other than these three leaves both factors positive.
-            Case CommonStructure.Effect.NORMAL(CType(1, CommonStructure.RENRENIAWritingMode))
+            Case CommonStructure.Effect.NORMAL(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 sngYMultConst = -sngYMultConst
-            Case CommonStructure.Effect.MIRRORED(CType(1, CommonStructure.RENRENIAWritingMode))
+            Case CommonStructure.Effect.MIRRORED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 sngXMultConst = -sngXMultConst
                 sngYMultConst = -sngYMultConst
-            Case CommonStructure.Effect.INVERTED(CType(1, CommonStructure.RENRENIAWritingMode))
+            Case CommonStructure.Effect.INVERTED(CommonStructure.RENRENIAWritingMode.HumanReadable)
                 sngXMultConst = -sngXMultConst
         End Select
         ' -----  LO3 have an inverted Y axis
@@ -352,11 +352,11 @@ Public Class CLO3
         ' CharLength is the largest X in file units, before scaling. Center shifts every point by
         ' -CharLength/2 and right by -CharLength, so 800 gives -400 or -800. X = 0 then becomes
         ' the anchor that rotation and placement use.
-        If dtrBlock.Item("JUSTIFICATION") <> CommonStructure.Justification.LEFT(CType(1, CommonStructure.RENRENIAWritingMode)) Then
+        If dtrBlock.Item("JUSTIFICATION") <> CommonStructure.Justification.LEFT(CommonStructure.RENRENIAWritingMode.HumanReadable) Then
             Select Case (dtrBlock.Item("JUSTIFICATION"))
-                Case CommonStructure.Justification.CENTER(CType(1, CommonStructure.RENRENIAWritingMode))
+                Case CommonStructure.Justification.CENTER(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     CharLength *= -0.5
-                Case CommonStructure.Justification.RIGHT(CType(1, CommonStructure.RENRENIAWritingMode))
+                Case CommonStructure.Justification.RIGHT(CommonStructure.RENRENIAWritingMode.HumanReadable)
                     CharLength *= -1
             End Select
             TranslateSegment(points, CharLength, 0)
@@ -742,7 +742,7 @@ Public Class CLO3
             End If
 
             ' we use 7 decimals as client (it is necessary, dont change these lines)
-            Dim format As Byte = CType(&H7, Byte)
+            Dim format As Byte = &H7
             WriteBigEndian(format, BinaryWriter)
             WriteBigEndian(CType(XTMax, UShort), BinaryWriter)
             WriteBigEndian(CType(YTMax, UShort), BinaryWriter)
