@@ -52,7 +52,7 @@ Public Class CPlt
             Dim MinX As Single = Integer.MaxValue
             Dim MinY As Single = Integer.MaxValue
 
-            Dim bShowContour As Boolean
+            Dim bBeforeFirstContour As Boolean
             Dim BufferHPGL As String()
 
             While Not EOF(h)
@@ -133,7 +133,7 @@ Public Class CPlt
 
             XMax = Integer.MinValue
             YMax = Integer.MinValue
-            bShowContour = True
+            bBeforeFirstContour = True
 
             ' Stops one short of the end because each step looks ahead at item I + 1.
             For I = 1 To HPGLCommands.Count - 1
@@ -158,9 +158,9 @@ Public Class CPlt
                 ' followed by a PD, so only the last of a run of pen-up moves opens a contour. The
                 ' first accepted command is therefore always a PU, and TempCollection exists
                 ' before any PD is added to it.
-                If Not (sPosition = "PD" And bShowContour) And Not (sPosition = "PU" And Left(HPGLCommands(I + 1), 2) <> "PD") Then
-                    If bShowContour Then
-                        bShowContour = False
+                If Not (sPosition = "PD" And bBeforeFirstContour) And Not (sPosition = "PU" And Left(HPGLCommands(I + 1), 2) <> "PD") Then
+                    If bBeforeFirstContour Then
+                        bBeforeFirstContour = False
                     End If
 
                     If sPosition = "PU" Then
