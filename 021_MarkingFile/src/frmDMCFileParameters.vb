@@ -32,7 +32,7 @@ Public Class frmDMCFileParameters
 
     Public Sub SetInterfaceLanguage()
         Dim oGlobalizer As New NorteDor.CGlobalize
-        oGlobalizer.Globalize(CType(Me, Control))
+        oGlobalizer.Globalize(Me)
     End Sub
 
     Private Sub frmDMCFileParameters_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
