@@ -174,26 +174,26 @@ Partial Public Class Visualization
                 Case Keys.F1
                     Dim X As Integer = 0
                     Dim iPos As Integer = m_FileStatus.iSelectedBlocksPositions(0)
-                    Dim iOrX, iLowX As Integer
+                    Dim iMinX, iMaxX As Integer
                     ' The width display runs only in single selection, on the first selected
                     ' position.
                     If Not chkMultiSelection.Checked Then
                         'beta5|15 Jun 2011|Calcul longueur bloc|
                         If m_tbBlocks.Rows(iPos)("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                             'afficher l’épaisseur du block sélectionné
-                            iOrX = Block(iPos).PathStylusDown.PathPoints(0).X
+                            iMinX = Block(iPos).PathStylusDown.PathPoints(0).X
                             ' The loop finds the smallest and largest X of the stylus-down path.
                             ' Their difference is divided by sngPixelConversion to get
                             ' millimetres. For example, points from 120 to 420 px at 10 px/mm show
                             ' 30.00 mm.
-                            iLowX = 0
+                            iMaxX = 0
                             For X = 0 To Block(iPos).PathStylusDown.PathPoints.Length - 1
-                                If Block(iPos).PathStylusDown.PathPoints(X).X < iOrX Then
-                                    iOrX = Block(iPos).PathStylusDown.PathPoints(X).X
+                                If Block(iPos).PathStylusDown.PathPoints(X).X < iMinX Then
+                                    iMinX = Block(iPos).PathStylusDown.PathPoints(X).X
                                 End If
-                                If Block(iPos).PathStylusDown.PathPoints(X).X > iLowX Then iLowX = Block(iPos).PathStylusDown.PathPoints(X).X
+                                If Block(iPos).PathStylusDown.PathPoints(X).X > iMaxX Then iMaxX = Block(iPos).PathStylusDown.PathPoints(X).X
                             Next
-                            MsgBox(Globalizer.GetString("TotalWidthBlock") & vbTab & Format((iLowX - iOrX) / sngPixelConversion, "Fixed") & " mm", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Globalizer.GetString("Block") & " #" & CStr(iPos + 1) & "-" & m_tbBlocks.Rows(iPos)("LABEL"))
+                            MsgBox(Globalizer.GetString("TotalWidthBlock") & vbTab & Format((iMaxX - iMinX) / sngPixelConversion, "Fixed") & " mm", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Globalizer.GetString("Block") & " #" & CStr(iPos + 1) & "-" & m_tbBlocks.Rows(iPos)("LABEL"))
                         End If
                     End If
                 Case Keys.Escape
