@@ -24,7 +24,7 @@ Partial Public Class Visualization
     Private Sub btnLeftAlign_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLeftAlign.Click
 
         Dim iIndex, iRef As Integer
-        Dim ActualBlockType, strFigureType, strActualBlockType As String
+        Dim ActualBlockType, strFigureType, strRefBlockType As String
         Dim bMoved As Boolean
 
         iRef = -1
@@ -100,14 +100,14 @@ Partial Public Class Visualization
 
                         End Select
 
-                        strActualBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("BLOCKTYPE")
+                        strRefBlockType = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("BLOCKTYPE")
 
                         ' X of a circular reference is its centre, so its radius is subtracted
                         ' to reach its left edge. With reference X 100 and radius 30, the
                         ' target left edge is 70.
-                        If bMoved AndAlso strActualBlockType = BLOCKTYPE.CIRCULAR Then
+                        If bMoved AndAlso strRefBlockType = BLOCKTYPE.CIRCULAR Then
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("X") -= m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("RADIUS")
-                        ElseIf bMoved AndAlso (strActualBlockType = BLOCKTYPE.FIGURE) AndAlso (CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("FIGURETYPE")) = "CIRCLE") Then
+                        ElseIf bMoved AndAlso (strRefBlockType = BLOCKTYPE.FIGURE) AndAlso (CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("FIGURETYPE")) = "CIRCLE") Then
                             m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iIndex))("X") -= m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iRef))("XRADIUS")
                         End If
 
