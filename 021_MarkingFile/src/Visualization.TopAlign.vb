@@ -36,7 +36,6 @@ Partial Public Class Visualization
     Private Sub btnTopAlign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTopAlign.Click
         Dim Index As Integer
         Dim i As Integer
-        Dim First As Integer
         Index = -1
         ' A value of -1 marks an empty slot. Any other value is a row index used for both
         ' m_tbBlocks and Block, so the two must stay in the same order.
@@ -51,9 +50,8 @@ Partial Public Class Visualization
         ' StoreData has already run at this point, even when nothing is selected. The first slot
         ' holding a block is the reference that all others are aligned to.
         If Not Index = -1 Then
-            First = Index
-            ' Slots before First all hold -1, so starting here skips nothing.
-            For i = First To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
+            ' Slots before Index all hold -1, so starting here skips nothing.
+            For i = Index To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
                 'Only consider the blocks selected and different to the first block
                 If Not m_FileStatus.iSelectedBlocksPositions(i) = -1 AndAlso i <> Index Then
                     ' The reference row is never moved by this loop, so its type is the same on
