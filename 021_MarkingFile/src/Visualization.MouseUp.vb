@@ -326,7 +326,7 @@ LineDone:
                                 If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
-                                    Dim dLocY As Single = ToSingle(CSng(BlockTracker.MouseUp(sender, e)))
+                                    Dim dLocY As Single = CSng(BlockTracker.MouseUp(sender, e))
                                     Dim originalHeight As Single = Block(m_FileStatus.iBlockPosition).Length
                                     ' The drag is taken relative to the length of the current
                                     ' block for every selected block. For example, Length 100 and
@@ -359,14 +359,14 @@ LineDone:
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
                                     location = (BlockTracker.MouseUp(sender, e))
-                                    Dim sngLocX As Single = ToSingle(location.X / sngPixelConversion)
+                                    Dim sngLocX As Single = location.X / sngPixelConversion
                                     Dim originalHeight As Single = ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT"))
                                     Dim newHeight As Single = originalHeight + sngLocX
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = Math.Round(newHeight, m_UC.m_Machine.NumberOfDecimalPlaces)
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = Max(ToDecimal(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT")), m_UC.m_Machine.HeightCharacteristics.decMinimum).ToString
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT") = Min(ToDecimal(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("HEIGHT")), m_UC.m_Machine.HeightCharacteristics.decMaximum).ToString
                                     Dim ratio As Single = newHeight / originalHeight
-                                    Dim sngLocY As Single = ToSingle(location.Y / sngPixelConversion)
+                                    Dim sngLocY As Single = location.Y / sngPixelConversion
                                     Dim realLength As Single = Block(m_FileStatus.iSelectedBlocksPositions(ii)).RealLength
                                     Dim scaledLength As Single = realLength * ratio
                                     ' X drag sets the height and Y drag sets the length.
