@@ -463,8 +463,7 @@ Partial Public Class Visualization
 				' Display name only if block is switch on
 				If m_tbBlocks.Rows(i).Item("STATE") = "ON" OrElse m_ApplicationParameters.DisplayDeactivatedBlocks Then
 					' Display "text" only blocks (Circle, line, barcode, DMtx)
-					Dim switchExpr As String = CStr(m_tbBlocks.Rows(i).Item("BLOCKTYPE"))
-					Select Case switchExpr
+					Select Case CStr(m_tbBlocks.Rows(i).Item("BLOCKTYPE"))
 						Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
 							' Display only with label on
 							If m_tbBlocks.Rows(i).Item("TEXT") <> "" Then
