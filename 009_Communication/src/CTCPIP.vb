@@ -169,7 +169,7 @@ Public Class CTCPIP
                 RUC.EndInvoke(IArResult)
                 Return "AnswerAborted"
             Else
-                Return CType(RUC.EndInvoke(IArResult), String)
+                Return RUC.EndInvoke(IArResult)
             End If
         Catch ex As Exception
             Throw New Exception("Error in ThreadReadUntilCR : " & ex.Message)
@@ -511,8 +511,7 @@ Public Class CTCPIP
                     ReDim Preserve abtTmpRxBuf(i - 1)
                 End If
                 ' ASCII decoding turns bytes above 127 into '?', unlike the UTF-8 used by Write.
-                Dim str As String = System.Text.Encoding.ASCII.GetString((abtTmpRxBuf))
-                Return (str)
+                Return System.Text.Encoding.ASCII.GetString(abtTmpRxBuf)
             Else
                 Return ""
             End If
@@ -566,8 +565,7 @@ Public Class CTCPIP
                 Else
                     ReDim Preserve abtTmpRxBuf(i - 1)
                 End If
-                Dim str As String = System.Text.Encoding.ASCII.GetString((abtTmpRxBuf))
-                Return (str)
+                Return System.Text.Encoding.ASCII.GetString(abtTmpRxBuf)
             Else
                 Return ""
             End If

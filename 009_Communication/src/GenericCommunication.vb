@@ -89,15 +89,15 @@ Public MustInherit Class GenericCommunication
    End Function
 
    Public Sub BreakOutUpdate(ByVal strText As String)
-      Dim words() As Char
+      Dim chars() As Char
       Dim x As Integer
       Try
          ' A Nothing argument throws here and ends in the message box. An empty string gives an
          ' upper bound of -1, so the loop does not run.
-         words = strText.ToCharArray
-         For x = 0 To words.GetUpperBound(0)
+         chars = strText.ToCharArray
+         For x = 0 To chars.GetUpperBound(0)
             ' The code of each character is computed and then discarded.
-            Call Asc(words(x))
+            Call Asc(chars(x))
          Next x
       Catch
          MsgBox("Error in breakout update")
