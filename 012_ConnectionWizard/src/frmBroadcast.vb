@@ -156,8 +156,8 @@ Public Class frmBroadcast
                         If s(i) <> "" Then
                             ' The key is the text before the first space, upper-cased. A segment
                             ' with no space throws, and the outer Catch drops the whole reply.
-                            Dim strIndex As String = s(i).Substring(0, s(i).IndexOf(" ")).ToUpper
-                            Select Case strIndex
+                            Dim strKey As String = s(i).Substring(0, s(i).IndexOf(" ")).ToUpper
+                            Select Case strKey
                                 Case "PROTOCOL"
                                     BM.Protocol = s(i).Substring(s(i).IndexOf("=") + 2)
                                 Case "FIRMWARE"

@@ -535,15 +535,15 @@ Public Class frmConnectionWizard
         Dim Rs232 As New Communication.CRs232
         Dim i As Integer
         Dim com As Integer
-        Dim dataBits As Integer
-        Dim stopbts As Integer
+        Dim iDataBitsIndex As Integer
+        Dim iStopBitsIndex As Integer
 
         ' These are String arrays filled with numbers, so each value is converted to its text, for
         ' example "115200".
         Dim baudrates() As String = {115200, 57600, 38400, 19200, 9600, 4800, 2400, 1200}
         Dim databitsTab() As String = {8, 7}
         Dim parities() As String = {0, 1, 2}
-        Dim stopbytesTab() As String = {1, 2}
+        Dim stopbitsTab() As String = {1, 2}
         Dim Params As String = ""
         Dim Result As UCTranslation.Uc = Nothing
 
@@ -566,7 +566,7 @@ Public Class frmConnectionWizard
         pgbRS232.Minimum = 0
         ' One step per attempt: ports × 8 bauds × 2 data bit counts × 3 parities × 2 stop bit
         ' counts. With 4 ports, 4 × 8 × 2 × 3 × 2 = 384.
-        pgbRS232.Maximum = (((((Rs232.SERIALPORT_COUNT) * baudrates.Length) * databitsTab.Length) * parities.Length) * stopbytesTab.Length)
+        pgbRS232.Maximum = (((((Rs232.SERIALPORT_COUNT) * baudrates.Length) * databitsTab.Length) * parities.Length) * stopbitsTab.Length)
         pgbRS232.Visible = True
         pgbRS232.Visible = True
         btnCancelAutodectect.Visible = True
@@ -577,9 +577,9 @@ Public Class frmConnectionWizard
         ' Stop bits is the outermost loop and baud rate the innermost. Every port is tried at
         ' every baud under the first framing (0 parity, 8 data bits, 1 stop bit) before any other
         ' framing is tried.
-        For stopbts = 0 To stopbytesTab.GetUpperBound(0)
+        For iStopBitsIndex = 0 To stopbitsTab.GetUpperBound(0)
             For i = 0 To parities.GetUpperBound(0)
-                For dataBits = 0 To databitsTab.GetUpperBound(0)
+                For iDataBitsIndex = 0 To databitsTab.GetUpperBound(0)
                     For com = 1 To Rs232.SERIALPORT_COUNT
                         For j = 0 To baudrates.GetUpperBound(0)
                             ' The cancel flag is checked once per attempt, before the port is
@@ -594,7 +594,7 @@ Public Class frmConnectionWizard
                             End If
                             ' The order is port, baud, parity code, data bits, stop bits, for
                             ' example "3,9600,0,8,1".
-                            Params = com.ToString & "," & baudrates(j) & "," & parities(i) & "," & databitsTab(dataBits) & "," & stopbytesTab(stopbts)
+                            Params = com.ToString & "," & baudrates(j) & "," & parities(i) & "," & databitsTab(iDataBitsIndex) & "," & stopbitsTab(iStopBitsIndex)
                             lblAutodectectRS232Params.Text = Params
                             If Rs232.open(Params) Then
                                 Result = Nothing
@@ -613,8 +613,8 @@ Public Class frmConnectionWizard
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).COMPort = com.ToString
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Bauds = baudrates(j).ToString
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Parity = parities(i)
-                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).DataBits = databitsTab(dataBits)
-                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).StopBits = stopbytesTab(stopbts)
+                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).DataBits = databitsTab(iDataBitsIndex)
+                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).StopBits = stopbitsTab(iStopBitsIndex)
 
                                     ' keyRS232 is reopened here on the RS232 key recreated at
                                     ' the start of the scan.
@@ -625,8 +625,8 @@ Public Class frmConnectionWizard
                                     regSubKey.SetValue("COMPort", com.ToString)
                                     regSubKey.SetValue("Bauds", baudrates(j).ToString)
                                     regSubKey.SetValue("Parity", parities(i).ToString)
-                                    regSubKey.SetValue("DataBits", databitsTab(dataBits))
-                                    regSubKey.SetValue("StopBits", stopbytesTab(stopbts))
+                                    regSubKey.SetValue("DataBits", databitsTab(iDataBitsIndex))
+                                    regSubKey.SetValue("StopBits", stopbitsTab(iStopBitsIndex))
                                     FillConnections()
                                     Rs232.Close()
                                     ' The scan ends at the first port that answers, so it stores
@@ -644,9 +644,9 @@ Public Class frmConnectionWizard
                             pgbRS232.Refresh()
                         Next j
                     Next com
-                Next dataBits
+                Next iDataBitsIndex
             Next i
-        Next stopbts
+        Next iStopBitsIndex
 
 ' The completion message is shown whether or not a machine was found.
 SortitDeLaBoucle:
