@@ -1283,7 +1283,7 @@ MapLineToBlock:
 
         Dim values() As String
         Dim strLine As String
-        Dim tileres As Boolean = False
+        Dim bInches As Boolean = False
 
         Dim version() As String = System.Windows.Forms.Application.ProductVersion.Split(CType(".", Char))
         Dim strtemp1 As String = version(0)
@@ -1331,7 +1331,7 @@ MapLineToBlock:
                 ' DIAM values read after it are converted from inches.
                 Case "UNITE"
                     dtrFiles("Units") = values(1) '1:mm,2:in
-                    tileres = values(1).ToLower = "in"
+                    bInches = values(1).ToLower = "in"
                     'counters  
                 Case "CNUMBER"
                 Case "CENCOURS"
@@ -1429,14 +1429,14 @@ MapLineToBlock:
                         tbBlocks.Rows(iBlockNumber).Item("STATE") = "ON"
                     End If
                 Case "X"
-                    If tileres Then
+                    If bInches Then
                         ' Inch values are stored in mm, so 0.5 in becomes 12.7.
                         tbBlocks.Rows(iBlockNumber).Item("X") = CDbl(values(1)) * 25.4
                     Else
                         tbBlocks.Rows(iBlockNumber).Item("X") = values(1)
                     End If
                 Case "Y"
-                    If tileres Then
+                    If bInches Then
                         tbBlocks.Rows(iBlockNumber).Item("Y") = CDbl(values(1)) * 25.4
                     Else
                         tbBlocks.Rows(iBlockNumber).Item("Y") = values(1)
@@ -1447,7 +1447,7 @@ MapLineToBlock:
                         i = IIf(CSng(tbBlocks.Rows(iBlockNumber).Item("Y")) > CSng(tbBlocks.Rows(i).Item("Y")), iBlockNumber, i)
                     End If
                 Case "Z"
-                    If tileres Then
+                    If bInches Then
                         tbBlocks.Rows(iBlockNumber).Item("Z") = CDbl(values(1)) * 25.4
                     Else
                         tbBlocks.Rows(iBlockNumber).Item("Z") = values(1)
@@ -1457,21 +1457,21 @@ MapLineToBlock:
                     ' the height is set equal to it.
                     If tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                         If CInt(tbBlocks.Rows(iBlockNumber).Item("DATAMATRIXDIMENSIONS")) = 0 Then
-                            If tileres Then
+                            If bInches Then
                                 tbBlocks.Rows(iBlockNumber).Item("CELLSIZE") = CDbl(values(1)) * 25.4
                             Else
                                 tbBlocks.Rows(iBlockNumber).Item("CELLSIZE") = values(1)
                             End If
                             tbBlocks.Rows(iBlockNumber).Item("HEIGHT") = tbBlocks.Rows(iBlockNumber).Item("CELLSIZE")
                         Else
-                            If tileres Then
+                            If bInches Then
                                 tbBlocks.Rows(iBlockNumber).Item("HEIGHT") = CDbl(values(1)) * 25.4
                             Else
                                 tbBlocks.Rows(iBlockNumber).Item("HEIGHT") = values(1)
                             End If
                         End If
                     Else
-                        If tileres Then
+                        If bInches Then
                             tbBlocks.Rows(iBlockNumber).Item("HEIGHT") = CDbl(values(1)) * 25.4
                         Else
                             tbBlocks.Rows(iBlockNumber).Item("HEIGHT") = values(1)
@@ -1482,7 +1482,7 @@ MapLineToBlock:
                     tbBlocks.Rows(iBlockNumber).Item("ANGLE") = values(1)
                     tbBlocks.Rows(iBlockNumber).Item("DMCANGLE") = values(1)
                 Case "RAYON"
-                    If tileres Then
+                    If bInches Then
                         tbBlocks.Rows(iBlockNumber).Item("DIAMETER") = CDbl(values(1)) * 25.4
                     Else
                         tbBlocks.Rows(iBlockNumber).Item("DIAMETER") = values(1)
@@ -1490,7 +1490,7 @@ MapLineToBlock:
                 Case "DIAM"
                     ' The radius is half the diameter. DIAM=1 in inches stores a 25.4 mm
                     ' diameter and a 12.7 mm radius.
-                    If tileres Then
+                    If bInches Then
                         'cercles
                         tbBlocks.Rows(iBlockNumber).Item("DIAMETER") = CDbl(values(1)) * 25.4
                         'DMC
@@ -1776,12 +1776,12 @@ MapLineToBlock:
                             ElseIf strBuffer.Length > 4 AndAlso strBuffer.StartsWith("VS(") Then
                                 ' VS(text;n) sets variable n to a fixed free text.
                                 strValue = strBuffer.Substring(3, strBuffer.Length - 4)
-                                Dim CIConfig As String() = strValue.Split(";"c)
+                                Dim VarSetParts As String() = strValue.Split(";"c)
                                 tbBlocks.Rows(iBlockNumber).Item("BLOCKTYPE") = BLOCKTYPE.FX(RENRENIAWritingMode.HumanReadable)
                                 tbBlocks.Rows(iBlockNumber).Item("FUNCTIONTYPE") = "VARSET"
                                 'variable is a free text
-                                tbBlocks.Rows(iBlockNumber).Item("VARSETVALUE") = "FreeText" & vbLf & CIConfig(0) & vbFormFeed
-                                tbBlocks.Rows(iBlockNumber).Item("VARSET") = CIConfig(1)
+                                tbBlocks.Rows(iBlockNumber).Item("VARSETVALUE") = "FreeText" & vbLf & VarSetParts(0) & vbFormFeed
+                                tbBlocks.Rows(iBlockNumber).Item("VARSET") = VarSetParts(1)
 
                             ElseIf strBuffer.Length > 3 AndAlso strBuffer.StartsWith("Z(") Then
                                 ' Z(move;...) is relative when the move has a sign and

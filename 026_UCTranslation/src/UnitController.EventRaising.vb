@@ -346,8 +346,8 @@ LectureVarInPcSuivante:
     Public Overridable Sub GetCUStatusSynchrone()
         ' The status request runs through BeginInvoke, but the caller pumps messages until it
         ' completes. The handle is kept so MarkAndCatchAnswer can wait on it.
-        Dim iasy As New delGetCUStatus(AddressOf GetCUStatus)
-        IArResultGetCUStatus = iasy.BeginInvoke(Nothing, Nothing)
+        Dim delegateGetCUStatus As New delGetCUStatus(AddressOf GetCUStatus)
+        IArResultGetCUStatus = delegateGetCUStatus.BeginInvoke(Nothing, Nothing)
         While Not IArResultGetCUStatus.IsCompleted
             Application.DoEvents()
         End While
