@@ -189,32 +189,32 @@ Partial Public Class ControlUnitConfigurator
                     ' The index must lie within dtFileCounters, otherwise the item stays empty.
                     ' CDbl throws on a non-numeric index.
                     If (Not dtFileCounters Is Nothing) AndAlso CDbl(strData(1)) <= dtFileCounters.Rows.Count - 1 Then
-                        Dim v As Integer
+                        Dim fileCounterValue As Integer
 
                         InitTabCarac()
                         ' The same rule as for machine counters: the count persists, and column 5
                         ' is added from the second evaluation on.
                         If dtFileCounters.Rows(strData(1)).Item(6) = "0" Then iCountersEOBIncrement(strData(1)) += 1
                         If iCountersEOBIncrement(strData(1)) > 1 Then
-                            v = CInt(dtFileCounters.Rows(strData(1)).Item(3)) + CInt(dtFileCounters.Rows(strData(1)).Item(5))
+                            fileCounterValue = CInt(dtFileCounters.Rows(strData(1)).Item(3)) + CInt(dtFileCounters.Rows(strData(1)).Item(5))
                         Else
-                            v = CInt(dtFileCounters.Rows(strData(1)).Item(3))
+                            fileCounterValue = CInt(dtFileCounters.Rows(strData(1)).Item(3))
                         End If
 
                         'Test for hexadecimal, numeric or alphabetic or alphanumeric
-                        Dim q = CInt(dtFileCounters.Rows(strData(1)).Item(15))
+                        Dim fileCounterMaxDigits = CInt(dtFileCounters.Rows(strData(1)).Item(15))
                         Select Case dtFileCounters.Rows(strData(1)).Item(1)
                             Case 0
-                                aResult(idx) = ConvertFromIntegerToNumeric(v, q)
+                                aResult(idx) = ConvertFromIntegerToNumeric(fileCounterValue, fileCounterMaxDigits)
 
                             Case 1
-                                aResult(idx) = ConvertFromIntegerToAlphabetic(v, q, False)
+                                aResult(idx) = ConvertFromIntegerToAlphabetic(fileCounterValue, fileCounterMaxDigits, False)
 
                             Case 2
-                                aResult(idx) = ConvertFromIntegerToAlphanumeric(v, q, False)
+                                aResult(idx) = ConvertFromIntegerToAlphanumeric(fileCounterValue, fileCounterMaxDigits, False)
 
                             Case 3
-                                aResult(idx) = ConvertFromIntegerToHexadecimal(v, q, False)
+                                aResult(idx) = ConvertFromIntegerToHexadecimal(fileCounterValue, fileCounterMaxDigits, False)
                         End Select
                         'End hexadecimal, numeric or alphabetic or alphanumeric
 
