@@ -86,7 +86,7 @@ Partial Public Class ControlUnitConfigurator
                                 aResult(idx) = m_CommunicationPort.ThreadReadUntilCR(10000)
 
                                 'Old firmware => No sensor answer string but only <ESC> + V + <CR>
-                                If m_Machine.Connected AndAlso CSng(m_Machine.iVersion) >= 2.4F Then
+                                If m_Machine.Connected AndAlso m_Machine.iVersion >= 2.4F Then
                                     ' Keeps only the text after the first "="; for example,
                                     ' "X=ABC" gives "ABC".
                                     If aResult(idx).IndexOf("=") > -1 Then aResult(idx) = aResult(idx).Substring(aResult(idx).IndexOf("=") + 1)

@@ -791,7 +791,7 @@ Partial Public MustInherit Class UnitController
         Dim strParamsList As String
 
         ' The base year leads the list, and each code follows a ChrW(12).
-        strParamsList = CStr(strBaseYear)
+        strParamsList = strBaseYear
         m_Machine.YearsCodes.BaseYear = Convert.ToInt32(strBaseYear)
         ' Exactly five codes are always sent, while GetYearsCodesValues reads YearsCodes.Count of
         ' them; the table needs at least five rows.
