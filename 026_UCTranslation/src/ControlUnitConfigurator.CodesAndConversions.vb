@@ -24,15 +24,15 @@ Partial Public Class ControlUnitConfigurator
             ' The integer is stored as its decimal text, "0" to "9".
             strCaracAlphanumeric(i) = i
         Next i
-        ' The loop starts at 10 because the constant is 10. ChrW(i + 55) maps 10 to "A" and 35 to
+        ' ChrW(i + 55) maps 10 to "A" and 35 to
         ' "Z".
-        For i = COUNTER_NTIMESMARKED_COLUMN To 35
+        For i = 10 To 35
             strCaracAlphanumeric(i) = ChrW(i + 55)
         Next i
         For i = 0 To 9
             strCaracHexadecimal(i) = i
         Next i
-        For i = COUNTER_NTIMESMARKED_COLUMN To 15
+        For i = 10 To 15
             strCaracHexadecimal(i) = ChrW(i + 55)
         Next i
 

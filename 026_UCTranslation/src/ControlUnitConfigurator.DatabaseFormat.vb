@@ -893,7 +893,7 @@ Partial Public Class ControlUnitConfigurator
                                     If strLine.TrimStart.StartsWith("FILEVAR") Then
                                         'Previous syntax
                                         aryRows(0) = strLine.TrimStart.Substring(8, 1)
-                                        aryRows(1) = strLine.TrimStart.Substring(COUNTER_OLDTEAM_COLUMN, strLine.TrimStart.Length - COUNTER_MAXDIGITS_COLUMN)
+                                        aryRows(1) = strLine.TrimStart.Substring(11, strLine.TrimStart.Length - 13)
                                     Else
                                         'New one as FILEKOUNTER
                                         aryRows(0) = strLine.TrimStart.Substring(3, 1)
@@ -914,7 +914,7 @@ Partial Public Class ControlUnitConfigurator
                                     Dim intCounter As Integer = tbFileCounters.Rows.Count
                                     If strLine.TrimStart.StartsWith("FILEKOUNTER") Then
                                         'Previous syntax
-                                        strArray = strLine.TrimStart.Substring(COUNTER_OLDWEEKDAY_COLUMN, strLine.TrimStart.Length - COUNTER_MAXDIGITS_COLUMN).Split(","c)
+                                        strArray = strLine.TrimStart.Substring(12, strLine.TrimStart.Length - 13).Split(","c)
                                     Else
                                         'New one as FILEKOUNTER
                                         strArray = strLine.TrimStart.Substring(3, strLine.TrimStart.Length - (4)).Split(","c)
@@ -949,14 +949,14 @@ Partial Public Class ControlUnitConfigurator
                                     ' Fields with no column of their own are packed into one
                                     ' comma-joined value. Their order here is the only record of
                                     ' which source field is which.
-                                    aryRows2(9) = strArray(9) & "," & strArray(COUNTER_NTIMESMARKED_COLUMN) & "," & strArray(COUNTER_OLDTEAM_COLUMN) & "," & strArray(COUNTER_OLDWEEKDAY_COLUMN) & "," & strArray(COUNTER_MAXDIGITS_COLUMN) & "," & strArray(COLUMNS_NUMBER) & "," & strArray(15) & "," & strArray(16) 'Other fields
+                                    aryRows2(9) = strArray(9) & "," & strArray(10) & "," & strArray(11) & "," & strArray(12) & "," & strArray(13) & "," & strArray(14) & "," & strArray(15) & "," & strArray(16) 'Other fields
                                     aryRows2(COUNTER_NTIMESMARKED_COLUMN) = strArray(6) 'NumberOfTimesMarked
                                     aryRows2(COUNTER_OLDTEAM_COLUMN) = strArray(17) 'LastTeamValue
                                     aryRows2(COUNTER_OLDWEEKDAY_COLUMN) = strArray(18) 'LastDayValue
                                     ' Each counter row also records the directory and the
                                     ' extensionless file name, the same split as the file row.
-                                    aryRows2(COUNTER_MAXDIGITS_COLUMN) = System.IO.Path.GetDirectoryName(strFilePath)
-                                    aryRows2(COLUMNS_NUMBER) = System.IO.Path.GetFileNameWithoutExtension(strFilePath)
+                                    aryRows2(13) = System.IO.Path.GetDirectoryName(strFilePath)
+                                    aryRows2(14) = System.IO.Path.GetFileNameWithoutExtension(strFilePath)
                                     aryRows2(15) = CType(strArray(7), Integer) 'Output option as counter: DIRECT, LINK etc.
 
                                     tbFileCounters.Rows.Add(aryRows2)

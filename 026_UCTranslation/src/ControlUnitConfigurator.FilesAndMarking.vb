@@ -519,13 +519,10 @@ Partial Public Class ControlUnitConfigurator
                             strCounterValues(7) = strCounterValue(4)
                             strCounterValues(8) = strCounterValue(5)
 
-                            ' The COUNTER_*_COLUMN constants and COLUMNS_NUMBER also serve here as
-                            ' field indexes 10 to 14. Changing their values changes which fields
-                            ' are packed into column 9 as comma-joined text.
                             strCounterValues(9) = strCounterValue(9) & "," & _
-                            strCounterValue(COUNTER_NTIMESMARKED_COLUMN) & "," & strCounterValue(COUNTER_OLDTEAM_COLUMN) & "," & _
-                            strCounterValue(COUNTER_OLDWEEKDAY_COLUMN) & "," & strCounterValue(COUNTER_MAXDIGITS_COLUMN) & "," & _
-                            strCounterValue(COLUMNS_NUMBER) & "," & strCounterValue(15) & "," & strCounterValue(16)
+                            strCounterValue(10) & "," & strCounterValue(11) & "," & _
+                            strCounterValue(12) & "," & strCounterValue(13) & "," & _
+                            strCounterValue(14) & "," & strCounterValue(15) & "," & strCounterValue(16)
                             strCounterValues(COUNTER_NTIMESMARKED_COLUMN) = strCounterValue(17) 'NTimes marked
                             strCounterValues(COUNTER_OLDTEAM_COLUMN) = strCounterValue(18) 'Old team
                             strCounterValues(COUNTER_OLDWEEKDAY_COLUMN) = strCounterValue(6) 'Old weekday (not used)

@@ -23,14 +23,14 @@ Partial Public Class ControlUnitConfigurator
         ' A new VariablesStructure is assigned each time this runs, dropping any values held
         ' before. ReDim to Count - 1 gives exactly Count slots, since VB takes the upper bound; a
         ' Count of 0 gives an empty array.
-        m_Machine.Variables.Count = COUNTER_NTIMESMARKED_COLUMN
+        m_Machine.Variables.Count = 10
         ReDim m_Machine.Variables.Value(m_Machine.Variables.Count - 1)
 
         'counters
         m_Machine.Counters = New CountersStructure
         ' As with Variables, a new CountersStructure replaces the old one on every call, and Count
-        ' is taken from the same constant.
-        m_Machine.Counters.Count = COUNTER_NTIMESMARKED_COLUMN
+        ' is set to the same 10.
+        m_Machine.Counters.Count = 10
 
         ' Counters are kept as parallel arrays: index i in Type, Current, Start, Final, Increment,
         ' Batch, Reset and ResetType describes the same counter. Every one of these arrays must be
@@ -595,13 +595,8 @@ Partial Public Class ControlUnitConfigurator
             ' group. The next two fields must be exactly L and empty. CT(p,f,";",L,,...) matches
             ' with CSVTABLESEPARATOR = ";", and any other value in those two positions fails this
             ' entry.
-            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),""(?<" & .RENRENIAParameters(2) & ">.*)"",L,,(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">.*)\)"
-            ' The last group name is read through COUNTER_NTIMESMARKED_COLUMN rather than a
-            ' literal index. That constant must lie within 0 to 10 here, and the group is named
-            ' after whatever parameter sits at that position. If it pointed at an earlier slot the
-            ' name would repeat; .NET accepts duplicate group names and keeps the last capture
-            ' under that name.
-            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),L,,(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">))"
+            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),""(?<" & .RENRENIAParameters(2) & ">.*)"",L,,(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(10) & ">.*)\)"
+            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),L,,(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(10) & ">))"
         End With
 
         With RENRENIA(41)
@@ -626,8 +621,8 @@ Partial Public Class ControlUnitConfigurator
             ' literal indices. Each must lie within 0 to 12, and the names used are whatever those
             ' slots hold. Unlike RENRENIA(40), the separator is not quoted and there are no fixed
             ' fields.
-            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),(?<" & .RENRENIAParameters(2) & ">.*),(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COUNTER_OLDTEAM_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COUNTER_OLDWEEKDAY_COLUMN) & ">.*)\)"
-            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">),(?<" & .RENRENIAParameters(COUNTER_OLDTEAM_COLUMN) & ">),(?<" & .RENRENIAParameters(COUNTER_OLDWEEKDAY_COLUMN) & ">))"
+            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),(?<" & .RENRENIAParameters(2) & ">.*),(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(10) & ">.*),(?<" & .RENRENIAParameters(11) & ">.*),(?<" & .RENRENIAParameters(12) & ">.*)\)"
+            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(10) & ">),(?<" & .RENRENIAParameters(11) & ">),(?<" & .RENRENIAParameters(12) & ">))"
         End With
         With RENRENIA(43)
             .RENRENIALongFunctionName = "YESNO"
@@ -811,11 +806,8 @@ Partial Public Class ControlUnitConfigurator
             .RENRENIAParameters(13) = "VARTMLLINE4"
             .RENRENIAParameters(14) = "VARTMLPOSITION4"
             .RENRENIAParameters(15) = "VARTMLTEXT4"
-            ' Six group names here are read through the COUNTER_* and COLUMNS_NUMBER constants.
-            ' Each must lie within 0 to 15 for the lookup to succeed, and the pattern takes
-            ' whatever names sit at those positions.
-            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),(?<" & .RENRENIAParameters(2) & ">.*),(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COUNTER_OLDTEAM_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COUNTER_OLDWEEKDAY_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COUNTER_MAXDIGITS_COLUMN) & ">.*),(?<" & .RENRENIAParameters(COLUMNS_NUMBER) & ">.*),(?<" & .RENRENIAParameters(15) & ">.*)\)"
-            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(COUNTER_NTIMESMARKED_COLUMN) & ">),(?<" & .RENRENIAParameters(COUNTER_OLDTEAM_COLUMN) & ">),(?<" & .RENRENIAParameters(COUNTER_OLDWEEKDAY_COLUMN) & ">),(?<" & .RENRENIAParameters(COUNTER_MAXDIGITS_COLUMN) & ">),(?<" & .RENRENIAParameters(COLUMNS_NUMBER) & ">),(?<" & .RENRENIAParameters(15) & ">))"
+            .RENRENIASyntax = "(?<Function>(" & .RENRENIAShortFunctionName & "|" & .RENRENIALongFunctionName & "))\((?<" & .RENRENIAParameters(0) & ">.*),(?<" & .RENRENIAParameters(1) & ">.*),(?<" & .RENRENIAParameters(2) & ">.*),(?<" & .RENRENIAParameters(3) & ">.*),(?<" & .RENRENIAParameters(4) & ">.*),(?<" & .RENRENIAParameters(5) & ">.*),(?<" & .RENRENIAParameters(6) & ">.*),(?<" & .RENRENIAParameters(7) & ">.*),(?<" & .RENRENIAParameters(8) & ">.*),(?<" & .RENRENIAParameters(9) & ">.*),(?<" & .RENRENIAParameters(10) & ">.*),(?<" & .RENRENIAParameters(11) & ">.*),(?<" & .RENRENIAParameters(12) & ">.*),(?<" & .RENRENIAParameters(13) & ">.*),(?<" & .RENRENIAParameters(14) & ">.*),(?<" & .RENRENIAParameters(15) & ">.*)\)"
+            .RENRENIAParametersReplace = "((?<" & .RENRENIAParameters(0) & ">),(?<" & .RENRENIAParameters(1) & ">),(?<" & .RENRENIAParameters(2) & ">),(?<" & .RENRENIAParameters(3) & ">),(?<" & .RENRENIAParameters(4) & ">),(?<" & .RENRENIAParameters(5) & ">),(?<" & .RENRENIAParameters(6) & ">),(?<" & .RENRENIAParameters(7) & ">),(?<" & .RENRENIAParameters(8) & ">),(?<" & .RENRENIAParameters(9) & ">),(?<" & .RENRENIAParameters(10) & ">),(?<" & .RENRENIAParameters(11) & ">),(?<" & .RENRENIAParameters(12) & ">),(?<" & .RENRENIAParameters(13) & ">),(?<" & .RENRENIAParameters(14) & ">),(?<" & .RENRENIAParameters(15) & ">))"
         End With
 
         With RENRENIA(59)

@@ -82,10 +82,10 @@ Partial Public Class ControlUnitConfigurator
         ' The head name is matched case-insensitively anywhere in the text, and ToLower only runs
         ' when bUC8 is true because AndAlso short-circuits. The default is the Integer 12 or 20,
         ' not a string like the other speed defaults.
-        tbBlocks.Columns("SPEEDMOVEMAX").DefaultValue = IIf((m_Machine.bUC8 AndAlso m_Machine.Tete.ToLower().IndexOf("impact") > -1), COUNTER_OLDWEEKDAY_COLUMN, 20)
+        tbBlocks.Columns("SPEEDMOVEMAX").DefaultValue = IIf((m_Machine.bUC8 AndAlso m_Machine.Tete.ToLower().IndexOf("impact") > -1), 12, 20)
         tbBlocks.Columns("SPEEDMOVESTOP").DefaultValue = "100"
         tbBlocks.Columns("SPEEDMARKSTART").DefaultValue = "100"
-        tbBlocks.Columns("SPEEDMARKMAX").DefaultValue = IIf((m_Machine.bUC8 AndAlso m_Machine.Tete.ToLower().IndexOf("impact") > -1), COUNTER_OLDWEEKDAY_COLUMN, 20)
+        tbBlocks.Columns("SPEEDMARKMAX").DefaultValue = IIf((m_Machine.bUC8 AndAlso m_Machine.Tete.ToLower().IndexOf("impact") > -1), 12, 20)
         tbBlocks.Columns("SPEEDMARKSTOP").DefaultValue = "100"
         ' TEMPO copies whatever STRENGTH default was set above, so the STRENGTH branch must run
         ' first. For example, on a UC8 EM machine TEMPO becomes "10"; on every other machine it is
