@@ -33,7 +33,7 @@ Partial Public Class ControlUnitConfigurator
         SetUnit(m_ApplicationParameters.Units)
     End Sub
 
-    Public Sub New(ByVal CommunicationPort As GenericCommunication, ByVal oApplicationParameters As ApplicationParameters, Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "")
+    Public Sub New(ByVal CommunicationPort As GenericCommunication, ByVal oApplicationParameters As ApplicationParameters, Optional ByVal strUnits As String = "mm", Optional ByVal CCUName As String = "")
         m_CommunicationPort = CommunicationPort
         m_ApplicationParameters = oApplicationParameters
         m_Machine.CUGeneration = CUGeneration.UC5G

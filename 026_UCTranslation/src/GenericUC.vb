@@ -35,7 +35,7 @@ Public Class GenericUC
     ''' uses the UC4G generation query instead.
     ''' </summary>
     Public Sub New(ByVal CommunicationPort As GenericCommunication, ByRef UCType As UnitController, ByVal oApplicationParameters As CommonStructure.ApplicationParameters, _
-                   Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "", Optional iId As Integer = 100)
+                   Optional ByVal strUnits As String = "mm", Optional ByVal CCUName As String = "", Optional iId As Integer = 100)
         Dim Response As String
         Dim NbTry As Integer = 0
 
@@ -78,7 +78,7 @@ Public Class GenericUC
 
                     ' A reply of 100 characters or more creates no configurator.
                     If Response <> "" AndAlso Response.Length < 100 Then
-                        UCType = New ControlUnitConfigurator(CommunicationPort, oApplicationParameters, byteUnits, CCUName)
+                        UCType = New ControlUnitConfigurator(CommunicationPort, oApplicationParameters, strUnits, CCUName)
                     End If
 
                     If Response <> "" AndAlso Not UCType Is Nothing AndAlso CommonStructure.StatusIO.IndependentMode(Response) = True Then UCType.m_Machine.AutonomousModeActive = True
@@ -236,11 +236,11 @@ Public Class GenericUC
             ' unchanged.
             Select Case UnitController.GetCUGeneration(CommunicationPort)
                 Case 1
-                    UCType = New UC201(CommunicationPort, byteUnits, "")
+                    UCType = New UC201(CommunicationPort, strUnits, "")
                 Case 0
-                    UCType = New UC200(CommunicationPort, byteUnits, "")
+                    UCType = New UC200(CommunicationPort, strUnits, "")
                 Case 2
-                    UCType = New UC4G(CommunicationPort, byteUnits, CCUName)
+                    UCType = New UC4G(CommunicationPort, strUnits, CCUName)
             End Select
         End If
     End Sub

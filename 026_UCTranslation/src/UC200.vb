@@ -53,7 +53,7 @@ Public Class UC200
         m_Machine.Id = -1
     End Sub
 
-    Public Sub New(ByVal CommunicationPort As GenericCommunication, Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "")
+    Public Sub New(ByVal CommunicationPort As GenericCommunication, Optional ByVal strUnits As String = "mm", Optional ByVal CCUName As String = "")
         m_Machine.Name = CCUName
         m_CommunicationPort = CommunicationPort
         GetInformationFromCU()

@@ -41,7 +41,7 @@ Public Class UC201
     End Sub
 
     'Constructeur 4: Crée une instance de classe AVEC communication
-    Public Sub New(ByVal CommunicationPort As Communication.GenericCommunication, Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "")
+    Public Sub New(ByVal CommunicationPort As Communication.GenericCommunication, Optional ByVal strUnits As String = "mm", Optional ByVal CCUName As String = "")
         Me.m_Machine.Name = CCUName
         Me.m_CommunicationPort = CommunicationPort
         Me.GetInformationFromCU()

@@ -78,7 +78,7 @@ Public Class UC4G
     ''' The message table is loaded and the controller read before the units are applied. Only
     ''' "mm" and "inch" lead to SetMm or SetInches.
     ''' </summary>
-    Public Sub New(ByVal CommunicationPort As Communication.GenericCommunication, Optional ByVal byteUnits As String = "mm", Optional ByVal CCUName As String = "")
+    Public Sub New(ByVal CommunicationPort As Communication.GenericCommunication, Optional ByVal strUnits As String = "mm", Optional ByVal CCUName As String = "")
         'Set port com
         m_CommunicationPort = CommunicationPort
         'Set struct
@@ -90,7 +90,7 @@ Public Class UC4G
         'Get the informations from CU
         GetInformationFromCU()
         'set units
-        SetUnit(byteUnits)
+        SetUnit(strUnits)
         If m_Machine.Units = "mm" Then
             SetMm()
         ElseIf m_Machine.Units = "inch" Then
