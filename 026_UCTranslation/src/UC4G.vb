@@ -840,7 +840,6 @@ Public Class UC4G
     Optional ByVal iMinutesValue As Integer = 99, Optional ByVal iWeekDayValue As Integer = -1, Optional ByVal bShift As Boolean = False, _
     Optional ByVal u64DateDiff As Long = 0) As String
         'initialise resetstring
-        Dim strResetString As String
         Dim strBuild As New System.Text.StringBuilder
 
         If m_Machine.iVersion >= 6.5 Then
@@ -855,8 +854,7 @@ Public Class UC4G
             ' For a shift reset only the character at index 12 becomes 1, giving
             ' "9999999999991", the form EachShiftChange matches. Index 12 exists only in the
             ' 13-character form used from version 6.5.
-            strResetString = strBuild.Replace("9", "1", 12, 1).ToString
-            Return strResetString
+            Return strBuild.Replace("9", "1", 12, 1).ToString
         End If
 
         'All RAZ are set to 99 ?
