@@ -42,7 +42,7 @@ Public Class CCsvListBlock
         ' is applied before the &.
         txtBlockPosition.Text = m_row("BLOCKPOSITION") + 1 & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = m_row("LABEL")
-        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(1))
+        pbPause.Visible = (m_row("PAUSE") = CommonStructure.PAUSE.PAUSE(CommonStructure.RENRENIAWritingMode.HumanReadable))
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged
         LoadBlockType()

@@ -42,7 +42,7 @@ Public Class CLogoBlock
         ' BLOCKPOSITION is zero-based; position 0 of 5 blocks shows "1/5".
         txtBlockPosition.Text = CStr(m_row("BLOCKPOSITION") + 1) & "/" & m_iTotalNumberOfBlocks.ToString
         txtLabel.Text = CStr(m_row("LABEL"))
-        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(1))
+        pbPause.Visible = (m_row("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable))
 
         AddHandler chkActive.CheckedChanged, AddressOf chkActive_CheckedChanged
         AddHandler txtLabel.TextChanged, AddressOf txtLabel_TextChanged
