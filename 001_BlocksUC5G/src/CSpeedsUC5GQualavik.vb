@@ -19,7 +19,6 @@ Public Class CSpeedsUC5GQualavik
         InitializeComponent()
         Me.BackColor = oApplicationParameters.clrBlockColor
         m_Machine = oMachine
-        m_bFileSpeeds = bFileSpeeds
 
         ' In file-speeds mode the checkbox is hidden below and its change is not handled.
         If m_bFileSpeeds Then
