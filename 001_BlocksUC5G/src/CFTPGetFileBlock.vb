@@ -8,7 +8,7 @@ Public Class CFTPGetFileBlock
 
     Private Text1, Text2 As String
 
-    Private DataColText1 As New Collection
+    Private DataColFileName As New Collection
 
 #End Region
 
@@ -75,9 +75,9 @@ Public Class CFTPGetFileBlock
         AddHandler cmbType.SelectedIndexChanged, AddressOf cmbType_SelectedIndexChanged
 
         btnTextFilename.TextAlign = IIf(m_ApplicationParameters.RightToLeftWritingLanguage, ContentAlignment.MiddleRight, ContentAlignment.MiddleLeft)
-        DataColText1 = m_UC.BlockTextToDataCollection(CStr(m_row("FTPGETFILEFILENAME")))
+        DataColFileName = m_UC.BlockTextToDataCollection(CStr(m_row("FTPGETFILEFILENAME")))
 
-        btnTextFilename.Text = m_UC.DataCollectionToDisplayedBlockText(DataColText1, False)
+        btnTextFilename.Text = m_UC.DataCollectionToDisplayedBlockText(DataColFileName, False)
 
         RemoveHandler nudBatch.ValueChanged, AddressOf nudBatch_ValueChanged
         ' The stored batch must lie within 0 to 999, or setting Value throws.
@@ -127,15 +127,15 @@ Public Class CFTPGetFileBlock
     '***************************************************
     Private Sub btnTextFilename_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnTextFilename.Click
         ' The dialog edits the current collection, and nothing changes on Cancel.
-        Dim fTextBox As New frmComposedTextBlock("FTP GET FUNCTION", m_UC, DataColText1, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
+        Dim fTextBox As New frmComposedTextBlock("FTP GET FUNCTION", m_UC, DataColFileName, m_dtFileCounters, m_ApplicationParameters.RightToLeftWritingLanguage)
         If fTextBox.ShowDialog() = DialogResult.OK Then
             Dim strTextFileName As String = ""
             btnTextFilename.Text = fTextBox.DisplayedText
-            DataColText1 = fTextBox.GetDataCollection
+            DataColFileName = fTextBox.GetDataCollection
             ' Each item is followed by Chr(12), the last one too: items A and B give A, form feed,
             ' B, form feed. The Collection is 1-based.
-            For i As Integer = 1 To DataColText1.Count
-                strTextFileName &= DataColText1.Item(i) & Chr(12)
+            For i As Integer = 1 To DataColFileName.Count
+                strTextFileName &= DataColFileName.Item(i) & Chr(12)
             Next
             ' Written straight into the row, not through PropertyValueChanged like the type and
             ' batch.
