@@ -491,17 +491,17 @@ Public Class CLinearBlockDetailsUC5G
 
     Private Sub EditAngleWithCCUVariable(ByRef nud As NumericUpDown, ByRef PreviewCCUCodes As ucComposedText, ByRef DataCol As Collection, ByVal PropertyToChange As String)
 
-        ' The wizard title reads "Block #" followed by the one-based position, the label and the
+        ' The editor title reads "Block #" followed by the one-based position, the label and the
         ' property, for example "Block #2 - LABEL - ANGLECOMPOSED".
         Dim strBlockTextTitle As String = Globalizer.GetString("Block") + " #"
         Dim strTotal As String = strBlockTextTitle + CStr(m_iBlockPosition + 1) & " - " & m_row("LABEL") & " - " & PropertyToChange
-        Dim m_frmWizard As New frmComposedTextBlock(strTotal, m_UC, DataCol, Nothing, m_ApplicationParameters.RightToLeftWritingLanguage)
-        m_frmWizard.HideElementsButton()
+        Dim frmComposedText As New frmComposedTextBlock(strTotal, m_UC, DataCol, Nothing, m_ApplicationParameters.RightToLeftWritingLanguage)
+        frmComposedText.HideElementsButton()
 
-        If m_frmWizard.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If frmComposedText.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim strVariableCharacters As String = ""
-            DataCol = m_frmWizard.GetDataCollection
-            PreviewCCUCodes.SetCompo = m_frmWizard.GetDataCollection
+            DataCol = frmComposedText.GetDataCollection
+            PreviewCCUCodes.SetCompo = frmComposedText.GetDataCollection
             ' The preview is shown whenever the composition is not empty.
             PreviewCCUCodes.Visible = DataCol.Count > 0
             PreviewCCUCodes.BringToFront()
@@ -514,7 +514,7 @@ Public Class CLinearBlockDetailsUC5G
             PropertyValueChanged(PropertyToChange, strVariableCharacters)
 
         End If
-        m_frmWizard.Dispose()
+        frmComposedText.Dispose()
 
 
     End Sub
