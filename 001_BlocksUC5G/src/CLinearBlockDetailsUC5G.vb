@@ -76,7 +76,7 @@ Public Class CLinearBlockDetailsUC5G
         Dim i As Integer
         For i = 0 To m_Machine.Fonts.Number.GetUpperBound(0)
 
-            ListOfAvailableChars(i) = CStr(m_Machine.Fonts.Number(i)) + " : " + m_Machine.Fonts.Name(i)
+            ListOfAvailableChars(i) = m_Machine.Fonts.Number(i) + " : " + m_Machine.Fonts.Name(i)
 
         Next
 

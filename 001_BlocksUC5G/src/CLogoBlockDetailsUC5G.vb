@@ -344,7 +344,7 @@ Partial Public Class CLogoBlockDetailsUC5G
     End Sub
 
     Private Sub CLogoBlockDetailsUC5G_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, New Rectangle(3, tbStrength.Top - 5, nupCompression.Left.ToString + nupCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
+        e.Graphics.DrawRectangle(System.Drawing.Pens.Black, New Rectangle(3, tbStrength.Top - 5, nupCompression.Left + nupCompression.Width + 5, tbStrength.Height + lblStrength.Height + 5))
         e.Graphics.DrawRectangle(System.Drawing.Pens.Black, New Rectangle(cmbEffect.Left - 5, 0, cmbJustification.Left + cmbJustification.Width - cmbEffect.Left + 10, cmbMarkingDirection.Top + cmbMarkingDirection.Height + 2))
     End Sub
 #End Region

@@ -138,7 +138,7 @@ Public Class FunctionsComboBox
 
     Public Property FunctionName() As String
         Get
-            Return CStr(cmbUC5GFunctions.Text)
+            Return cmbUC5GFunctions.Text
         End Get
         Set(ByVal value As String)
             ' The value must exactly match a listed display text.
