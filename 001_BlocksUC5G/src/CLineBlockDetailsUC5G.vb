@@ -311,19 +311,19 @@ Partial Public Class CLineBlockDetailsUC5G
         Dim iPoints, i As Integer
         ' At least 3 points are needed so that 2 remain, the minimum GeneratePoints accepts.
         If Points.Length >= 3 Then
-            Dim bNewPoints(Points.GetUpperBound(0) - 1) As PointF
+            Dim NewPoints(Points.GetUpperBound(0) - 1) As PointF
             iPoints = Points.GetUpperBound(0) - 1
             For i = 0 To m_iCurrentPoint - 1
-                bNewPoints(i) = Points(i)
+                NewPoints(i) = Points(i)
             Next
             For i = m_iCurrentPoint To iPoints
-                bNewPoints(i) = Points(i + 1)
+                NewPoints(i) = Points(i + 1)
             Next
 
             ReDim strPoints((iPoints + 1) * 2 - 1)
             For i = 0 To iPoints
-                strPoints(i * 2) = bNewPoints(i).X.ToString(CultureInfo.InvariantCulture)
-                strPoints(i * 2 + 1) = bNewPoints(i).Y.ToString(CultureInfo.InvariantCulture)
+                strPoints(i * 2) = NewPoints(i).X.ToString(CultureInfo.InvariantCulture)
+                strPoints(i * 2 + 1) = NewPoints(i).Y.ToString(CultureInfo.InvariantCulture)
             Next
             GeneratePoints()
             EvaluateString()
