@@ -17,8 +17,8 @@ Public Class LinearBlockPreviewParameters
     End Sub
     Public Overrides Sub LoadData()
         Dim i As Integer
-        Dim iNb As Integer
-        Dim sFunctions As String()
+        Dim iFontIndex As Integer
+        Dim sFonts As String()
 
         ' The range and font settings below all come from this machine, so it must be read first.
         m_Machine = m_UC.m_Machine
@@ -113,22 +113,22 @@ Public Class LinearBlockPreviewParameters
         cmbFont.Items.Clear()
         cmbFont.BeginUpdate()
         ' With no fonts, the array is empty and setting SelectedIndex to 0 below throws.
-        ReDim sFunctions(m_Machine.Fonts.Number.GetUpperBound(0))
+        ReDim sFonts(m_Machine.Fonts.Number.GetUpperBound(0))
         For i = 0 To m_Machine.Fonts.Number.GetUpperBound(0)
-            sFunctions(i) = m_Machine.Fonts.Number(i) & " : " & m_Machine.Fonts.Name(i)
+            sFonts(i) = m_Machine.Fonts.Number(i) & " : " & m_Machine.Fonts.Name(i)
         Next i
-        cmbFont.Items.AddRange(sFunctions)
+        cmbFont.Items.AddRange(sFonts)
         cmbFont.EndUpdate()
         ' ComboBox accepts only 1 to 100 here, so more than 100 fonts throws.
         cmbFont.MaxDropDownItems = m_Machine.Fonts.Number.Length
 
-        iNb = Array.IndexOf(m_Machine.Fonts.Number, m_BlockParams("FONT"))
+        iFontIndex = Array.IndexOf(m_Machine.Fonts.Number, m_BlockParams("FONT"))
         ' An unknown FONT shows the first font, but nothing is reported, so the block keeps its
         ' original FONT value.
-        If iNb < 0 Then
+        If iFontIndex < 0 Then
             cmbFont.SelectedIndex = 0
         Else
-            cmbFont.SelectedIndex = iNb
+            cmbFont.SelectedIndex = iFontIndex
         End If
         AddHandler cmbFont.SelectedIndexChanged, AddressOf cmbFont_SelectedIndexChanged
 
