@@ -169,7 +169,7 @@ Public Class CDatamatrixBlockDetailsUC5G
         AddHandler nupAngle.ValueChanged, AddressOf nupAngle_ValueChanged
 
         'Load Cell Size
-        Dim intMax As Single = IIf(m_Machine.Units = "mm", 5, 0.196)
+        Dim sngMaxCellSize As Single = IIf(m_Machine.Units = "mm", 5, 0.196)
         ' IQR codes hide the cell size field.
         nupCellSize.Visible = Not (RowOfData("CODETYPE") = CommonStructure.CODETYPE.IQRCODE(CommonStructure.RENRENIAWritingMode.HumanReadable))
 
@@ -178,9 +178,9 @@ Public Class CDatamatrixBlockDetailsUC5G
         ' With zero dimensions, the stored cell size becomes the upper limit. Below, the control
         ' is also disabled in that case, so the stored value stays fixed.
         If RowOfData("DATAMATRIXDIMENSIONS") = 0 AndAlso Not (RowOfData("CODETYPE") = CommonStructure.BLOCKTYPE.GRIDMATRIX(CommonStructure.RENRENIAWritingMode.Compact)) Then
-            nupCellSize.Maximum = IIf(IsDBNull(RowOfData("CELLSIZE")), intMax, RowOfData("CELLSIZE"))
+            nupCellSize.Maximum = IIf(IsDBNull(RowOfData("CELLSIZE")), sngMaxCellSize, RowOfData("CELLSIZE"))
         Else
-            nupCellSize.Maximum = intMax
+            nupCellSize.Maximum = sngMaxCellSize
         End If
 
         Dim iHeightDivisor As Integer
