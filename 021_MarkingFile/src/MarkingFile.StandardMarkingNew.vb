@@ -518,7 +518,7 @@ Partial Public Class MarkingFile
                         ' folder scanning (6).
                         With m_ApplicationParameters.ProductionMode
                             Select Case .iSelectionMode
-                                Case 0 'Access
+                                Case CommonStructure.SelectionModeEnum.Access
                                     ' A value of -1 means the field is not mapped. Nothing is
                                     ' written unless at least one of the three is mapped.
                                     If .iAccessDateTimeFieldIndex <> -1 OrElse .iAccessMarkingFilenameFieldIndex <> -1 OrElse .iAccessMarkingNumberFieldIndex <> -1 Then
@@ -665,7 +665,7 @@ Partial Public Class MarkingFile
                                         End Try
                                     End If
 
-                                Case 1 'Excel
+                                Case CommonStructure.SelectionModeEnum.Excel
                                     If .iExcelDateTimeFieldIndex <> -1 OrElse .iExcelMarkingFilenameFieldIndex <> -1 OrElse .iExcelMarkingNumberFieldIndex <> -1 Then
 
                                         ' Jet reads .xls workbooks through the Excel 8.0
@@ -789,7 +789,7 @@ Partial Public Class MarkingFile
                             If Not .bSemiAutoProduction Then 'Auto
 
                                 Select Case .iSelectionMode
-                                    Case 0 'Access
+                                    Case CommonStructure.SelectionModeEnum.Access
                                         If i = iNumberOfMarkings Then
 
                                             .iAccessCurrentRow += 1
@@ -819,7 +819,7 @@ Partial Public Class MarkingFile
                                             End If
                                         End If
 
-                                    Case 1 'Excel
+                                    Case CommonStructure.SelectionModeEnum.Excel
                                         If i = iNumberOfMarkings Then
 
                                             .iExcelCurrentRow += 1
@@ -846,7 +846,7 @@ Partial Public Class MarkingFile
                                             End If
                                         End If
 
-                                    Case 2 'ASCII
+                                    Case CommonStructure.SelectionModeEnum.ASCII
                                         If i = iNumberOfMarkings Then
 
                                             .iASCIICurrentRow += 1
@@ -874,7 +874,7 @@ Partial Public Class MarkingFile
 
                                     ' Barcode selection has no row to advance, so only the
                                     ' batch values change.
-                                    Case 3 'Barcode
+                                    Case CommonStructure.SelectionModeEnum.Barcode
                                         If i = iNumberOfMarkings Then
                                             If Not .bIntegratedBatch Then
                                                 .iBarcodeInputedBatchCurrentValue = 0
@@ -897,7 +897,7 @@ Partial Public Class MarkingFile
                                             End If
                                         End If
 
-                                    Case 6 'Scanning Folder (Scan files in a folder)
+                                    Case CommonStructure.SelectionModeEnum.FolderScanning 'Scan files in a folder
                                         ' The scanned file is removed only after the last
                                         ' marking of the run. A failed delete is ignored, so
                                         ' the run still finishes.
