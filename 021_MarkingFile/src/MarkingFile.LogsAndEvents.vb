@@ -222,18 +222,18 @@ Partial Public Class MarkingFile
         ' A frequency outside 0 to 4 adds no name, so the file is only the folder plus the
         ' extension.
         Select Case m_ApplicationParameters.LogFileConfig.iLogFileFrequency
-            Case 0 'OneFile
+            Case CommonStructure.LogFileFrequency.OnlyOne
                 strLogFilePath &= m_ApplicationParameters.LogFileConfig.strLogFileName
-            Case 1 'OneFilePerYear
+            Case CommonStructure.LogFileFrequency.OneByYear
                 strLogFilePath &= Now.Year
-            Case 2 'OneFilePerMonth
+            Case CommonStructure.LogFileFrequency.OneByMonth
                 strLogFilePath &= Now.Year & "-" & Format(Now.Date, "MM")
-            Case 3 'OneFilePerWeek
+            Case CommonStructure.LogFileFrequency.OneByWeek
                 ' DatePart uses its default first day and first week here, which need not match
                 ' the Monday based WeekOfYear used for the database history. The week number is
                 ' not zero padded.
                 strLogFilePath &= Now.Year & "-" & DateAndTime.DatePart(DateInterval.WeekOfYear, Now)
-            Case 4 'OneFilePerDay
+            Case CommonStructure.LogFileFrequency.OneByDay
                 ' DayOfYear is not zero padded either, so day 5 gives "-5" and file names do not
                 ' sort in date order.
                 strLogFilePath &= Now.Year & "-" & Now.DayOfYear
@@ -241,18 +241,18 @@ Partial Public Class MarkingFile
 
         ' A type outside 0 to 2 writes no history at all.
         Select Case m_ApplicationParameters.LogFileConfig.iLogFileType
-            Case 0 'ASCII file"
+            Case CommonStructure.LogFileType.ASCII
                 strLogFilePath &= ".hst"
                 ASCIILogFile(strLogFilePath)
 
-            Case 1 'Excel file
+            Case CommonStructure.LogFileType.Excel
                 'For Excel file compatibility, it is important to put the character "," and not "." in Excel setup in the following way:
                 '		To change this information in Microsoft Excel, click Options on the Tools menu, and then click the International tab. 
 
                 strLogFilePath &= ".csv"
                 ExcelLogFile(strLogFilePath)
 
-            Case 2 'ACCESS 2000 file
+            Case CommonStructure.LogFileType.Access 'ACCESS 2000 file
                 strLogFilePath &= ".mdb"
                 AccessLogFile(strLogFilePath)
         End Select
