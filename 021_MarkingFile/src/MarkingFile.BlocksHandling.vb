@@ -73,7 +73,7 @@ Partial Public Class MarkingFile
                     ctrlLinearBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                         Blocks(m_FileStatus.iBlockPosition).Height
                     ctrlLinearBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                    Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlLinearBlockDetailsUC5G.Height + 10)
+                    Blocks(m_FileStatus.iBlockPosition).Height += ctrlLinearBlockDetailsUC5G.Height + 10
                     ctrlLinearBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                     ctrlLinearBlockDetailsUC5G.Visible = True
                 End If
@@ -83,7 +83,7 @@ Partial Public Class MarkingFile
                     ctrlRadialBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                     Blocks(m_FileStatus.iBlockPosition).Height
                     ctrlRadialBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                    Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlRadialBlockDetailsUC5G.Height + 10)
+                    Blocks(m_FileStatus.iBlockPosition).Height += ctrlRadialBlockDetailsUC5G.Height + 10
                     ctrlRadialBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                     ctrlRadialBlockDetailsUC5G.Visible = True
                 End If
@@ -97,7 +97,7 @@ Partial Public Class MarkingFile
                             ctrlLogoBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                                                                            Blocks(m_FileStatus.iBlockPosition).Height
                             ctrlLogoBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                            Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlLogoBlockDetailsUC5G.Height + 10)
+                            Blocks(m_FileStatus.iBlockPosition).Height += ctrlLogoBlockDetailsUC5G.Height + 10
                             ctrlLogoBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                             ctrlLogoBlockDetailsUC5G.Visible = True
 
@@ -105,7 +105,7 @@ Partial Public Class MarkingFile
                             ctrlCircleBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                                                                            Blocks(m_FileStatus.iBlockPosition).Height
                             ctrlCircleBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                            Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlCircleBlockDetailsUC5G.Height + 10)
+                            Blocks(m_FileStatus.iBlockPosition).Height += ctrlCircleBlockDetailsUC5G.Height + 10
                             ctrlCircleBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                             ctrlCircleBlockDetailsUC5G.Visible = True
 
@@ -113,7 +113,7 @@ Partial Public Class MarkingFile
                             ctrlLineBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                                                                            Blocks(m_FileStatus.iBlockPosition).Height
                             ctrlLineBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                            Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlLineBlockDetailsUC5G.Height + 10)
+                            Blocks(m_FileStatus.iBlockPosition).Height += ctrlLineBlockDetailsUC5G.Height + 10
                             ctrlLineBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                             ctrlLineBlockDetailsUC5G.Visible = True
 
@@ -126,7 +126,7 @@ Partial Public Class MarkingFile
                     ctrlDatamatrixBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + _
                                                                    Blocks(m_FileStatus.iBlockPosition).Height
                     ctrlDatamatrixBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                    Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlDatamatrixBlockDetailsUC5G.Height + 10)
+                    Blocks(m_FileStatus.iBlockPosition).Height += ctrlDatamatrixBlockDetailsUC5G.Height + 10
 
                     ' bOnSelection is set only while LoadData runs and is cleared before the
                     ' editor is shown.
@@ -155,7 +155,7 @@ Partial Public Class MarkingFile
                         ctrlFunctionsBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + Blocks(m_FileStatus.iBlockPosition).Height
                         ctrlFunctionsBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left
                         ctrlFunctionsBlockDetailsUC5G.Width = iFunctionBlockWidht + 1
-                        Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlFunctionsBlockDetailsUC5G.Height)
+                        Blocks(m_FileStatus.iBlockPosition).Height += ctrlFunctionsBlockDetailsUC5G.Height
                         ctrlFunctionsBlockDetailsUC5G.Visible = True
                     End If
 
@@ -164,7 +164,7 @@ Partial Public Class MarkingFile
             Case BLOCKTYPE.DMC
                 ctrlDMCBlockDetailsUC5G.Top = Blocks(m_FileStatus.iBlockPosition).Top + Blocks(m_FileStatus.iBlockPosition).Height
                 ctrlDMCBlockDetailsUC5G.Left = Blocks(m_FileStatus.iBlockPosition).Left + 1
-                Blocks(m_FileStatus.iBlockPosition).Height += CInt(ctrlDMCBlockDetailsUC5G.Height + 10)
+                Blocks(m_FileStatus.iBlockPosition).Height += ctrlDMCBlockDetailsUC5G.Height + 10
                 ctrlDMCBlockDetailsUC5G.LoadData(Blocks(m_FileStatus.iBlockPosition).RowOfData)
                 ctrlDMCBlockDetailsUC5G.Visible = True
         End Select
