@@ -76,7 +76,7 @@ Public Class frmUC5GFileParameters
         Dim i As Integer
         ' An empty profile array has an upper bound of -1, so no items are added.
         For i = 0 To m_ApplicationParameters.DatabaseProfiles.GetUpperBound(0)
-            cmbDatabaseProfile.Items.Add(CType(m_ApplicationParameters.DatabaseProfiles(i).Name, String))
+            cmbDatabaseProfile.Items.Add(m_ApplicationParameters.DatabaseProfiles(i).Name)
         Next
         ' Falls back to "Default" when the stored name is absent. If neither is found, the index
         ' is -1 and nothing is selected. A DBNull value in the column throws on the cast.
