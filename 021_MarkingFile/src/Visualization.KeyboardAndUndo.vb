@@ -172,7 +172,7 @@ Partial Public Class Visualization
         ElseIf e.Control Then
             Select Case e.KeyCode
                 Case Keys.F1
-                    Dim X As Integer = 0
+                    Dim iPoint As Integer = 0
                     Dim iPos As Integer = m_FileStatus.iSelectedBlocksPositions(0)
                     Dim iMinX, iMaxX As Integer
                     ' The width display runs only in single selection, on the first selected
@@ -187,11 +187,11 @@ Partial Public Class Visualization
                             ' millimetres. For example, points from 120 to 420 px at 10 px/mm show
                             ' 30.00 mm.
                             iMaxX = 0
-                            For X = 0 To Block(iPos).PathStylusDown.PathPoints.Length - 1
-                                If Block(iPos).PathStylusDown.PathPoints(X).X < iMinX Then
-                                    iMinX = Block(iPos).PathStylusDown.PathPoints(X).X
+                            For iPoint = 0 To Block(iPos).PathStylusDown.PathPoints.Length - 1
+                                If Block(iPos).PathStylusDown.PathPoints(iPoint).X < iMinX Then
+                                    iMinX = Block(iPos).PathStylusDown.PathPoints(iPoint).X
                                 End If
-                                If Block(iPos).PathStylusDown.PathPoints(X).X > iMaxX Then iMaxX = Block(iPos).PathStylusDown.PathPoints(X).X
+                                If Block(iPos).PathStylusDown.PathPoints(iPoint).X > iMaxX Then iMaxX = Block(iPos).PathStylusDown.PathPoints(iPoint).X
                             Next
                             MsgBox(Globalizer.GetString("TotalWidthBlock") & vbTab & Format((iMaxX - iMinX) / sngPixelConversion, "Fixed") & " mm", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Globalizer.GetString("Block") & " #" & CStr(iPos + 1) & "-" & m_tbBlocks.Rows(iPos)("LABEL"))
                         End If

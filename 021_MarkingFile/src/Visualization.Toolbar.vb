@@ -397,7 +397,7 @@ Partial Public Class Visualization
     ''' The toolbar buttons forward to the menu items, so each command's behaviour is kept in the
     ''' menu handler only.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrid.Click
+    Private Sub btnGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrid.Click
         mnuDisplayGrid.PerformClick()
     End Sub
 

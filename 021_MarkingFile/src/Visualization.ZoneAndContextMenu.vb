@@ -304,7 +304,7 @@ Partial Public Class Visualization
 
     End Sub
 
-    Private Sub mnuZoomX1_Click_1(ByVal sender As System.Object, _
+    Private Sub mnuZoomX1_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles mnuZoomX1.Click
 
         Dim iIndex As Integer
