@@ -976,7 +976,7 @@ Public Class frmFileCountersParameters
 
         Dim Current As String
         Dim Index As Integer
-        Dim IntegerString As Integer = 0
+        Dim iValue As Integer = 0
         Dim Base As Integer
 
         Base = AlphabeticString.Length()
@@ -987,12 +987,12 @@ Public Class frmFileCountersParameters
             ' 1*26 + 1 = 27 and "ZZZ" = 17575. Leading "A"s add nothing, so the width is kept
             ' separately in MaxDigits. Characters outside A-Z are not rejected here; CellLeave's
             ' regex limits entries to A-Z.
-            IntegerString += (AscW(Current) - 65) * (26 ^ (Base - 1))
+            iValue += (AscW(Current) - 65) * (26 ^ (Base - 1))
 
             Base -= 1
         Next
 
-        Return IntegerString
+        Return iValue
 
     End Function
 
@@ -1000,7 +1000,7 @@ Public Class frmFileCountersParameters
 
         Dim Current As String
         Dim Index As Integer
-        Dim IntegerString As Integer = 0
+        Dim iValue As Integer = 0
         Dim Base As Integer
 
         Base = AlphanumericString.Length()
@@ -1011,14 +1011,14 @@ Public Class frmFileCountersParameters
             ' "0"-"9" are worth 0-9 and "A"-"Z" 10-35. Any other character adds nothing but still
             ' uses a position. For example, "0Z" = 35 and "ZZZ" = 46655.
             If Current >= "0" AndAlso Current <= "9" Then
-                IntegerString += (AscW(Current) - 48) * (36 ^ (Base - 1))
+                iValue += (AscW(Current) - 48) * (36 ^ (Base - 1))
             ElseIf Current >= "A" AndAlso Current <= "Z" Then
-                IntegerString += (AscW(Current) - 55) * (36 ^ (Base - 1))
+                iValue += (AscW(Current) - 55) * (36 ^ (Base - 1))
             End If
             Base -= 1
         Next
 
-        Return IntegerString
+        Return iValue
 
     End Function
 
@@ -1026,7 +1026,7 @@ Public Class frmFileCountersParameters
 
         Dim Current As String
         Dim Index As Integer
-        Dim IntegerString As Integer = 0
+        Dim iValue As Integer = 0
         Dim Base As Integer
 
         Base = HexadecimalString.Length()
@@ -1037,14 +1037,14 @@ Public Class frmFileCountersParameters
             ' Hex digits 0-9 and A-F only; lower-case letters add nothing. For example, "FFF" =
             ' 4095 and "0A" = 10.
             If Current >= "0" AndAlso Current <= "9" Then
-                IntegerString += (AscW(Current) - 48) * (16 ^ (Base - 1))
+                iValue += (AscW(Current) - 48) * (16 ^ (Base - 1))
             ElseIf Current >= "A" AndAlso Current <= "F" Then
-                IntegerString += (AscW(Current) - 55) * (16 ^ (Base - 1))
+                iValue += (AscW(Current) - 55) * (16 ^ (Base - 1))
             End If
             Base -= 1
         Next
 
-        Return IntegerString
+        Return iValue
 
     End Function
 
@@ -1109,7 +1109,7 @@ Public Class frmFileCountersParameters
 
         Dim index As Integer = 0
         Dim tabAlphanumeric() As String
-        Dim sAlphabetic As String
+        Dim sAlphanumeric As String
         Dim iInternalAlphanumeric As Integer = iAlphanum
 
         If Not StartValue Then
@@ -1128,15 +1128,15 @@ Public Class frmFileCountersParameters
         End If
 
         For index = tabAlphanumeric.Length - 1 To 0 Step -1
-            sAlphabetic = sAlphabetic & strCaracAlphanumeric(tabAlphanumeric(index))
+            sAlphanumeric = sAlphanumeric & strCaracAlphanumeric(tabAlphanumeric(index))
         Next
 
         ' "0" is the zero digit here, so "00Z" and "Z" both stand for 35.
-        Do Until sAlphabetic.Length >= iMaxDigits
-            sAlphabetic = "0" & sAlphabetic
+        Do Until sAlphanumeric.Length >= iMaxDigits
+            sAlphanumeric = "0" & sAlphanumeric
         Loop
 
-        Return sAlphabetic
+        Return sAlphanumeric
 
     End Function
 
