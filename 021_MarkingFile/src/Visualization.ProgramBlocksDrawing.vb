@@ -316,16 +316,16 @@ Partial Public Class Visualization
         ' Do only if block is ON or if we allowed the displayed of deactivated blocks
         If m_ApplicationParameters.DisplayDeactivatedBlocks OrElse Not (m_tbBlocks.Rows(iBlock).Item("STATE") = "OFF") Then
 
-            Dim strErrorMessage As String
+            Dim strText As String
 
             ' If block was modified ...
             If Block(iBlock).Modified Then
 
                 ' Nothing here means the evaluation failed. Leaving before the reset keeps the old
                 ' paths and leaves Modified True, so the block is retried on the next call.
-                strErrorMessage = strTextEvaluation(iBlock)
+                strText = strTextEvaluation(iBlock)
                 ' If the evaluation of the datamatrix was unsuccessful, do not draw the block
-                If strErrorMessage Is Nothing Then Exit Sub
+                If strText Is Nothing Then Exit Sub
 
                 ' New path
                 Block(iBlock).PathStylusDown.Reset()
@@ -351,7 +351,7 @@ Partial Public Class Visualization
                 oDatamatrix.AxisConfiguration.sngPixelConversion = sngPixelConversion
                 oDatamatrix.AxisConfiguration.iZoom = m_FileStatus.Graphics.byteZoom
 
-                If Not oDatamatrix.GetRealPathsFromDatarow(m_UC, Block(iBlock).PathStylusDown, Block(iBlock).PathStylusUp, Block(iBlock).TotalPath, m_tbBlocks.Rows(iBlock), False, Block(iBlock).bInLimits, Block(iBlock).RealBeginPoint, Block(iBlock).ExtremPoints, Block(iBlock).StartAngle, Block(iBlock).SweepAngle, strErrorMessage) Then
+                If Not oDatamatrix.GetRealPathsFromDatarow(m_UC, Block(iBlock).PathStylusDown, Block(iBlock).PathStylusUp, Block(iBlock).TotalPath, m_tbBlocks.Rows(iBlock), False, Block(iBlock).bInLimits, Block(iBlock).RealBeginPoint, Block(iBlock).ExtremPoints, Block(iBlock).StartAngle, Block(iBlock).SweepAngle, strText) Then
 
                     ' The paths were already reset and Modified stays True, so the block draws
                     ' nothing now and is rebuilt on the next call.
