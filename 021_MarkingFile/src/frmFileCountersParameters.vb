@@ -156,7 +156,7 @@ Public Class frmFileCountersParameters
                 For iIndex = 0 To m_dtFileCounters.Rows.Count - 1
                     ' Copies each row's raw reset string before the grid replaces it with a label.
                     ' More than 5 rows overflows ResetString.
-                    ResetString(iIndex) = m_dtFileCounters.Rows(iIndex).Item(9)
+                    ResetString(iIndex) = m_dtFileCounters.Rows(iIndex).Item(COUNTER_RESET_COLUMN)
                 Next
             End With
 
@@ -228,38 +228,38 @@ Public Class frmFileCountersParameters
 
                 ' Item(1) indexes strCountersTypes. A value outside 0-3 throws, and the Catch
                 ' stops loading at that row.
-                dcgCounters.Columns(COUNTER_TYPE_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersTypes(CType(m_dtFileCounters.Rows(iIndex).Item(1), Integer)))
+                dcgCounters.Columns(COUNTER_TYPE_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersTypes(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_TYPE_COLUMN), Integer)))
 
                 ' The type is chosen by comparing translated labels, so the four labels must
                 ' differ.
                 Select Case dcgCounters.Columns(COUNTER_TYPE_COLUMN).GetCellValue(iIndex + 1)
 
                     Case m_UC.strCountersTypes(0)
-                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(4), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(3), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(2), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
+                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_END_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_CURRENT_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToNumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_START_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
 
                     Case m_UC.strCountersTypes(1)
-                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(4), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(3), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
+                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_END_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_CURRENT_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
                         ' Only the start value is built with StartValue set; current and end can
                         ' be wider than MaxDigits.
-                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(2), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer), True))
+                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphabetic(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_START_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer), True))
 
                     Case m_UC.strCountersTypes(2)
-                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(4), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(3), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(2), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer), True))
+                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_END_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_CURRENT_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToAlphanumeric(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_START_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer), True))
 
                     Case m_UC.strCountersTypes(3)
-                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(4), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(3), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer)))
-                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(2), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(15), Integer), True))
+                        dcgCounters.Columns(COUNTER_END_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_END_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_CURRENT_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_CURRENT_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer)))
+                        dcgCounters.Columns(COUNTER_START_VALUE_COLUMN).SetCellValue(iIndex + 1, ConvertFromIntegerToHexadecimal(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_START_VALUE_COLUMN), Integer), CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_MAXDIGITS_COLUMN), Integer), True))
 
                 End Select
 
-                dcgCounters.Columns(COUNTER_TYPEINC_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersIncrementTypes(CType(m_dtFileCounters.Rows(iIndex).Item(6), Integer)))
-                dcgCounters.Columns(COUNTER_LOTTYPE_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersBatchTypes(CType(m_dtFileCounters.Rows(iIndex).Item(7), Integer)))
+                dcgCounters.Columns(COUNTER_TYPEINC_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersIncrementTypes(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_TYPEINC_COLUMN), Integer)))
+                dcgCounters.Columns(COUNTER_LOTTYPE_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersBatchTypes(CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_LOTTYPE_COLUMN), Integer)))
                 ' The batch value range depends on the mode: 0-9999 for batch, 0-7 for input.
                 If dcgCounters.Columns(COUNTER_LOTTYPE_COLUMN).GetCellValue(iIndex + 1) = m_UC.strCountersBatchTypes(0) Then
                     dcgCounters.Columns(COUNTER_BATCH_COLUMN).SetNupBounds(iIndex + 1, 0, 9999)
@@ -272,7 +272,7 @@ Public Class frmFileCountersParameters
                 ' shows "never". The case order does not follow strCountersRAZTypes; for example
                 ' "64" shows index 3. A string with one field and no "D" throws here, and the
                 ' Catch reports it.
-                ReturnString = CType(m_dtFileCounters.Rows(iIndex).Item(9), String).Split(","c)
+                ReturnString = CType(m_dtFileCounters.Rows(iIndex).Item(COUNTER_RESET_COLUMN), String).Split(","c)
                 If ReturnString(0) = "D" Then
                     dcgCounters.Columns(COUNTER_RESET_COLUMN).SetCellValue(iIndex + 1, m_UC.strCountersRAZTypes(0))
                 Else
@@ -910,18 +910,18 @@ Public Class frmFileCountersParameters
 
             ' The new counter is named "k" plus its 0-based index. For example, going from 2 to 3
             ' counters adds "k2".
-            sTemp(0) = "k" + (nupCountersCount.Value() - 1).ToString
+            sTemp(COUNTER_NAME_COLUMN) = "k" + (nupCountersCount.Value() - 1).ToString
             ' Defaults: numeric type, start and current 1, end 999, increment 1, batch mode with
             ' batch value 1, reset "never". MaxDigits 3 shows the start as "001".
-            sTemp(1) = "0"
-            sTemp(3) = "1"
-            sTemp(2) = "1"
-            sTemp(4) = "999"
-            sTemp(5) = 1
-            sTemp(6) = "1"
-            sTemp(7) = "0"
-            sTemp(8) = 1
-            sTemp(9) = "D,0,0,1,1,0,0,0"
+            sTemp(COUNTER_TYPE_COLUMN) = "0"
+            sTemp(COUNTER_CURRENT_VALUE_COLUMN) = "1"
+            sTemp(COUNTER_START_VALUE_COLUMN) = "1"
+            sTemp(COUNTER_END_VALUE_COLUMN) = "999"
+            sTemp(COUNTER_INCREMENT_COLUMN) = 1
+            sTemp(COUNTER_TYPEINC_COLUMN) = "1"
+            sTemp(COUNTER_LOTTYPE_COLUMN) = "0"
+            sTemp(COUNTER_BATCH_COLUMN) = 1
+            sTemp(COUNTER_RESET_COLUMN) = "D,0,0,1,1,0,0,0"
             sTemp(COUNTER_NTIMESMARKED_COLUMN) = "0"
             sTemp(COUNTER_OLDTEAM_COLUMN) = "0"
             sTemp(COUNTER_OLDWEEKDAY_COLUMN) = "5"
