@@ -320,27 +320,27 @@ LineDone:
                     Case ActualActionEnumeration.acTreatmentCompression
                         For ii As Integer = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
                             If m_FileStatus.iSelectedBlocksPositions(ii) <> -1 Then
-                                Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
+                                Dim strBlockType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
                                 ' Compression and font drags do not apply to circular blocks, 2D
                                 ' codes, circles or lines.
-                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
+                                If strBlockType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso strBlockType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
                                     Dim dLocY As Single = CSng(BlockTracker.MouseUp(sender, e))
-                                    Dim originalHeight As Single = Block(m_FileStatus.iBlockPosition).Length
+                                    Dim originalLength As Single = Block(m_FileStatus.iBlockPosition).Length
                                     ' The drag is taken relative to the length of the current
                                     ' block for every selected block. For example, Length 100 and
                                     ' a drag of 20 give 1.2, so compression 80 becomes 96.
-                                    Dim newHeight As Single = (dLocY + originalHeight) / originalHeight
+                                    Dim lengthRatio As Single = (dLocY + originalLength) / originalLength
                                     ' Rounding depends on the control unit generation: two
                                     ' decimals for UC200, UC201 and UC4G, and whole numbers for
                                     ' UC5G. Other generations keep the old value before
                                     ' clamping.
                                     Select Case m_UC.m_Machine.CUGeneration
                                         Case CUGeneration.UC200, CUGeneration.UC201, CUGeneration.UC4G
-                                            m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * newHeight, 2)
+                                            m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * lengthRatio, 2)
                                         Case CUGeneration.UC5G
-                                            m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * newHeight, 0)
+                                            m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Math.Round(ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")) * lengthRatio, 0)
                                     End Select
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Max(ToDecimal(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")), m_UC.m_Machine.CompressionCharacteristics.decMinimum).ToString
                                     m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION") = Min(ToDecimal(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("COMPRESSION")), m_UC.m_Machine.CompressionCharacteristics.decMaximum).ToString
@@ -354,8 +354,8 @@ LineDone:
                     Case ActualActionEnumeration.acTreatmentFont
                         For ii As Integer = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
                             If m_FileStatus.iSelectedBlocksPositions(ii) <> -1 Then
-                                Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
-                                If figureType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso figureType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
+                                Dim strBlockType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
+                                If strBlockType <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso strBlockType <> BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "CIRCLE" _
                                     AndAlso CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("FIGURETYPE")) <> "LINE" Then
                                     location = (BlockTracker.MouseUp(sender, e))
@@ -390,11 +390,11 @@ LineDone:
                     Case ActualActionEnumeration.acTreatmentRotation
                         For ii As Integer = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
                             If m_FileStatus.iSelectedBlocksPositions(ii) <> -1 Then
-                                Dim figureType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
+                                Dim strBlockType As String = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")
                                 ' DMC blocks are never rotated but are still flagged as modified
                                 ' below.
-                                If figureType <> BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
-                                    If figureType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
+                                If strBlockType <> BLOCKTYPE.DMC(RENRENIAWritingMode.HumanReadable) Then
+                                    If strBlockType = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
                                         Dim dLocAngle As Single = CSng(BlockTracker.MouseUp(sender, e))
                                         ' Circular trackers dragged clockwise return a positive
                                         ' angle that must lower ANGLE, so the sign is flipped.
