@@ -35,8 +35,8 @@ Public Class DataTextBox
     Dim m_StringsBrowsable As Integer() = {New Integer}
     Dim _szStringEnd() As SizeF = {New SizeF}
 
-    Dim sngLength() As Single = {New Single}
-    Dim sngHeight() As Single = {New Single}
+    Dim sngStringX() As Single = {New Single}
+    Dim sngStringY() As Single = {New Single}
 
     Dim m_strRealSyntax As String
 
@@ -449,8 +449,8 @@ Public Class DataTextBox
         ' stay Nothing, which the callers check for.
         m_StringsCut = Nothing
         m_StringsBrowsable = Nothing
-        sngLength = Nothing
-        sngHeight = Nothing
+        sngStringX = Nothing
+        sngStringY = Nothing
         _szStringEnd = Nothing
 
         Dim intTextIndex As Integer = 0
@@ -461,8 +461,8 @@ Public Class DataTextBox
 
             intStringNumber = intStringNumber + 1
             ReDim Preserve m_StringsBrowsable(intStringNumber)
-            ReDim Preserve sngLength(intStringNumber)
-            ReDim Preserve sngHeight(intStringNumber)
+            ReDim Preserve sngStringX(intStringNumber)
+            ReDim Preserve sngStringY(intStringNumber)
             ReDim Preserve _szStringEnd(intStringNumber)
 
             strDataPart = strDataMarked(i).Split(Chr(14))
@@ -488,8 +488,8 @@ Public Class DataTextBox
 
             ' Start position of the segment, read before its text is appended. OnPaint uses the
             ' next segment's X minus this X as the frame width.
-            sngLength(intStringNumber) = GetPositionFromCharIndex(intTextIndex).X
-            sngHeight(intStringNumber) = GetPositionFromCharIndex(intTextIndex).Y
+            sngStringX(intStringNumber) = GetPositionFromCharIndex(intTextIndex).X
+            sngStringY(intStringNumber) = GetPositionFromCharIndex(intTextIndex).Y
 
             Dim rtfRectangle As New RectangleF(0, 0, 1000, 1000)
 
@@ -723,9 +723,9 @@ Public Class DataTextBox
             For intLoop = 0 To intMaxIndex
                 If Not m_StringsBrowsable(intLoop) Then
                     If intLoop <> intMaxIndex Then
-                        e.Graphics.DrawRectangle(penBlue, sngLength(intLoop), sngHeight(intLoop), sngLength(intLoop + 1) - sngLength(intLoop), _szStringEnd(intLoop).Height - 1)
+                        e.Graphics.DrawRectangle(penBlue, sngStringX(intLoop), sngStringY(intLoop), sngStringX(intLoop + 1) - sngStringX(intLoop), _szStringEnd(intLoop).Height - 1)
                     Else
-                        e.Graphics.DrawRectangle(penBlue, sngLength(intLoop), sngHeight(intLoop), _szStringEnd(intLoop).Width, _szStringEnd(intLoop).Height - 1)
+                        e.Graphics.DrawRectangle(penBlue, sngStringX(intLoop), sngStringY(intLoop), _szStringEnd(intLoop).Width, _szStringEnd(intLoop).Height - 1)
                     End If
                 End If
             Next
