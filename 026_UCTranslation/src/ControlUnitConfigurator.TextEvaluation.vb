@@ -269,10 +269,10 @@ Partial Public Class ControlUnitConfigurator
                             ' Start and end are built on today's date from columns 1-2 and 3-4. A
                             ' shift matches when start <= now < end. A shift whose end is earlier
                             ' in the day than its start never matches.
-                            Dim d11 As Date = d.Date.Add(TimeSpan.Parse(dtShiftCodes.Rows(n).Item(1) & ":" & dtShiftCodes.Rows(n).Item(2)))
-                            Dim d2 As Date = d.Date.Add(TimeSpan.Parse(dtShiftCodes.Rows(n).Item(3) & ":" & dtShiftCodes.Rows(n).Item(4)))
+                            Dim dShiftStart As Date = d.Date.Add(TimeSpan.Parse(dtShiftCodes.Rows(n).Item(1) & ":" & dtShiftCodes.Rows(n).Item(2)))
+                            Dim dShiftEnd As Date = d.Date.Add(TimeSpan.Parse(dtShiftCodes.Rows(n).Item(3) & ":" & dtShiftCodes.Rows(n).Item(4)))
 
-                            If Date.Compare(d11, d) <= 0 AndAlso Date.Compare(d2, d) > 0 Then
+                            If Date.Compare(dShiftStart, d) <= 0 AndAlso Date.Compare(dShiftEnd, d) > 0 Then
                                 bShiftcodeIsFound = True
                                 Exit For
                             End If

@@ -203,18 +203,18 @@ Partial Public MustInherit Class UnitController
                 End If
             Case "WaitingForData"
                 iRS232DataReception += 1
-                Dim i2 As Integer
+                Dim iMaxLength As Integer
                 ' The counter is incremented before use, so index 0 is never read and the first
                 ' prompt uses index 1. With And, both sides are evaluated, so the array must reach
                 ' this index whatever the controller generation is.
                 If Me.m_Machine.CUGeneration = CUGeneration.UC4G And strCBVariableFromRS232(iRS232DataReception) = "10" Then
-                    i2 = 200
+                    iMaxLength = 200
                 Else
-                    i2 = m_Machine.Variables.Length
+                    iMaxLength = m_Machine.Variables.Length
                 End If
                 ' The entry limit is 200 for UC4G code "10"; otherwise it is the number of machine
                 ' variables.
-                Dim frmVariables As New frmType(i2, strCBVariableFromRS232(iRS232DataReception), m_Machine.DataReception.MessageWhenWaitingForData)
+                Dim frmVariables As New frmType(iMaxLength, strCBVariableFromRS232(iRS232DataReception), m_Machine.DataReception.MessageWhenWaitingForData)
                 If frmVariables.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Entered text is terminated with CR. Cancelling leaves error mode through
                     ' ExitErrorMode.
