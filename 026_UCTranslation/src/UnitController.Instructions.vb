@@ -584,7 +584,7 @@ Partial Public MustInherit Class UnitController
         '-----------------------------------
         LastValues.Y = Convert.ToString(sngY)
         '-------------------------------------------------------------------------------
-        Return "M" & CStr(sngX * CType(m_Machine.CurrentUnitFactor, Single)) & " " & CStr(sngY * CType(m_Machine.CurrentUnitFactor, Single))
+        Return "M" & CStr(sngX * m_Machine.CurrentUnitFactor) & " " & CStr(sngY * m_Machine.CurrentUnitFactor)
     End Function
 
     Public Overridable Function instrRelativeXYMoving(ByVal iX As Integer, ByVal iY As Integer) As String
@@ -615,7 +615,7 @@ Partial Public MustInherit Class UnitController
         LastValues.Height = Convert.ToString(sngSize)
 
         ' Same scaling as moves: 3.5 mm with factor 10 gives "TA35".
-        Return "TA" & CStr(sngSize * CType(m_Machine.CurrentUnitFactor, Single))
+        Return "TA" & CStr(sngSize * m_Machine.CurrentUnitFactor)
     End Function
 
     Public Overridable Function instrMarkingAngle(ByVal iAngle As Integer) As String
@@ -709,7 +709,7 @@ Partial Public MustInherit Class UnitController
     Public Overridable Function instrCircularMarking(ByVal sngX As Single, ByVal sngY As Single, ByVal sngRadius As Single, ByVal sngAngle As Single, ByVal s1 As Byte, ByVal s2 As Byte, ByVal ih As Byte, ByVal iv As Byte, ByVal d As Byte) As String
         ' Position and radius are scaled by the unit factor, the angle is in tenths of a degree,
         ' and the last five bytes go out as given.
-        Return "MC" & CStr(sngX * CType(m_Machine.CurrentUnitFactor, Single)) & " " & CStr(sngY * CType(m_Machine.CurrentUnitFactor, Single)) & " " & CStr(sngRadius * CType(m_Machine.CurrentUnitFactor, Single)) & " " & CStr(sngAngle * 10) & " " & CStr(s1) & " " & CStr(s2) & " " & CStr(ih) & " " & CStr(iv) & " " & CStr(d)
+        Return "MC" & CStr(sngX * m_Machine.CurrentUnitFactor) & " " & CStr(sngY * m_Machine.CurrentUnitFactor) & " " & CStr(sngRadius * m_Machine.CurrentUnitFactor) & " " & CStr(sngAngle * 10) & " " & CStr(s1) & " " & CStr(s2) & " " & CStr(ih) & " " & CStr(iv) & " " & CStr(d)
     End Function
 
     Public Overridable Function instrMarkingCancellation() As String
