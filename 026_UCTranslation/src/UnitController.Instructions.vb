@@ -579,7 +579,6 @@ Partial Public MustInherit Class UnitController
 
     Public Overridable Function instrAbsoluteXYMoving(ByVal sngX As Single, ByVal sngY As Single, Optional ByVal FileUnits As String = "mm") As String
         LastValues.X = Convert.ToString(sngX)
-        'ICSTTP300
         'Hypothèse de la conversion de fichier dans les unites courante
         '-----------------------------------
         LastValues.Y = Convert.ToString(sngY)
