@@ -280,7 +280,6 @@ Public Class GenericUC
         ReDim Machine.Fonts.Name(Upp)
         ReDim Machine.Fonts.Dpd(Upp)
 
-        ReDim Machine.Fonts.Name(Upp)
         For i = 0 To Upp
             strName = strPath & Machine.Fonts.Number(i) & ".PO3"
             If File.Exists(strName) Then
