@@ -779,7 +779,6 @@ Public Class UC200
         ' Each value must convert to the column's DataType, or ADO.NET throws when it is set.
         tbBlocks.Columns("COMPRESSION").DefaultValue = "1"
         tbBlocks.Columns("ITALIC").DefaultValue = "0"
-        tbBlocks.Columns("COMPRESSION").DefaultValue = "1"
         tbBlocks.Columns("FONT").DefaultValue = "003"
         tbBlocks.Columns("CONSTANTSTEP").DefaultValue = "N"
         tbBlocks.Columns("TEXT").DefaultValue = ""
