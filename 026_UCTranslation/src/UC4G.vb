@@ -1284,10 +1284,8 @@ MapLineToBlock:
         Dim bInches As Boolean = False
 
         Dim version() As String = System.Windows.Forms.Application.ProductVersion.Split(CType(".", Char))
-        Dim strtemp1 As String = version(0)
-        Dim strtemp2 As String = version(1)
 
-        dtrFiles("SoftVersion") = strtemp1 & "." & strtemp2
+        dtrFiles("SoftVersion") = version(0) & "." & version(1)
         dtrFiles("MachineId") = m_Machine.Id
         dtrFiles("MachineVersion") = m_Machine.Version
         dtrFiles("NumberOfMarkings") = 1
