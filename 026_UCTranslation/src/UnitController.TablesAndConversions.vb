@@ -423,11 +423,11 @@ Partial Public MustInherit Class UnitController
         Dim iloop As Integer
         Dim tabseq() As String
         Dim Retval As String
-        Dim Min As Integer
+        Dim Number As Integer
         Dim Max As Integer
 
         iloop = 0
-        Min = iAlphabetic
+        Number = iAlphabetic
 
         ' if first sequence
         If StartValue = False Then
@@ -436,14 +436,14 @@ Partial Public MustInherit Class UnitController
                 ' compute the table dynamically
                 ReDim Preserve tabseq(iloop)
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 26
+                tabseq(iloop) = Number Mod 26
                 ' compute value to divide by twenty-six
-                Min = Math.Floor(Min / 26)
+                Number = Math.Floor(Number / 26)
                 'count the number of column
                 iloop = iloop + 1
 
                 ' loop until the variable is 0
-            Loop While Min >= 1
+            Loop While Number >= 1
 
         Else ' if subsequence
             ' take the max of digits
@@ -453,9 +453,9 @@ Partial Public MustInherit Class UnitController
             ' in the first branch, but with 2 digits it gives "AY".
             For iloop = 0 To iMaxDigits - 1
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 26
+                tabseq(iloop) = Number Mod 26
                 ' compute value to divide by twenty-six
-                Min = Math.Floor(Min / 26)
+                Number = Math.Floor(Number / 26)
             Next
         End If
 
@@ -492,11 +492,11 @@ Partial Public MustInherit Class UnitController
         Dim iloop As Integer
         Dim tabseq() As String
         Dim Retval As String
-        Dim Min As Integer
+        Dim Number As Integer
         Dim Max As Integer
 
         iloop = 0
-        Min = iAlphanum
+        Number = iAlphanum
 
         ' if first sequence
         If StartValue = False Then
@@ -506,14 +506,14 @@ Partial Public MustInherit Class UnitController
                 ' compute the table dynamically
                 ReDim Preserve tabseq(iloop)
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 36
+                tabseq(iloop) = Number Mod 36
                 ' compute value to divide by thirty-six
-                Min = Math.Floor(Min / 36)
+                Number = Math.Floor(Number / 36)
                 'count the number of column
                 iloop = iloop + 1
 
                 ' loop until the variable is 0
-            Loop While Min >= 1
+            Loop While Number >= 1
 
 
         Else ' if subsequence
@@ -523,9 +523,9 @@ Partial Public MustInherit Class UnitController
             ' "00".
             For iloop = 0 To iMaxDigits - 1
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 36
+                tabseq(iloop) = Number Mod 36
                 ' compute value to divide by thirty-six
-                Min = Math.Floor(Min / 36)
+                Number = Math.Floor(Number / 36)
             Next
         End If
 
@@ -560,11 +560,11 @@ Partial Public MustInherit Class UnitController
         ' element at ReDim Preserve tabseq(0), and the second branch recreates it.
         Dim tabseq(iMaxDigits - 1) As String
         Dim Retval As String
-        Dim Min As Integer
+        Dim Number As Integer
         Dim Max As Integer
 
         iloop = 0
-        Min = iHexadecimal
+        Number = iHexadecimal
 
         ' if first sequence
         If StartValue = False Then
@@ -574,14 +574,14 @@ Partial Public MustInherit Class UnitController
                 ' compute the table dynamically
                 ReDim Preserve tabseq(iloop)
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 16
+                tabseq(iloop) = Number Mod 16
                 ' compute value to divide by sixteen
-                Min = Math.Floor(Min / 16)
+                Number = Math.Floor(Number / 16)
                 'count the number of column
                 iloop = iloop + 1
 
                 ' loop until the variable is 0
-            Loop While Min >= 1
+            Loop While Number >= 1
 
         Else ' if subsequence
             ' take the max of digits
@@ -591,9 +591,9 @@ Partial Public MustInherit Class UnitController
             ' gives "000".
             For iloop = 0 To iMaxDigits - 1
                 ' put the remaining in tab
-                tabseq(iloop) = Min Mod 16
+                tabseq(iloop) = Number Mod 16
                 ' compute value to divide by sixteen
-                Min = Math.Floor(Min / 16)
+                Number = Math.Floor(Number / 16)
             Next
         End If
 
