@@ -339,7 +339,6 @@ Partial Public Class CCUControl
                     tbTempVariables = m_UC.tbVariables.Copy
                     If m_ApplicationParameters.SpecName = "BRARITIA YT731256" Then
                         UC4GConverter.Cn21xSp = True
-                        UC4GConverter.Cn21xSp = True
                     End If
                     UC4GConverter.ConvertToDatabaseFormat(OpenedFileName, TmpDataRow, tbTempBlocks, tbTempCounters, tbTempVariables)
 

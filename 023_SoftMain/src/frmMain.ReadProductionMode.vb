@@ -155,7 +155,6 @@ Partial Public Class frmMain
 
             m_ApplicationParameters.ProductionMode.iManualInputedBatchCurrentValue = CommonStructure.RegEdit.keyProductionManual.GetValue("InputedBatchCurrentValue", 0)
             m_ApplicationParameters.ProductionMode.iManualInputedBatch = CommonStructure.RegEdit.keyProductionManual.GetValue("InputedBatch", 0)
-            m_ApplicationParameters.ProductionMode.iManualInputedBatch = CommonStructure.RegEdit.keyProductionManual.GetValue("InputedBatch", 0)
             m_ApplicationParameters.ProductionMode.bReinitMarkingFilesSelection = CommonStructure.RegEdit.keyProductionManual.GetValue("ReinitMarkingFilesSelection", False)
 
             ' The folder-scanning settings are only read here. This method does not check
