@@ -167,7 +167,6 @@ Partial Public Class frmMain
         ' The inputed batch is read in barcode reader and inputs screens. So the reading operations are done only one time.
         m_ApplicationParameters.ProductionMode.iManualInputedBatchCurrentValue = CType(RegEdit.keyProductionManual.GetValue("InputedBatchCurrentValue", 0), Integer)
         m_ApplicationParameters.ProductionMode.iManualInputedBatch = CType(RegEdit.keyProductionManual.GetValue("InputedBatch", 0), Integer)
-        m_ApplicationParameters.ProductionMode.iManualInputedBatch = CType(RegEdit.keyProductionManual.GetValue("InputedBatch", 0), Integer)
         m_ApplicationParameters.ProductionMode.bReinitMarkingFilesSelection = CType(RegEdit.keyProductionManual.GetValue("ReinitMarkingFilesSelection", False), Boolean)
 
         ' Production by folder scanning
