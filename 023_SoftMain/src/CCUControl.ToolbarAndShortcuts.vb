@@ -180,7 +180,7 @@ Partial Public Class CCUControl
 
           ' Only the Start button changes here. All other buttons keep their previous state.
           Case "PauseFromMarking", "MarkingInterruptionSignal"
-            ' 0002288: Stop displaying "Ready to Mark" position when Laser starts  
+            ' Stop displaying "Ready to Mark" position when Laser starts  
             ' Le bouton ‘Start marking’ est actif si le paramètre ‘Show marking progression’ est désactivé.
             btnStartMarking.Enabled = Not m_ApplicationParameters.ShowMarkingProgressWindow
 

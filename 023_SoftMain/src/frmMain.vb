@@ -492,7 +492,6 @@ Partial Public Class frmMain
                 AddHandler CCUControl(i).FilePathChange, AddressOf FilePathChanged
                 AddHandler CCUControl(i).MarkingFileSave, AddressOf MarkingFileSaved
                 AddHandler CCUControl(i).ShowChronoChange, AddressOf ShowChronoChanged
-                'redmine 436
                 AddHandler CCUControl(i).RecentFileDoesntExist, AddressOf DeleteRecentFile
 
 
