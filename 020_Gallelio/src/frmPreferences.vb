@@ -164,7 +164,7 @@ Public Class frmPreferences
     Public Sub SetInterfaceLanguage()
 
         ' mise en place du langage
-        Globalizer.Globalize(CType(Me, Control))
+        Globalizer.Globalize(Me)
 
         ' initialize label values for language
         gbMode.Text = Globalizer.GetString("grbMode")

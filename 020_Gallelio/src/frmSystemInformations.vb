@@ -58,7 +58,7 @@ Public Class frmSystemInformations
     Private Sub SetInterfaceLanguage()
         Dim g As CGlobalize = New CGlobalize
 
-        g.Globalize(DirectCast(Me, Control))
+        g.Globalize(Me)
     End Sub
 #End Region
 
