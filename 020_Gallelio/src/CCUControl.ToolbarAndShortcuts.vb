@@ -198,7 +198,7 @@ Partial Public Class CCUControl
 
 		' Scale factor from screen height against 1050. A height of 1050 gives 1.0 and 1080 gives
 		' about 1.029. It scales the measured widths, the zoom and the final height.
-		Dim fMapWidth As Single = m_ApplicationParameters.ScreenResolution.Height / 1050
+		Dim factor As Single = m_ApplicationParameters.ScreenResolution.Height / 1050
 
 		iWidth = 0
 		rchTxtShortcuts.Text = ""
@@ -210,8 +210,8 @@ Partial Public Class CCUControl
 			' Width is measured on the two-space key name plus "=", not on the localized label
 			' appended below. Wrapping therefore follows the untranslated key.
 			Using grfx As Graphics = Me.rchTxtShortcuts.CreateGraphics
-				iTextWidth += Convert.ToInt32(grfx.MeasureString("  " + strHelp(iCount) + "=", fntTitle).Width) * fMapWidth
-				iTextWidth += Convert.ToInt32(grfx.MeasureString(Resources.GetString(strHelp(iCount)), fntInfo).Width) * fMapWidth
+				iTextWidth += Convert.ToInt32(grfx.MeasureString("  " + strHelp(iCount) + "=", fntTitle).Width) * factor
+				iTextWidth += Convert.ToInt32(grfx.MeasureString(Resources.GetString(strHelp(iCount)), fntInfo).Width) * factor
 			End Using
 			iWidth += iTextWidth
 			' When the running width passes the control width, a line break goes in first and the
@@ -321,8 +321,8 @@ Partial Public Class CCUControl
 		' The stored height only grows. Max keeps the strip from shrinking when a shorter list
 		' replaces a longer one.
 		Me.iRchTxtShortCutsHeight = Max(Me.iRchTxtShortCutsHeight, iRchTxtShortCutsHeightInPixel)
-		Me.rchTxtShortcuts.ZoomFactor = fMapWidth
-		Me.rchTxtShortcuts.Height = CInt(Me.iRchTxtShortCutsHeight * fMapWidth)
+		Me.rchTxtShortcuts.ZoomFactor = factor
+		Me.rchTxtShortcuts.Height = CInt(Me.iRchTxtShortCutsHeight * factor)
 		' rchTxtShortcuts.Visible was set False just above, so this always takes the second
 		' branch: control height minus toolbar, status bar and 24.
 		Me.DataTabControl.Height = IIf(rchTxtShortcuts.Visible, Me.Height - Me.rchTxtShortcuts.Height - Me.ssMainStatusBar.Height - Me.tsMainToolbar.Height - Me.msMainMenu.Height, Me.Height - Me.tsMainToolbar.Height - Me.ssMainStatusBar.Height - 24)
