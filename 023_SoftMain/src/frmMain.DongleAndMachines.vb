@@ -714,15 +714,15 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function ReadObtanixRS232() As String
         Dim fsObtanixRS232 As IO.StreamReader
-        Dim Password As String
+        Dim Params As String
 
         If IO.File.Exists(strObtanixRS232File) = False Then
             Return ""
         Else
             fsObtanixRS232 = New IO.StreamReader(strObtanixRS232File)
-            Password = fsObtanixRS232.ReadLine
+            Params = fsObtanixRS232.ReadLine
             fsObtanixRS232.Close()
-            Return Password
+            Return Params
         End If
     End Function
 
