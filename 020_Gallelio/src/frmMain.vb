@@ -557,13 +557,13 @@ Partial Public Class frmMain
 
 
         If Not UC Is Nothing Then
-            Dim tabLength As Integer = UC.GetUpperBound(0)
+            Dim MaxCount As Integer = UC.GetUpperBound(0)
 
             ' CCUControl is sized to match UC, so CCUControl(i) and UC(i) always describe the same
             ' machine.
-            ReDim Preserve CCUControl(tabLength)
+            ReDim Preserve CCUControl(MaxCount)
 
-            For i = 0 To tabLength
+            For i = 0 To MaxCount
                 Me.CCUControl(i) = New CCUControl(UC(i), m_ApplicationParameters, Me)
 
                 AddHandler Me.CCUControl(i).LanguageChange, AddressOf SetInterfaceLanguage
@@ -633,7 +633,7 @@ Partial Public Class frmMain
                 Me.tlbCURefresh(False)
                 Me.CUMenu.MenuItems(0).PerformClick()
             Else
-                m_iCurrentCCU = tabLength
+                m_iCurrentCCU = MaxCount
                 Me.tlbCURefresh(False)
             End If
 
