@@ -115,7 +115,7 @@ Partial Public Class CCUControl
 
         Dim bMarked As Boolean
         Dim bRestarted As Boolean = False
-test:
+RestartFromFirstFile:
         bMarked = False
         For i As Integer = 0 To m_ApplicationParameters.ProductionMode.strMarkingFilesPathList.GetUpperBound(0)
 
@@ -177,7 +177,7 @@ test:
                     Next j
                     If bMarked OrElse Not bRestarted Then
                         bRestarted = True
-                        GoTo test
+                        GoTo RestartFromFirstFile
                     End If
                 End If
 
