@@ -228,7 +228,7 @@ Partial Public Class CCUControl
         Dim filesToBeMarked() As String = Nothing
 
         Do
-L1:
+PollExchangeFolder:
             Application.DoEvents()
 
             filesToBeMarked = System.IO.Directory.GetFiles(m_ApplicationParameters.JALDANIA48805.strExchangeFolderPath)
@@ -444,7 +444,7 @@ MarkNext:
 
                             SetPriderioCurrentPosition(1)
 
-                            GoTo L1
+                            GoTo PollExchangeFolder
                         End If
 
 

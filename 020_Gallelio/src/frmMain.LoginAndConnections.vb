@@ -434,7 +434,7 @@ RefreshRecentFiles:
             Else
 ' Retry reruns the connection detection. If it produced controllers the dialog is closed and
 ' nothing is added; otherwise the dialog is shown again.
-Label:          Select Case VCU.ShowDialog(Me)
+ShowMachineForm: Select Case VCU.ShowDialog(Me)
                     Case System.Windows.Forms.DialogResult.OK
                         Me.bRetryConnectionTest = False
                     Case System.Windows.Forms.DialogResult.Retry
@@ -444,7 +444,7 @@ Label:          Select Case VCU.ShowDialog(Me)
                             VCU.Dispose()
                             Exit Sub
                         End If
-                        GoTo Label
+                        GoTo ShowMachineForm
                     Case Else
                         ' Cancel or close returns without adding any controller.
                         Exit Sub
