@@ -460,7 +460,7 @@ tryAgain:
                     If File.Exists(m_ApplicationParameters.Brarovia.EtiquFileFolders(iIndexPompe) & "\etiqu.txt") Then
 ' Each pass reloads etiqu.txt and handles its first line, so the file acts as a queue consumed one
 ' line at a time.
-TryAgain2:
+NextEtiquLine:
                         m_ApplicationParameters.Brarovia.EtiquFileLines = New System.Windows.Forms.ListBox
                         Dim sr As New StreamReader(m_ApplicationParameters.Brarovia.EtiquFileFolders(iIndexPompe) & "\etiqu.txt")
                         Dim myline As String = Nothing
@@ -508,7 +508,7 @@ TryAgain2:
                                                     sw.WriteLine(m_ApplicationParameters.Brarovia.EtiquFileLines.Items(iCompt))
                                                 Next iCompt
                                                 sw.Close()
-                                                GoTo TryAgain2
+                                                GoTo NextEtiquLine
                                             Case "MarkingStopAcquited"
                                                 GoTo tryAgain
                                         End Select
@@ -524,7 +524,7 @@ TryAgain2:
                                             sw.WriteLine(m_ApplicationParameters.Brarovia.EtiquFileLines.Items(iCompt))
                                         Next iCompt
                                         sw.Close()
-                                        GoTo TryAgain2
+                                        GoTo NextEtiquLine
                                     End If
                                 Else
                                     ' A line with fewer than two fields is dropped, not marked.
@@ -537,7 +537,7 @@ TryAgain2:
                                         sw.WriteLine(m_ApplicationParameters.Brarovia.EtiquFileLines.Items(iCompt))
                                     Next iCompt
                                     sw.Close()
-                                    GoTo TryAgain2
+                                    GoTo NextEtiquLine
                                 End If
                             Else
                                 MsgBox("La ligne courante du fichier 'etiqu.txt' est vide, elle sera supprimée.", MsgBoxStyle.Exclamation, m_ApplicationParameters.Brarovia.EtiquFileLines.Items(0))
@@ -549,7 +549,7 @@ TryAgain2:
                                     sw.WriteLine(m_ApplicationParameters.Brarovia.EtiquFileLines.Items(iCompt))
                                 Next iCompt
                                 sw.Close()
-                                GoTo TryAgain2
+                                GoTo NextEtiquLine
 
                             End If
                         Else
