@@ -497,11 +497,9 @@ Partial Public Class CCUControl
 
                 ' Marking procedure
                 While frmManualReceiving.ShowDialog() = DialogResult.OK
-                    Dim GeneralASCIIConfiguration As ProductionModeConfiguration = m_ApplicationParameters.ProductionMode
-
                     ' The field holds the name without extension, and ".renrenia" is appended. No
                     ' retrieve settings are applied in this mode.
-                    strMarkingFileName = GeneralASCIIConfiguration.strFolderScanningASCIIData(GeneralASCIIConfiguration.iFolderASCIIMarkingFileNameFieldIndex) & ".renrenia"
+                    strMarkingFileName = m_ApplicationParameters.ProductionMode.strFolderScanningASCIIData(m_ApplicationParameters.ProductionMode.iFolderASCIIMarkingFileNameFieldIndex) & ".renrenia"
 
                     GMSFullPath = m_ApplicationParameters.ProductionMode.strMarkingFilesFolder & "\" & strMarkingFileName
                     If File.Exists(GMSFullPath) Then
