@@ -54,8 +54,7 @@ Public Class frmAdminPassword
     End Sub
 
     Private Sub frmAdminPassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim oControl As Control = Me
-        Globalizer.Globalize(oControl)
+        Globalizer.Globalize(Me)
     End Sub
 
 
