@@ -184,7 +184,7 @@ Partial Public Class CCUControl
                     UC4GConverter.ConvertToDatabaseFormat(OpenedFileName, TmpDataRow, tbTempBlocks, tbTempCounters, tbTempVariables)
 
 
-                    m_UC.m_Mode = 0
+                    m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.Compact
 
                     ' The converted copy gets the same base name in the same folder, so
                     ' "D:\jobs\A1.200" becomes "D:\jobs\A1.renrenia". Loading then continues from
