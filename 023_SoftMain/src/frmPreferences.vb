@@ -203,11 +203,11 @@ Public Class frmPreferences
             ' Access mode codes are 2 for last mode, 0 for administrator and 1 for operator, and
             ' Apply writes the same codes. Any other value leaves the design-time default, Last
             ' mode.
-            Case 2 'Last mode
+            Case CommonStructure.StartupAccessModeEnum.Last 'Last mode
                 rdbStartLastMode.Checked = True
-            Case 0
+            Case CommonStructure.StartupAccessModeEnum.Admin
                 rdbStartAdminMode.Checked = True
-            Case 1
+            Case CommonStructure.StartupAccessModeEnum.[Operator]
                 rdbStartOperatorMode.Checked = True
         End Select
 
