@@ -144,7 +144,6 @@ Partial Public Class frmMain
             m_ApplicationParameters.ProductionMode.iBarcodeInputedBatchCurrentValue = CommonStructure.RegEdit.keyProductionBarcode.GetValue("InputedBatchCurrentValue", 0)
             m_ApplicationParameters.ProductionMode.iBarcodeInputedBatch = CommonStructure.RegEdit.keyProductionBarcode.GetValue("InputedBatch", 0)
             m_ApplicationParameters.ProductionMode.iBarcodeIntegratedBatchCurrentValue = CommonStructure.RegEdit.keyProductionBarcode.GetValue("IntegratedBatchCurrentValue", 0)
-            m_ApplicationParameters.ProductionMode.bBarcodeRetrieveAllText = Not ((m_ApplicationParameters.ProductionMode.iBarcodeRetrieveFirstChar <> 0) OrElse (m_ApplicationParameters.ProductionMode.iBarcodeRetrieveLastChar <> 0))
 
             ' The first and last coding inputs together set the size of the association table
             ' built below. Widening this range doubles the table for each added input.
