@@ -155,7 +155,6 @@ Partial Public Class frmMain
         m_ApplicationParameters.ProductionMode.iBarcodeInputedBatchCurrentValue = CType(RegEdit.keyProductionBarcode.GetValue("InputedBatchCurrentValue", 0), Integer)
         m_ApplicationParameters.ProductionMode.iBarcodeInputedBatch = CType(RegEdit.keyProductionBarcode.GetValue("InputedBatch", 0), Integer)
         m_ApplicationParameters.ProductionMode.iBarcodeIntegratedBatchCurrentValue = CType(RegEdit.keyProductionBarcode.GetValue("IntegratedBatchCurrentValue", 0), Integer)
-        m_ApplicationParameters.ProductionMode.bBarcodeRetrieveAllText = (m_ApplicationParameters.ProductionMode.iBarcodeRetrieveFirstChar = 0 AndAlso m_ApplicationParameters.ProductionMode.iBarcodeRetrieveLastChar = 0)
 
         ' Keyboards Inputs
         m_ApplicationParameters.ProductionMode.iFirstCodingInput = CType(RegEdit.keyProductionInputs.GetValue("FirstCodingInput", 0), Integer)
