@@ -472,10 +472,10 @@ Partial Public Class frmMain
                 'Attente de la réponse
                 ReadText = CCUControl(Me.m_iCurrentCCU).m_UC.m_CommunicationPort.ThreadReadUntilCR(2000)
 
-                Dim frmString As String
-                frmString = InputBox("Contenu de la variable V9", "V9", ReadText)
-                If frmString <> "" Then
-                    CommonStructure.Tellerix.SerialNumber = frmString
+                Dim strWrite As String
+                strWrite = InputBox("Contenu de la variable V9", "V9", ReadText)
+                If strWrite <> "" Then
+                    CommonStructure.Tellerix.SerialNumber = strWrite
                     CommonStructure.Tellerix.bNewSN = True
                     CCUControl(Me.m_iCurrentCCU).m_UC.m_CommunicationPort.WriteWithESCAPE_CR("VS 9 " & Chr(34) & CommonStructure.Tellerix.SerialNumber & Chr(34) & "", "", False)
                     'Attente de la réponse
