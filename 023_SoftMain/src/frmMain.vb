@@ -307,12 +307,12 @@ Partial Public Class frmMain
                             RegKey = RegEdit.keyMachines.OpenSubKey(UC(UCLanguage).m_Machine.Tete)
 
                             UC(UCLanguage).m_Machine.Connected = True
-                            UC(UCLanguage).m_Machine.Name = CStr(m_ApplicationParameters.RS232Connections(i).Name)
+                            UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.RS232Connections(i).Name
 
                             UC(UCLanguage).m_Machine.CommType = CommType.Rs232
                             ' Stored order is port, bauds, parity, data bits, stop bits. Parity
                             ' comes before data bits, unlike in the open call.
-                            UC(UCLanguage).m_Machine.CommParameters = CStr(m_ApplicationParameters.RS232Connections(i).COMPort) & "," & m_ApplicationParameters.RS232Connections(i).Bauds & "," & CStr(m_ApplicationParameters.RS232Connections(i).Parity) & "," & CStr(m_ApplicationParameters.RS232Connections(i).DataBits) & "," & CStr(m_ApplicationParameters.RS232Connections(i).StopBits)
+                            UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.RS232Connections(i).COMPort & "," & m_ApplicationParameters.RS232Connections(i).Bauds & "," & CStr(m_ApplicationParameters.RS232Connections(i).Parity) & "," & CStr(m_ApplicationParameters.RS232Connections(i).DataBits) & "," & CStr(m_ApplicationParameters.RS232Connections(i).StopBits)
 
                             If Not RegKey Is Nothing Then
 
@@ -393,7 +393,7 @@ Partial Public Class frmMain
                             UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
                             UC(UCLanguage).m_Machine.CommType = CommType.TcpIp
                             ' Stored as "ip,port".
-                            UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & CStr(m_ApplicationParameters.EthernetConnections(i).Port)
+                            UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & m_ApplicationParameters.EthernetConnections(i).Port
 
                             If Not RegKey Is Nothing Then
 
