@@ -257,7 +257,7 @@ Cycle:
             If frmMarquagePlaqueSeule.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 ' The copy is needed because ReDim without Preserve empties the array before the
                 ' chosen row is written back.
-                Dim tmpRecordInformation(0, CInt(m_ZodiacConf.RecordInformations.GetUpperBound(1))) As Object
+                Dim tmpRecordInformation(0, m_ZodiacConf.RecordInformations.GetUpperBound(1)) As Object
                 Select Case frmMarquagePlaqueSeule.Choice
                     Case 1
                         For i As Integer = 0 To m_ZodiacConf.RecordInformations.GetUpperBound(1)
