@@ -314,18 +314,18 @@ Partial Public Class CCUControl
         ' standard marking one
         ' get the number of marking
 
-        Dim bResult As Object
+        Dim oResult As Object
         Dim strText, strTitle, strDefault As String
 
         strText = Globalizer.GetString("lblFillInValue")
         strTitle = Globalizer.GetString("NumberOfMarkings")
         strDefault = "1"
 
-        bResult = InputBox(strText, strTitle, strDefault)
+        oResult = InputBox(strText, strTitle, strDefault)
         ' An empty answer from InputBox, including Cancel, leaves without marking.
-        If bResult = "" Then Exit Sub
+        If oResult = "" Then Exit Sub
 
-        MarkingParameters.Total = CInt(bResult)
+        MarkingParameters.Total = CInt(oResult)
         MarkingParameters.Actual = 1
 
         StandardMarking(SimulationEnum.No, False)
