@@ -255,7 +255,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Opens every active serial link, then every active network link. UCLanguage counts accepted
+    ''' Opens every active serial link, then every active network link. iUCIndex counts accepted
     ''' machines, and UC grows one slot per opened link. The slot is kept only if a machine was
     ''' recognised and is not in reset-default.
     ''' </summary>
@@ -263,7 +263,7 @@ Partial Public Class frmMain
 
         Dim CommunicationPort As Communication.GenericCommunication
         Dim bLinkOpen As Boolean
-        Dim UCLanguage As Integer = 0
+        Dim iUCIndex As Integer = 0
         Dim i As Integer
         Dim RegKey As RegistryKey
 
@@ -288,53 +288,53 @@ Partial Public Class frmMain
                     If bLinkOpen Then
 
                         'Augmente de 1 le nombre de machine connecte
-                        ReDim Preserve UC(UCLanguage)
+                        ReDim Preserve UC(iUCIndex)
 
 
                         '1ere partie
                         Dim UCFound As UCTranslation.UnitController = Nothing
                         Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
-                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
+                        UC(iUCIndex) = CType(UCFound, UCTranslation.Uc)
 
 
-                        ' UC(UCLanguage) is read back after the translation object is built. A
+                        ' UC(iUCIndex) is read back after the translation object is built. A
                         ' slot still empty here means no machine answered on this link.
-                        If Not UC(UCLanguage) Is Nothing AndAlso Not UC(UCLanguage).m_Machine.ResetDefault Then
+                        If Not UC(iUCIndex) Is Nothing AndAlso Not UC(iUCIndex).m_Machine.ResetDefault Then
 
                             ' Travel limits and EM are stored per head name. With no such subkey,
                             ' the values set when the slot was built are kept. A missing value
                             ' falls back to 0 or False.
-                            RegKey = RegEdit.keyMachines.OpenSubKey(UC(UCLanguage).m_Machine.Tete)
+                            RegKey = RegEdit.keyMachines.OpenSubKey(UC(iUCIndex).m_Machine.Tete)
 
-                            UC(UCLanguage).m_Machine.Connected = True
-                            UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.RS232Connections(i).Name
+                            UC(iUCIndex).m_Machine.Connected = True
+                            UC(iUCIndex).m_Machine.Name = m_ApplicationParameters.RS232Connections(i).Name
 
-                            UC(UCLanguage).m_Machine.CommType = CommType.Rs232
+                            UC(iUCIndex).m_Machine.CommType = CommType.Rs232
                             ' Stored order is port, bauds, parity, data bits, stop bits. Parity
                             ' comes before data bits, unlike in the open call.
-                            UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.RS232Connections(i).COMPort & "," & m_ApplicationParameters.RS232Connections(i).Bauds & "," & CStr(m_ApplicationParameters.RS232Connections(i).Parity) & "," & CStr(m_ApplicationParameters.RS232Connections(i).DataBits) & "," & CStr(m_ApplicationParameters.RS232Connections(i).StopBits)
+                            UC(iUCIndex).m_Machine.CommParameters = m_ApplicationParameters.RS232Connections(i).COMPort & "," & m_ApplicationParameters.RS232Connections(i).Bauds & "," & CStr(m_ApplicationParameters.RS232Connections(i).Parity) & "," & CStr(m_ApplicationParameters.RS232Connections(i).DataBits) & "," & CStr(m_ApplicationParameters.RS232Connections(i).StopBits)
 
                             If Not RegKey Is Nothing Then
 
-                                UC(UCLanguage).m_Machine.CourseX = CSng(RegKey.GetValue("XPath", 0))
-                                UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
-                                UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
+                                UC(iUCIndex).m_Machine.CourseX = CSng(RegKey.GetValue("XPath", 0))
+                                UC(iUCIndex).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
+                                UC(iUCIndex).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
+                            UC(iUCIndex).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
-                            UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
+                            UC(iUCIndex).SetUnit(m_ApplicationParameters.Units)
 
                             '1ere partie
-                            If Not UC(UCLanguage).m_Machine.Tete Is Nothing AndAlso (UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
+                            If Not UC(iUCIndex).m_Machine.Tete Is Nothing AndAlso (UC(iUCIndex).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(iUCIndex).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
                                 'Default before
-                                UC(UCLanguage).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
-                                UC(UCLanguage).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
+                                UC(iUCIndex).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
+                                UC(iUCIndex).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
                             End If
 
-                            UCLanguage += 1
+                            iUCIndex += 1
 
-                        ElseIf UC(UCLanguage) Is Nothing OrElse Not UC(UCLanguage).m_Machine.ResetDefault Then
+                        ElseIf UC(iUCIndex) Is Nothing OrElse Not UC(iUCIndex).m_Machine.ResetDefault Then
                             CommunicationPort.Close()
                             ' For example, UC has bounds 0..2 with slot 2 empty, so it is resized
                             ' to 0..1. A single empty slot makes UC Nothing, which the caller
@@ -348,8 +348,8 @@ Partial Public Class frmMain
                         Else
                             ' A reset-default machine stays in its slot marked connected, and the
                             ' next opened link takes the next slot.
-                            UC(UCLanguage).m_Machine.Connected = True
-                            UCLanguage += 1
+                            UC(iUCIndex).m_Machine.Connected = True
+                            iUCIndex += 1
                         End If
                         'Fin de recherce de la translation 1
 
@@ -375,46 +375,46 @@ Partial Public Class frmMain
                     If bLinkOpen Then
 
                         'Augmente de 1 le nombre de machine connecte
-                        ReDim Preserve UC(UCLanguage)
+                        ReDim Preserve UC(iUCIndex)
 
 
                         '1ere partie
                         Dim UCFound As UCTranslation.UnitController = Nothing
                         Dim UCWindow As New UCTranslation.GenericUC(CommunicationPort, UCFound, m_ApplicationParameters, "mm", "", 100)
-                        UC(UCLanguage) = CType(UCFound, UCTranslation.Uc)
+                        UC(iUCIndex) = CType(UCFound, UCTranslation.Uc)
 
 
-                        If Not UC(UCLanguage) Is Nothing AndAlso Not UC(UCLanguage).m_Machine.ResetDefault Then
+                        If Not UC(iUCIndex) Is Nothing AndAlso Not UC(iUCIndex).m_Machine.ResetDefault Then
 
-                            RegKey = RegEdit.keyMachines.OpenSubKey(UC(UCLanguage).m_Machine.Tete)
+                            RegKey = RegEdit.keyMachines.OpenSubKey(UC(iUCIndex).m_Machine.Tete)
 
-                            UC(UCLanguage).m_Machine.Connected = True
+                            UC(iUCIndex).m_Machine.Connected = True
 
-                            UC(UCLanguage).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
-                            UC(UCLanguage).m_Machine.CommType = CommType.TcpIp
+                            UC(iUCIndex).m_Machine.Name = m_ApplicationParameters.EthernetConnections(i).Name
+                            UC(iUCIndex).m_Machine.CommType = CommType.TcpIp
                             ' Stored as "ip,port".
-                            UC(UCLanguage).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & m_ApplicationParameters.EthernetConnections(i).Port
+                            UC(iUCIndex).m_Machine.CommParameters = m_ApplicationParameters.EthernetConnections(i).IP & "," & m_ApplicationParameters.EthernetConnections(i).Port
 
                             If Not RegKey Is Nothing Then
 
-                                UC(UCLanguage).m_Machine.CourseX = CSng(RegKey.GetValue("XPath", 0))
-                                UC(UCLanguage).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
-                                UC(UCLanguage).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
+                                UC(iUCIndex).m_Machine.CourseX = CSng(RegKey.GetValue("XPath", 0))
+                                UC(iUCIndex).m_Machine.CourseY = CSng(RegKey.GetValue("YPath", 0))
+                                UC(iUCIndex).m_Machine.EM = CBool(RegKey.GetValue("EM", False))
                             End If
-                            UC(UCLanguage).m_Machine.CUGeneration = CUGeneration.UC5G
+                            UC(iUCIndex).m_Machine.CUGeneration = CUGeneration.UC5G
 
                             '2eme partie
-                            UC(UCLanguage).SetUnit(m_ApplicationParameters.Units)
+                            UC(iUCIndex).SetUnit(m_ApplicationParameters.Units)
 
                             '1ere partie
-                            If Not UC(UCLanguage).m_Machine.Tete Is Nothing AndAlso (UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(UCLanguage).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
+                            If Not UC(iUCIndex).m_Machine.Tete Is Nothing AndAlso (UC(iUCIndex).m_Machine.Tete.Trim.ToUpper = "XF510SP" OrElse UC(iUCIndex).m_Machine.Tete.Trim.ToUpper = "XF510DP") Then
                                 'Default before
-                                UC(UCLanguage).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
-                                UC(UCLanguage).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
+                                UC(iUCIndex).tbFilesInformations.Columns("BEFOREORIGINTYPE").DefaultValue = "X"
+                                UC(iUCIndex).tbFilesInformations.Columns("AFTERORIGINTYPE").DefaultValue = "X"
                             End If
-                            UCLanguage += 1
+                            iUCIndex += 1
 
-                        ElseIf UC(UCLanguage) Is Nothing OrElse Not UC(UCLanguage).m_Machine.ResetDefault Then
+                        ElseIf UC(iUCIndex) Is Nothing OrElse Not UC(iUCIndex).m_Machine.ResetDefault Then
                             CommunicationPort.Close()
                             If UC.GetUpperBound(0) > 0 Then
                                 ReDim Preserve UC(UC.GetUpperBound(0) - 1)
@@ -423,8 +423,8 @@ Partial Public Class frmMain
                                 UC = Nothing
                             End If
                         Else
-                            UC(UCLanguage).m_Machine.Connected = True
-                            UCLanguage += 1
+                            UC(iUCIndex).m_Machine.Connected = True
+                            iUCIndex += 1
                         End If
                         'Fin de recherce de la translation 1
 
