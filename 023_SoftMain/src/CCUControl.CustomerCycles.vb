@@ -149,7 +149,7 @@ Partial Public Class CCUControl
                     End If
                 Next
                 If bPLTFExist Then
-                    Dim perId As Integer
+                    Dim SymerioLsProcessID As Integer
                     ' The first line is the header, so the command comes from the first field of
                     ' the second line. A file with only a header stops the cycle.
                     Dim reader As StreamReader = New StreamReader(stFileName)
@@ -184,19 +184,19 @@ Partial Public Class CCUControl
                     If IO.File.Exists(labelPath & "\ShapeScript\SymerioLs.bat") Then
                         ' With Wait set to False, Shell returns the process id at once. The loop
                         ' below waits for the script to end.
-                        perId = Shell(labelPath & "\ShapeScript\SymerioLs.bat " & commande & " " & "ABC", AppWinStyle.MinimizedFocus, False)
-                        Dim proc As Boolean = False
+                        SymerioLsProcessID = Shell(labelPath & "\ShapeScript\SymerioLs.bat " & commande & " " & "ABC", AppWinStyle.MinimizedFocus, False)
+                        Dim bActiveProcess As Boolean = False
                         Do
                             Try
                                 ' GetProcessById throws once the process has exited, which is what
                                 ' ends the loop. The loop does not call DoEvents, so the UI stays
                                 ' frozen until the script ends.
-                                Diagnostics.Process.GetProcessById(perId)
-                                proc = True
+                                Diagnostics.Process.GetProcessById(SymerioLsProcessID)
+                                bActiveProcess = True
                             Catch ex As Exception
-                                proc = False
+                                bActiveProcess = False
                             End Try
-                        Loop While proc
+                        Loop While bActiveProcess
                     Else
                         MsgBox(labelPath & "\ShapeScript\SymerioLs.bat", MsgBoxStyle.Exclamation, "Este arquivo não existe")
                         mnuStopCycleRalnoTiaBrazil.PerformClick()
