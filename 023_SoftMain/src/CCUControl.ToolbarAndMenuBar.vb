@@ -450,7 +450,7 @@ Partial Public Class CCUControl
     Private Sub mnuRENRENIA_Click(sender As Object, e As EventArgs) Handles mnuRENRENIA.Click
         ' The first conversion runs with whatever m_Mode currently holds. The second runs after
         ' m_Mode is switched to RENRENIA, so the viewer can show both listings side by side.
-        Dim m_arTextFileFormat As String() = m_UC.ConvertToTextFileFormat(
+        Dim arrText As String() = m_UC.ConvertToTextFileFormat(
                                                                         colDtrFilesInformations(iSelectedFile),
                                                                         colTbFilesBlocks(iSelectedFile),
                                                                         colTbFilesCounters(iSelectedFile),
@@ -478,7 +478,7 @@ Partial Public Class CCUControl
         m_UC.m_Mode = CommonStructure.RENRENIAWritingMode.HumanReadable
 
 
-        Dim frm As New TorroZa.frmRENRENIAViewer(m_arTextFileFormat, _
+        Dim frm As New TorroZa.frmRENRENIAViewer(arrText, _
                                                             renrenia_txt)
 
         If frm.ShowDialog() = DialogResult.OK Then
