@@ -286,7 +286,6 @@ Public Class frmSetRazDatetime
             ckbMinutes.Checked = False
             nudMinute.Enabled = False
 
-            nudMinute.Enabled = False
             lblWeekDay.Enabled = False
             lblWeek.Enabled = False
             lblInput.Enabled = False
