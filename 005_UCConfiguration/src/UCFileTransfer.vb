@@ -21,7 +21,7 @@ Public Class UCFileTransfer
     ''' <summary>
     ''' Released and set to Nothing in Dispose.
     ''' </summary>
-    Private Images As New System.Resources.ResourceManager("UCConfiguration.Images", System.Type.GetType(Me.GetType.ToString).Assembly)
+    Private Images As New System.Resources.ResourceManager("UCConfiguration.Images", Me.GetType.Assembly)
 
     Public Sub New(ByVal oUc As UCTranslation.Uc, ByVal pApplicationParams As ApplicationParameters)
         MyBase.New()
