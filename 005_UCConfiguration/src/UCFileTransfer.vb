@@ -105,35 +105,35 @@ Public Class UCFileTransfer
         m_Uc.m_CommunicationPort.WriteWithESCAPE_CR("LS", "", False)
         m_Uc.m_CommunicationPort.ThreadReadUntilCR(1000)
         CCUFiles = m_Uc.m_CommunicationPort.UC5GAnswer
-        Dim sFileList As String = ""
+        Dim sFileName As String = ""
         For i As Integer = 1 To CCUFiles.GetUpperBound(0) 'CCUFiles begins Line Feed + CR !
             ' Strips CR and then LF from both ends of each entry. The extension tests below match
             ' only when nothing else trails the name.
-            sFileList = CCUFiles(i).Trim(ControlChars.Cr).Trim(ControlChars.Lf)
+            sFileName = CCUFiles(i).Trim(ControlChars.Cr).Trim(ControlChars.Lf)
             ' The extension tests are case-sensitive, unlike the PC-side listings, which also
             ' accept the upper-case form.
-            If sFileList.EndsWith(".renrenia") Then
+            If sFileName.EndsWith(".renrenia") Then
                 chklbCCUMarkingFile.BeginUpdate()
-                chklbCCUMarkingFile.Items.Add(sFileList, False)
+                chklbCCUMarkingFile.Items.Add(sFileName, False)
                 chklbCCUMarkingFile.EndUpdate()
             End If
-            If sFileList.EndsWith(".lo3") Then
+            If sFileName.EndsWith(".lo3") Then
                 chklbCCULogo.BeginUpdate()
-                chklbCCULogo.Items.Add(sFileList, False)
+                chklbCCULogo.Items.Add(sFileName, False)
                 chklbCCULogo.EndUpdate()
             End If
-            If sFileList.EndsWith(".po3") Then
+            If sFileName.EndsWith(".po3") Then
                 chklbCCUFont.BeginUpdate()
-                chklbCCUFont.Items.Add(sFileList, False)
+                chklbCCUFont.Items.Add(sFileName, False)
                 chklbCCUFont.EndUpdate()
             End If
             If bGetAlsoCSV Then
-                If sFileList.EndsWith(".csv") Then
+                If sFileName.EndsWith(".csv") Then
                     chklbCCUCSV.BeginUpdate()
                     ' Drops the first five characters of each CSV entry, so "/csv/data.csv" would
                     ' be listed as "data.csv". Upload and delete put "/csv/" back in front of the
                     ' name.
-                    chklbCCUCSV.Items.Add(sFileList.Substring(5), False)
+                    chklbCCUCSV.Items.Add(sFileName.Substring(5), False)
                     chklbCCUCSV.EndUpdate()
                 End If
             End If
