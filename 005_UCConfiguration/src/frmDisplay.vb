@@ -74,7 +74,7 @@ Public Class frmDisplay
         bLoadingFont = True
         CurrentFont.Load(m_strFontPath)
         ListView.Enabled = True
-        Me.Text = CStr(CurrentFont.FontFilename)
+        Me.Text = CurrentFont.FontFilename
         bLoadingFont = False
         ' Runs only after the flag is cleared, or it would return without filling the list.
         RefreshListView()

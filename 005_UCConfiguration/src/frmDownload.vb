@@ -74,7 +74,7 @@ Public Class frmDownload
         ' Codes run from the first character over CharsCount entries. For example, a first code of
         ' 32 with 96 characters gives 32 to 127. The image index is the code minus the first code,
         ' so images must be added in this same order. A count of zero leaves the list empty.
-        For nCharCode = CurrentFont.CodeASCIIpremiercaractere To CurrentFont.CodeASCIIpremiercaractere + CInt(CurrentFont.CharsCount) - 1
+        For nCharCode = CurrentFont.CodeASCIIpremiercaractere To CurrentFont.CodeASCIIpremiercaractere + CurrentFont.CharsCount - 1
 
             bmpPreview = New Bitmap(PreviewWidth, PreviewHeight)
             CurrentFont.GetImage(bmpPreview, nCharCode, False)
