@@ -279,7 +279,6 @@ Public Class UCShiftsCodesConfiguration
 
             ' Put 1st part of Teams (Hours lines)...
             Dim labelindex As Integer = 0
-            Dim idays As Integer = 0
 
             For iline As Integer = 1 To TeamsConfLines.GetUpperBound(0)
                 TeamsConfLines(iline) = TeamsConfLines(iline).Trim
