@@ -167,7 +167,6 @@ Public Class frmResetProductionData
             keyproductionManualMarkingFiles = keyProductionManual.CreateSubKey("MarkingFiles")
             m_ProductionModeConfig.iManualInputedBatchCurrentValue = 0
             m_ProductionModeConfig.iManualInputedBatch = 0
-            m_ProductionModeConfig.iManualInputedBatch = 0
             m_ProductionModeConfig.bReinitMarkingFilesSelection = 0
             m_ProductionModeConfig.strMarkingFilesPathList = Nothing
         End If
@@ -181,7 +180,7 @@ Public Class frmResetProductionData
             m_ProductionModeConfig.strFolderScanningASCIIData = Nothing
             m_ProductionModeConfig.strFolderScanningWorkingFilePath = ""
             m_ProductionModeConfig.strFolderPath = ""
-            m_ProductionModeConfig.iFolderSelectionOrder = 0
+            m_ProductionModeConfig.iFolderSelectionOrder = ProductionByFolderSelectionOrderEnum.AZ
             m_ProductionModeConfig.cFolderASCIISeparator = ";"
             m_ProductionModeConfig.bFolderASCIICR = False
             m_ProductionModeConfig.bFolderASCIIHeader = False
