@@ -95,10 +95,10 @@ Public Class DataControlGrid
     ''' </summary>
     Public ReadOnly Property GetCurrentRow() As Object
         Get
-            Dim iRow As Integer, iCurrentRow As Integer
+            Dim iColumn As Integer, iCurrentRow As Integer
 
-            For iRow = 0 To Columns.Count - 1
-                iCurrentRow = CInt(Columns(iRow).GetSelectedCell)
+            For iColumn = 0 To Columns.Count - 1
+                iCurrentRow = CInt(Columns(iColumn).GetSelectedCell)
                 If iCurrentRow <> -1 Then Return iCurrentRow
             Next
 
