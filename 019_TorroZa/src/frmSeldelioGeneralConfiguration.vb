@@ -42,13 +42,13 @@ Public Class frmSeldelioGeneralConfiguration
     ''' </summary>
     Private Sub btnModifyExchangeFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModifyExchangeFolder.Click
 
-        Dim FolderBrowserDialog1 As New FolderBrowserDialog
+        Dim fbdExchangeFolder As New FolderBrowserDialog
         ' The folder boxes are read-only, so this browser is the only way to change them. Starting
         ' it at the current path, and keeping the text when cancelled, leaves the setting
         ' unchanged unless a folder is chosen.
-        FolderBrowserDialog1.SelectedPath = txtExchangeFolder.Text
-        If (FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
-            txtExchangeFolder.Text = FolderBrowserDialog1.SelectedPath
+        fbdExchangeFolder.SelectedPath = txtExchangeFolder.Text
+        If (fbdExchangeFolder.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+            txtExchangeFolder.Text = fbdExchangeFolder.SelectedPath
         End If
 
     End Sub
@@ -58,11 +58,11 @@ Public Class frmSeldelioGeneralConfiguration
     ''' </summary>
     Private Sub btnModifyUsageHistoFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModifyUsageHistoFolder.Click
 
-        Dim FolderBrowserDialog1 As New FolderBrowserDialog
-        FolderBrowserDialog1.SelectedPath = txtUsageHisto.Text
+        Dim fbdUsageHistoFolder As New FolderBrowserDialog
+        fbdUsageHistoFolder.SelectedPath = txtUsageHisto.Text
 
-        If (FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
-            txtUsageHisto.Text = FolderBrowserDialog1.SelectedPath
+        If (fbdUsageHistoFolder.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+            txtUsageHisto.Text = fbdUsageHistoFolder.SelectedPath
         End If
 
     End Sub
