@@ -568,7 +568,6 @@ Public Class frmConnectionWizard
         ' counts. With 4 ports, 4 × 8 × 2 × 3 × 2 = 384.
         pgbRS232.Maximum = (((((Rs232.SERIALPORT_COUNT) * baudrates.Length) * databitsTab.Length) * parities.Length) * stopbitsTab.Length)
         pgbRS232.Visible = True
-        pgbRS232.Visible = True
         btnCancelAutodectect.Visible = True
         lblAutodectectRS232Params.Visible = True
         bCancelAutodetection = False
