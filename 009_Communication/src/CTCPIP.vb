@@ -353,7 +353,7 @@ Public Class CTCPIP
 
                         UC5GTotalAnswer = UC5GTotalAnswer.TrimStart(Chr(62)).TrimEnd(Chr(62))
 
-                        UC5GAnswer = UC5GTotalAnswer.Split(CType(Chr(62), Char))
+                        UC5GAnswer = UC5GTotalAnswer.Split(Chr(62))
                     End If
                 Else
                     'si pas de PROMPT
