@@ -68,7 +68,7 @@ Public Class frmNoConnections
         Dim strXPath As String
         Dim strYPath As String
         Dim strType As String
-        Dim LastAdded As Boolean = False
+        Dim GroupFound As Boolean = False
 
         Me.lvVirtualMachines.Items.Clear()
         Dim arrMachinesList As String() = RegEdit.keyMachines.GetSubKeyNames()
@@ -79,19 +79,19 @@ Public Class frmNoConnections
                 strYPath = CType(MachineSubKey.GetValue("YPath"), String)
                 strType = CType(MachineSubKey.GetValue("Stylus"), String)
             End Using
-            LastAdded = False
+            GroupFound = False
 
             For i As Integer = 0 To Me.lvVirtualMachines.Groups.Count - 1
                 ' The stylus value is matched against the group tags Pn, Em and Sr. A machine with
                 ' any other or missing stylus is added ungrouped below.
                 If strType = Me.lvVirtualMachines.Groups(i).Tag Then
                     Me.lvVirtualMachines.Items.Add(New ListViewItem(New String() {subKeyName, strXPath, strYPath}, -1, Me.lvVirtualMachines.Groups(i)))
-                    LastAdded = True
+                    GroupFound = True
                     Exit For
                 End If
             Next i
 
-            If LastAdded = False Then
+            If GroupFound = False Then
                 Me.lvVirtualMachines.Items.Add(New ListViewItem(New String() {subKeyName, strXPath, strYPath}, -1))
             End If
 
