@@ -248,7 +248,7 @@ Public Class CConnection
 
         For i As Integer = 0 To UC.GetUpperBound(0)
 
-            Dim bUcFound As Boolean = True
+            Dim bUcNotFound As Boolean = True
 
             Select Case CU2Verify.Rows(i).Item("CommType")
                 'RS-232 Connection
@@ -262,7 +262,7 @@ Public Class CConnection
                             Dim oGenericUC As GenericUC = New GenericUC(RS232, UC(i), m_ApplicationParameters, CU2Verify.Rows(i).Item("Units"), CU2Verify.Rows(i).Item("Name"), Convert.ToInt32(CU2Verify.Rows(i).Item("Id")))
 
                             If UC(i) Is Nothing = False Then
-                                bUcFound = False
+                                bUcNotFound = False
                                 RS232ActivatedConnection = True
 
                                 ' Set Machine parameters
@@ -323,7 +323,7 @@ Public Class CConnection
                     End If
 
                     'Updating not connected machine
-                    If bUcFound = True Then
+                    If bUcNotFound = True Then
                         oMachine.Connected = False
                         oMachine.Distri = CU2Verify.Rows(i).Item("Distri")
                         oMachine.Id = CU2Verify.Rows(i).Item("Id")
@@ -414,7 +414,7 @@ Public Class CConnection
                             Dim oGenericUC As GenericUC = New GenericUC(TCPIP, UC(i), m_ApplicationParameters, CU2Verify.Rows(i).Item("Units"), CU2Verify.Rows(i).Item("Name"), Convert.ToInt32(CU2Verify.Rows(i).Item("Id")))
 
                             If UC(i) Is Nothing = False Then
-                                bUcFound = False
+                                bUcNotFound = False
 
                                 ' Set Machine parameters
                                 UC(i).m_Machine.Connected = True
@@ -462,7 +462,7 @@ Public Class CConnection
                     End If
 
                     'Updating not connected machine
-                    If bUcFound = True Then
+                    If bUcNotFound = True Then
                         oMachine.Connected = False
                         oMachine.Distri = CU2Verify.Rows(i).Item("Distri")
                         oMachine.Id = CU2Verify.Rows(i).Item("Id")
