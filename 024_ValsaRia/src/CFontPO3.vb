@@ -81,7 +81,7 @@ Public Class CFontPO3
         Dim oReader As IO.BinaryReader
         Dim bHeaderID() As Byte
         Dim i, j As Integer
-        Dim bVectorsCount As Integer
+        Dim iVectorsCount As Integer
         Dim iFontIndexLength As UInt16
         Dim lOffset As Long
         Dim uiCharOffset As UInt32
@@ -162,10 +162,10 @@ Public Class CFontPO3
 
 
                 '** start to read vectors
-                bVectorsCount = Convert.ToInt32(oCharacter.VectorsCount)
+                iVectorsCount = Convert.ToInt32(oCharacter.VectorsCount)
 
                 Dim lPreviousPoint As New Drawing.Point(0, 0)
-                For j = 1 To bVectorsCount
+                For j = 1 To iVectorsCount
 
                     ' Reading stops at end of file even if VectorsCount asks for more, and the
                     ' character keeps the points read so far.
@@ -353,7 +353,7 @@ Public Class CFontPO3
         Dim oReader As IO.BinaryReader
         Dim bHeaderID() As Byte
         Dim i, j As Integer
-        Dim bVectorsCount As Integer
+        Dim iVectorsCount As Integer
         Dim iFontIndexLength As UInt16
         Dim lOffset As Long
         Dim uiCharOffset As UInt32
@@ -416,11 +416,11 @@ Public Class CFontPO3
                 oCharacter.VectorsCount = Convert.ToInt16(ReadBigEndian(GetType(UInt16), oReader))
 
                 '** start to read vectors
-                bVectorsCount = Convert.ToInt32(oCharacter.VectorsCount)
+                iVectorsCount = Convert.ToInt32(oCharacter.VectorsCount)
                 ' Zero vectors give an upper bound of -1, which is an empty array.
-                ReDim oCharacter.Segments(bVectorsCount - 1)
+                ReDim oCharacter.Segments(iVectorsCount - 1)
 
-                For j = 0 To bVectorsCount - 1
+                For j = 0 To iVectorsCount - 1
                     Dim bVector As Byte = ReadBigEndian(GetType(Byte), oReader)
                     Dim x_size_bytes As Int16 = bVector And 3
                     Dim y_size_bytes As Int16 = (bVector And 12) >> 2
@@ -766,8 +766,8 @@ Public Class CFontPO3
         If iTrace < 1 Then
             iTrace = 1
         End If
-        Dim bVectorIndex As Integer
-        Dim bPointIndex As Integer
+        Dim iContourIndex As Integer
+        Dim iPointIndex As Integer
         Dim ptDest As System.Drawing.Point
         Dim ptStart As System.Drawing.Point
 
@@ -779,29 +779,29 @@ Public Class CFontPO3
             Dim oCharacter As CCharacter = Me.Characters(iASCIICODE_OR_UNICODE.ToString)
 
             '** display a single character
-            For bVectorIndex = 1 To oCharacter.Contours.Count
+            For iContourIndex = 1 To oCharacter.Contours.Count
                 ' TraitContinu draws every contour and dot fonts only pen-down ones. Any other
                 ' type draws nothing after the clear.
                 If Type = FontTypes.TraitContinu Then
                     ' Starting from the first point makes the first DrawLine zero-length, so
                     ' each contour is drawn as an open polyline from its first point.
-                    ptStart = oCharacter.Contours(bVectorIndex).Item(1)
+                    ptStart = oCharacter.Contours(iContourIndex).Item(1)
 
-                    For bPointIndex = 1 To oCharacter.Contours(bVectorIndex).Count
-                        ptDest = oCharacter.Contours(bVectorIndex).item(bPointIndex)
+                    For iPointIndex = 1 To oCharacter.Contours(iContourIndex).Count
+                        ptDest = oCharacter.Contours(iContourIndex).item(iPointIndex)
                         oGraphic.DrawLine(New Pen(Color.Black, iTrace), fWFactor * ptStart.X, fHFactor * (iMaxHeight - ptStart.Y), fWFactor * ptDest.X, fHFactor * (iMaxHeight - ptDest.Y))
                         ptStart = ptDest
-                    Next bPointIndex
+                    Next iPointIndex
 
                 ElseIf Type = FontTypes.PointParPoint Then
-                    If oCharacter.PenDown(bVectorIndex) Then
-                        For bPointIndex = 1 To oCharacter.Contours(bVectorIndex).Count
-                            ptDest = oCharacter.Contours(bVectorIndex).item(bPointIndex)
+                    If oCharacter.PenDown(iContourIndex) Then
+                        For iPointIndex = 1 To oCharacter.Contours(iContourIndex).Count
+                            ptDest = oCharacter.Contours(iContourIndex).item(iPointIndex)
                             oGraphic.FillEllipse(New SolidBrush(Color.Black), fWFactor * (ptDest.X + 1 - iTrace), fHFactor * (iMaxHeight - ptDest.Y + 1 - iTrace), 2 * iTrace + 1, 2 * iTrace + 1)
-                        Next bPointIndex
+                        Next iPointIndex
                     End If
                 End If
-            Next bVectorIndex
+            Next iContourIndex
         End If
     End Sub
 
