@@ -1071,9 +1071,8 @@ Public Class CtrlDrawingEditor
     Private Sub ManageSize(Optional ByVal PositionX As Integer = 0, Optional ByVal PositionY As Integer = 0)
         Dim g As Graphics = PictureBox1.CreateGraphics()
 
-        ' The bar is disabled when the view is wider than the drawing plus both margins (2 ×
-        ' OffsetWidth = 40).
-        If (g.VisibleClipBounds.Width > m_iDrawingWidth + 40) Then
+        ' The bar is disabled when the view is wider than the drawing plus both margins.
+        If (g.VisibleClipBounds.Width > m_iDrawingWidth + OffsetWidth * 2) Then
             HScrollBar1.Enabled = False
             HScrollBar1.Value = 0
         Else
