@@ -76,22 +76,22 @@ Public Class frmEditLogo
                 mnuLanguageLogo.MenuItems.Add(strLanguage(id), AddressOf mnuLanguageClick)
             Next
 
-            Dim iLanguage As String
+            Dim strLanguageLCID As String
             If File.Exists(strLanguageFilePath) = True Then
                 Dim filLanguage As New StreamReader(strLanguageFilePath)
 
-                iLanguage = filLanguage.ReadLine()
-                If iLanguage Is Nothing Then
+                strLanguageLCID = filLanguage.ReadLine()
+                If strLanguageLCID Is Nothing Then
                     filLanguage.Close()
                     File.Delete(strLanguageFilePath)
-                    iLanguage = iDefaultLanguageLCID
+                    strLanguageLCID = iDefaultLanguageLCID
                 Else
                     'if id of the language is > 0
-                    If Array.IndexOf(iLanguageLCID, CInt(iLanguage)) > 0 Then
-                        mnuLanguageLogo.MenuItems.Item(Array.IndexOf(iLanguageLCID, CInt(iLanguage))).Checked = True
+                    If Array.IndexOf(iLanguageLCID, CInt(strLanguageLCID)) > 0 Then
+                        mnuLanguageLogo.MenuItems.Item(Array.IndexOf(iLanguageLCID, CInt(strLanguageLCID))).Checked = True
                     Else
                         mnuLanguageLogo.MenuItems.Item(0).Checked = True
-                        iLanguage = iDefaultLanguageLCID
+                        strLanguageLCID = iDefaultLanguageLCID
                     End If
                     filLanguage.Close()
                 End If
@@ -99,16 +99,16 @@ Public Class frmEditLogo
             Else
                 Dim filLanguage As StreamWriter = File.CreateText(strLanguageFilePath)
 
-                iLanguage = iDefaultLanguageLCID
+                strLanguageLCID = iDefaultLanguageLCID
                 mnuLanguageLogo.MenuItems.Item(0).Checked = True
 
-                filLanguage.WriteLine(iLanguage)
+                filLanguage.WriteLine(strLanguageLCID)
                 filLanguage.Close()
             End If
 
-            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(CInt(iLanguage), True)
+            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(CInt(strLanguageLCID), True)
             'enhance user experience by specifing a culture for formatting
-            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(CInt(iLanguage), True)
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(CInt(strLanguageLCID), True)
 
         End If
 
