@@ -180,7 +180,7 @@ Public Class frmConnectionWizard
         node.Nodes.Add(Globalizer.GetString("lblDataBits") & " : " & frmAddRS232Connexion.DataBits.ToString)
         node.Nodes.Add(Globalizer.GetString("gbStopBits") & " : " & frmAddRS232Connexion.StopBits.ToString)
         tvwRS232.Nodes.Add(node)
-        MachineNameAlreadyUsed.Add(CStr(frmAddRS232Connexion.MachineName), CStr(frmAddRS232Connexion.MachineName), Nothing, Nothing)
+        MachineNameAlreadyUsed.Add(frmAddRS232Connexion.MachineName, frmAddRS232Connexion.MachineName, Nothing, Nothing)
 
         ' The new entry goes one past the current upper bound: with 3 entries i is 3 and the array
         ' grows to 4. It goes at 0 when the array is Nothing.
