@@ -506,7 +506,7 @@ Public Class CLO3
 
         Dim tmpCollection As New Collection
         Dim contourtmp As Collection
-        Dim printerprecision = CType(Math.Max(CInt(Me.XMax), CInt(Me.YMax)) * DeltaPercent, Double) / 100
+        Dim printerprecision = Math.Max(CInt(Me.XMax), CInt(Me.YMax)) * DeltaPercent / 100
         HVectorPosition = 0
         For Each contourtmp In Me.Contours
             If contourtmp.Count > 1 Then
