@@ -610,7 +610,7 @@ Public Class frmConnectionWizard
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Name = "COM" & com.ToString
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Active = True
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).COMPort = com.ToString
-                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Bauds = baudrates(j).ToString
+                                    m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Bauds = baudrates(j)
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).Parity = parities(i)
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).DataBits = databitsTab(iDataBitsIndex)
                                     m_ApplicationParameters.RS232Connections(m_ApplicationParameters.RS232Connections.GetUpperBound(0)).StopBits = stopbitsTab(iStopBitsIndex)
@@ -622,8 +622,8 @@ Public Class frmConnectionWizard
                                     Dim regSubKey As Microsoft.Win32.RegistryKey = keyRS232.OpenSubKey("COM" & com.ToString, True)
                                     regSubKey.SetValue("Active", True)
                                     regSubKey.SetValue("COMPort", com.ToString)
-                                    regSubKey.SetValue("Bauds", baudrates(j).ToString)
-                                    regSubKey.SetValue("Parity", parities(i).ToString)
+                                    regSubKey.SetValue("Bauds", baudrates(j))
+                                    regSubKey.SetValue("Parity", parities(i))
                                     regSubKey.SetValue("DataBits", databitsTab(iDataBitsIndex))
                                     regSubKey.SetValue("StopBits", stopbitsTab(iStopBitsIndex))
                                     FillConnections()
