@@ -1034,18 +1034,18 @@ Public Class CtrlDrawingEditor
         Else
             ' Atan only returns values between −π/2 and π/2, so the sign of X2 − X1 decides
             ' whether a half-turn is added to recover the true direction.
-            Dim MinAngle As Single = Math.Atan((Y1 - Y2) / (X1 - X2))
-            If MinAngle > (PI / 2) Then
+            Dim LineAngle As Single = Math.Atan((Y1 - Y2) / (X1 - X2))
+            If LineAngle > (PI / 2) Then
                 If (X2 > X1) Then
-                    Angle_alpha = MinAngle - PI + A
+                    Angle_alpha = LineAngle - PI + A
                 Else
-                    Angle_alpha = MinAngle + A
+                    Angle_alpha = LineAngle + A
                 End If
             Else
                 If (X2 > X1) Then
-                    Angle_alpha = MinAngle - A
+                    Angle_alpha = LineAngle - A
                 Else
-                    Angle_alpha = MinAngle + PI - A
+                    Angle_alpha = LineAngle + PI - A
                 End If
             End If
         End If
