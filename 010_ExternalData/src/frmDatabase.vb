@@ -146,7 +146,7 @@ Public Class frmDatabase
 
         ' Provider 0 makes ClearConfigurations clear all three providers before the selected
         ' profile is loaded.
-        CurrentProvider = 0
+        CurrentProvider = CommonStructure.DatabaseProviderEnum.None
         ClearConfigurations()
 
         ' Profile names in the array must match the registry subkey names shown in the combo. The
@@ -355,7 +355,7 @@ Public Class frmDatabase
 
         If MsgBox(Globalizer.GetString("DeleteTextDb"), MsgBoxStyle.YesNo, Globalizer.GetString("Database")) = MsgBoxResult.Yes Then
 
-            CurrentProvider = 0
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.None
             ClearConfigurations()
             btnDisplayDatabase.Enabled = False
             gbMode.Enabled = False
@@ -389,7 +389,7 @@ Public Class frmDatabase
     Private Sub btnDeleteExcelFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteExcelFile.Click
 
         If MsgBox(Globalizer.GetString("DeleteExcelDb"), MsgBoxStyle.YesNo, Globalizer.GetString("Database")) = MsgBoxResult.Yes Then
-            CurrentProvider = 0
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.None
             ClearConfigurations()
         End If
 
@@ -419,7 +419,7 @@ Public Class frmDatabase
     Private Sub btnDeleteAccessFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteAccessFile.Click
 
         If MsgBox(Globalizer.GetString("DeleteAccessDb"), MsgBoxStyle.YesNo, Globalizer.GetString("Database")) = MsgBoxResult.Yes Then
-            CurrentProvider = 0
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.None
             ClearConfigurations()
         End If
 
@@ -431,7 +431,7 @@ Public Class frmDatabase
 
     Private Sub btnDeleteOracle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteOracle.Click
         If (MsgBox(Globalizer.GetString("DeleteOracleDb"), MsgBoxStyle.YesNo, Globalizer.GetString("Database")) = MsgBoxResult.Yes) Then
-            CurrentProvider = 0
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.None
             ClearConfigurations()
         End If
 
@@ -444,7 +444,7 @@ Public Class frmDatabase
     Private Sub btnDeleteMySQL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteMySQL.Click
 
         If MsgBox(Globalizer.GetString("DeleteMySQLDb"), MsgBoxStyle.YesNo, Globalizer.GetString("Database")) = MsgBoxResult.Yes Then
-            CurrentProvider = 0
+            CurrentProvider = CommonStructure.DatabaseProviderEnum.None
             ClearConfigurations()
         End If
 
@@ -802,7 +802,7 @@ Public Class frmDatabase
         lstbDoubleKey.Items.Clear()
 
         ' Display and mode are disabled only when no provider remains.
-        If CurrentProvider = 0 Then
+        If CurrentProvider = CommonStructure.DatabaseProviderEnum.None Then
             btnDisplayDatabase.Enabled = False
             gbMode.Enabled = False
         End If
