@@ -583,23 +583,8 @@ Partial Public Class MarkingFile
                                                         strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                         strWhere = strWhere & "[" & .strAccessFields(j) & "]="
 
-                                                        Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case "system.int32", "system.decimal", "system.boolean"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-                                                        End Select
+                                                        strWhere = strWhere & "?"
+                                                        lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
 
 
                                                     End If
@@ -615,23 +600,8 @@ Partial Public Class MarkingFile
                                                         strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                         strWhere = strWhere & "[" & .strAccessFields(j) & "]="
 
-                                                        Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case "system.int32", "system.decimal", "system.boolean"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-                                                        End Select
+                                                        strWhere = strWhere & "?"
+                                                        lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
 
                                                     End If
                                                 Next
@@ -713,23 +683,8 @@ Partial Public Class MarkingFile
                                                         strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                         strWhere = strWhere & "[" & .strExcelFields(j) & "]="
 
-                                                        Select Case .dtMarkingDataTable.Rows(iNumber)(j).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case "system.int32", "system.decimal", "system.boolean", "system.double"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
-                                                        End Select
+                                                        strWhere = strWhere & "?"
+                                                        lstParameters.Add(.dtMarkingDataTable.Rows(iNumber)(j))
 
                                                     End If
                                                 Next
@@ -741,23 +696,8 @@ Partial Public Class MarkingFile
                                                         strWhere = strWhere & IIf(strWhere = String.Empty, " WHERE ", " AND ")
                                                         strWhere = strWhere & "[" & .strExcelFields(j) & "]="
 
-                                                        Select Case CType(.strFreeSelectionData, Object())(j).GetType.FullName.ToLower
-                                                            Case "system.string"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case "system.int32", "system.decimal", "system.boolean", "system.double"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case "system.datetime"
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-
-                                                            Case Else
-                                                                strWhere = strWhere & "?"
-                                                                lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
-                                                        End Select
+                                                        strWhere = strWhere & "?"
+                                                        lstParameters.Add(CType(.strFreeSelectionData, Object())(j))
 
                                                     End If
                                                 Next
