@@ -120,6 +120,7 @@ Partial Public MustInherit Class UnitController
             parts = Line.Split("="c)
             Select Case parts(0)
                 Case "NOM_LOGO"
+                    If reader IsNot Nothing Then reader.Close()
                     reader = New StreamWriter(FilePathInFolder(path, parts(1) & ".plt"), False)
 
                 ' LIBELLE lines are consumed and never written to the logo file.
