@@ -153,6 +153,11 @@ Public Class CTecIT
         sngRight = AxisConfiguration.iXPixelOffset + AxisConfiguration.sngXCourse
         sngYOffset = AxisConfiguration.iYPixelOffset
         sngTop = AxisConfiguration.iYPixelOffset + AxisConfiguration.sngYCourse
+        ' Clearing the grid and its counts makes each code type below size them afresh from this
+        ' call's symbol.
+        m_strData = Nothing
+        m_iNbLines = 0
+        m_iNbColumns = 0
 
         '************************************************************************************************************
         '************************************************************************************************************
@@ -201,8 +206,8 @@ Public Class CTecIT
                         ' module, and "1" marks a dot to mark.
                         strCurrentLine = strCurrentLine.Replace(" ", "").Replace("[", "").Replace("]", "")
 
-                        ' Sizing happens only while m_strData is Nothing. An array left from an
-                        ' earlier call is reused with its old dimensions.
+                        ' Sizing happens only while m_strData is Nothing, that is at the first
+                        ' row of this call's symbol.
                         If m_strData Is Nothing Then
                             If CInt(dtrBlock.Item("DATAMATRIXDIMENSIONS")) = 0 Then
                                 ' Automatic size assumes a square symbol: the length of the first
