@@ -64,6 +64,13 @@ Public Class ZenvaRixTests
     End Sub
 
     <Fact>
+    Public Sub EditLogo_CloseContoursToggledBeforeAnyLogo_DoesNotFail()
+        Dim f As New ZenvaRix.frmEditLogo(False)
+        DirectCast(f.Controls.Find("chlClose", True)(0), CheckBox).Checked = True
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub PltConvertedToLo3_KeepsItsContoursAndName()
         Dim strFolder As String = NewFolder()
         Try

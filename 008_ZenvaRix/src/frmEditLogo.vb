@@ -535,7 +535,9 @@ Public Class frmEditLogo
     End Sub
 
     Private Sub chlClose_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chlClose.CheckedChanged
-        CtrlLogoEditor1.LockLastAndFirstPoints = chlClose.Checked
+        If Not CtrlLogoEditor1 Is Nothing Then
+            CtrlLogoEditor1.LockLastAndFirstPoints = chlClose.Checked
+        End If
     End Sub
 
     Private Sub rdbLo3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbLo3.CheckedChanged
