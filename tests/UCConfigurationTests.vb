@@ -171,6 +171,29 @@ Public Class UCConfigurationTests
     End Sub
 
     <Fact>
+    Public Sub DateHour_SetUnderACultureWrittenWithDots_SendsSlashesAndColons()
+        Using unit As ControlUnit.ControlUnitServer = StartUnit()
+            Dim params As ApplicationParameters = Nothing
+            Dim uc As Uc = Connect(unit, params)
+            Dim culture As CultureInfo = Thread.CurrentThread.CurrentCulture
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("fi-FI")
+            Try
+                Using f As Form = Host(New UCDateHourConfiguration(uc, params))
+                    Find(Of Button)(f, "btnManual").PerformClick()
+                    Find(Of DateTimePicker)(f, "dtpManualDate").Value = New Date(2030, 5, 6, 7, 8, 9)
+                    Find(Of DateTimePicker)(f, "dtpManualHour").Value = New Date(2030, 5, 6, 7, 8, 9)
+                    Find(Of Button)(f, "btnOK").PerformClick()
+                    f.Close()
+                End Using
+            Finally
+                Thread.CurrentThread.CurrentCulture = culture
+            End Try
+            Assert.Equal({"SI date:06/05/2030", "SI time:07:08:09"}, Sent(unit, "SI").ToArray())
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Counters_PageListsTheUnitsCounters()
         Dim fields As New List(Of String)
         For i As Integer = 0 To 18

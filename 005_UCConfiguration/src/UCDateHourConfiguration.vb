@@ -92,11 +92,11 @@ Public Class UCDateHourConfiguration
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If CheckControlledMode() Then
-            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI date:" & Format(dtpManualDate.Value, "dd/MM/yyyy"), "", False)
+            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI date:" & Format(dtpManualDate.Value, "dd\/MM\/yyyy"), "", False)
             ' The reply is read and discarded so it is not taken as the answer to the next
             ' command.
             m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
-            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI time:" & Format(dtpManualHour.Value, "HH:mm:ss"), "", False)
+            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI time:" & Format(dtpManualHour.Value, "HH\:mm\:ss"), "", False)
             m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
 
             ' Takes the date from one picker and the time from the other. Milliseconds are
@@ -112,9 +112,9 @@ Public Class UCDateHourConfiguration
 
     Private Sub btnSynchronize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSynchronizeDateTime.Click
         If CheckControlledMode() Then
-            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI date:" & Format(dtpPC.Value, "dd/MM/yyyy"), "", False)
+            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI date:" & Format(dtpPC.Value, "dd\/MM\/yyyy"), "", False)
             m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
-            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI time:" & Format(dtpPC.Value, "HH:mm:ss"), "", False)
+            m_UC.m_CommunicationPort.WriteWithESCAPE_CR("SI time:" & Format(dtpPC.Value, "HH\:mm\:ss"), "", False)
             m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
 
             dtpCCU.Value = dtpPC.Value
