@@ -131,6 +131,19 @@ Public Class ProductionModeTests
     End Sub
 
     <Fact>
+    Public Sub SelectionModeConfiguration_FirstCodingInputStaysAtALastInputOfZero()
+        Dim config As New ProductionModeConfiguration
+        config.iFirstCodingInput = 0
+        config.iLastCodingInput = 0
+        Using form As New frmSelectionModeConfiguration(config, 4, SelectionModeEnum.Inputs)
+            form.Show()
+            Find(Of NumericUpDown)(form, "nudFirstCodingInput").Value = 1
+            Find(Of Button)(form, "btnOk").PerformClick()
+        End Using
+        Assert.Equal({0, 0}, {config.iFirstCodingInput, config.iLastCodingInput})
+    End Sub
+
+    <Fact>
     Public Sub WaitingData_AsciiModeHandsBackTheFieldsOfTheCurrentRow()
         Dim params As New ApplicationParameters
         params.ProductionMode = New ProductionModeConfiguration

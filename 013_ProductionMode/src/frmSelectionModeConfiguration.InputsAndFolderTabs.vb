@@ -90,7 +90,7 @@ Partial Public Class frmSelectionModeConfiguration
         gbFileInputCode.Enabled = False
         btnUpdateAssociations.Enabled = True
         ' Steps back one when first passes last. The assignment runs this handler again.
-        If nudFirstCodingInput.Value > nudLastCodingInput.Value AndAlso nudFirstCodingInput.Value - 1 > 0 Then nudFirstCodingInput.Value -= 1
+        If nudFirstCodingInput.Value > nudLastCodingInput.Value AndAlso nudFirstCodingInput.Value - 1 >= 0 Then nudFirstCodingInput.Value -= 1
     End Sub
     ''' <summary>
     ''' Change ending input index
