@@ -72,6 +72,25 @@ Public Class ZalvivoTests
     End Sub
 
     <Fact>
+    Public Sub LabelPrint_WithNoLaunchCodeFoundPrintsNothingAndLeavesTheFormEnabled()
+        File.WriteAllLines(ConfigFile, {"COM1=91", "BAUDS1=9600", "PARITY1=0", "DATABITS1=8", "STOPBITS1=1", "COM2=92", "BAUDS2=9600", "PARITY2=0", "DATABITS2=8", "STOPBITS2=1"})
+        Try
+            Using form As New frmCycleZodiac(New ApplicationParameters, New ZodiacConfiguration)
+                form.Show()
+                ' A code typed but never found: no record was read.
+                Find(Of TextBox)(form, "txtCodeLancement").Text = "X1"
+                Find(Of TextBox)(form, "txtXDC2").Text = "A0001"
+                Find(Of Button)(form, "btnImpression").PerformClick()
+                Assert.True(form.Enabled)
+                Find(Of TextBox)(form, "txtCodeLancement").Text = ""
+                form.Close()
+            End Using
+        Finally
+            File.Delete(ConfigFile)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CycleLoad_ProposesXDCThirdPartAndLocksInputsWithoutConfiguration()
         File.Delete(ConfigFile)
         Dim conf As New ZodiacConfiguration

@@ -123,33 +123,33 @@ Partial Public Class frmCycleZodiac
             For i As Integer = 0 To m_ZalvivoConf.RecordInformations.GetUpperBound(0)
                 m_ZalvivoConf.iCurrentRecord += 1
             Next
-        End If
 
-        If m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710" Then
-            ' Columns passed: 75 logo/brand, 2 boat name, 0 article code, 74 country, and 75 and
-            ' 76 joined by a space for the name and address line.
-            PrintLabelsZodiacEspagne(m_ZalvivoConf.iNbLabels, _
+            If m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710" Then
+                ' Columns passed: 75 logo/brand, 2 boat name, 0 article code, 74 country, and 75 and
+                ' 76 joined by a space for the name and address line.
+                PrintLabelsZodiacEspagne(m_ZalvivoConf.iNbLabels, _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 2), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 0), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 74), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75) & " " & m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 76))
+            Else
+                PrintLabels(m_ZalvivoConf.iNbLabels, _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 2), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 0), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 74), _
                 m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75) & " " & m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 76))
-        Else
-            PrintLabels(m_ZalvivoConf.iNbLabels, _
-            m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75), _
-            m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 2), _
-            m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 0), _
-            m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 74), _
-            m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75) & " " & m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 76))
-        End If
+            End If
 
-        ' West Marine boats also get part, SKU and UPC labels on the second printer, in the same
-        ' count as the boat labels.
-        If m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75) = "WEST MARINE" Then
-            PrintWMLabels(m_ZalvivoConf.iNbLabels, _
-                m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 1), _
-                m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 70), _
-                m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 71))
+            ' West Marine boats also get part, SKU and UPC labels on the second printer, in the same
+            ' count as the boat labels.
+            If m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 75) = "WEST MARINE" Then
+                PrintWMLabels(m_ZalvivoConf.iNbLabels, _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 1), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 70), _
+                    m_ZalvivoConf.RecordInformations(m_ZalvivoConf.iCurrentRecord, 71))
+            End If
         End If
 
         Me.Enabled = True
