@@ -308,6 +308,18 @@ Public Class ProductionModeTests
     End Sub
 
     <Fact>
+    Public Sub FilePreview_ShowsALineWithFewerFieldsThanColumns()
+        Dim config As New ProductionModeConfiguration
+        config.strASCIIFields = {"Code", "Name", "Qty"}
+        Dim strPath As String = WriteFile("preview.csv", "Code;Name;Qty" & vbCrLf & "A1;part" & vbCrLf & "B2;bolt;4" & vbCrLf)
+        Using form As New frmFilePreview(strPath, config, SelectionModeEnum.ASCII)
+            form.Show()
+            Dim grid As LameGrid.Grid = Find(Of LameGrid.Grid)(form, "GridPreview")
+            Assert.Equal({"part", "", "4"}, {grid.Cell(1, 1).Text, grid.Cell(1, 2).Text, grid.Cell(2, 2).Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Batch_LastInputedBatchIsOfferedAgainOnlyWhenSaved()
         Using form As New frmBatch
             form.Show()
