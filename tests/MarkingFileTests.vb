@@ -444,6 +444,45 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Endless marking asked as a file simulation, in the standard marking and in the new one
+    ''' (spec SP 20152): the unit loads the program to simulate it ("s"), not to mark the part.
+    ''' </summary>
+    <Theory>
+    <InlineData("")>
+    <InlineData("SP 20152")>
+    Public Sub StandardMarking_EndlessFileSimulation_LoadsTheProgramToSimulate(ByVal strSpecName As String)
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        params.SpecName = strSpecName
+        params.ShowMarkingProgressWindow = False
+        Using unit As New ControlUnit.ControlUnitServer(0, IO.TextWriter.Null)
+            unit.MarkingTime = 300
+            unit.Start()
+            Dim port As New Communication.CTCPIP
+            Assert.True(port.open("127.0.0.1", unit.Port, False))
+            uc.m_CommunicationPort = port
+            Using form As New Form, tmr As New Timer With {.Interval = 200}
+                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, uc.tbBlocks.Clone(), uc.tbFilesInformations.NewRow())
+                ' Go is pressed once the program is loaded; the end of the data ends the run
+                ' after that marking.
+                AddHandler tmr.Tick, Sub()
+                                         SyncLock unit.Received
+                                             If Not unit.Received.Any(Function(c) c.StartsWith("ld ")) Then Exit Sub
+                                         End SyncLock
+                                         tmr.Stop()
+                                         uc.bExternalDatabaseEOF = True
+                                         uc.MarkAndCatchAnswer()
+                                     End Sub
+                tmr.Start()
+                control.StandardMarking(params, -1, SimulationEnum.File)
+                form.Close()
+            End Using
+            port.Close()
+            Assert.Contains(unit.Received, Function(c) c.StartsWith("ld ""_temp.renrenia"" ") AndAlso c.EndsWith(" s"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' File properties › file variables, opened from the file's properties: Apply writes the box
     ''' into the file's variables and closes the page; Cancel closes it without writing.
     ''' </summary>

@@ -111,7 +111,16 @@ Partial Public Class MarkingFile
                 End If
 
                 'Download datas (dictionary and database) to the CU
-                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "n")
+                Select Case m_Uc.SimulationMode
+                    Case CommonStructure.SimulationEnum.No
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "n")
+                    Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.File
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "s")
+                    Case CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.FileWithDelay
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "sp")
+                    Case CommonStructure.SimulationEnum.BlockSimplified, CommonStructure.SimulationEnum.FileSimplified
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "ss")
+                End Select
 
 
                 ' This repeats while each marking ends with MarkingComplete.
