@@ -444,6 +444,68 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' A text, circular, figure or 2D code block of a file for the align tests: its figure or
+    ''' code type, position, radius (also the circle's) and angle given.
+    ''' </summary>
+    Private Shared Sub AddBlock(ByVal blocks As DataTable, ByVal strType As String, ByVal strSubType As String, ByVal x As String, ByVal y As String, ByVal radius As String, Optional ByVal angle As String = "0")
+        Dim block As DataRow = blocks.NewRow()
+        block("BLOCKPOSITION") = blocks.Rows.Count.ToString()
+        block("BLOCKTYPE") = strType
+        block("FIGURETYPE") = strSubType
+        If strType = BLOCKTYPE.CODE2D() Then block("CODETYPE") = strSubType
+        block("TEXT") = FreeText("Ab")
+        block("FONT") = "1"
+        block("X") = x
+        block("Y") = y
+        block("HEIGHT") = "5"
+        block("RADIUS") = radius
+        block("XRADIUS") = radius
+        block("YRADIUS") = radius
+        block("ANGLE") = angle
+        blocks.Rows.Add(block)
+    End Sub
+
+    ''' <summary>
+    ''' A double click on a block whose text the operator may enter opens the input box; Cancel
+    ''' leaves the block's text as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub DoubleClick_TextInputCancelled_KeepsTheText()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
+        blocks.Rows(0)("TEXTOPENABLED") = "YES"
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim clicked As Boolean = False
+            Using tmr As New Timer With {.Interval = 100}
+                AddHandler tmr.Tick, Sub()
+                                         For Each f As Form In Application.OpenForms
+                                             Dim cancel As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Cancel")
+                                             If f.Modal AndAlso cancel IsNot Nothing Then
+                                                 tmr.Stop()
+                                                 clicked = True
+                                                 cancel.PerformClick()
+                                                 Return
+                                             End If
+                                         Next
+                                     End Sub
+                tmr.Start()
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(preview, {EventArgs.Empty})
+            End Using
+            Assert.True(clicked)
+            Assert.Equal(FreeText("Ab"), CStr(blocks.Rows(0)("TEXT")))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Endless marking asked as a file simulation, in the standard marking and in the new one
     ''' (spec SP 20152): the unit loads the program to simulate it ("s"), not to mark the part.
     ''' </summary>

@@ -355,9 +355,11 @@ Partial Public Class Visualization
         If Me.m_FileStatus.iBlockPosition = -1 Then Exit Sub
 
         ' Only blocks whose TEXTOPENABLED is "YES" can be edited this way. The current text is
-        ' passed as the InputBox title, and the default answer is empty.
+        ' passed as the InputBox title, and the default answer is empty. An empty answer (Cancel
+        ' or the box closed) keeps the current text.
         If Me.m_tbBlocks.Rows(Me.m_FileStatus.iBlockPosition)("TEXTOPENABLED") = "YES" Then
-            Me.m_tbBlocks.Rows(Me.m_FileStatus.iBlockPosition)("TEXT") = InputBox("Entrez le nouveau texte:", Me.m_tbBlocks.Rows(Me.m_FileStatus.iBlockPosition)("TEXT"), "")
+            Dim strText As String = InputBox("Entrez le nouveau texte:", Me.m_tbBlocks.Rows(Me.m_FileStatus.iBlockPosition)("TEXT"), "")
+            If strText <> "" Then Me.m_tbBlocks.Rows(Me.m_FileStatus.iBlockPosition)("TEXT") = strText
             bRefresh = True
             Me.Block(Me.m_FileStatus.iBlockPosition).Modified = True
             rtBounds = Me.Block(Me.m_FileStatus.iBlockPosition).PathStylusDown.GetBounds()
