@@ -466,6 +466,52 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' The file's preview with every block selected, the first the reference, and the align
+    ''' button strButton clicked; check is given the preview once it has redrawn the blocks.
+    ''' </summary>
+    Private Shared Sub Align(ByVal strButton As String, ByVal fill As Action(Of DataTable), ByVal check As Action(Of MarkingFile.Visualization, DataTable))
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.CourseX = 100
+        uc.m_Machine.CourseY = 50
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        fill(blocks)
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            preview.SelectedBlocksPositions = Enumerable.Range(0, blocks.Rows.Count).ToArray()
+            Dim button As ToolStripItem = DirectCast(preview.Controls.Find("tsPreview", True)(0), ToolStrip).Items(strButton)
+            For i As Integer = 1 To 40
+                If button.Enabled Then Exit For
+                Threading.Thread.Sleep(25)
+                Application.DoEvents()
+            Next
+            button.PerformClick()
+            preview.Refresh()
+            check(preview, blocks)
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Right align on a circle figure: a circular text block's X (its centre) is put its own
+    ''' radius short of the circle's right edge, X 50 + 10.
+    ''' </summary>
+    <Fact>
+    Public Sub RightAlign_OnACircleFigure_PutsACircularBlocksEdgeOnIts()
+        Align("btnRightAlign",
+              Sub(blocks)
+                  AddBlock(blocks, BLOCKTYPE.FIGURE(), "CIRCLE", "50", "25", "10")
+                  AddBlock(blocks, BLOCKTYPE.CIRCULAR(), "", "20", "25", "15")
+              End Sub,
+              Sub(preview, blocks) Assert.Equal(45.0, CDbl(blocks.Rows(1)("X"))))
+    End Sub
+
+    ''' <summary>
     ''' A double click on a block whose text the operator may enter opens the input box; Cancel
     ''' leaves the block's text as it was.
     ''' </summary>

@@ -254,7 +254,7 @@ Partial Public Class Visualization
 
                             ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
-                                m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("XRADIUS")
+                                m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("X") = CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X")) + CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("XRADIUS")) - CInt(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS"))
 
                             ElseIf sBlockType2 = BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable) Then
 
