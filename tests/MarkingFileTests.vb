@@ -497,6 +497,11 @@ Public Class MarkingFileTests
         End Using
     End Sub
 
+    Private Shared Function ExtremPoints(ByVal preview As MarkingFile.Visualization, ByVal iBlock As Integer) As PointF()
+        Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(iBlock)
+        Return DirectCast(blockData.GetType().GetField("ExtremPoints").GetValue(blockData), PointF())
+    End Function
+
     ''' <summary>
     ''' Right align on a circle figure: a circular text block's X (its centre) is put its own
     ''' radius short of the circle's right edge, X 50 + 10.
@@ -509,6 +514,25 @@ Public Class MarkingFileTests
                   AddBlock(blocks, BLOCKTYPE.CIRCULAR(), "", "20", "25", "15")
               End Sub,
               Sub(preview, blocks) Assert.Equal(45.0, CDbl(blocks.Rows(1)("X"))))
+    End Sub
+
+    ''' <summary>
+    ''' Right align on a circular text block: a line of text ends at the circle's right edge, X 60
+    ''' + radius 15.
+    ''' </summary>
+    <Fact>
+    Public Sub RightAlign_OnACircularBlock_EndsALinearBlockAtItsEdge()
+        Align("btnRightAlign",
+              Sub(blocks)
+                  AddBlock(blocks, BLOCKTYPE.CIRCULAR(), "", "60", "25", "15")
+                  AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "45", "20")
+              End Sub,
+              Sub(preview, blocks)
+                  Dim pixelsPerMm As Single = CSng(PrivateField(preview, "sngPixelConversion"))
+                  Dim panel As Control = preview.Controls.Find("pnlBlockParameters", True)(0)
+                  Dim origin As Single = CInt(PrivateField(preview, "iXPixelOffset")) + If(panel.Visible, panel.Width, 0)
+                  Assert.Equal(75.0, (ExtremPoints(preview, 1)(1).X - origin) / pixelsPerMm, 0)
+              End Sub)
     End Sub
 
     ''' <summary>

@@ -153,10 +153,10 @@ Partial Public Class Visualization
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
-                            ' For a circular reference, its edge in pixels is rebuilt from its
-                            ' table row as X * sngPixelConversion + iXPosition. It is not read
-                            ' from the reference's ExtremPoints.
-                            element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
+                            ' For a circular reference, its edge is rebuilt from its table row:
+                            ' X * sngPixelConversion + iXPosition in pixels, plus its RADIUS. It
+                            ' is not read from the reference's ExtremPoints.
+                            element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("RADIUS")
 
                         ElseIf sBlockType2 = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) Then
 
@@ -174,7 +174,7 @@ Partial Public Class Visualization
 
                                 element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
-                                element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(2).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
+                                element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(2).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("RADIUS")
 
                             ElseIf sFigureType2 = "CIRCLE" Then
 
@@ -186,7 +186,7 @@ Partial Public Class Visualization
 
                             element = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))
 
-                            element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
+                            element("X") -= (Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).X - (m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("X") * sngPixelConversion) - iXPosition) / sngPixelConversion - m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(iWFirstBlockPosition))("RADIUS")
 
                         End If
 
