@@ -536,6 +536,21 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Top align on a 2D code (an iQR code, of automatic size): a turned line of text has its top,
+    ''' as every other reference takes it, on the code's top.
+    ''' </summary>
+    <Fact>
+    Public Sub TopAlign_OnA2DCode_PutsATurnedLinearBlocksTopOnIts()
+        Align("btnTopAlign",
+              Sub(blocks)
+                  AddBlock(blocks, BLOCKTYPE.CODE2D(), CODETYPE.IQRCODE(), "10", "30", "20")
+                  blocks.Rows(0)("DATAMATRIXDIMENSIONS") = "0"
+                  AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "40", "45", "20", "30")
+              End Sub,
+              Sub(preview, blocks) Assert.Equal(ExtremPoints(preview, 0)(3).Y, ExtremPoints(preview, 1)(0).Y, 0))
+    End Sub
+
+    ''' <summary>
     ''' A double click on a block whose text the operator may enter opens the input box; Cancel
     ''' leaves the block's text as it was.
     ''' </summary>

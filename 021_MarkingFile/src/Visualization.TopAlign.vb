@@ -158,15 +158,15 @@ Partial Public Class Visualization
                         Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("BLOCKTYPE"))
                             Case BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable)
                                 ' With a 2D code as reference, its top is ExtremPoints(3), and
-                                ' linear blocks and logos are measured from their ExtremPoints(1)
-                                ' in this branch.
-                                m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
+                                ' linear blocks and logos are measured from their ExtremPoints(0)
+                                ' as with every other reference.
+                                m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
                             Case BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
                                 m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("RADIUS")
                             Case BLOCKTYPE.FIGURE(RENRENIAWritingMode.HumanReadable)
                                 Select Case CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("FIGURETYPE"))
                                     Case FIGURETYPE.LOGO(RENRENIAWritingMode.HumanReadable)
-                                        m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(1).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
+                                        m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") - ((Block(m_FileStatus.iSelectedBlocksPositions(i)).ExtremPoints(0).Y - Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y) / sngPixelConversion)
                                     Case "CIRCLE"
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("Y") = ((Block(m_FileStatus.iSelectedBlocksPositions(Index)).ExtremPoints(3).Y - iYPixelOffset) / sngPixelConversion) + m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(i))("YRADIUS")
                                 End Select
