@@ -210,6 +210,16 @@ Public Class UCTranslationTests
         Assert.Equal(-39.331D, uc.m_Machine.YCircularCharacteristics.decMinimum)
     End Sub
 
+    <Fact>
+    Public Sub UC4G_CircularCentreBoundsInInches_StartAtMinusTheHeadSize()
+        Dim machine As New Machine
+        machine.Units = "in"
+        Dim uc As New UC4G(machine)
+        uc.SetBoundsAccordingToUnits()
+        Assert.Equal(-11.811D, uc.m_Machine.XCircularCharacteristics.decMinimum)
+        Assert.Equal(-11.811D, uc.m_Machine.YCircularCharacteristics.decMinimum)
+    End Sub
+
     ''' <summary>
     ''' A parameter the block leaves empty is written empty, not with the value of the one before.
     ''' </summary>

@@ -699,7 +699,7 @@ Public Class UC4G
             If m_Machine.Units = "mm" Then
                 .decMinimum = -Tailleencour
             Else
-                .decMinimum = Math.Round((-Tailleencour / 25.4), 3)
+                .decMinimum = -Tailleencour
             End If
             ' With a 100 mm stroke, the circular X range in mm is -300 to 400.
             .decMaximum = m_Machine.CourseX + Tailleencour
@@ -712,7 +712,7 @@ Public Class UC4G
             If m_Machine.Units = "mm" Then
                 .decMinimum = -Tailleencour
             Else
-                .decMinimum = Math.Round((-Tailleencour / 25.4), 3)
+                .decMinimum = -Tailleencour
             End If
             .decMaximum = m_Machine.CourseY + Tailleencour
             .decIncrement = 0.1
