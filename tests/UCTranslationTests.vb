@@ -221,6 +221,29 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' The unit reports the stop but never answers the reset that follows: the wait for that
+    ''' answer ends with its timeout and the stop is taken as acknowledged.
+    ''' </summary>
+    <Fact>
+    Public Sub UC5G_StopWhoseResetIsNeverAnswered_EndsAfterTheTimeout()
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           If command = "am" Then Return "go s" & vbCr
+                                           If command = "st" Then Return "ST 0 0" & vbCr
+                                           Return Nothing
+                                       End Function)
+            Dim uc As New UC5G
+            uc.m_CommunicationPort = Connect(unit)
+            uc.m_CommunicationPort.WriteWithESCAPE_CR("am", "", False)
+            Dim t As New Thread(Sub() uc.CatchAnswersRaiseEvents(2000, False))
+            t.IsBackground = True
+            t.Start()
+            Assert.True(t.Join(15000))
+            Assert.Equal("MarkingStopAcquited", uc.m_CUStatus.strCodeMessage)
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A parameter the block leaves empty is written empty, not with the value of the one before.
     ''' </summary>
     <Fact>

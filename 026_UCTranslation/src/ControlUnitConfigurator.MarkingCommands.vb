@@ -52,7 +52,7 @@ Partial Public Class ControlUnitConfigurator
             End If
 
             ' On TCP the loop keeps reading until the reply is "AD 1", "ER 2 2" or "ER 2 4". Any
-            ' other reply, including an empty one after the 2 s timeout, repeats the read. On
+            ' other reply repeats the read; an empty one, after the 2 s timeout, ends it. On
             ' RS232 a single 2 s read is made.
             If m_Machine.iVersion < 1 OrElse m_Machine.iVersion >= 3.02F Then 'Mise à jour automatique de la version NE PAS ENLEVER
                 If m_CUStatus.strCodeMessage = "MarkingStopped" Then
@@ -63,7 +63,7 @@ Partial Public Class ControlUnitConfigurator
                     ElseIf m_CommunicationPort.CommunicationType = CommType.TcpIp Then
                         Do
                             strData = m_CommunicationPort.ThreadReadUntilCR(2000)
-                        Loop While strData.ToUpper <> "AD 1" AndAlso strData.ToUpper <> "ER 2 2" AndAlso strData.ToUpper <> "ER 2 4"
+                        Loop While strData <> "" AndAlso strData.ToUpper <> "AD 1" AndAlso strData.ToUpper <> "ER 2 2" AndAlso strData.ToUpper <> "ER 2 4"
                     End If
                     m_CUStatus.strCodeMessage = "MarkingStopAcquited"
                 End If
