@@ -244,6 +244,36 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A start on a unit that never answers the status: the asking ends, as on RS232, with the
+    ''' no-file message.
+    ''' </summary>
+    <Fact>
+    Public Sub UC5G_MarkWhoseStatusIsNeverAnswered_EndsAsNoFileLoaded()
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           Return Nothing
+                                       End Function)
+            Dim uc As New UC5G
+            uc.m_CommunicationPort = Connect(unit)
+            Dim t As New Thread(Sub()
+                                    Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+                                        AddHandler tmr.Tick, Sub()
+                                                                 Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
+                                                                 If f IsNot Nothing Then f.Controls.OfType(Of Button).First().PerformClick()
+                                                             End Sub
+                                        tmr.Start()
+                                        uc.MarkAndCatchAnswer()
+                                    End Using
+                                End Sub)
+            t.IsBackground = True
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            Assert.True(t.Join(20000))
+            Assert.Equal("NoFile", uc.m_CUStatus.strCodeMessage)
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A parameter the block leaves empty is written empty, not with the value of the one before.
     ''' </summary>
     <Fact>
