@@ -51,6 +51,14 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Element_ScaleOffsetPushesOutwardWithAnOriginAndInversY()
+        Dim e As CDrawingElement = Element(New Point(10, 20), New Point(30, 60))
+        e.Scale(5, 5)
+        ' (10,20) goes out to (5,15), then to (105,185); (30,60) to (35,65), then to (135,135).
+        Assert.Equal(New Point() {New Point(105, 185), New Point(135, 135)}, e.GetFullTransformedPoints(Nothing, 1, New Point(100, 200), True))
+    End Sub
+
+    <Fact>
     Public Sub Element_MouseHitsSelectAndDragPointsOrTheWholeContour()
         Dim e As CDrawingElement = Element(New Point(0, 0), New Point(100, 0), New Point(100, 100))
 

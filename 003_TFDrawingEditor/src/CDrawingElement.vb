@@ -156,7 +156,7 @@ Imports System.Runtime.Serialization
                     ArrPoints(i).X = CInt((PathPoints(i).X + Origin.X))
                     ArrPoints(i).Y = CInt(PathPoints(i).Y + Origin.Y)
                 End If
-                Transform(ArrPoints(i), VisibleStart, ZoomFactor)
+                Transform(ArrPoints(i), VisibleStart, ZoomFactor, Origin, InversY)
             Next i
             GetFullTransformedPoints = ArrPoints
         End Get
@@ -219,12 +219,14 @@ Imports System.Runtime.Serialization
     ''' outward by m_iScaleX and points left of it move the other way; Y works the same. With bounds
     ''' X from 0 to 100 (centre 50) and m_iScaleX 5, X 80 becomes 85 and X 20 becomes 15. The offset
     ''' is applied before the zoom, so it is in path units. The visible-region shift comes last, in
-    ''' zoomed units.
+    ''' zoomed units. A point already moved by Origin and mirrored by InversY is compared with the
+    ''' centre moved and mirrored the same way.
     ''' </summary>
-    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1)
+    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1, Optional ByVal Origin As Point = Nothing, Optional ByVal InversY As Boolean = False)
         Dim Bounds As RectangleF = m_oPath.GetBounds()
-        Dim CenterX As Integer = CInt(Bounds.X + Bounds.Width / 2.0F)
+        Dim CenterX As Integer = CInt(Bounds.X + Bounds.Width / 2.0F) + Origin.X
         Dim CenterY As Integer = CInt(Bounds.Y + Bounds.Height / 2.0F)
+        If InversY Then CenterY = Origin.Y - CenterY Else CenterY += Origin.Y
 
         If Point.X >= CenterX Then
             Point.X += m_iScaleX
