@@ -59,6 +59,15 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub BaseElement_ScaleOffsetPushesOutwardWithAnOriginAndInversY()
+        Dim e As New CBaseElement
+        e.AddPoint(New Point(10, 20))
+        e.AddPoint(New Point(30, 60))
+        e.Scale(5, 5)
+        Assert.Equal(New Point() {New Point(105, 185), New Point(135, 135)}, e.GetFullTransformedPoints(Nothing, 1, New Point(100, 200), True))
+    End Sub
+
+    <Fact>
     Public Sub Element_MouseHitsSelectAndDragPointsOrTheWholeContour()
         Dim e As CDrawingElement = Element(New Point(0, 0), New Point(100, 0), New Point(100, 100))
 

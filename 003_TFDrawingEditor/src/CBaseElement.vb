@@ -177,7 +177,7 @@ Public Class CBaseElement
                     b(i).X = a(i).X + Origin.X
                     b(i).Y = a(i).Y + Origin.Y
                 End If
-                Transform(b(i), VisibleStart, ZoomFactor)
+                Transform(b(i), VisibleStart, ZoomFactor, Origin, InversY)
             Next i
 
             Return b
@@ -235,12 +235,15 @@ Public Class CBaseElement
     ''' <summary>
     ''' With bounds X=0 and Width=100, xc is 50 and scale X is 5. A point at X=70 goes to 75 and a
     ''' point at X=30 goes to 25, before zoom and the visible-region shift. VisibleRegion is
-    ''' late-bound and only needs X and Y members.
+    ''' late-bound and only needs X and Y members. A point already moved by Origin and mirrored by
+    ''' InversY is compared with the centre moved and mirrored the same way.
     ''' </summary>
-    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1)
+    Public Sub Transform(ByRef Point As Point, Optional ByVal VisibleRegion As Object = Nothing, Optional ByVal ZoomFactor As Single = 1, Optional ByVal Origin As Point = Nothing, Optional ByVal InversY As Boolean = False)
         Dim xc, yc As Integer
         xc = m_oPath.GetBounds.X + m_oPath.GetBounds.Width / 2
         yc = m_oPath.GetBounds.Y + m_oPath.GetBounds.Height / 2
+        xc += Origin.X
+        If InversY Then yc = Origin.Y - yc Else yc += Origin.Y
         If Point.X >= xc Then
             Point.X += m_iScaleX
         ElseIf Point.X < xc Then
