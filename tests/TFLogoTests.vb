@@ -296,4 +296,23 @@ Public Class TFLogoTests
             File.Delete(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Dxf_LightweightPolylineAndPolylineWithoutFlag66KeepTheirVertices()
+        Dim f As String = TempPath(".dxf")
+        File.WriteAllText(f, Dxf("0", "LWPOLYLINE", "8", "0", "90", "3", "70", "0", "10", "0.0", "20", "0.0", "10", "2.0", "20", "0.0", "10", "2.0", "20", "1.0",
+                                 "0", "POLYLINE", "8", "0", "70", "0",
+                                 "0", "VERTEX", "8", "0", "10", "0.0", "20", "1.0",
+                                 "0", "VERTEX", "8", "0", "10", "1.0", "20", "1.0",
+                                 "0", "SEQEND"))
+        Try
+            Dim logo As New CPlt
+            Call New CDxfConverter().Convert(f, logo)
+            Assert.Equal(2, logo.Contours.Count)
+            Assert.Equal(New Point() {New Point(0, 0), New Point(2000, 0), New Point(2000, 1000)}, Pts(logo.Contours(1)))
+            Assert.Equal(New Point() {New Point(0, 1000), New Point(1000, 1000)}, Pts(logo.Contours(2)))
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
 End Class

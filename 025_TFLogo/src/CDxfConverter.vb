@@ -843,8 +843,12 @@ Public Class CDxfConverter
                         Loop Until line = "0"
                         ReDim Preserve TEXTEntities(UBound(TEXTEntities) + 1)
                         Reading = False
-                    ' POLYLINE and LWPOLYLINE share this structure and its group codes.
+                    ' POLYLINE and LWPOLYLINE share this structure and its group codes, but an
+                    ' LWPOLYLINE carries its vertices as its own 10, 20 and 42 groups, each group
+                    ' 10 opening the next one, and keeps the empty slot at the end.
                     Case "POLYLINE", "LWPOLYLINE"
+                        Dim bLWPolyline As Boolean = (values = "LWPOLYLINE")
+                        If bLWPolyline Then ReDim POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(0)
                         Do
                             line = LineInput(idxFile)
                             line = Trim(line)
@@ -873,9 +877,20 @@ Public Class CDxfConverter
                                 Case "66"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Vertices_follow_flag = CInt(values) '66
                                 Case "10"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = CSng(values) ' 10
+                                    If bLWPolyline Then
+                                        ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).X = CSng(values)
+                                    Else
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = CSng(values) ' 10
+                                    End If
                                 Case "20"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = CSng(values) ' 20
+                                    If bLWPolyline Then
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Y = CSng(values)
+                                    Else
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = CSng(values) ' 20
+                                    End If
+                                Case "42"
+                                    If bLWPolyline Then POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Bulge = CSng(values)
                                 Case "30"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).ZPolylineElevation = CSng(values) '  30
                                 Case "70"
@@ -903,10 +918,10 @@ Public Class CDxfConverter
                             End Select
 
                         Loop Until line = "0"
-                        ' With flag 66 set to 1, the VERTEX entities that follow fill VertexList
-                        ' up to SEQEND. Each group 0 line closes the current vertex and opens the
-                        ' next slot.
-                        If POLYLINEEntities(UBound(POLYLINEEntities)).Vertices_follow_flag = 1 Then
+                        ' With flag 66 set to 1, or with a VERTEX entity next where the flag is left
+                        ' out, the VERTEX entities that follow fill VertexList up to SEQEND. Each
+                        ' group 0 line closes the current vertex and opens the next slot.
+                        If POLYLINEEntities(UBound(POLYLINEEntities)).Vertices_follow_flag = 1 Or values = "VERTEX" Then
                             ReDim POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(0)
                             ' lire les entities points
                             Do 'lire les attributs
