@@ -315,4 +315,17 @@ Public Class TFLogoTests
             File.Delete(f)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Dxf_ClosedPolylineEndsOnItsFirstVertex()
+        Dim f As String = TempPath(".dxf")
+        File.WriteAllText(f, Dxf("0", "LWPOLYLINE", "8", "0", "90", "3", "70", "1", "10", "0.0", "20", "0.0", "10", "1.0", "20", "0.0", "10", "1.0", "20", "1.0"))
+        Try
+            Dim logo As New CPlt
+            Call New CDxfConverter().Convert(f, logo)
+            Assert.Equal(New Point() {New Point(0, 0), New Point(1000, 0), New Point(1000, 1000), New Point(0, 0)}, Pts(logo.Contours(1)))
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
 End Class

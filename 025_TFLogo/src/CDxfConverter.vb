@@ -972,6 +972,11 @@ Public Class CDxfConverter
                                 End If
                             Loop
                         End If
+                        ' A closed polyline (flag 70 bit 1) ends on its first vertex again.
+                        If (POLYLINEEntities(UBound(POLYLINEEntities)).Polyline_flag And 1) = 1 Then
+                            ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
+                            POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1) = POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(0)
+                        End If
                         ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities) + 1)
                         Reading = False
                 End Select
