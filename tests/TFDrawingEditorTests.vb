@@ -68,6 +68,31 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Element_MovingOrDeletingPointsAppliesTheScaleOffsetOnce()
+        Dim e As CDrawingElement = Element(New Point(0, 0), New Point(100, 0), New Point(100, 100))
+        e.Scale(5, 0)
+        e.SelectedIndex = New Integer() {2}
+        e.MoveSelected(0, 1)
+        Assert.Equal(New Point() {New Point(-5, 0), New Point(105, 0), New Point(105, 101)}, e.GetPoints)
+        e.SelectedIndex = New Integer() {1}
+        e.DeleteSelected()
+        Assert.Equal(New Point() {New Point(-5, 0), New Point(105, 101)}, e.GetPoints)
+    End Sub
+
+    <Fact>
+    Public Sub BaseElement_MovingOrDeletingPointsAppliesTheScaleOffsetOnce()
+        Dim e As New CBaseElement
+        e.AddPoint(New Point(0, 0)) : e.AddPoint(New Point(100, 0)) : e.AddPoint(New Point(100, 100))
+        e.Scale(5, 0)
+        e.SelectedIndex = New Integer() {2}
+        e.MoveSelected(0, 1)
+        Assert.Equal(New Point() {New Point(-5, 0), New Point(105, 0), New Point(105, 101)}, e.GetPoints)
+        e.SelectedIndex = New Integer() {1}
+        e.DeleteSelected()
+        Assert.Equal(New Point() {New Point(-5, 0), New Point(105, 101)}, e.GetPoints)
+    End Sub
+
+    <Fact>
     Public Sub Element_MouseHitsSelectAndDragPointsOrTheWholeContour()
         Dim e As CDrawingElement = Element(New Point(0, 0), New Point(100, 0), New Point(100, 100))
 

@@ -445,7 +445,7 @@ Public Class CBaseElement
     ''' points.
     ''' </summary>
     Public Sub DeleteSelected()
-        Dim Liste() As Point = GetPoints
+        Dim Liste() As Point = GetRoundedPathPoints
         Dim i, k As Integer
 
         k = -1
@@ -536,7 +536,7 @@ Public Class CBaseElement
     Public Sub MoveSelected(ByVal DeltaX As Integer, ByVal DeltaY As Integer)
         If m_oPath.PointCount = 0 Then Exit Sub
         If m_oSelectedIndex Is Nothing Then Exit Sub
-        Dim Liste() As Point = Me.GetPoints, i As Integer
+        Dim Liste() As Point = Me.GetRoundedPathPoints, i As Integer
         For i = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
             Liste(m_oSelectedIndex(i)).X += DeltaX
             Liste(m_oSelectedIndex(i)).Y += DeltaY

@@ -514,7 +514,7 @@ Imports System.Runtime.Serialization
     Sub DeleteSelected()
         Dim i As Integer
         Dim iRemovedIndex As Integer
-        Dim ArrPoints() As Point = GetPoints()
+        Dim ArrPoints() As Point = GetRoundedPathPoints()
         Dim LastDeleted As Integer = -1
         If m_oSelectedIndex IsNot Nothing Then
             LastDeleted = m_oSelectedIndex(UBound(m_oSelectedIndex))
@@ -610,7 +610,7 @@ Imports System.Runtime.Serialization
     Sub MoveSelected(ByVal DeltaX As Integer, ByVal DeltaY As Integer)
          If m_oPath.PointCount <> 0 And m_oSelectedIndex IsNot Nothing Then
             Dim i As Integer
-            Dim ArrPoints() As Point = GetPoints()
+            Dim ArrPoints() As Point = GetRoundedPathPoints()
             For i = LBound(m_oSelectedIndex) To UBound(m_oSelectedIndex)
                 ArrPoints(m_oSelectedIndex(i)).X += DeltaX
                 ArrPoints(m_oSelectedIndex(i)).Y += DeltaY
