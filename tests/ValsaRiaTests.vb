@@ -132,6 +132,8 @@ Public Class ValsaRiaTests
             Assert.Equal(AsPO2Text(PO2Bytes()), IO.File.ReadAllBytes(file))
             font.SaveAs(pol)
             Assert.Equal(PO2Bytes(), IO.File.ReadAllBytes(pol))
+            ' The characters, sorted for the save, are still found by their code.
+            Assert.Same(a, font.Characters("65"))
         Finally
             IO.File.Delete(file)
             IO.File.Delete(pol)

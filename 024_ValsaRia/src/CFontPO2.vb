@@ -1177,7 +1177,7 @@ Public Class CFontPO2
                 End If
             Next
             If iPointeurPlusPetitCar <> -1 Then
-                SortedCharacters.Add(Characters(iPointeurPlusPetitCar))
+                SortedCharacters.Add(Characters(iPointeurPlusPetitCar), iPlusPetit.ToString())
                 Characters.Remove(iPointeurPlusPetitCar)
             End If
         End While
