@@ -325,7 +325,7 @@ Partial Public Class CCUControl
                             Next
 
                             If bDuplicate Then
-                                If .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) IsNot DBNull.Value OrElse .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) <> "" Then
+                                If .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) IsNot DBNull.Value AndAlso .strFreeSelectionData(.iAccessFreeSelectionDuplicateFieldIndex) <> "" Then
                                     Select Case .iAccessDuplicateCheckingProductionConfiguration
                                         Case CommonStructure.ProductionWithDuplicateCheckingConfigurationEnum.Ignore
                                             Continue For
