@@ -561,6 +561,7 @@ Public Class GallelioTests
                        Dim ccu As Gallelio.CCUControl = main.Controls.OfType(Of Gallelio.CCUControl).Single
                        MenuItem(ccu, "mnuNew").PerformClick()
                        Dim file As MarkingFile.MarkingFile = DirectCast(Find(Of TabControl)(ccu, "DataTabControl").SelectedTab.Tag, MarkingFile.MarkingFile)
+                       Dim strFont As String = CStr(file.tbMarkingData.Rows(0)("FONT"))
                        Dialogs(Sub() MenuItem(ccu, "mnuBulkModifications").PerformClick(),
                                Sub(f)
                                    If Not TypeOf f Is MarkingFile.frmBulkModifications Then Exit Sub
@@ -568,10 +569,15 @@ Public Class GallelioTests
                                    Find(Of TextBox)(f, "txtRange").Text = ",1"
                                    Find(Of CheckBox)(f, "chkHeight").Checked = True
                                    Find(Of NumericUpDown)(f, "nudHeight").Value = 4
+                                   ' Another font chosen in the list, its box left unticked.
+                                   Dim cmbFont As ComboBox = Find(Of ComboBox)(f, "cmbFont")
+                                   cmbFont.SelectedIndex = cmbFont.Items.Count - 1
                                    Find(Of Button)(f, "btnOk").PerformClick()
                                End Sub)
                        Assert.Equal(4.0, CDbl(file.tbMarkingData.Rows(0)("HEIGHT")))
                        file.tbMarkingData.AcceptChanges()
+                       ' The block keeps its font.
+                       Assert.Equal(strFont, CStr(file.tbMarkingData.Rows(0)("FONT")))
                    End Sub)
     End Sub
 
