@@ -120,14 +120,14 @@ Partial Public Class ControlUnitConfigurator
             Thread.Sleep(250)
         End If
 
-        Dim tStart As Date = DateTime.Now
+        Dim startTime As Double = Microsoft.VisualBasic.Timer
         Do
             m_CommunicationPort.WriteWithESCAPE_CR(instrStatus(), "", False)
             ' RS232 makes one 5 s read. TCP retries 250 ms reads until a reply arrives or 5 s
             ' have passed.
             strData = m_CommunicationPort.ThreadReadUntilCR(IIf(m_CommunicationPort.CommunicationType = CommType.RS232, 5000, 250))
 
-        Loop While m_CommunicationPort.CommunicationType = CommType.TcpIp AndAlso strData = "" AndAlso (DateTime.Now - tStart).TotalMilliseconds < 5000
+        Loop While m_CommunicationPort.CommunicationType = CommType.TcpIp AndAlso strData = "" AndAlso (((Microsoft.VisualBasic.Timer - startTime + 86400) Mod 86400) * 1000) < 5000
 
         ' Only "ST 1" or "ST 3" allows a start. "ST 5" means a fault to reset; any other reply,
         ' including an empty one, is treated as no file loaded.
