@@ -591,6 +591,32 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Multi-selection turned on and Escape empty the selection; Shift+Up and Shift+Down then
+    ''' resize no block, and the file's block keeps its height.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_SelectionEmptiedByEscape_ShiftUpOrDownResizesNothing()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.Escape))
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Shift Or Keys.Up))
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Shift Or Keys.Down))
+            Assert.Equal(5.0, CDbl(blocks.Rows(0)("HEIGHT")))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Endless marking asked as a file simulation, in the standard marking and in the new one
     ''' (spec SP 20152): the unit loads the program to simulate it ("s"), not to mark the part.
     ''' </summary>

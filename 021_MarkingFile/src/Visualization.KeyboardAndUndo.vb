@@ -80,7 +80,7 @@ Partial Public Class Visualization
                         ' 2D codes step their cell size by a fixed 0.01 rather than a machine
                         ' increment. Grid Matrix (in both writing and reading mode) keeps it in
                         ' GMCELLSIZE, and every other code type in CELLSIZE.
-                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
+                        If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 Then
                                 Select Case m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CODETYPE")
                                     Case CODETYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable), CODETYPE.GRIDMATRIX(RENRENIAWritingMode.Compact)
@@ -106,7 +106,7 @@ Partial Public Class Visualization
                     bChanges = True
                 Case Keys.Down, Keys.Subtract
                     For lCount = 0 To m_FileStatus.iSelectedBlocksPositions.GetUpperBound(0)
-                        If m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
+                        If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 AndAlso m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("BLOCKTYPE") = BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable) Then
                             If m_FileStatus.iSelectedBlocksPositions(lCount) <> -1 Then
                                 Select Case m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(lCount))("CODETYPE")
                                         'beta5|18 Aug 2010|Datamatrix |
