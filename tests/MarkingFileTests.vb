@@ -617,6 +617,35 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' The parameters of a text block are shown, then those of a 2D code block whose code type
+    ''' the preview has no panel for: the text block's panel is gone, so no edit of it reaches the
+    ''' code block's row.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_BlockWithoutAPanelShown_TheLastBlocksPanelGoes()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
+        AddBlock(blocks, BLOCKTYPE.CODE2D(), CODETYPE.DATAMATRIX(), "40", "20", "20")
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim panel As Control = preview.Controls.Find("pnlBlockParameters", True)(0)
+            preview.FillBlockParams(0)
+            Assert.Equal(1, panel.Controls.Count)
+            blocks.Rows(1)("CODETYPE") = "A"
+            preview.FillBlockParams(1)
+            Assert.Equal(0, panel.Controls.Count)
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Endless marking asked as a file simulation, in the standard marking and in the new one
     ''' (spec SP 20152): the unit loads the program to simulate it ("s"), not to mark the part.
     ''' </summary>

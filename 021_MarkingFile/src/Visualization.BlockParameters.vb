@@ -47,6 +47,7 @@ Partial Public Class Visualization
                             Case "LINE"
                                 BlockParamsPanel = New LineBlockPreviewParameters()
                             Case Else
+                                pnlBlockParameters.Controls.Clear()
                                 GoTo ending
                         End Select
                     Case BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
@@ -71,9 +72,11 @@ Partial Public Class Visualization
                                 BlockParamsPanel = New DataMatrixBlockPreviewParameters(BLOCKTYPE.GRIDMATRIX(RENRENIAWritingMode.HumanReadable))
                                 AddHandler BlockParamsPanel.CellSizeChanged, AddressOf CellSizeParamChanged
                             Case Else
+                                pnlBlockParameters.Controls.Clear()
                                 GoTo ending
                         End Select
-                    ' Only an unrecognised block type empties the parameter area before exiting.
+                    ' An unrecognised block type, like an unrecognised figure or code type, empties the
+                    ' parameter area before exiting.
                     Case Else
                         pnlBlockParameters.Controls.Clear()
                         GoTo ending
