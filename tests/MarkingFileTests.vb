@@ -617,6 +617,30 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' Multi-selection turned on and off again empties the selection; Ctrl+F1, which shows the
+    ''' width of the selected text block, then shows nothing rather than failing.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_SelectionEmptiedByTheMultiSelectionToggle_CtrlF1ShowsNothing()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.F1))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The parameters of a text block are shown, then those of a 2D code block whose code type
     ''' the preview has no panel for: the text block's panel is gone, so no edit of it reaches the
     ''' code block's row.

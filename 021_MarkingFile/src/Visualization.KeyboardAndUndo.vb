@@ -179,7 +179,7 @@ Partial Public Class Visualization
                     ' position.
                     If Not chkMultiSelection.Checked Then
                         'beta5|15 Jun 2011|Calcul longueur bloc|
-                        If m_tbBlocks.Rows(iPos)("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
+                        If iPos <> -1 AndAlso m_tbBlocks.Rows(iPos)("BLOCKTYPE") = BLOCKTYPE.LINEAR(RENRENIAWritingMode.HumanReadable) Then
                             'afficher l’épaisseur du block sélectionné
                             iMinX = Block(iPos).PathStylusDown.PathPoints(0).X
                             ' The loop finds the smallest and largest X of the stylus-down path.
