@@ -641,6 +641,31 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' A file whose only block is a DMC block, for which the preview shows no parameters:
+    ''' Ctrl+Right moves the block one step right.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_BlockWithoutParameters_CtrlRightMovesIt()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.CourseX = 100
+        uc.m_Machine.CourseY = 50
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.DMC(), "", "10", "20", "20")
+        Using form As New Form
+            form.Size = New Size(1000, 700)
+            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+            control.GraphicsMode = True
+            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.Right))
+            Assert.Equal(10 + CDbl(uc.m_Machine.XCharacteristics.decIncrement), CDbl(blocks.Rows(0)("X")))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The parameters of a text block are shown, then those of a 2D code block whose code type
     ''' the preview has no panel for: the text block's panel is gone, so no edit of it reaches the
     ''' code block's row.

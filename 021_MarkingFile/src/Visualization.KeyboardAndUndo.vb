@@ -317,7 +317,7 @@ Partial Public Class Visualization
 
             Me.Invalidate(rcBloc)
             Me.Refresh()
-            If pnlProperties.Visible Then
+            If pnlProperties.Visible AndAlso BlockParamsPanel IsNot Nothing Then
                 BlockParamsPanel.LoadData()
             End If
             RaiseEvent FileModified()
