@@ -855,7 +855,7 @@ Public Class CTecIT
                         ' the half-unit threshold.
                         sngObjectWidth = IIf(dtrBlock("CELLSIZE") < 1 / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3)
                     Else
-                        sngObjectWidth = IIf(dtrBlock("CELLSIZE") / strDimensions(0) < 1 / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3)
+                        sngObjectWidth = IIf(dtrBlock("CELLSIZE") / m_iNbLines < 1 / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3)
                     End If
                 End If
             Case "inch"
@@ -868,7 +868,7 @@ Public Class CTecIT
                     If Not dtrBlock.Item("DATAMATRIXDIMENSIONS") = 0 Then
                         sngObjectWidth = IIf(dtrBlock("CELLSIZE") < (1 / 25.4) / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3) / 25.4
                     Else
-                        sngObjectWidth = IIf(dtrBlock("CELLSIZE") / strDimensions(0) < (1 / 25.4) / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3) / 25.4
+                        sngObjectWidth = IIf(dtrBlock("CELLSIZE") / m_iNbLines < (1 / 25.4) / 2, AxisConfiguration.sngPixelConversion / 4, AxisConfiguration.sngPixelConversion / 3) / 25.4
                     End If
                 End If
         End Select
