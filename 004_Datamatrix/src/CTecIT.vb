@@ -133,7 +133,6 @@ Public Class CTecIT
         Dim sngObjectWidth As Single
         Dim sngObjectHeight As Single
         Dim iNumberOfPoints As Integer = -1
-        Dim iWaitInterval As Integer = 250
         Dim sngLocalY As Single
         Dim sngXOffset As Single
         Dim sngRight As Single
@@ -176,12 +175,10 @@ Public Class CTecIT
 
                 'Création Code-Barres
                 Try
-                    ' Shell starts zint and returns without waiting for it, so the fixed 250 ms
-                    ' pause is all the time zint gets to write the result file. If the file is
-                    ' still missing afterwards, the method returns False. Launch errors are
-                    ' swallowed here and end the same way.
-                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 71 --binary" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), "") & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34))
-                    System.Threading.Thread.Sleep(iWaitInterval)
+                    ' Shell waits for zint to exit, so the result file is complete when it is
+                    ' read. If the file is missing afterwards, the method returns False. Launch
+                    ' errors are swallowed here and end the same way.
+                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 71 --binary" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), "") & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34), AppWinStyle.MinimizedFocus, True)
                 Catch ex As Exception
 
                 End Try
@@ -267,8 +264,7 @@ Public Class CTecIT
                 Try
                     ' With a fixed version, only --vers is passed. Otherwise the error-correction
                     ' level is passed instead, and QRECLEVEL 0 to 3 becomes --secure=1 to 4.
-                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 58" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), " --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1)) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strConvert) & Chr(34))
-                    System.Threading.Thread.Sleep(iWaitInterval)
+                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 58" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), " --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1)) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strConvert) & Chr(34), AppWinStyle.MinimizedFocus, True)
                 Catch ex As Exception
 
                 End Try
@@ -319,8 +315,7 @@ Public Class CTecIT
                 Try
                     ' Unlike the QR branch, Micro QR always passes --secure, whether or not a
                     ' version is fixed.
-                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 97 --binary" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), "") & " --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34))
-                    System.Threading.Thread.Sleep(iWaitInterval)
+                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 97 --binary" & IIf(CInt(dtrBlock("DATAMATRIXDIMENSIONS")) > 0, " --vers=" & dtrBlock("DATAMATRIXDIMENSIONS"), "") & " --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34), AppWinStyle.MinimizedFocus, True)
                 Catch ex As Exception
 
                 End Try
@@ -600,8 +595,7 @@ Public Class CTecIT
                 Try
                     ' Grid Matrix takes no version from DATAMATRIXDIMENSIONS. Only the
                     ' error-correction level, shifted by one, is passed.
-                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 142 --binary --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34))
-                    System.Threading.Thread.Sleep(iWaitInterval)
+                    Shell(Chr(34) & strZintPath & Chr(34) & " -b 142 --binary --secure=" & (CInt(dtrBlock("QRECLEVEL")) + 1) & " -o " & Chr(34) & strZintResult & Chr(34) & " -d " & Chr(34) & EscapeArgument(strText) & Chr(34), AppWinStyle.MinimizedFocus, True)
                 Catch ex As Exception
 
                 End Try
