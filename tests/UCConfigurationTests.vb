@@ -398,4 +398,38 @@ Public Class UCConfigurationTests
         End Using
         IO.Directory.Delete(strFolder, True)
     End Sub
+
+    ''' <summary>
+    ''' A unit that gives the replies set here, and no reply to any other command.
+    ''' </summary>
+    Private Class RepliesPort
+        Inherits Communication.CTCPIP
+        Public ReadOnly Replies As New Dictionary(Of String, String)
+        Private m_strLast As String
+        Public Overrides Sub WriteWithESCAPE_CR(ByVal Buffer As String, Optional ByVal strInitialText As String = "", Optional ByVal bChecksum As Boolean = False)
+            m_strLast = Buffer
+        End Sub
+        Public Overrides Function ThreadReadUntilCR(Optional ByVal Timeout_ms As Double = 1000) As String
+            Return If(Replies.ContainsKey(m_strLast), Replies(m_strLast), "")
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub DateHour_UnitGivingNoOrAShortClockReply_PageStillOpens()
+        ' No date, an error for the date, a date but no hour.
+        For Each strDate As String In {Nothing, "ER 1 7", vbLf & "date: 06/05/2030"}
+            Dim port As New RepliesPort
+            port.Replies("st") = "ST 0 32"
+            If strDate IsNot Nothing Then port.Replies("GI Date") = strDate
+            Dim uc As New UC5G
+            uc.m_CommunicationPort = port
+            Dim params As New ApplicationParameters
+            params.MainColor = Color.White
+            params.SecondaryColor = Color.Black
+            Using f As Form = Host(New UCDateHourConfiguration(uc, params))
+                Assert.True(Find(Of Button)(f, "btnSynchronizeDateTime").Enabled)
+                f.Close()
+            End Using
+        Next
+    End Sub
 End Class

@@ -55,8 +55,9 @@ Public Class UCDateHourConfiguration
         m_UC.m_CommunicationPort.WriteWithESCAPE_CR("GI Date", "", False)
         ddate = m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
 
-        ' A reply shorter than 8 characters makes Substring throw. The date starts at offset 7
-        ' when that character is a digit, otherwise at offset 11.
+        ' No reply, or one too short to hold a date after its prefix, leaves the shown time as it
+        ' is. The date starts at offset 7 when that character is a digit, otherwise at offset 11.
+        If Len(ddate) < 12 Then Exit Sub
         If IsNumeric(ddate.Substring(7, 1)) Then
             ddate = ddate.Substring(7)
         Else
@@ -65,7 +66,9 @@ Public Class UCDateHourConfiguration
 
 
         m_UC.m_CommunicationPort.WriteWithESCAPE_CR("GI Hour", "", False)
-        dhour = m_UC.m_CommunicationPort.ThreadReadUntilCR(1000).Substring(7)
+        dhour = m_UC.m_CommunicationPort.ThreadReadUntilCR(1000)
+        If Len(dhour) < 8 Then Exit Sub
+        dhour = dhour.Substring(7)
 
 
         ' The reply is read with fr-FR day/month order, so "05/03" is 5 March. The result goes
