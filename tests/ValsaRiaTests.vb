@@ -256,6 +256,31 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO3_SaveCountsTheVectorsItWrites()
+        Dim font As New CFontPO3
+        Dim file As String = TempFile(".PO3")
+        font.CreateNewFont(file)
+        ' A keeps the count Load gave it, which includes a single-point pen-up contour that is
+        ' not written; B's contours were edited after its count was set.
+        Dim a As CCharacterPO3 = font.NewChar(65)
+        a.VectorsCount = 3
+        a.Contours.Add(Figure(2, 0, 12, 30)) : a.PenDown.Add(True)
+        a.Contours.Add(Figure(22, 0)) : a.PenDown.Add(False)
+        Dim b As CCharacterPO3 = font.NewChar(66)
+        b.XMax = 10
+        b.Contours.Add(Figure(5, 5, 5, -5)) : b.PenDown.Add(True)
+        Try
+            font.SaveAs(file)
+            Dim loaded As New CFontPO3
+            loaded.Load(file)
+            Assert.Equal("+(2,0)(12,30)", Shape(loaded.Characters("65")))
+            Assert.Equal("+(5,5)(5,-5)", Shape(loaded.Characters("66")))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO3_FileChecks()
         Dim file As String = TempFile(".PO3")
         IO.File.WriteAllBytes(file, PO3Bytes())

@@ -574,8 +574,12 @@ Public Class CFontPO3
             WriteBigEndian(c.YMax, oWriter)
             WriteBigEndian(c.XRef, oWriter)
             WriteBigEndian(c.YRef, oWriter)
-            ' Load reads exactly this many vectors for the character, so this count has to
-            ' match the number of vectors the loop below emits.
+            ' Load reads exactly this many vectors for the character, so the count is taken
+            ' from the contours the loop below emits, skipping single-point pen-up ones.
+            c.VectorsCount = 0
+            For iVectorIndex = 1 To c.Contours.Count
+                If c.PenDown(iVectorIndex) Or c.Contours(iVectorIndex).Count > 1 Then c.VectorsCount += c.Contours(iVectorIndex).Count
+            Next iVectorIndex
             WriteBigEndian(Convert.ToUInt16(c.VectorsCount), oWriter)
 
             '** write segments
