@@ -281,6 +281,32 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO3_HeaderWithPackByteIsSavedAndReadForMarking()
+        ' A 44-byte header holds the Pack byte (7) after the record size; the offsets move by one.
+        Dim data As New List(Of Byte)(PO3Bytes())
+        data(4) = 44 : data(53) = 61 : data(59) = 84
+        data.Insert(48, 7)
+        Dim file As String = TempFile(".PO3")
+        Dim saved As String = TempFile(".PO3")
+        IO.File.WriteAllBytes(file, data.ToArray())
+        Try
+            Dim font As New CFontPO3
+            font.Load(file)
+            Assert.Equal(7, CInt(font.Pack))
+            font.SaveAs(saved)
+            Assert.Equal(data.ToArray(), IO.File.ReadAllBytes(saved))
+
+            Dim marking As New CFontPO3
+            marking.LoadForT500W(file)
+            Dim b As CCharacterPO3 = marking.Characters("66")
+            Assert.Equal({5, 5, 5, -5}, {b.Segments(0).pt.X, b.Segments(0).pt.Y, b.Segments(1).pt.X, b.Segments(1).pt.Y})
+        Finally
+            IO.File.Delete(file)
+            IO.File.Delete(saved)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO3_FileChecks()
         Dim file As String = TempFile(".PO3")
         IO.File.WriteAllBytes(file, PO3Bytes())

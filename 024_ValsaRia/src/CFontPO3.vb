@@ -389,6 +389,11 @@ Public Class CFontPO3
         iFontIndexLength = ReadBigEndian(GetType(UInt16), oReader)
         IdxRecSize = ReadBigEndian(GetType(Byte), oReader)   '** spare
 
+        ' A header longer than 43 bytes means the Pack byte follows, as in Load.
+        If HeaderSize > DEFAULTHEADERSIZE Then
+            Pack = ReadBigEndian(GetType(Byte), oReader)
+        End If
+
         ' -------- index  -----------
         lOffset = oStream.Position
 
@@ -548,6 +553,10 @@ Public Class CFontPO3
         ' More than 65535 characters makes Convert.ToUInt16 throw.
         WriteBigEndian(Convert.ToUInt16(CharsCount()), oWriter)
         WriteBigEndian(IdxRecSize, oWriter)
+        ' A header longer than 43 bytes holds the Pack byte, as Load reads it.
+        If HeaderSize > DEFAULTHEADERSIZE Then
+            WriteBigEndian(Pack, oWriter)
+        End If
 
         Dim iPositionIndex As Long
 
