@@ -101,11 +101,14 @@ Public Class frmBelbefen
             End If
 
             Dim table As New System.Data.DataTable
-            ' HDR=Yes makes Jet treat the first sheet row as column names, not data. IMEX=1 makes
-            ' it read columns of mixed type as text.
-            ' The workbook must contain a sheet named "Data"; Jet addresses a whole sheet as
+            ' HDR=Yes makes the provider treat the first sheet row as column names, not data. IMEX=1
+            ' makes it read columns of mixed type as text. Jet with Excel 8.0 reads only .xls, so an
+            ' .xlsx workbook is opened with ACE and Excel 12.0 Xml.
+            ' The workbook must contain a sheet named "Data"; the provider addresses a whole sheet as
             ' [Name$].
-            Using Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";"), _
+            Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 8.0;HDR=Yes;IMEX=1"";"
+            If Me.lblExcelFilePath.Text.EndsWith("xlsx") Then strConnection = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Me.lblExcelFilePath.Text & ";Extended Properties=""Excel 12.0 Xml;HDR=Yes;IMEX=1"";"
+            Using Connection As New System.Data.OleDb.OleDbConnection(strConnection), _
                   Command As New System.Data.OleDb.OleDbCommand("SELECT * FROM [Data$]", Connection), _
                   Adapter As New System.Data.OleDb.OleDbDataAdapter
 
