@@ -617,8 +617,9 @@ Partial Public Class frmCycleZodiac
                 MsgBox(IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Error al imprimir la declaración ZBA", "Erreur durant l'impression de la déclaration ZBA : " & Chr(13) & Chr(10) & ex.Message), MsgBoxStyle.Critical, IIf(m_ApplicationParameters.SpecName = "ZODIAC ESPAGNE YT479710", "Imprimir declaración", "Impression déclaration"))
 
             Finally
-                ' Step 7 : Close the workbook
+                ' Step 7 : Close the workbook and quit this copy's Excel
                 objWB.Close(False)
+                objXL.Quit()
             End Try
         Next
 
@@ -676,8 +677,9 @@ Partial Public Class frmCycleZodiac
                 MsgBox(ex.Message)
 
             Finally
-                ' Step 7 : Close the workbook
+                ' Step 7 : Close the workbook and quit this copy's Excel
                 objWB.Close(False)
+                objXL.Quit()
 
             End Try
         Next

@@ -15,6 +15,10 @@ Public Class Application
             Return m_Workbooks
         End Get
     End Property
+
+    Public Sub Quit()
+        m_Workbooks.m_OpenWorkbooks.Clear()
+    End Sub
 End Class
 
 Public Class Workbooks
