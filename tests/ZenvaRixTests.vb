@@ -121,4 +121,42 @@ Public Class ZenvaRixTests
             IO.Directory.Delete(strFolder, True)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DxfToPlt_SaveCancelled_KeepsTheOpenLogoInItsEditor()
+        Dim strFolder As String = NewFolder()
+        Try
+            Dim strPlt As String = IO.Path.Combine(strFolder, "l.plt")
+            IO.File.WriteAllText(strPlt, "PU0 0;" & vbCrLf & "PD40 0;" & vbCrLf & "PD40 90;" & vbCrLf)
+            Dim strDxf As String = IO.Path.Combine(strFolder, "line.dxf")
+            IO.File.WriteAllText(strDxf, String.Join(vbCrLf, "0", "SECTION", "2", "ENTITIES", "0", "LINE", "8", "0", "10", "2.0", "20", "3.0", "11", "3.0", "21", "3.0", "0", "ENDSEC", "0", "EOF") & vbCrLf)
+            Dim f As ZenvaRix.frmEditLogo = EditorWith(strPlt)
+            Dim editor As ZenvaRix.CtrlLogoEditor = f.CtrlLogoEditor1
+
+            ' Mono's file dialogs are modal forms: the DXF is picked in the first, the second (save
+            ' as PLT) is cancelled, both from a timer running inside their loop.
+            Dim handled As New List(Of Form)
+            Dim t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal AndAlso Not handled.Contains(o))
+                                   If dialog Is Nothing Then Exit Sub
+                                   handled.Add(dialog)
+                                   If handled.Count > 1 Then
+                                       dialog.Close()
+                                       Exit Sub
+                                   End If
+                                   dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = strDxf
+                                   DirectCast(dialog.AcceptButton, Button).PerformClick()
+                               End Sub
+            t.Start()
+            DirectCast(f.Controls.Find("tsMainToolbar", True)(0), ToolStrip).Items("btnDXFToPLT").PerformClick()
+            t.Dispose()
+
+            Assert.Equal(2, handled.Count)
+            Assert.Same(editor, f.CtrlLogoEditor1)
+            f.Dispose()
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
 End Class

@@ -1227,7 +1227,6 @@ Public Class frmEditLogo
                 If SaveFileDialog.ShowDialog() = DialogResult.OK Then
                     strPLTFileName = SaveFileDialog.FileName
                 Else
-                    CtrlLogoEditor1 = Nothing
                     Exit Try
                 End If
 
