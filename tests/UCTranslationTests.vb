@@ -386,6 +386,50 @@ Public Class UCTranslationTests
         End Using
         Assert.Equal({"frmKeyValue", "MessageBoxForm", "frmKeyValue"}, handled.Select(Function(f) f.GetType.Name).ToArray())
     End Sub
+    ''' <summary>
+    ''' The unit answers a counter's request with its fields: they are stored in the machine and in
+    ''' the table, with no error box.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_CountersValuesReadFromTheUnitsAnswer()
+        Using unit As New LoopbackUnit(Function(command As String) As String
+                                           If command = "K? 0" Then Return "0 0 005 001 999 1 1 999999999999" & vbCr
+                                           Return Nothing
+                                       End Function)
+            Dim machine As New Machine
+            machine.Units = "mm"
+            machine.Counters.Count = 1
+            machine.Counters.Type = {""} : machine.Counters.Current = {""} : machine.Counters.Start = {""} : machine.Counters.Final = {""}
+            machine.Counters.Increment = {""} : machine.Counters.Batch = {""} : machine.Counters.Reset = {""} : machine.Counters.ResetType = {""}
+            Dim uc As New UC4G(machine)
+            uc.m_CommunicationPort = Connect(unit)
+            Dim table As New DataTable
+            For iColumn As Integer = 0 To 7
+                table.Columns.Add()
+            Next
+            Dim boxes As Integer = 0
+            Dim t As New Thread(Sub()
+                                    Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+                                        AddHandler tmr.Tick, Sub()
+                                                                 Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
+                                                                 If f IsNot Nothing Then boxes += 1 : f.Controls.OfType(Of Button).First().PerformClick()
+                                                             End Sub
+                                        tmr.Start()
+                                        uc.GetCountersValues(table, Nothing)
+                                    End Using
+                                End Sub)
+            t.IsBackground = True
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            Assert.True(t.Join(20000))
+            Assert.Equal(0, boxes)
+            Assert.Equal("005", uc.m_Machine.Counters.Current(0))
+            Assert.Equal("999", uc.m_Machine.Counters.Final(0))
+            Assert.Equal("Never", uc.m_Machine.Counters.ResetType(0))
+            Assert.Equal({"K0", "0", "005", "001", "999", "1", "1", "999999999999"}, table.Rows(0).ItemArray.Select(Function(o) CStr(o)).ToArray())
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
     <Theory>
     <InlineData("REV=FF", "", 2)>
     <InlineData("REV=0", "", 1)>

@@ -202,7 +202,7 @@ Partial Public MustInherit Class UnitController
             For Each i In iCounters
                 m_CommunicationPort.WriteWithESCAPE_CR(Me.GetCounter(i), "", False)
 
-                m_CommunicationPort.ThreadReadUntilCR(5000)
+                strReponse = m_CommunicationPort.ThreadReadUntilCR(5000).Split(" "c)
 
                 Call FormatResetString(strReponse(7))
 
