@@ -220,6 +220,19 @@ Public Class UCTranslationTests
         Assert.Equal(-11.811D, uc.m_Machine.YCircularCharacteristics.decMinimum)
     End Sub
 
+    <Fact>
+    Public Sub UC200AndUC201_SpeedsInInches_FillAnUnsizedArray()
+        For Each uc As UnitController In {New UC200(), New UC201()}
+            uc.m_Machine.Units = "inch"
+            Dim values() As String = Nothing
+            uc.GetSpeedsvalues(values)
+            Assert.Equal(4, values.Length)
+            Assert.Equal(0.79F, uc.m_Machine.CurrentCUSpeeds.Vm)
+            Assert.Equal(3.94F, uc.m_Machine.CurrentCUSpeeds.Vd)
+            Assert.Equal(28.0F, uc.m_Machine.CurrentCUSpeeds.Tup)
+        Next
+    End Sub
+
     ''' <summary>
     ''' The unit reports the stop but never answers the reset that follows: the wait for that
     ''' answer ends with its timeout and the stop is taken as acknowledged.

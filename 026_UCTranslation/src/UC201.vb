@@ -632,6 +632,7 @@ Public Class UC201
             strCaracteristics(0) = 20      'Vm / Vd Min
             strCaracteristics(1) = 100     'Vm / Vd Max
         Else
+            ReDim strCaracteristics(3)
             strCaracteristics(0) = Math.Round(20 / 25.4, 2)     'Vm / Vd Min
             strCaracteristics(1) = Math.Round(100 / 25.4, 2)     'Vm / Vd Max
         End If
