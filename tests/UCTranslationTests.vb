@@ -234,6 +234,31 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A 4G file with a DataMatrix block, loaded, saved and loaded again, keeps the block's type and place.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_DatamatrixFileSavedAndLoadedAgain_KeepsTheBlock()
+        Dim machine As New Machine
+        machine.Units = "mm"
+        Dim uc As New UC4G(machine)
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".200")
+        Try
+            IO.File.WriteAllLines(path, {"UNITE=mm", "BLOC=1", "NOM=A", "TYPE=5", "X=12", "Y=7", "CTAILLE=0.5", "TEXTE=AB"})
+            For Each pass As Integer In {1, 2}
+                Dim info As DataRow = uc.tbFilesInformations.NewRow()
+                Dim blocks As DataTable = uc.tbBlocks.Clone()
+                uc.ConvertToDatabaseFormat(path, info, blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+                Assert.Equal(BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable), CStr(blocks.Rows(0)("BLOCKTYPE")))
+                Assert.Equal(12.0, CDbl(blocks.Rows(0)("X")))
+                Assert.Equal(0.5, CDbl(blocks.Rows(0)("CELLSIZE")))
+                uc.ConvertToTextFileFormat(info, blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone(), path, False)
+            Next
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The unit reports the stop but never answers the reset that follows: the wait for that
     ''' answer ends with its timeout and the stop is taken as acknowledged.
     ''' </summary>

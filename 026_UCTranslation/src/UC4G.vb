@@ -2159,7 +2159,7 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("POLICE=" & tbBlocks.Rows(i).Item("FONT"))
                     FileWriter.WriteLine("ANGLE=" & tbBlocks.Rows(i).Item("ANGLE"))
                     FileWriter.WriteLine("DIAM=" & tbBlocks.Rows(i).Item("DIAMETER"))
-                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable)
+                Case BLOCKTYPE.DATAMATRIX(RENRENIAWritingMode.HumanReadable), BLOCKTYPE.CODE2D(RENRENIAWritingMode.HumanReadable)
                     FileWriter.WriteLine("TYPE=5")
                     If tbBlocks.Rows(i).Item("PAUSE") = PAUSE.PAUSE(RENRENIAWritingMode.HumanReadable) Then
                         tempString = "O"
