@@ -592,10 +592,11 @@ Public Class MarkingFileTests
 
     ''' <summary>
     ''' Multi-selection turned on and Escape empty the selection; Shift+Up and Shift+Down then
-    ''' resize no block, and the file's block keeps its height.
+    ''' resize no block, and the file's block keeps its height. Multi-selection turned off empties
+    ''' it too; Ctrl+F1, which shows the width of the selected text block, then shows nothing.
     ''' </summary>
     <Fact>
-    Public Sub Preview_SelectionEmptiedByEscape_ShiftUpOrDownResizesNothing()
+    Public Sub Preview_SelectionEmptied_ShiftUpOrDownAndCtrlF1ActOnNoBlock()
         Dim params As New ApplicationParameters
         params.OldT500WVersion = 3
         Dim uc As Uc = NewUnit(params)
@@ -612,28 +613,6 @@ Public Class MarkingFileTests
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Shift Or Keys.Up))
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Shift Or Keys.Down))
             Assert.Equal(5.0, CDbl(blocks.Rows(0)("HEIGHT")))
-            form.Close()
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Multi-selection turned on and off again empties the selection; Ctrl+F1, which shows the
-    ''' width of the selected text block, then shows nothing rather than failing.
-    ''' </summary>
-    <Fact>
-    Public Sub Preview_SelectionEmptiedByTheMultiSelectionToggle_CtrlF1ShowsNothing()
-        Dim params As New ApplicationParameters
-        params.OldT500WVersion = 3
-        Dim uc As Uc = NewUnit(params)
-        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
-        Dim blocks As DataTable = uc.tbBlocks.Clone()
-        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
-        Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
-            preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.F1))
             form.Close()
