@@ -111,16 +111,7 @@ Partial Public Class MarkingFile
                 End If
 
                 'Download datas (dictionary and database) to the CU
-                Select Case m_Uc.SimulationMode
-                    Case CommonStructure.SimulationEnum.No
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "n")
-                    Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.File
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "s")
-                    Case CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.FileWithDelay
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "sp")
-                    Case CommonStructure.SimulationEnum.BlockSimplified, CommonStructure.SimulationEnum.FileSimplified
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, "ss")
-                End Select
+                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 0, SimulationLoadMode())
 
 
                 ' This repeats while each marking ends with MarkingComplete.
@@ -406,19 +397,7 @@ Partial Public Class MarkingFile
             If m_Uc.m_CUStatus.strCodeMessage = "DownloadingComplete" Then
 
                 'Download datas (dictionary and database) to the CU
-                Select Case m_Uc.SimulationMode
-                    ' Each simulation setting loads with its own mode letter: "n" for
-                    ' No, and "s", "sp" or "ss" for the groups below. A SimulationMode
-                    ' not listed here loads nothing.
-                    Case CommonStructure.SimulationEnum.No
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "n")
-                    Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.File
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "s")
-                    Case CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.FileWithDelay
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "sp")
-                    Case CommonStructure.SimulationEnum.BlockSimplified, CommonStructure.SimulationEnum.FileSimplified
-                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, "ss")
-                End Select
+                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), iNumberOfMarkings, SimulationLoadMode())
 
 
                 ' A count of 0, or any negative value other than -1 and -2, still writes,
@@ -945,6 +924,23 @@ Partial Public Class MarkingFile
 
 
     End Sub
+
+    ''' <summary>
+    ''' Each simulation setting loads with its own mode letter: "n" for No, and "s", "sp" or "ss"
+    ''' for the plain, delayed and simplified simulations of a block or a file.
+    ''' </summary>
+    Private Function SimulationLoadMode() As String
+        Select Case m_Uc.SimulationMode
+            Case CommonStructure.SimulationEnum.Block, CommonStructure.SimulationEnum.File
+                Return "s"
+            Case CommonStructure.SimulationEnum.BlockWithDelay, CommonStructure.SimulationEnum.FileWithDelay
+                Return "sp"
+            Case CommonStructure.SimulationEnum.BlockSimplified, CommonStructure.SimulationEnum.FileSimplified
+                Return "ss"
+            Case Else
+                Return "n"
+        End Select
+    End Function
 
 
 #End Region

@@ -195,23 +195,7 @@ Partial Class MarkingFile
                             m_Uc.m_CommunicationPort.ThreadReadUntilCR(2000)
                         End If
 
-                        Select Case m_Uc.SimulationMode
-                            Case SimulationEnum.No
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "n")
-
-                            Case SimulationEnum.File,
-                                 SimulationEnum.Block
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "s")
-
-                            Case SimulationEnum.FileWithDelay,
-                                 SimulationEnum.BlockWithDelay
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "sp")
-
-                            Case SimulationEnum.FileSimplified,
-                                 SimulationEnum.BlockSimplified
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "ss")
-
-                        End Select
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, SimulationLoadMode())
 
                         m_Uc.ManageMarking()
 
@@ -504,23 +488,7 @@ Partial Class MarkingFile
                     m_Uc.SendProgram("", False)
 
                     If m_Uc.m_CUStatus.strCodeMessage = "DownloadingComplete" Then
-                        Select Case m_Uc.SimulationMode
-                            Case SimulationEnum.No
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "n")
-
-                            Case SimulationEnum.File,
-                                 SimulationEnum.Block
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "s")
-
-                            Case SimulationEnum.FileWithDelay,
-                                 SimulationEnum.BlockWithDelay
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "sp")
-
-                            Case SimulationEnum.FileSimplified,
-                                 SimulationEnum.BlockSimplified
-                                m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, "ss")
-
-                        End Select
+                        m_Uc.LoadFile(Path.GetFileNameWithoutExtension(m_Uc.m_FileToTransfer.FilePath), 1, SimulationLoadMode())
 
 
                         m_Uc.ManageMarking()
