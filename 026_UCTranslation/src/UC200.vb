@@ -588,14 +588,13 @@ Public Class UC200
     Public Overrides Sub GetSpeedsvalues(ByRef strCaracteristics() As String)
         ' Numbers are stored as strings through implicit conversion and read back into the
         ' speeds the same way. The inch values are the mm ones divided by 25.4 and rounded to
-        ' two places: 20 becomes 0.79 and 100 becomes 3.94. Both branches size the array to four
-        ' slots.
+        ' two places: 20 becomes 0.79 and 100 becomes 3.94. The array is sized to four slots in
+        ' either unit.
+        ReDim strCaracteristics(3)
         If m_Machine.Units = "mm" Then
-            ReDim strCaracteristics(3)
             strCaracteristics(0) = 20
             strCaracteristics(1) = 100
         Else
-            ReDim strCaracteristics(3)
             strCaracteristics(0) = 0.79
             strCaracteristics(1) = 3.94
         End If

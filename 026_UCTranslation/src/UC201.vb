@@ -627,12 +627,11 @@ Public Class UC201
     ''' </summary>
     Public Overrides Sub GetSpeedsvalues(ByRef strCaracteristics() As String)
 
+        ReDim strCaracteristics(3)
         If Me.m_Machine.Units = "mm" Then
-            ReDim strCaracteristics(3)
             strCaracteristics(0) = 20      'Vm / Vd Min
             strCaracteristics(1) = 100     'Vm / Vd Max
         Else
-            ReDim strCaracteristics(3)
             strCaracteristics(0) = Math.Round(20 / 25.4, 2)     'Vm / Vd Min
             strCaracteristics(1) = Math.Round(100 / 25.4, 2)     'Vm / Vd Max
         End If

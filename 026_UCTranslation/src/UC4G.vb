@@ -696,11 +696,7 @@ Public Class UC4G
         'X circular characteristics
 
         With m_Machine.XCircularCharacteristics
-            If m_Machine.Units = "mm" Then
-                .decMinimum = -Tailleencour
-            Else
-                .decMinimum = -Tailleencour
-            End If
+            .decMinimum = -Tailleencour
             ' With a 100 mm stroke, the circular X range in mm is -300 to 400.
             .decMaximum = m_Machine.CourseX + Tailleencour
             .decIncrement = 0.1
@@ -709,11 +705,7 @@ Public Class UC4G
         'Y circular characteristics
 
         With m_Machine.YCircularCharacteristics
-            If m_Machine.Units = "mm" Then
-                .decMinimum = -Tailleencour
-            Else
-                .decMinimum = -Tailleencour
-            End If
+            .decMinimum = -Tailleencour
             .decMaximum = m_Machine.CourseY + Tailleencour
             .decIncrement = 0.1
             .iDecimalPlaces = m_Machine.NumberOfDecimalPlaces
