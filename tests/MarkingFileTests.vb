@@ -56,6 +56,16 @@ Public Class MarkingFileTests
         Return control
     End Function
 
+    ''' <summary>
+    ''' The file opened as OpenFile does in a 1000 * 700 form, and its preview shown.
+    ''' </summary>
+    Private Shared Function OpenPreview(ByVal form As Form, ByVal uc As Uc, ByVal params As ApplicationParameters, ByVal blocks As DataTable) As MarkingFile.Visualization
+        form.Size = New Size(1000, 700)
+        Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
+        control.GraphicsMode = True
+        Return control.FileGraphics
+    End Function
+
     Private Shared Function FreeText(ByVal text As String) As String
         Dim data As New Collection
         data.Add("FreeText" & vbLf & text)
@@ -228,10 +238,7 @@ Public Class MarkingFileTests
         block("STATE") = "ON"
         blocks.Rows.Add(block)
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             Assert.NotNull(preview.SelectedBlocksTrackers(0))
 
             Dim blockData As Object = DirectCast(GetType(MarkingFile.Visualization).GetField("Block", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(preview), Array).GetValue(0)
@@ -282,10 +289,7 @@ Public Class MarkingFileTests
         block("COMPRESSION") = "100"
         blocks.Rows.Add(block)
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(0)
             Dim bounds As RectangleF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds()
             Assert.True(bounds.Width > 0)
@@ -331,10 +335,7 @@ Public Class MarkingFileTests
             blocks.Rows.Add(block)
         Next
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             Using picture As New Bitmap(preview.Width, preview.Height)
                 preview.DrawToBitmap(picture, New Rectangle(0, 0, preview.Width, preview.Height))
                 For Each blockData As Object In DirectCast(PrivateField(preview, "Block"), Array)
@@ -376,10 +377,7 @@ Public Class MarkingFileTests
         blocks.Rows.Add(block)
         Try
             Using form As New Form
-                form.Size = New Size(1000, 700)
-                Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-                control.GraphicsMode = True
-                Dim preview As MarkingFile.Visualization = control.FileGraphics
+                Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
                 Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(0)
                 Dim bounds As RectangleF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds()
                 ' The rotation handle is the frame's lower right corner.
@@ -425,10 +423,7 @@ Public Class MarkingFileTests
             blocks.Rows.Add(block)
         Next
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             preview.SelectedBlocksPositions = {0, 1}
             Dim button As ToolStripItem = DirectCast(preview.Controls.Find("tsPreview", True)(0), ToolStrip).Items("btnLeftAlign")
             ' The toolbar enables the button on its next tick.
@@ -479,10 +474,7 @@ Public Class MarkingFileTests
         Dim blocks As DataTable = uc.tbBlocks.Clone()
         fill(blocks)
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             preview.SelectedBlocksPositions = Enumerable.Range(0, blocks.Rows.Count).ToArray()
             Dim button As ToolStripItem = DirectCast(preview.Controls.Find("tsPreview", True)(0), ToolStrip).Items(strButton)
             For i As Integer = 1 To 40
@@ -564,10 +556,7 @@ Public Class MarkingFileTests
         AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
         blocks.Rows(0)("TEXTOPENABLED") = "YES"
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             Dim clicked As Boolean = False
             Using tmr As New Timer With {.Interval = 100}
                 AddHandler tmr.Tick, Sub()
@@ -604,10 +593,7 @@ Public Class MarkingFileTests
         Dim blocks As DataTable = uc.tbBlocks.Clone()
         AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.M))
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.Escape))
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Shift Or Keys.Up))
@@ -634,10 +620,7 @@ Public Class MarkingFileTests
         Dim blocks As DataTable = uc.tbBlocks.Clone()
         AddBlock(blocks, BLOCKTYPE.DMC(), "", "10", "20", "20")
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             preview.Visualization_KeyDown(preview, New KeyEventArgs(Keys.Control Or Keys.Right))
             Assert.Equal(10 + CDbl(uc.m_Machine.XCharacteristics.decIncrement), CDbl(blocks.Rows(0)("X")))
             form.Close()
@@ -659,10 +642,7 @@ Public Class MarkingFileTests
         AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "10", "20", "20")
         AddBlock(blocks, BLOCKTYPE.CODE2D(), CODETYPE.DATAMATRIX(), "40", "20", "20")
         Using form As New Form
-            form.Size = New Size(1000, 700)
-            Dim control As MarkingFile.MarkingFile = OpenFile(form, uc, params, blocks, uc.tbFilesInformations.NewRow())
-            control.GraphicsMode = True
-            Dim preview As MarkingFile.Visualization = control.FileGraphics
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
             Dim panel As Control = preview.Controls.Find("pnlBlockParameters", True)(0)
             preview.FillBlockParams(0)
             Assert.Equal(1, panel.Controls.Count)

@@ -76,6 +76,29 @@ Public Class UCTranslationTests
     End Function
 
     ''' <summary>
+    ''' Makes the call on an STA thread whose timer answers each modal box with its first button,
+    ''' and gives back how many boxes it answered. The call has 20 s to end.
+    ''' </summary>
+    Private Shared Function CallAnsweringBoxes(ByVal action As Action) As Integer
+        Dim boxes As Integer = 0
+        Dim t As New Thread(Sub()
+                                Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+                                    AddHandler tmr.Tick, Sub()
+                                                             Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
+                                                             If f IsNot Nothing Then boxes += 1 : f.Controls.OfType(Of Button).First().PerformClick()
+                                                         End Sub
+                                    tmr.Start()
+                                    action()
+                                End Using
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(20000))
+        Return boxes
+    End Function
+
+    ''' <summary>
     ''' The answers of a 5G unit: status, information, directory and options; anything else gets
     ''' the bare prompt.
     ''' </summary>
@@ -292,20 +315,7 @@ Public Class UCTranslationTests
                                        End Function)
             Dim uc As New UC5G
             uc.m_CommunicationPort = Connect(unit)
-            Dim t As New Thread(Sub()
-                                    Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
-                                        AddHandler tmr.Tick, Sub()
-                                                                 Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
-                                                                 If f IsNot Nothing Then f.Controls.OfType(Of Button).First().PerformClick()
-                                                             End Sub
-                                        tmr.Start()
-                                        uc.MarkAndCatchAnswer()
-                                    End Using
-                                End Sub)
-            t.IsBackground = True
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            Assert.True(t.Join(20000))
+            CallAnsweringBoxes(Sub() uc.MarkAndCatchAnswer())
             Assert.Equal("NoFile", uc.m_CUStatus.strCodeMessage)
             uc.m_CommunicationPort.Close()
         End Using
@@ -445,22 +455,7 @@ Public Class UCTranslationTests
             For iColumn As Integer = 0 To 7
                 table.Columns.Add()
             Next
-            Dim boxes As Integer = 0
-            Dim t As New Thread(Sub()
-                                    Using tmr As New System.Windows.Forms.Timer With {.Interval = 100}
-                                        AddHandler tmr.Tick, Sub()
-                                                                 Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
-                                                                 If f IsNot Nothing Then boxes += 1 : f.Controls.OfType(Of Button).First().PerformClick()
-                                                             End Sub
-                                        tmr.Start()
-                                        uc.GetCountersValues(table, Nothing)
-                                    End Using
-                                End Sub)
-            t.IsBackground = True
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            Assert.True(t.Join(20000))
-            Assert.Equal(0, boxes)
+            Assert.Equal(0, CallAnsweringBoxes(Sub() uc.GetCountersValues(table, Nothing)))
             Assert.Equal("005", uc.m_Machine.Counters.Current(0))
             Assert.Equal("999", uc.m_Machine.Counters.Final(0))
             Assert.Equal("Never", uc.m_Machine.Counters.ResetType(0))
@@ -468,6 +463,7 @@ Public Class UCTranslationTests
             uc.m_CommunicationPort.Close()
         End Using
     End Sub
+
     <Theory>
     <InlineData("REV=FF", "", 2)>
     <InlineData("REV=0", "", 1)>
