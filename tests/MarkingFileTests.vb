@@ -398,6 +398,42 @@ Public Class MarkingFileTests
     End Sub
 
     ''' <summary>
+    ''' A multiple selection of a linear block at X 95 and a circular block, the circular one
+    ''' current, dragged 10 mm right: the circular block moves, the linear block, which would leave
+    ''' the 100 mm course, stays where it is.
+    ''' </summary>
+    <Fact>
+    Public Sub Preview_MultiSelectionDraggedByACircularBlock_KeepsALinearBlockInTheCourse()
+        Dim params As New ApplicationParameters
+        params.OldT500WVersion = 3
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.CourseX = 100
+        uc.m_Machine.CourseY = 50
+        params.DataPath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Common") & "\"
+        Dim blocks As DataTable = uc.tbBlocks.Clone()
+        AddBlock(blocks, BLOCKTYPE.LINEAR(), "", "95", "10", "15")
+        AddBlock(blocks, BLOCKTYPE.CIRCULAR(), "", "50", "25", "15")
+        Using form As New Form
+            Dim preview As MarkingFile.Visualization = OpenPreview(form, uc, params, blocks)
+            DirectCast(DirectCast(preview.Controls.Find("tsPreview", True)(0), ToolStrip).Items("chkMultiSelection"), ToolStripButton).Checked = True
+            Dim status As StructFileStatus = preview.FileStatus
+            status.iBlockPosition = 1
+            status.iSelectedBlocksPositions = {0, 1}
+            preview.FileStatus = status
+            preview.Refresh()
+            Dim blockData As Object = DirectCast(PrivateField(preview, "Block"), Array).GetValue(1)
+            Dim bounds As RectangleF = DirectCast(blockData.GetType().GetField("PathStylusDown").GetValue(blockData), Drawing2D.GraphicsPath).GetBounds()
+            Dim pixelsPerMm As Single = CSng(PrivateField(preview, "sngPixelConversion"))
+            Dim middle As New PointF(bounds.X + bounds.Width / 2, bounds.Y + bounds.Height / 2)
+            Mouse(preview, "OnMouseDown", MouseButtons.Left, middle)
+            Mouse(preview, "OnMouseUp", MouseButtons.Left, New PointF(middle.X + 10 * pixelsPerMm, middle.Y))
+            Assert.Equal(60.0, CDbl(blocks.Rows(1)("X")), 0)
+            Assert.Equal(95.0, CDbl(blocks.Rows(0)("X")))
+            form.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Left align on a circular text block leaves a selected line block, which it doesn't align,
     ''' where it is.
     ''' </summary>

@@ -153,12 +153,11 @@ LineDone:
 
                                     If m_ApplicationParameters.AdminMode OrElse Not m_ApplicationParameters.AdminMode AndAlso m_ApplicationParameters.OperatorAccess.X Then
                                         Dim x As Single = Math.Round(Convert.ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("X")) + (location.X / sngPixelConversion), m_UC.m_Machine.NumberOfDecimalPlaces)
-                                        ' The range test uses the type of the current block, not
-                                        ' of the row being moved, so moving a circular current
-                                        ' block lets every selected block leave the course. An X
-                                        ' out of range skips this block entirely, including its Y
-                                        ' and its Modified flag.
-                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (x < 0 OrElse x > m_UC.m_Machine.CourseX) Then Continue For
+                                        ' The range test uses the type of the row being moved, so
+                                        ' only circular blocks may leave the course. An X out of
+                                        ' range skips this block entirely, including its Y and its
+                                        ' Modified flag.
+                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (x < 0 OrElse x > m_UC.m_Machine.CourseX) Then Continue For
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("X") = x
                                     End If
                                     If m_ApplicationParameters.AdminMode OrElse Not m_ApplicationParameters.AdminMode AndAlso m_ApplicationParameters.OperatorAccess.Y Then
@@ -169,7 +168,7 @@ LineDone:
                                             y = Math.Round(Convert.ToSingle(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("Y")) + (location.Y / sngPixelConversion), m_UC.m_Machine.NumberOfDecimalPlaces)
                                         End If
 
-                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iBlockPosition)("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (y < 0 OrElse y > m_UC.m_Machine.CourseY) Then Continue For
+                                        If CStr(m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("BLOCKTYPE")) <> BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable) AndAlso (y < 0 OrElse y > m_UC.m_Machine.CourseY) Then Continue For
                                         m_tbBlocks.Rows(m_FileStatus.iSelectedBlocksPositions(ii))("Y") = y
                                     End If
                                 End If
