@@ -824,4 +824,26 @@ Public Class MarkingFileTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Coordinates setting on the unit, in either unit, for a circular block centred at (90, 40)
+    ''' of radius 15 on a 100 * 50 stroke: the start point at 0° (X 105) or at 270° (Y 55) lies past
+    ''' the stroke, and the dialog opens on it.
+    ''' </summary>
+    <Fact>
+    Public Sub StylusMovement_CircularStartPastTheStroke_OpensOnIt()
+        Dim params As New ApplicationParameters
+        Dim uc As Uc = NewUnit(params)
+        uc.m_Machine.CourseX = 100
+        uc.m_Machine.CourseY = 50
+        Dim circular As String = BLOCKTYPE.CIRCULAR(RENRENIAWritingMode.HumanReadable)
+        Dim opensOn = Sub(frm As Form, x As Decimal, y As Decimal)
+                          Using frm
+                              Assert.Equal(x, DirectCast(frm.Controls.Find("nupX", True)(0), NumericUpDown).Value)
+                              Assert.Equal(y, DirectCast(frm.Controls.Find("nupY", True)(0), NumericUpDown).Value)
+                          End Using
+                      End Sub
+        opensOn(New MarkingFile.frmUC5GStylusMovement(uc, circular, 90, 40, 0, 0, 15, "", False, False), 105D, 40D)
+        opensOn(New MarkingFile.frmUC5GStylusMovementInches(uc, circular, 90, 40, 0, 270, 15, "", False, False), 90D, 55D)
+    End Sub
+
 End Class

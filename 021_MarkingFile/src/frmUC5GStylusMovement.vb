@@ -147,7 +147,8 @@ Public Class frmUC5GStylusMovement
             YLoad = Y
 
             ' A circular block's start point may lie outside the field, so negative values are
-            ' allowed. This must happen before nupX.Value is set in InitForm.
+            ' allowed, and InitForm widens the maximums to XLoad and YLoad. This must happen
+            ' before nupX.Value is set in InitForm.
             nupX.Minimum = m_uc.m_Machine.CourseX * -1
             nupY.Minimum = m_uc.m_Machine.CourseY * -1
         End If
@@ -198,9 +199,10 @@ Public Class frmUC5GStylusMovement
         rdbAbsolute.Checked = True
 
         ' NumericUpDown throws ArgumentOutOfRangeException when Value falls outside
-        ' Minimum..Maximum. The bounds must therefore be set before the values below.
-        nupX.Maximum = CDec(m_uc.m_Machine.CourseX)
-        nupY.Maximum = CDec(m_uc.m_Machine.CourseY)
+        ' Minimum..Maximum. The bounds must therefore be set before the values below. A circular
+        ' block's start point (XLoad, YLoad; 0 for other blocks) may lie past the stroke.
+        nupX.Maximum = CDec(Math.Max(m_uc.m_Machine.CourseX, XLoad))
+        nupY.Maximum = CDec(Math.Max(m_uc.m_Machine.CourseY, YLoad))
 
         nupX.Value = CDec(X)
         nupY.Value = CDec(Y)

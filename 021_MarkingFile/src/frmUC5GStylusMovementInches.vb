@@ -158,7 +158,8 @@ Public Class frmUC5GStylusMovementInches
       OldYCoord = Y
       YLoad = Y
       ' These minimums are set before InitForm assigns nupX.Value and nupY.Value. NumericUpDown
-      ' rejects a Value below its Minimum, and a point on a circle may have a negative coordinate.
+      ' rejects a Value below its Minimum, and a point on a circle may have a negative coordinate;
+      ' InitForm likewise widens the maximums to XLoad and YLoad.
       nupX.Minimum = CDec(m_uc.m_Machine.CourseX * -1)
       nupY.Minimum = CDec(m_uc.m_Machine.CourseY * -1)
     End If
@@ -183,8 +184,9 @@ Public Class frmUC5GStylusMovementInches
 
     rdbAbsolute.Checked = True
 
-    nupX.Maximum = CDec(m_uc.m_Machine.CourseX)
-    nupY.Maximum = CDec(m_uc.m_Machine.CourseY)
+    ' A circular block's start point (XLoad, YLoad; 0 for other blocks) may lie past the stroke.
+    nupX.Maximum = CDec(Math.Max(m_uc.m_Machine.CourseX, XLoad))
+    nupY.Maximum = CDec(Math.Max(m_uc.m_Machine.CourseY, YLoad))
     nupX.Value = CDec(X)
     nupY.Value = CDec(Y)
 
