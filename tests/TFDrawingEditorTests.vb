@@ -159,6 +159,22 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Elements_CtrlClickOnAnAlreadySelectedPointDeletesOnlyThatPoint()
+        Dim e As CDrawingElement = Element(New Point(0, 0), New Point(100, 0), New Point(100, 100))
+        e.ManageMouseDown(New Point(100, 0), False)
+        e.ManageMouseDown(New Point(100, 0), True)
+        e.DeleteSelected()
+        Assert.Equal(New Point() {New Point(0, 0), New Point(100, 100)}, e.GetPoints)
+
+        Dim b As New CBaseElement
+        b.AddPoint(New Point(0, 0)) : b.AddPoint(New Point(100, 0)) : b.AddPoint(New Point(100, 100))
+        b.ManageMouseDown(New Point(100, 0), False)
+        b.ManageMouseDown(New Point(100, 0), True)
+        b.DeleteSelected()
+        Assert.Equal(New Point() {New Point(0, 0), New Point(100, 100)}, b.GetPoints)
+    End Sub
+
+    <Fact>
     Public Sub Element_ClosedContourShiftsItsEntryAndReverses()
         Dim e As CDrawingElement = Element(New Point(0, 0), New Point(10, 0), New Point(10, 10), New Point(0, 0))
         e.ShiftEntryPoint()

@@ -617,8 +617,10 @@ Public Class CBaseElement
             m_bMouseDownOnControlPoint = False
             Dim a As Integer = Me.DetectClickTracker(ListeFull, Position, 1)
             If a >= 0 Then 'on est sur un tracker
-                If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
+                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, a) < 0 Then
+                    If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
+                End If
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True
@@ -645,8 +647,10 @@ Public Class CBaseElement
             'si il s'agit d'un objet non selectionnable (2 points de control en plus), on test un nouveau clique directement sur le tracker
             a = Me.DetectClickTracker(ListeFull, Position, 2)
             If a >= 0 Then 'on est sur un tracker
-                If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
+                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, a) < 0 Then
+                    If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
+                End If
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True : Exit Sub

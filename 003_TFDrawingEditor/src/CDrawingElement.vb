@@ -717,8 +717,8 @@ Imports System.Runtime.Serialization
         Dim ArrPoints() As Point = GetPoints()
         Dim PathTest As New GraphicsPath
         If Selected Then
-            ' Without Ctrl the selection is cleared first. With Ctrl the hit is appended, so the
-            ' same index can appear twice.
+            ' Without Ctrl the selection is cleared first. With Ctrl the hit is appended unless
+            ' it is already selected.
             If CtrlKeyDown = False Then
                 ReDim m_oSelectedIndex(0)
                 m_oSelectedIndex = Nothing
@@ -728,11 +728,13 @@ Imports System.Runtime.Serialization
             m_bMouseDownOnControlPoint = False
             Dim TrackerIndex As Integer = DetectClickTracker(ArrPoints, Position, 1)
             If (TrackerIndex >= 0) Then
-                If m_oSelectedIndex Is Nothing Then
-                    ReDim m_oSelectedIndex(0)
-                Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, TrackerIndex) < 0 Then
+                    If m_oSelectedIndex Is Nothing Then
+                        ReDim m_oSelectedIndex(0)
+                    Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                    End If
+                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
                 End If
-                m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True
@@ -760,11 +762,13 @@ Imports System.Runtime.Serialization
                 Else
                     TrackerIndex = DetectClickTracker(ArrPoints, Position, 2)
                     If TrackerIndex >= 0 Then
-                        If m_oSelectedIndex Is Nothing Then
-                            ReDim m_oSelectedIndex(0)
-                        Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                        If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, TrackerIndex) < 0 Then
+                            If m_oSelectedIndex Is Nothing Then
+                                ReDim m_oSelectedIndex(0)
+                            Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+                            End If
+                            m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
                         End If
-                        m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
                         RaiseEvent AppearanceChanged()
                         m_oMemoMouseDownPosition = Position
                         m_bMouseDownOnTracker = True
