@@ -175,6 +175,17 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub BaseElement_PenDownSinglePointIsDrawn()
+        Dim b As New CBaseElement
+        b.AddPoint(New Point(10, 10))
+        b.PenDown = True
+        Using bmp As New Bitmap(50, 50), g As Graphics = Graphics.FromImage(bmp)
+            b.Draw(g, New Point(0, 0), False, New Rectangle(0, 0, 50, 50), 1, False, Pens.Gray)
+            Assert.Equal(Color.DarkGray.ToArgb, bmp.GetPixel(8, 8).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Element_ClosedContourShiftsItsEntryAndReverses()
         Dim e As CDrawingElement = Element(New Point(0, 0), New Point(10, 0), New Point(10, 10), New Point(0, 0))
         e.ShiftEntryPoint()

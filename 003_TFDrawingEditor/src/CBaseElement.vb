@@ -393,7 +393,7 @@ Public Class CBaseElement
                         last = Liste(i)
                     Next i
                 Else
-                    Destination.DrawLines(SelectedContourPen, Liste)
+                    If UBound(Liste) > 0 Then Destination.DrawLines(SelectedContourPen, Liste)
                     If Selected Then
                         For i = 0 To UBound(Liste)
                             Destination.DrawRectangle(UnSelectedTrackerPen, New Rectangle(Liste(i).X - 2, Liste(i).Y - 2, 4, 4))
