@@ -185,6 +185,17 @@ Public Class TorroZaTests
     End Sub
 
     <Fact>
+    Public Sub BlockActivation_EmptyNumberPaintsAsTheFirstBlock()
+        Using c As New TorroZa.BlockActivationControl, bmp As New Bitmap(150, 40)
+            c.Size = bmp.Size
+            c.Number = ""
+            c.TotalNumberOfBlocks = "12"
+            c.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+            Assert.Equal(Color.Orange.ToArgb, bmp.GetPixel(2, 4).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintCtrl_PrintsPageAfterPageUntilEveryCharacterIsOut()
         Using box As New TorroZa.RichTextBoxPrintCtrl.RichTextBoxPrintCtrl, page As New Bitmap(400, 300), g As Graphics = Graphics.FromImage(page)
             box.Text = String.Join(vbLf, Enumerable.Range(1, 100).Select(Function(i) "line " & i))

@@ -221,9 +221,9 @@ Public Event PauseChanged()
         m_NumberRectangle.Height = m_TotalRectangle.Height - 1
 
         ' Block numbers are zero-based but shown one-based against the total, e.g. Number "4" and
-        ' total "12" give "5/12". CInt throws on an empty or non-numeric Number, so Number must be
-        ' set before the first paint.
-        strTemp = (CInt(m_BlockNumber) + 1).ToString + "/" + m_TotalNumberOfBlocks
+        ' total "12" give "5/12". An empty Number, its default, counts as 0; CInt throws on a
+        ' non-numeric one.
+        strTemp = (If(m_BlockNumber = "", 0, CInt(m_BlockNumber)) + 1).ToString + "/" + m_TotalNumberOfBlocks
 
         ' Set the width of number rectangle depending on the size of the number
         m_NumberRectangle.Width = Convert.ToInt32(g.MeasureString(strTemp, m_DrawFont).Width)
