@@ -169,6 +169,25 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO2_LoadKeepsAPenDownFigureThatEndsTheCharacter()
+        Dim font As New CFontPO2
+        Dim file As String = TempFile(".PO2")
+        font.CreateNewFont(file)
+        ' The figure starts on the baseline, so no exit point is added after it.
+        Dim a As CCharacterPO2 = font.NewChar(65)
+        a.Largeur = 24
+        a.Contours.Add(Figure(2, 0, 12, 30)) : a.PenDown.Add(True)
+        Try
+            font.SaveAs(file)
+            Dim loaded As New CFontPO2
+            loaded.Load(file)
+            Assert.Equal("(2,0) +(2,0)(12,30)", Shape(loaded.Characters("65")))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO2_ConvertToPO3MovesGlyphsAboveTheDescender()
         Dim po2 As String = TempFile(".PO2")
         Dim po3 As String = Path.ChangeExtension(po2, ".PO3")

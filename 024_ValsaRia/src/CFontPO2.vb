@@ -194,7 +194,7 @@ Public Class CFontPO2
                             Else ' Fin de tracé
                                 ' The pen has just been lifted, so the open figure is complete and
                                 ' is committed with PenDown True. A figure still open when the
-                                ' data ends is never added.
+                                ' data ends is committed after the loop.
                                 If FinEnCours Then
                                     'The figure is valid; we add it !
                                     MonCaractere.Contours.Add(NouvelleFigure)
@@ -295,6 +295,12 @@ Public Class CFontPO2
                         End If
 
                     End While
+
+                    ' The last record drew with the pen down, so its figure is still open.
+                    If DebutEnCours Then
+                        MonCaractere.Contours.Add(NouvelleFigure)
+                        MonCaractere.PenDown.Add(True)
+                    End If
 
                 Else ' character has got any vectors, so it's empty, so it's width is 1
                     MonCaractere.Largeur = 1
