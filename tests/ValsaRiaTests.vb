@@ -188,6 +188,30 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO2_LayoutSkipsCodesAboveTheLastCharacter()
+        Dim file As String = TempFile(".POL")
+        IO.File.WriteAllBytes(file, PO2Bytes())
+        Try
+            Dim font As New CFontPO2
+            font.Load(file)
+            ' "C" (67) is past the font's last code (66), so it draws nothing.
+            Dim p As New Drawing2D.GraphicsPath
+            Assert.Equal(font.GetPaths(p, "A", New PointF(0, 30), 30, 1, True), font.GetPaths(p, "AC", New PointF(0, 30), 30, 1, True))
+            Dim down As New Drawing2D.GraphicsPath, up As New Drawing2D.GraphicsPath
+            Dim inLimits As Boolean
+            font.GetRealPaths(down, up, p, "AC", New PointF(0, 30), 30, 1, 1, 0, 0, 0, True, inLimits)
+            Dim vectors As New Collection
+            font.GetStringVectors(vectors, "AC", 0, 30, 30)
+            Assert.Equal(3, vectors.Count)
+            vectors = New Collection
+            font.GetStringVectorsMidalin(vectors, "AC", New PointF(0, 30), 30)
+            Assert.Equal(3, vectors.Count)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PO2_ConvertToPO3MovesGlyphsAboveTheDescender()
         Dim po2 As String = TempFile(".PO2")
         Dim po3 As String = Path.ChangeExtension(po2, ".PO3")

@@ -314,8 +314,8 @@ Public Class CFontPO2
                 Characters.Add(MonCaractere, MonCaractere.Unicode_or_ASCII_code.ToString())
             Next ' for each character
 
-            ' With no characters this is one below the first code, so the range test in
-            ' GetRealPathsFromDatarow matches nothing.
+            ' With no characters this is one below the first code, so the range tests of the
+            ' layout methods match nothing.
             CodeASCIIderniercaractere = CodeASCIIpremiercaractere + NbCar - 1
 
             'Should occur at end of function
@@ -1371,12 +1371,11 @@ Public Class CFontPO2
 
         ptCurrent = ptBeginMid
         For i = 0 To (sText.Length - 1)
-            ' Strings.Asc gives the code in the system ANSI code page. Codes below the first
-            ' character code are skipped without moving the cursor. The exception is 13, which
-            ' moves down unless the font's first code is 13 or lower, in which case it is looked
-            ' up as a glyph.
+            ' Strings.Asc gives the code in the system ANSI code page. Codes outside the font's
+            ' first..last range are skipped without moving the cursor. The exception is 13, which
+            ' moves down unless it lies in that range, in which case it is looked up as a glyph.
             l = Strings.Asc(sText.Substring(i, 1))
-            If l >= CodeASCIIpremiercaractere Then
+            If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
                 ' Characters are looked up both by key and by position code - first + 1. The two
                 ' lookups agree only when codes run contiguously from the first code, as Load
                 ' builds them.
@@ -1490,7 +1489,7 @@ Public Class CFontPO2
         ' Substring call below then throws.
         For i = 0 To (sText.Length - 2)
             l = Strings.Asc(sText.Substring(i, 1))
-            If l >= CodeASCIIpremiercaractere Then
+            If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
                 dx = ((Characters(l.ToString()).Largeur * sngCompression) + (2 * LargeurDemiEspace * sngSpacing * sngCompression)) * Height / HauteurMajuscule
                 iRetour += dx
             End If
@@ -1498,7 +1497,7 @@ Public Class CFontPO2
 
         'For the last character, only the width is taken
         l = Strings.Asc(sText.Substring(sText.Length - 1, 1))
-        If l >= CodeASCIIpremiercaractere Then
+        If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
             dx = ((Characters(l.ToString()).Largeur * sngCompression) * Height / HauteurMajuscule)
             iRetour += dx
         End If
@@ -1544,7 +1543,7 @@ Public Class CFontPO2
 
         For i = 0 To (sText.Length - 1)
             l = Strings.Asc(sText.Substring(i, 1))
-            If l >= CodeASCIIpremiercaractere Then
+            If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
                 If Characters(l.ToString()).Largeur > 0 Then
                     If i > 0 Then
                         dx = Convert.ToSingle(LargeurDemiEspace * Height * sngSpacing * sngCompression / HauteurMajuscule)
@@ -2028,7 +2027,7 @@ Public Class CFontPO2
 
             For i = 0 To (sText.Length - 1)
                 l = Strings.Asc(sText.Substring(i, 1))
-                If l >= CodeASCIIpremiercaractere Then
+                If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
                     If Characters(l.ToString()).Largeur > 0 Then
                         For j = 1 To Characters(l - CodeASCIIpremiercaractere + 1).Contours.Count
                             res = Characters(l - CodeASCIIpremiercaractere + 1).Contours(j)
@@ -2140,7 +2139,7 @@ Public Class CFontPO2
 
             For i = 0 To (sText.Length - 1)
                 l = Strings.Asc(sText.Substring(i, 1))
-                If l >= CodeASCIIpremiercaractere Then
+                If l >= CodeASCIIpremiercaractere And l <= CodeASCIIderniercaractere Then
                     If Characters(l.ToString()).Largeur > 0 Then
                         For j = 1 To Characters(l - CodeASCIIpremiercaractere + 1).Contours.Count
                             res = Characters(l - CodeASCIIpremiercaractere + 1).Contours(j)
