@@ -412,6 +412,20 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO3Panel_IgnoresTextThatIsNoValue()
+        Dim po3 As New CFontPO3
+        po3.SpaceWidth = 50 : po3.ReferenceCharHeight = 100 : po3.HVersion = 1 : po3.LVersion = 0
+        For Each entry As String In {"1.5", "-1", "70000"}
+            CType(po3.MyParametersPanel.Controls.Find("txtSpace", True)(0), TextBox).Text = entry
+            CType(po3.MyParametersPanel.Controls.Find("txtHeight", True)(0), TextBox).Text = entry
+        Next
+        For Each entry As String In {"a.2", "3.b"}
+            CType(po3.MyParametersPanel.Controls.Find("txtVersion", True)(0), TextBox).Text = entry
+        Next
+        Assert.Equal({50, 100, 1, 0}, {CInt(po3.SpaceWidth), CInt(po3.ReferenceCharHeight), CInt(po3.HVersion), CInt(po3.LVersion)})
+    End Sub
+
+    <Fact>
     Public Sub PO3Viewer_ShowsEachCharacterOfTheFont()
         Dim file As String = TempFile(".po3")
         IO.File.WriteAllBytes(file, PO3Bytes())

@@ -63,18 +63,19 @@ Public Class CtrlFontPO3Parameters
     End Sub
 
     Private Sub txtSpace_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSpace.TextChanged
-        ' IsNumeric lets through text such as "1.5" or "-1", and Convert.ToUInt16 throws on it.
-        If IsNumeric(txtSpace.Text) Then
+        Dim Space As UInt16
+        If UInt16.TryParse(txtSpace.Text, Space) Then
             If mLinkedFont IsNot Nothing Then
-                CType(mLinkedFont, CFontPO3).SpaceWidth = Convert.ToUInt16(txtSpace.Text)
+                CType(mLinkedFont, CFontPO3).SpaceWidth = Space
             End If
         End If
     End Sub
 
     Private Sub txtHeight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHeight.TextChanged
-        If IsNumeric(txtHeight.Text) Then
+        Dim CharHeight As UInt16
+        If UInt16.TryParse(txtHeight.Text, CharHeight) Then
             If mLinkedFont IsNot Nothing Then
-                CType(mLinkedFont, CFontPO3).ReferenceCharHeight = Convert.ToUInt16(txtHeight.Text)
+                CType(mLinkedFont, CFontPO3).ReferenceCharHeight = CharHeight
             End If
             Me.RaiseEventFontHasChanged()
         End If
@@ -82,9 +83,10 @@ Public Class CtrlFontPO3Parameters
 
     End Sub
     Private Sub txtVersion_TextChanged(sender As Object, e As EventArgs) Handles txtVersion.TextChanged
-        ' Only three-character text is sent, e.g. "1.2" gives high 1 and low 2, and the middle
-        ' character is skipped. Text set in code ignores MaxLength, so "10.2" raises nothing.
-        If txtVersion.TextLength = 3 Then
+        ' Only three-character text whose first and third characters are digits is sent, e.g.
+        ' "1.2" gives high 1 and low 2, and the middle character is skipped. Text set in code
+        ' ignores MaxLength, so "10.2" raises nothing.
+        If txtVersion.Text Like "[0-9]?[0-9]" Then
             Me.RaiseEventVersionHasChanged(CByte(txtVersion.Text.Substring(0, 1)), CByte(txtVersion.Text.Substring(2, 1)))
         End If
     End Sub
