@@ -238,7 +238,7 @@ End Structure
 Public Structure ZALNOLIAStruct
     Public BladesFolderPath As String
     Public CognexParameters As CognexParametersStruct
-    Public CognexAdvancedParameters As CognexParametersStruct
+    Public CognexAdvancedParameters As CognexAdvancedParametersStruct
     Public EvnerelReadingCommand As String
     Public LogbooksPath As String
     Public LogbooksFrequency As Integer
