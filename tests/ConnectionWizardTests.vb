@@ -120,4 +120,36 @@ Public Class ConnectionWizardTests
             Assert.EndsWith(": Even", node.Nodes(2).Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RS232_SavedToFileUnderItsSpec_DeletedWithItsNode()
+        m_Parameters.SpecName = "OBTANIX YT612906 / YT639173"
+        Dim strFile As String = Application.StartupPath & "\rs.conf"
+        Using form As New frmConnectionWizard(m_Parameters)
+            form.Show()
+            Find(Of TabControl)(form, "tcConnections").SelectedTab = Find(Of TabPage)(form, "tabRS232")
+            Answer(Of frmAddRS232Connexion)(Sub(f)
+                                                Find(Of TextBox)(f, "txtMachineName").Text = "Line3"
+                                                Find(Of ComboBox)(f, "cboCommPort").Text = "1"
+                                                Find(Of ComboBox)(f, "cboBaudRate").Text = "9600"
+                                            End Sub)
+            Find(Of Button)(form, "btnAddRS232").PerformClick()
+            Assert.True(IO.File.Exists(strFile))
+
+            Dim tvw As TreeView = Find(Of TreeView)(form, "tvwRS232")
+            tvw.SelectedNode = tvw.Nodes(0)
+            ' The delete question's first button is Yes.
+            Dim timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
+                                       If box IsNot Nothing Then timer.Stop() : box.Controls.OfType(Of Button).First().PerformClick()
+                                   End Sub
+            timer.Start()
+            Find(Of Button)(form, "btnDeleteRS232").PerformClick()
+            timer.Dispose()
+            Assert.Equal(0, tvw.Nodes.Count)
+            Assert.Null(form.RS232Connections)
+            Assert.False(IO.File.Exists(strFile))
+        End Using
+    End Sub
 End Class

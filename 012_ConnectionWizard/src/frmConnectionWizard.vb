@@ -340,10 +340,15 @@ Public Class frmConnectionWizard
                 End If
 
 
-                ' Deletion always goes to the registry, even for the SpecName that saves to
-                ' rs.conf, and rs.conf is not rewritten. DeleteSubKey throws if no subkey has that
-                ' name.
-                keyRS232.DeleteSubKey(tvwRS232.SelectedNode.Text)
+                ' Deletion goes where the add and modify code saved the connection: the registry,
+                ' or for the SpecName that saves to rs.conf that file, which holds only the
+                ' connection saved last and goes when that one is deleted.
+                If Not m_ApplicationParameters.SpecName = "OBTANIX YT612906 / YT639173" Then
+                    keyRS232.DeleteSubKey(tvwRS232.SelectedNode.Text)
+                Else
+                    Dim strRS232File As String = System.Windows.Forms.Application.StartupPath & "\rs.conf"
+                    If System.IO.File.Exists(strRS232File) AndAlso System.IO.File.ReadAllText(strRS232File).Split(","c)(0) = tvwRS232.SelectedNode.Text Then System.IO.File.Delete(strRS232File)
+                End If
 
             End If
 
