@@ -30,6 +30,12 @@ Public Class ConnectionWizardTests
         Registry.CurrentUser.DeleteSubKeyTree(m_strTestKey, False)
     End Sub
 
+    ' The scan refreshes Form.ActiveForm, which Mono takes from X's input focus when no window
+    ' manager names the active window (as under Xvfb).
+    Private Declare Function XOpenDisplay Lib "libX11" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    Private Declare Function XSync Lib "libX11" (ByVal display As IntPtr, ByVal discard As Boolean) As Integer
+
     Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal strName As String) As T
         Return CType(form.Controls.Find(strName, True)(0), T)
     End Function
@@ -150,6 +156,31 @@ Public Class ConnectionWizardTests
             Assert.Equal(0, tvw.Nodes.Count)
             Assert.Null(form.RS232Connections)
             Assert.False(IO.File.Exists(strFile))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RS232Scan_CancelClickedWhileScanning_StopsIt()
+        Using form As New frmConnectionWizard(m_Parameters)
+            form.Show()
+            Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+            XSetInputFocus(display, form.Handle, 1, IntPtr.Zero)
+            XSync(display, False)
+            Find(Of TabControl)(form, "tcConnections").SelectedTab = Find(Of TabPage)(form, "tabRS232")
+            ' Clicks cancel as soon as the scan lets the click through; counts the boxes shown.
+            Dim iBoxes As Integer = 0
+            Dim timer As New Timer With {.Interval = 1}
+            AddHandler timer.Tick, Sub()
+                                       Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Modal)
+                                       If box Is Nothing Then Find(Of Button)(form, "btnCancelAutodectect").PerformClick() : Return
+                                       iBoxes += 1
+                                       box.Controls.OfType(Of Button).First().PerformClick()
+                                   End Sub
+            timer.Start()
+            Find(Of Button)(form, "btnAutodetectRS232").PerformClick()
+            timer.Dispose()
+            ' A cancelled scan ends without the completion message.
+            Assert.Equal(0, iBoxes)
         End Using
     End Sub
 End Class

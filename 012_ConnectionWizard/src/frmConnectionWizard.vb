@@ -586,8 +586,9 @@ Public Class frmConnectionWizard
                 For iDataBitsIndex = 0 To databitsTab.GetUpperBound(0)
                     For com = 1 To Rs232.SERIALPORT_COUNT
                         For j = 0 To baudrates.GetUpperBound(0)
-                            ' The cancel flag is checked once per attempt, before the port is
-                            ' opened.
+                            ' Pending clicks (the cancel button's among them) are handled, then the
+                            ' cancel flag is checked once per attempt, before the port is opened.
+                            Application.DoEvents()
                             If bCancelAutodetection Then
                                 Me.Cursor = Cursors.Default
                                 pgbRS232.Value = 0
