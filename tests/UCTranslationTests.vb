@@ -282,6 +282,23 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A 4G block text with plain text after its last code keeps that text as the last free text item.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_TextAfterTheLastCode_KeptAsFreeText()
+        Dim uc As New UC4G(New Machine)
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".200")
+        Try
+            IO.File.WriteAllLines(path, {"BLOC=1", "NOM=A", "TEXTE=AB@K1@CD"})
+            Dim blocks As DataTable = uc.tbBlocks.Clone()
+            uc.ConvertToDatabaseFormat(path, uc.tbFilesInformations.NewRow(), blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+            Assert.Equal("FreeText" & vbLf & "AB" & vbFormFeed & "Counter" & vbLf & "1" & vbFormFeed & "FreeText" & vbLf & "CD" & vbFormFeed, CStr(blocks.Rows(0)("TEXT")))
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The unit reports the stop but never answers the reset that follows: the wait for that
     ''' answer ends with its timeout and the stop is taken as acknowledged.
     ''' </summary>

@@ -1976,6 +1976,8 @@ strBuffer.Substring(0, 3) = "#29" Then
                                 values(1) = ""
                             End If
                         Loop Until values(1).IndexOf("@") = -1
+                        ' Text after the last code goes in as free text at the end.
+                        If values(1) <> "" Then strText = strText & "FreeText" & vbLf & values(1) & vbFormFeed
                         tbBlocks.Rows(iBlockNumber).Item("TEXT") = strText
                         strText = ""
                         tbBlocks.Rows(iBlockNumber).Item("TEXTINTERPRETED") = "YES"
