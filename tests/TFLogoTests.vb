@@ -277,6 +277,22 @@ Public Class TFLogoTests
     End Sub
 
     <Fact>
+    Public Sub Dxf_CommaDecimalCulture_ReadsPeriodDecimals()
+        Dim f As String = TempPath(".dxf")
+        File.WriteAllText(f, Dxf("0", "LINE", "8", "0", "10", "0.5", "20", "0.0", "11", "1.5", "21", "0.25"))
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            Dim logo As New CPlt
+            Call New CDxfConverter().Convert(f, logo)
+            Assert.Equal(New Point() {New Point(0, 0), New Point(1000, 250)}, Pts(logo.Contours(1)))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            File.Delete(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Dxf_BulgedPolylineIsOneContourEndingOnItsLastVertex()
         Dim f As String = TempPath(".dxf")
         ' Bulge 1 from (0,0) to (1,0): a half circle of radius 0.5 below the chord.

@@ -634,32 +634,32 @@ Public Class CDxfConverter
                                 Case "6"
                                     LINEEntities(UBound(LINEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    LINEEntities(UBound(LINEEntities)).Common.Elevation = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    LINEEntities(UBound(LINEEntities)).Common.Thickness = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     LINEEntities(UBound(LINEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     LINEEntities(UBound(LINEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    LINEEntities(UBound(LINEEntities)).Common.XExtrusion = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    LINEEntities(UBound(LINEEntities)).Common.YExtrusion = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    LINEEntities(UBound(LINEEntities)).Common.ZExtrusion = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                 Case "10"
-                                    LINEEntities(UBound(LINEEntities)).XStartPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).XStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "20"
-                                    LINEEntities(UBound(LINEEntities)).YStartPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).YStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    LINEEntities(UBound(LINEEntities)).ZStartPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).ZStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "11"
-                                    LINEEntities(UBound(LINEEntities)).XEndPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).XEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "21"
-                                    LINEEntities(UBound(LINEEntities)).YEndPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).YEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "31"
-                                    LINEEntities(UBound(LINEEntities)).ZEndPoint = CSng(values)
+                                    LINEEntities(UBound(LINEEntities)).ZEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
 
                             End Select
                         Loop Until line = "0"
@@ -678,26 +678,26 @@ Public Class CDxfConverter
                                 Case "6"
                                     POINTEntities(UBound(POINTEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    POINTEntities(UBound(POINTEntities)).Common.Elevation = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    POINTEntities(UBound(POINTEntities)).Common.Thickness = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     POINTEntities(UBound(POINTEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     POINTEntities(UBound(POINTEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    POINTEntities(UBound(POINTEntities)).Common.XExtrusion = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    POINTEntities(UBound(POINTEntities)).Common.YExtrusion = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    POINTEntities(UBound(POINTEntities)).Common.ZExtrusion = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                 Case "10"
-                                    POINTEntities(UBound(POINTEntities)).X = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "20"
-                                    POINTEntities(UBound(POINTEntities)).Y = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    POINTEntities(UBound(POINTEntities)).Z = CSng(values)
+                                    POINTEntities(UBound(POINTEntities)).Z = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "50"
                                     POINTEntities(UBound(POINTEntities)).PDMODEOrientation = CInt(values)
 
@@ -716,28 +716,28 @@ Public Class CDxfConverter
                                 Case "6"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Elevation = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Thickness = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.XExtrusion = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.YExtrusion = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.ZExtrusion = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                 Case "10"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).XCenter = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).XCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "20"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).YCenter = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).YCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).ZCenter = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).ZCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "40"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Radius = CSng(values)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Radius = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
 
                             End Select
                         Loop Until line = "0"
@@ -754,32 +754,32 @@ Public Class CDxfConverter
                                 Case "6"
                                     ARCEntities(UBound(ARCEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    ARCEntities(UBound(ARCEntities)).Common.Elevation = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    ARCEntities(UBound(ARCEntities)).Common.Thickness = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     ARCEntities(UBound(ARCEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     ARCEntities(UBound(ARCEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    ARCEntities(UBound(ARCEntities)).Common.XExtrusion = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    ARCEntities(UBound(ARCEntities)).Common.YExtrusion = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    ARCEntities(UBound(ARCEntities)).Common.ZExtrusion = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                 Case "10"
-                                    ARCEntities(UBound(ARCEntities)).XCenter = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).XCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "20"
-                                    ARCEntities(UBound(ARCEntities)).YCenter = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).YCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    ARCEntities(UBound(ARCEntities)).ZCenter = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).ZCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "40"
-                                    ARCEntities(UBound(ARCEntities)).Radius = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).Radius = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "50"
-                                    ARCEntities(UBound(ARCEntities)).StartAngle = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).StartAngle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "51"
-                                    ARCEntities(UBound(ARCEntities)).EndAngle = CSng(values)
+                                    ARCEntities(UBound(ARCEntities)).EndAngle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
 
                             End Select
                         Loop Until line = "0"
@@ -797,48 +797,48 @@ Public Class CDxfConverter
                                 Case "6"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.Elevation = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.Thickness = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.XExtrusion = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.YExtrusion = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.ZExtrusion = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                 Case "10"
-                                    TEXTEntities(UBound(TEXTEntities)).XInsertionPoint = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).XInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "20"
-                                    TEXTEntities(UBound(TEXTEntities)).YInsertionPoint = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).YInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    TEXTEntities(UBound(TEXTEntities)).ZInsertionPoint = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).ZInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "40"
-                                    TEXTEntities(UBound(TEXTEntities)).Height = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Height = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "1"
                                     TEXTEntities(UBound(TEXTEntities)).Text_value = values
                                 Case "50"
-                                    TEXTEntities(UBound(TEXTEntities)).Rotation_angle = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Rotation_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "51"
-                                    TEXTEntities(UBound(TEXTEntities)).Oblique_angle = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Oblique_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "7"
                                     TEXTEntities(UBound(TEXTEntities)).Text_style_name = values
                                 Case "71"
                                     TEXTEntities(UBound(TEXTEntities)).Text_generation_flags = CInt(values)
                                 Case "72"
-                                    TEXTEntities(UBound(TEXTEntities)).Horizontal_justification_type = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Horizontal_justification_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "73"
-                                    TEXTEntities(UBound(TEXTEntities)).Vertical_justification_type = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Vertical_justification_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "11"
-                                    TEXTEntities(UBound(TEXTEntities)).X1 = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).X1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "21"
-                                    TEXTEntities(UBound(TEXTEntities)).Y1 = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Y1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "31"
-                                    TEXTEntities(UBound(TEXTEntities)).Z1 = CSng(values)
+                                    TEXTEntities(UBound(TEXTEntities)).Z1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                             End Select
                         Loop Until line = "0"
                         ReDim Preserve TEXTEntities(UBound(TEXTEntities) + 1)
@@ -859,19 +859,19 @@ Public Class CDxfConverter
                                 Case "6"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Elevation = CSng(values)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "39"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Thickness = CSng(values)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "62"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.XExtrusion = CSng(values)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "220"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.YExtrusion = CSng(values)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "230"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.ZExtrusion = CSng(values)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     'specific group
                                     ' Entities in LWPOLYLINEEntities
                                 Case "66"
@@ -879,42 +879,42 @@ Public Class CDxfConverter
                                 Case "10"
                                     If bLWPolyline Then
                                         ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).X = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Else
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = CSng(values) ' 10
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 10
                                     End If
                                 Case "20"
                                     If bLWPolyline Then
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Y = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Else
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = CSng(values) ' 20
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 20
                                     End If
                                 Case "42"
-                                    If bLWPolyline Then POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Bulge = CSng(values)
+                                    If bLWPolyline Then POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Bulge = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "30"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).ZPolylineElevation = CSng(values) '  30
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).ZPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) '  30
                                 Case "70"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Polyline_flag = CInt(values) ' 70
                                 Case "40"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_starting_width = CSng(values)  ' 40 default 0
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_starting_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)  ' 40 default 0
                                 Case "41"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_ending_width = CSng(values) ' 41 default 0
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_ending_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 41 default 0
                                     'si poly face
                                 Case "71"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_M_vertex_count = CSng(values)  ' 71
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_M_vertex_count = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)  ' 71
                                     'si poly face
                                 Case "72"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_N_vertex_count = CSng(values) ' 72
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_N_vertex_count = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 72
                                 Case "73"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_M_density = CSng(values) ' 73 equal 0, Surface not smoothed
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_M_density = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 73 equal 0, Surface not smoothed
                                     ' equals 2, Quadratic spline surface generated
                                     ' equals 3, Cubic spline surface generated.
                                 Case "74"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_N_density = CSng(values) ' 74 equal 0, Surface not smoothed
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_N_density = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 74 equal 0, Surface not smoothed
                                     ' equals 2, Quadratic spline surface generated
                                     ' equals 3, Cubic spline surface generated
                                 Case "75"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Curves_and_smooth_surface_type = CSng(values) '75
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Curves_and_smooth_surface_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) '75
                             End Select
 
                         Loop Until line = "0"
@@ -934,35 +934,35 @@ Public Class CDxfConverter
                                     Case "6"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Linetype_name = values
                                     Case "38"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Elevation = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "39"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Thickness = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "62"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Color_number = CInt(values)
                                     Case "67"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Entity_Space = CInt(values)
                                     Case "210"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.XExtrusion = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "220"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.YExtrusion = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "230"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.ZExtrusion = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "10"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).X = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "20"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Y = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "30"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Z = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Z = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "40"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Starting_width = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Starting_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "41"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Ending_width = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Ending_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "42"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Bulge = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Bulge = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                     Case "70"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Vertex_flags = CInt(values)
                                     Case "50"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Curve_fit_tangent_direction = CSng(values)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Curve_fit_tangent_direction = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 End Select
                                 If line = "0" Then
                                     ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
@@ -1039,15 +1039,15 @@ Public Class CDxfConverter
                                 Case "70"
                                     STYLETable(i).Standard_flag_values = CInt(values)
                                 Case "40"
-                                    STYLETable(i).Fixed_text_height = CSng(values)
+                                    STYLETable(i).Fixed_text_height = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "41"
-                                    STYLETable(i).Width_factor = CSng(values)
+                                    STYLETable(i).Width_factor = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "50"
-                                    STYLETable(i).Oblique_angle = CSng(values)
+                                    STYLETable(i).Oblique_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "71"
                                     STYLETable(i).Text_generation_flags = CInt(values)
                                 Case "42"
-                                    STYLETable(i).Last_height_used = CSng(values)
+                                    STYLETable(i).Last_height_used = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                                 Case "3"
                                     STYLETable(i).Primary_font_filename = values
                                 Case "4"
@@ -1125,11 +1125,11 @@ Public Class CDxfConverter
                         Case "73"
                             LTYPETable(i).Number_of_dash_length_items = CInt(values)
                         Case "40"
-                            LTYPETable(i).Total_pattern_length = CSng(values)
+                            LTYPETable(i).Total_pattern_length = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                         Case "49"
                             ' Each group 49 is written into the spare last slot, and a new spare
                             ' slot is then added.
-                            LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length)) = CSng(values)
+                            LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length)) = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
                             ReDim Preserve LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length) + 1)
                         Case "0"
                             ' The spare slot is removed only when at least one dash was read. A
