@@ -813,6 +813,41 @@ Public Class GallelioTests
     End Sub
 
     <Fact>
+    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile()
+        InputsProduction(Sub(ccu, unit)
+                             ' Rows 1 and 2 of the text data name job and next; row 1's batch was
+                             ' interrupted after 2 markings.
+                             Dim strFolder As String = ccu.ApplicationParameters.ProductionMode.strMarkingFilesFolder
+                             IO.File.Copy(IO.Path.Combine(strFolder, "job.renrenia"), IO.Path.Combine(strFolder, "next.renrenia"))
+                             IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job" & vbCrLf & "next" & vbCrLf)
+                             With ccu.ApplicationParameters.ProductionMode
+                                 .iSelectionMode = SelectionModeEnum.ASCII
+                                 .strASCIIFilePath = IO.Path.Combine(strFolder, "data.txt")
+                                 .bASCIIHeader = False
+                                 .iASCIIMaskFieldIndex = 0
+                                 .iASCIICurrentRow = 1
+                                 .iASCIIInputedBatch = 5
+                                 .iASCIIInputedBatchCurrentValue = 2
+                                 .bDisplayValidationBoxInAutomatedProduction = True
+                             End With
+                             ' The next record on resuming, OK to the number, then the file to mark
+                             ' is noted and refused.
+                             Dim strValidated As String = Nothing
+                             Using tmr As Timer = Operate(Function(f)
+                                                             If TypeOf f Is ProductionMode.frmResumeProduction Then AllControls(f).OfType(Of RadioButton).Last.Checked = True : Return "OK"
+                                                             If TypeOf f Is ProductionMode.frmBatch AndAlso f.Visible Then Return "btnOk"
+                                                             If TypeOf f IsNot ProductionMode.frmValidationBox Then Return Nothing
+                                                             strValidated = Find(Of Label)(f, "lblMarkingFile").Text
+                                                             Return "btnCancel"
+                                                         End Function)
+                                 MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                             End Using
+                             Assert.Equal("next.renrenia", strValidated)
+                             Assert.Equal(2, ccu.ApplicationParameters.ProductionMode.iASCIICurrentRow)
+                         End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BatchProduction_NumberOfMarkingsClosedOnTheNextPass_MarksNothingMore()
         InputsProduction(Sub(ccu, unit)
                              ' OK to the number on the first pass, Go; the number's window closed on the

@@ -238,6 +238,50 @@ Public Class SoftMainTests
     End Sub
 
     <Fact>
+    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile()
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "softmain_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Try
+            WithConnectedProgram(Sub(ccu, unit)
+                                     Dim uc As UCTranslation.Uc = ccu.m_UC
+                                     For Each strName As String In {"job", "next"}
+                                         uc.ConvertToTextFileFormat(uc.tbFilesInformations.NewRow(), uc.tbBlocks.Clone(), uc.tbCounters.Clone(), uc.tbVariables.Clone(), IO.Path.Combine(strFolder, strName & ".renrenia"), False)
+                                     Next
+                                     ' Rows 1 and 2 of the text data name job and next; row 1's batch
+                                     ' was interrupted after 2 markings.
+                                     IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job" & vbCrLf & "next" & vbCrLf)
+                                     With ccu.ApplicationParameters.ProductionMode
+                                         .iSelectionMode = CommonStructure.SelectionModeEnum.ASCII
+                                         .strASCIIFilePath = IO.Path.Combine(strFolder, "data.txt")
+                                         .bASCIIHeader = False
+                                         .iASCIIMaskFieldIndex = 0
+                                         .iASCIICurrentRow = 1
+                                         .iASCIIInputedBatch = 5
+                                         .iASCIIInputedBatchCurrentValue = 2
+                                         .strMarkingFilesFolder = strFolder
+                                         .bDisplayValidationBoxInAutomatedProduction = True
+                                     End With
+                                     ' The next record on resuming, OK to the number, then the file to
+                                     ' mark is noted and refused; the waiting form closes by itself.
+                                     Dim strValidated As String = Nothing
+                                     m_Operator = Function(f)
+                                                      If TypeOf f Is ProductionMode.frmWaitingData Then Return ""
+                                                      If TypeOf f Is ProductionMode.frmResumeProduction Then AllControls(f).OfType(Of RadioButton).Last.Checked = True : Return "OK"
+                                                      If TypeOf f Is ProductionMode.frmBatch AndAlso f.Visible Then Return "btnOk"
+                                                      If TypeOf f IsNot ProductionMode.frmValidationBox Then Return Nothing
+                                                      strValidated = f.Controls.Find("lblMarkingFile", True)(0).Text
+                                                      Return "btnCancel"
+                                                  End Function
+                                     MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                                     Assert.Equal("next.renrenia", strValidated)
+                                     Assert.Equal(2, ccu.ApplicationParameters.ProductionMode.iASCIICurrentRow)
+                                 End Sub)
+        Finally
+            IO.Directory.Delete(strFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BulkModifications_OnAListStartingWithAComma_ChangesTheListedBlock()
         WithStartedProgram(Sub(frm)
                                Dim ccu As SoftMain.CCUControl = MachineControl(frm)

@@ -400,7 +400,7 @@ Partial Public Class CCUControl
                                     ASCIIConfiguration.iASCIIInputedBatch = 0
                                     RegEdit.keyProductionASCII.SetValue("InputedBatch", ASCIIConfiguration.iASCIIInputedBatch)
                                     CloseProductionMarkingFile()
-                                    Continue Do
+                                    Continue While
                                 Case ResumeProductionEnum.StopProduction
                                     CloseProductionMarkingFile()
                                     Exit Sub

@@ -219,9 +219,8 @@ NextASCIIMarking:
                                     MarkingParameters.Total = .iASCIIInputedBatch - .iASCIIInputedBatchCurrentValue
                                 Case ResumeProductionEnum.FirstElement
                                     MarkingParameters.Total = .iASCIIInputedBatch
-                                ' The row counter is advanced and saved here, but the name is read
-                                ' again from strASCIIData at the label. Any change to the file
-                                ' name therefore depends on that array.
+                                ' The row counter is advanced and saved here; the waiting form,
+                                ' shown again, reads that row into strASCIIData for the name.
                                 Case ResumeProductionEnum.GoToNextRecord
                                     .iASCIICurrentRow += 1
                                     RegEdit.keyProductionASCII.SetValue("CurrentRow", .iASCIICurrentRow)
@@ -231,7 +230,7 @@ NextASCIIMarking:
                                     RegEdit.keyProductionASCII.SetValue("InputedBatch", .iASCIIInputedBatch)
                                     'close Marking file
                                     CloseProductionMarkingFile()
-                                    GoTo NextASCIIMarking
+                                    Continue While
                                 Case Else
                             End Select
                         End If
