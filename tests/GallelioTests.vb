@@ -812,14 +812,16 @@ Public Class GallelioTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile()
+    <Theory>
+    <InlineData("mnuBatchModeProduction")>
+    <InlineData("mnuProductionIntegratedBatch")>
+    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile(ByVal strMenu As String)
         InputsProduction(Sub(ccu, unit)
                              ' Rows 1 and 2 of the text data name job and next; row 1's batch was
                              ' interrupted after 2 markings.
                              Dim strFolder As String = ccu.ApplicationParameters.ProductionMode.strMarkingFilesFolder
                              IO.File.Copy(IO.Path.Combine(strFolder, "job.renrenia"), IO.Path.Combine(strFolder, "next.renrenia"))
-                             IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job" & vbCrLf & "next" & vbCrLf)
+                             IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job;5" & vbCrLf & "next;5" & vbCrLf)
                              With ccu.ApplicationParameters.ProductionMode
                                  .iSelectionMode = SelectionModeEnum.ASCII
                                  .strASCIIFilePath = IO.Path.Combine(strFolder, "data.txt")
@@ -828,6 +830,8 @@ Public Class GallelioTests
                                  .iASCIICurrentRow = 1
                                  .iASCIIInputedBatch = 5
                                  .iASCIIInputedBatchCurrentValue = 2
+                                 .iASCIIBatchFieldIndex = 1
+                                 .iASCIIIntegratedBatchCurrentValue = 2
                                  .bDisplayValidationBoxInAutomatedProduction = True
                              End With
                              ' The next record on resuming, OK to the number, then the file to mark
@@ -840,7 +844,10 @@ Public Class GallelioTests
                                                              strValidated = Find(Of Label)(f, "lblMarkingFile").Text
                                                              Return "btnCancel"
                                                          End Function)
-                                 MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                                 ' The integrated-batch item is off in the text mode; it is switched on here.
+                                 Dim item As ToolStripItem = MenuItem(ccu, strMenu)
+                                 item.Enabled = True
+                                 item.PerformClick()
                              End Using
                              Assert.Equal("next.renrenia", strValidated)
                              Assert.Equal(2, ccu.ApplicationParameters.ProductionMode.iASCIICurrentRow)

@@ -237,8 +237,10 @@ Public Class SoftMainTests
                            End Sub)
     End Sub
 
-    <Fact>
-    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile()
+    <Theory>
+    <InlineData("mnuBatchModeProduction")>
+    <InlineData("mnuProductionIntegratedBatch")>
+    Public Sub BatchProduction_TextDataResumedAtTheNextRecord_OpensTheNextRecordsFile(ByVal strMenu As String)
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "softmain_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(strFolder)
         Try
@@ -249,7 +251,7 @@ Public Class SoftMainTests
                                      Next
                                      ' Rows 1 and 2 of the text data name job and next; row 1's batch
                                      ' was interrupted after 2 markings.
-                                     IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job" & vbCrLf & "next" & vbCrLf)
+                                     IO.File.WriteAllText(IO.Path.Combine(strFolder, "data.txt"), "job;5" & vbCrLf & "next;5" & vbCrLf)
                                      With ccu.ApplicationParameters.ProductionMode
                                          .iSelectionMode = CommonStructure.SelectionModeEnum.ASCII
                                          .strASCIIFilePath = IO.Path.Combine(strFolder, "data.txt")
@@ -258,6 +260,8 @@ Public Class SoftMainTests
                                          .iASCIICurrentRow = 1
                                          .iASCIIInputedBatch = 5
                                          .iASCIIInputedBatchCurrentValue = 2
+                                         .iASCIIBatchFieldIndex = 1
+                                         .iASCIIIntegratedBatchCurrentValue = 2
                                          .strMarkingFilesFolder = strFolder
                                          .bDisplayValidationBoxInAutomatedProduction = True
                                      End With
@@ -272,7 +276,10 @@ Public Class SoftMainTests
                                                       strValidated = f.Controls.Find("lblMarkingFile", True)(0).Text
                                                       Return "btnCancel"
                                                   End Function
-                                     MenuItem(ccu, "mnuBatchModeProduction").PerformClick()
+                                     ' The integrated-batch item is off in the text mode; it is switched on here.
+                                     Dim item As ToolStripItem = MenuItem(ccu, strMenu)
+                                     item.Enabled = True
+                                     item.PerformClick()
                                      Assert.Equal("next.renrenia", strValidated)
                                      Assert.Equal(2, ccu.ApplicationParameters.ProductionMode.iASCIICurrentRow)
                                  End Sub)

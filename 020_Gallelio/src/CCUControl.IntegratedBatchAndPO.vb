@@ -193,7 +193,7 @@ NextASCIIRow:
                                     .iASCIIIntegratedBatchCurrentValue = 0
                                     CommonStructure.RegEdit.keyProductionASCII.SetValue("IntegratedBatchCurrentValue", .iASCIIIntegratedBatchCurrentValue)
                                     Me.CloseProductionMarkingFile()
-                                    GoTo NextASCIIRow
+                                    Continue While
                             End Select
                         End If
                         If Me.m_ApplicationParameters.ProductionMode.bDisplayValidationBoxInAutomatedProduction AndAlso Not Me.ValidationBox(strFile, Me.MarkingParameters.Total) Then

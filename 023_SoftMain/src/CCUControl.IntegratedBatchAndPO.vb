@@ -267,9 +267,9 @@ NextASCIIRecord:
                                 RegEdit.keyProductionASCII.SetValue("IntegratedBatchCurrentValue", ASCIIParameters.iASCIIIntegratedBatchCurrentValue)
 
                                 CloseProductionMarkingFile()
-                                ' Jumping back rebuilds the file name from the record now in
-                                ' strASCIIData.
-                                GoTo NextASCIIRecord
+                                ' The waiting form, shown again, reads the advanced row into
+                                ' strASCIIData, and the file name is built from it.
+                                Continue While
                         End Select
                     End If
 
