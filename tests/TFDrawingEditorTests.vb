@@ -283,6 +283,7 @@ Public Class TFDrawingEditorTests
             Dim font As New ValsaRia.CFontPO2
             font.CreateNewFont("Text.PO2")
             font.CodeASCIIpremiercaractere = 65
+            font.CodeASCIIderniercaractere = 65
             Dim a As ValsaRia.CCharacterPO2 = font.NewChar(65)
             a.Largeur = 24
             For Each xy As Integer() In {New Integer() {2, 0}, New Integer() {2, 0, 12, 30, 22, 0}, New Integer() {24, 0}}
