@@ -634,32 +634,32 @@ Public Class CDxfConverter
                                 Case "6"
                                     LINEEntities(UBound(LINEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    LINEEntities(UBound(LINEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    LINEEntities(UBound(LINEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     LINEEntities(UBound(LINEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     LINEEntities(UBound(LINEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    LINEEntities(UBound(LINEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    LINEEntities(UBound(LINEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    LINEEntities(UBound(LINEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                 Case "10"
-                                    LINEEntities(UBound(LINEEntities)).XStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).XStartPoint = ParseSingle(values)
                                 Case "20"
-                                    LINEEntities(UBound(LINEEntities)).YStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).YStartPoint = ParseSingle(values)
                                 Case "30"
-                                    LINEEntities(UBound(LINEEntities)).ZStartPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).ZStartPoint = ParseSingle(values)
                                 Case "11"
-                                    LINEEntities(UBound(LINEEntities)).XEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).XEndPoint = ParseSingle(values)
                                 Case "21"
-                                    LINEEntities(UBound(LINEEntities)).YEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).YEndPoint = ParseSingle(values)
                                 Case "31"
-                                    LINEEntities(UBound(LINEEntities)).ZEndPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    LINEEntities(UBound(LINEEntities)).ZEndPoint = ParseSingle(values)
 
                             End Select
                         Loop Until line = "0"
@@ -678,26 +678,26 @@ Public Class CDxfConverter
                                 Case "6"
                                     POINTEntities(UBound(POINTEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    POINTEntities(UBound(POINTEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    POINTEntities(UBound(POINTEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     POINTEntities(UBound(POINTEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     POINTEntities(UBound(POINTEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    POINTEntities(UBound(POINTEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    POINTEntities(UBound(POINTEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    POINTEntities(UBound(POINTEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                 Case "10"
-                                    POINTEntities(UBound(POINTEntities)).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).X = ParseSingle(values)
                                 Case "20"
-                                    POINTEntities(UBound(POINTEntities)).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Y = ParseSingle(values)
                                 Case "30"
-                                    POINTEntities(UBound(POINTEntities)).Z = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POINTEntities(UBound(POINTEntities)).Z = ParseSingle(values)
                                 Case "50"
                                     POINTEntities(UBound(POINTEntities)).PDMODEOrientation = CInt(values)
 
@@ -716,28 +716,28 @@ Public Class CDxfConverter
                                 Case "6"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     CIRCLEEntities(UBound(CIRCLEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                 Case "10"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).XCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).XCenter = ParseSingle(values)
                                 Case "20"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).YCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).YCenter = ParseSingle(values)
                                 Case "30"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).ZCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).ZCenter = ParseSingle(values)
                                 Case "40"
-                                    CIRCLEEntities(UBound(CIRCLEEntities)).Radius = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    CIRCLEEntities(UBound(CIRCLEEntities)).Radius = ParseSingle(values)
 
                             End Select
                         Loop Until line = "0"
@@ -754,32 +754,32 @@ Public Class CDxfConverter
                                 Case "6"
                                     ARCEntities(UBound(ARCEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    ARCEntities(UBound(ARCEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    ARCEntities(UBound(ARCEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     ARCEntities(UBound(ARCEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     ARCEntities(UBound(ARCEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    ARCEntities(UBound(ARCEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    ARCEntities(UBound(ARCEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    ARCEntities(UBound(ARCEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                 Case "10"
-                                    ARCEntities(UBound(ARCEntities)).XCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).XCenter = ParseSingle(values)
                                 Case "20"
-                                    ARCEntities(UBound(ARCEntities)).YCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).YCenter = ParseSingle(values)
                                 Case "30"
-                                    ARCEntities(UBound(ARCEntities)).ZCenter = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).ZCenter = ParseSingle(values)
                                 Case "40"
-                                    ARCEntities(UBound(ARCEntities)).Radius = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).Radius = ParseSingle(values)
                                 Case "50"
-                                    ARCEntities(UBound(ARCEntities)).StartAngle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).StartAngle = ParseSingle(values)
                                 Case "51"
-                                    ARCEntities(UBound(ARCEntities)).EndAngle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    ARCEntities(UBound(ARCEntities)).EndAngle = ParseSingle(values)
 
                             End Select
                         Loop Until line = "0"
@@ -797,48 +797,48 @@ Public Class CDxfConverter
                                 Case "6"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     TEXTEntities(UBound(TEXTEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    TEXTEntities(UBound(TEXTEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                 Case "10"
-                                    TEXTEntities(UBound(TEXTEntities)).XInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).XInsertionPoint = ParseSingle(values)
                                 Case "20"
-                                    TEXTEntities(UBound(TEXTEntities)).YInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).YInsertionPoint = ParseSingle(values)
                                 Case "30"
-                                    TEXTEntities(UBound(TEXTEntities)).ZInsertionPoint = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).ZInsertionPoint = ParseSingle(values)
                                 Case "40"
-                                    TEXTEntities(UBound(TEXTEntities)).Height = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Height = ParseSingle(values)
                                 Case "1"
                                     TEXTEntities(UBound(TEXTEntities)).Text_value = values
                                 Case "50"
-                                    TEXTEntities(UBound(TEXTEntities)).Rotation_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Rotation_angle = ParseSingle(values)
                                 Case "51"
-                                    TEXTEntities(UBound(TEXTEntities)).Oblique_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Oblique_angle = ParseSingle(values)
                                 Case "7"
                                     TEXTEntities(UBound(TEXTEntities)).Text_style_name = values
                                 Case "71"
                                     TEXTEntities(UBound(TEXTEntities)).Text_generation_flags = CInt(values)
                                 Case "72"
-                                    TEXTEntities(UBound(TEXTEntities)).Horizontal_justification_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Horizontal_justification_type = ParseSingle(values)
                                 Case "73"
-                                    TEXTEntities(UBound(TEXTEntities)).Vertical_justification_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Vertical_justification_type = ParseSingle(values)
                                 Case "11"
-                                    TEXTEntities(UBound(TEXTEntities)).X1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).X1 = ParseSingle(values)
                                 Case "21"
-                                    TEXTEntities(UBound(TEXTEntities)).Y1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Y1 = ParseSingle(values)
                                 Case "31"
-                                    TEXTEntities(UBound(TEXTEntities)).Z1 = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    TEXTEntities(UBound(TEXTEntities)).Z1 = ParseSingle(values)
                             End Select
                         Loop Until line = "0"
                         ReDim Preserve TEXTEntities(UBound(TEXTEntities) + 1)
@@ -859,19 +859,19 @@ Public Class CDxfConverter
                                 Case "6"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Linetype_name = values
                                 Case "38"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Elevation = ParseSingle(values)
                                 Case "39"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.Thickness = ParseSingle(values)
                                 Case "62"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Color_number = CInt(values)
                                 Case "67"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Common.Entity_Space = CInt(values)
                                 Case "210"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.XExtrusion = ParseSingle(values)
                                 Case "220"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.YExtrusion = ParseSingle(values)
                                 Case "230"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Common.ZExtrusion = ParseSingle(values)
                                     'specific group
                                     ' Entities in LWPOLYLINEEntities
                                 Case "66"
@@ -879,42 +879,42 @@ Public Class CDxfConverter
                                 Case "10"
                                     If bLWPolyline Then
                                         ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).X = ParseSingle(values)
                                     Else
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 10
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).XPolylineElevation = ParseSingle(values) ' 10
                                     End If
                                 Case "20"
                                     If bLWPolyline Then
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Y = ParseSingle(values)
                                     Else
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 20
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).YPolylineElevation = ParseSingle(values) ' 20
                                     End If
                                 Case "42"
-                                    If bLWPolyline Then POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Bulge = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    If bLWPolyline Then POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) - 1).Bulge = ParseSingle(values)
                                 Case "30"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).ZPolylineElevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) '  30
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).ZPolylineElevation = ParseSingle(values) '  30
                                 Case "70"
                                     POLYLINEEntities(UBound(POLYLINEEntities)).Polyline_flag = CInt(values) ' 70
                                 Case "40"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_starting_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)  ' 40 default 0
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_starting_width = ParseSingle(values)  ' 40 default 0
                                 Case "41"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_ending_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 41 default 0
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Default_ending_width = ParseSingle(values) ' 41 default 0
                                     'si poly face
                                 Case "71"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_M_vertex_count = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)  ' 71
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_M_vertex_count = ParseSingle(values)  ' 71
                                     'si poly face
                                 Case "72"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_N_vertex_count = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 72
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Polygon_mesh_N_vertex_count = ParseSingle(values) ' 72
                                 Case "73"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_M_density = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 73 equal 0, Surface not smoothed
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_M_density = ParseSingle(values) ' 73 equal 0, Surface not smoothed
                                     ' equals 2, Quadratic spline surface generated
                                     ' equals 3, Cubic spline surface generated.
                                 Case "74"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_N_density = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) ' 74 equal 0, Surface not smoothed
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Smooth_surface_N_density = ParseSingle(values) ' 74 equal 0, Surface not smoothed
                                     ' equals 2, Quadratic spline surface generated
                                     ' equals 3, Cubic spline surface generated
                                 Case "75"
-                                    POLYLINEEntities(UBound(POLYLINEEntities)).Curves_and_smooth_surface_type = Single.Parse(values, Globalization.CultureInfo.InvariantCulture) '75
+                                    POLYLINEEntities(UBound(POLYLINEEntities)).Curves_and_smooth_surface_type = ParseSingle(values) '75
                             End Select
 
                         Loop Until line = "0"
@@ -934,35 +934,35 @@ Public Class CDxfConverter
                                     Case "6"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Linetype_name = values
                                     Case "38"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Elevation = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Elevation = ParseSingle(values)
                                     Case "39"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Thickness = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Thickness = ParseSingle(values)
                                     Case "62"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Color_number = CInt(values)
                                     Case "67"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.Entity_Space = CInt(values)
                                     Case "210"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.XExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.XExtrusion = ParseSingle(values)
                                     Case "220"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.YExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.YExtrusion = ParseSingle(values)
                                     Case "230"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.ZExtrusion = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Common.ZExtrusion = ParseSingle(values)
                                     Case "10"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).X = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).X = ParseSingle(values)
                                     Case "20"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Y = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Y = ParseSingle(values)
                                     Case "30"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Z = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Z = ParseSingle(values)
                                     Case "40"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Starting_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Starting_width = ParseSingle(values)
                                     Case "41"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Ending_width = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Ending_width = ParseSingle(values)
                                     Case "42"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Bulge = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Bulge = ParseSingle(values)
                                     Case "70"
                                         POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Vertex_flags = CInt(values)
                                     Case "50"
-                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Curve_fit_tangent_direction = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                        POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList)).Curve_fit_tangent_direction = ParseSingle(values)
                                 End Select
                                 If line = "0" Then
                                     ReDim Preserve POLYLINEEntities(UBound(POLYLINEEntities)).VertexList(UBound(POLYLINEEntities(UBound(POLYLINEEntities)).VertexList) + 1)
@@ -1039,15 +1039,15 @@ Public Class CDxfConverter
                                 Case "70"
                                     STYLETable(i).Standard_flag_values = CInt(values)
                                 Case "40"
-                                    STYLETable(i).Fixed_text_height = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    STYLETable(i).Fixed_text_height = ParseSingle(values)
                                 Case "41"
-                                    STYLETable(i).Width_factor = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    STYLETable(i).Width_factor = ParseSingle(values)
                                 Case "50"
-                                    STYLETable(i).Oblique_angle = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    STYLETable(i).Oblique_angle = ParseSingle(values)
                                 Case "71"
                                     STYLETable(i).Text_generation_flags = CInt(values)
                                 Case "42"
-                                    STYLETable(i).Last_height_used = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                                    STYLETable(i).Last_height_used = ParseSingle(values)
                                 Case "3"
                                     STYLETable(i).Primary_font_filename = values
                                 Case "4"
@@ -1125,11 +1125,11 @@ Public Class CDxfConverter
                         Case "73"
                             LTYPETable(i).Number_of_dash_length_items = CInt(values)
                         Case "40"
-                            LTYPETable(i).Total_pattern_length = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                            LTYPETable(i).Total_pattern_length = ParseSingle(values)
                         Case "49"
                             ' Each group 49 is written into the spare last slot, and a new spare
                             ' slot is then added.
-                            LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length)) = Single.Parse(values, Globalization.CultureInfo.InvariantCulture)
+                            LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length)) = ParseSingle(values)
                             ReDim Preserve LTYPETable(i).Dash_length(UBound(LTYPETable(i).Dash_length) + 1)
                         Case "0"
                             ' The spare slot is removed only when at least one dash was read. A
@@ -1201,6 +1201,13 @@ Public Class CDxfConverter
         End If
         Return A
 
+    End Function
+    ''' <summary>
+    ''' Reads a DXF group value, which is written with a period for its decimals, the same on
+    ''' any machine culture: "0.5" is a half.
+    ''' </summary>
+    Private Function ParseSingle(ByVal value As String) As Single
+        Return Single.Parse(value, Globalization.CultureInfo.InvariantCulture)
     End Function
     ''' <summary>
     ''' Truncates toward negative infinity after scaling. Example: 12.3456 × 1000 gives 12345, and
