@@ -600,6 +600,15 @@ Public Class CBaseElement
     End Sub
 
     ''' <summary>
+    ''' Appends a clicked point's index to the selection, unless it is selected already.
+    ''' </summary>
+    Private Sub AddSelectedIndex(ByVal index As Integer)
+        If m_oSelectedIndex IsNot Nothing AndAlso Array.IndexOf(m_oSelectedIndex, index) >= 0 Then Exit Sub
+        If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+        m_oSelectedIndex(UBound(m_oSelectedIndex)) = index
+    End Sub
+
+    ''' <summary>
     ''' For a selected element the checks run in this order: a point within 1 pixel, a Bezier
     ''' control point within 1 pixel, the outline under a 1-pixel pen, then a point within 2 pixels.
     ''' If all fail, the element is deselected unless Ctrl is held. Ctrl adds to the selection
@@ -617,10 +626,7 @@ Public Class CBaseElement
             m_bMouseDownOnControlPoint = False
             Dim a As Integer = Me.DetectClickTracker(ListeFull, Position, 1)
             If a >= 0 Then 'on est sur un tracker
-                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, a) < 0 Then
-                    If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
-                End If
+                AddSelectedIndex(a)
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True
@@ -647,10 +653,7 @@ Public Class CBaseElement
             'si il s'agit d'un objet non selectionnable (2 points de control en plus), on test un nouveau clique directement sur le tracker
             a = Me.DetectClickTracker(ListeFull, Position, 2)
             If a >= 0 Then 'on est sur un tracker
-                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, a) < 0 Then
-                    If m_oSelectedIndex Is Nothing Then ReDim m_oSelectedIndex(0) Else ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = a
-                End If
+                AddSelectedIndex(a)
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True : Exit Sub

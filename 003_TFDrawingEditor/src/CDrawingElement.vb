@@ -708,6 +708,18 @@ Imports System.Runtime.Serialization
 
 
     ''' <summary>
+    ''' Appends a clicked point's index to the selection, unless it is selected already.
+    ''' </summary>
+    Private Sub AddSelectedIndex(ByVal index As Integer)
+        If m_oSelectedIndex IsNot Nothing AndAlso Array.IndexOf(m_oSelectedIndex, index) >= 0 Then Exit Sub
+        If m_oSelectedIndex Is Nothing Then
+            ReDim m_oSelectedIndex(0)
+        Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
+        End If
+        m_oSelectedIndex(UBound(m_oSelectedIndex)) = index
+    End Sub
+
+    ''' <summary>
     ''' Positions are compared with GetPoints coordinates, which carry the scale offset but no
     ''' origin, zoom or visible-region shift. Hit tests run in this order: an exact point hit, then
     ''' a Bezier control point, then the contour itself, then a point within two units. If none
@@ -728,13 +740,7 @@ Imports System.Runtime.Serialization
             m_bMouseDownOnControlPoint = False
             Dim TrackerIndex As Integer = DetectClickTracker(ArrPoints, Position, 1)
             If (TrackerIndex >= 0) Then
-                If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, TrackerIndex) < 0 Then
-                    If m_oSelectedIndex Is Nothing Then
-                        ReDim m_oSelectedIndex(0)
-                    Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                    End If
-                    m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
-                End If
+                AddSelectedIndex(TrackerIndex)
                 RaiseEvent AppearanceChanged()
                 m_oMemoMouseDownPosition = Position
                 m_bMouseDownOnTracker = True
@@ -762,13 +768,7 @@ Imports System.Runtime.Serialization
                 Else
                     TrackerIndex = DetectClickTracker(ArrPoints, Position, 2)
                     If TrackerIndex >= 0 Then
-                        If m_oSelectedIndex Is Nothing OrElse Array.IndexOf(m_oSelectedIndex, TrackerIndex) < 0 Then
-                            If m_oSelectedIndex Is Nothing Then
-                                ReDim m_oSelectedIndex(0)
-                            Else : ReDim Preserve m_oSelectedIndex(UBound(m_oSelectedIndex) + 1)
-                            End If
-                            m_oSelectedIndex(UBound(m_oSelectedIndex)) = TrackerIndex
-                        End If
+                        AddSelectedIndex(TrackerIndex)
                         RaiseEvent AppearanceChanged()
                         m_oMemoMouseDownPosition = Position
                         m_bMouseDownOnTracker = True
