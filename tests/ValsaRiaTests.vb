@@ -278,6 +278,27 @@ Public Class ValsaRiaTests
     End Sub
 
     <Fact>
+    Public Sub PO3_LinearLayoutKeepsEachGlyphAfterAOnePointGlyph()
+        Dim font As New CFontPO3
+        font.CreateNewFont("T.PO3")
+        ' A (65) is one point, B (66) two; both advance 10.
+        Dim a As CCharacterPO3 = font.NewChar(65), b As CCharacterPO3 = font.NewChar(66)
+        a.XMax = 10 : b.XMax = 10
+        a.Segments = New CommonStructure.StructExtendedPoint(0) {}
+        b.Segments = New CommonStructure.StructExtendedPoint(1) {}
+        b.Segments(1).pt = New PointF(5, 0)
+        Dim t As New DataTable
+        For Each c As String In {"HEIGHT", "SPACING", "COMPRESSION", "ANGLE", "EFFECT", "ITALIC", "JUSTIFICATION", "DMCRADIUS", "DMCANGLE", "X", "Y"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        Dim row As DataRow = t.Rows.Add("1", "0", "100", "0", "NORMAL", "0", "LEFT", "0", "0", "0", "0")
+        Dim inLimits As Boolean, begin As PointF, extrem() As PointF = Nothing
+        ' A at 0, B at 10 and 15, A at 20.
+        Assert.Equal(20.0F, font.MarkBlockLinear(New Drawing2D.GraphicsPath, New Drawing2D.GraphicsPath, New Drawing2D.GraphicsPath, row, False, inLimits, begin, extrem, 0, 0, "ABA"))
+        Assert.Equal(4, font.mExtendedPoint.Length)
+    End Sub
+
+    <Fact>
     Public Sub PO3_SaveWritesTheFormatLoadReads()
         Dim font As New CFontPO3
         Dim file As String = TempFile(".PO3")

@@ -955,7 +955,7 @@ Public Class CFontPO3
 
                     '** manage space (between character) case
                     If strChar.Substring(iChar, 1) <> " " Then
-                        If Segments.GetUpperBound(0) = 0 Then
+                        If lSegmentsArraySlot = -1 Then
                             ReDim Preserve Segments(oChar.Segments.GetUpperBound(0))
                         Else
                             ReDim Preserve Segments(Segments.GetUpperBound(0) + 1 + oChar.Segments.GetUpperBound(0))
