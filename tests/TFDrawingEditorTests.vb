@@ -175,6 +175,20 @@ Public Class TFDrawingEditorTests
     End Sub
 
     <Fact>
+    Public Sub Elements_DeletingTheLastPointDropsItsControlPoint()
+        ' After the last point goes, the new segment (100,0)-(200,0) is straight, so (150,0) lies on it.
+        For Each e As Object In New Object() {Element(New Point(0, 0), New Point(100, 0), New Point(100, 100)), New CBaseElement}
+            If e.PointsCount = 0 Then e.AddPoint(New Point(0, 0)) : e.AddPoint(New Point(100, 0)) : e.AddPoint(New Point(100, 100))
+            e.NoBeziers = False
+            e.SelectedIndex = New Integer() {2}
+            e.DeleteSelected()
+            e.AddPoint(New Point(200, 0))
+            e.InsertPoint(New Point(150, 0))
+            Assert.Equal(New Point() {New Point(0, 0), New Point(100, 0), New Point(150, 0), New Point(200, 0)}, CType(e.GetPoints, Point()))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BaseElement_PenDownSinglePointIsDrawn()
         Dim b As New CBaseElement
         b.AddPoint(New Point(10, 10))

@@ -464,9 +464,9 @@ Public Class CBaseElement
             Else : ReDim Preserve Liste(UBound(Liste) - 1)
             End If
 
-            ' A control point is only removed when one exists at that index.
-            If m_oControlsPoint IsNot Nothing AndAlso m_oSelectedIndex(0) <= UBound(m_oControlsPoint) Then
-                m_oControlsPoint(m_oSelectedIndex(0)) = Nothing
+            ' The control point at that index goes; for the last point, the last control point goes.
+            If m_oControlsPoint IsNot Nothing AndAlso m_oSelectedIndex(0) <= UBound(m_oControlsPoint) + 1 Then
+                m_oControlsPoint(Math.Min(m_oSelectedIndex(0), UBound(m_oControlsPoint))) = Nothing
                 For i = m_oSelectedIndex(0) + 1 To UBound(m_oControlsPoint)
                     m_oControlsPoint(i - 1) = m_oControlsPoint(i)
                 Next i

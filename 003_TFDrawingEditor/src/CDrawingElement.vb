@@ -506,8 +506,8 @@ Imports System.Runtime.Serialization
     End Sub
 
     ''' <summary>
-    ''' Removes every selected point, together with the control point at the same index, one at a
-    ''' time from the front of the selection. Afterwards the index held by the last selection entry
+    ''' Removes every selected point, together with the control point at the same index (the last
+    ''' control point for the last point), one at a time from the front of the selection. Afterwards the index held by the last selection entry
     ''' is selected again, or 0 if it is now past the end. When no point remains, the path is empty
     ''' and nothing is selected.
     ''' </summary>
@@ -532,8 +532,8 @@ Imports System.Runtime.Serialization
             Else : ReDim Preserve ArrPoints(UBound(ArrPoints) - 1)
             End If
             If m_oControlsPoint IsNot Nothing Then
-                If m_oSelectedIndex(0) <= UBound(m_oControlsPoint) Then
-                    m_oControlsPoint(m_oSelectedIndex(0)) = Nothing
+                If m_oSelectedIndex(0) <= UBound(m_oControlsPoint) + 1 Then
+                    m_oControlsPoint(Math.Min(m_oSelectedIndex(0), UBound(m_oControlsPoint))) = Nothing
                     For i = m_oSelectedIndex(0) + 1 To UBound(m_oControlsPoint)
                         m_oControlsPoint(i - 1) = m_oControlsPoint(i)
                     Next i
