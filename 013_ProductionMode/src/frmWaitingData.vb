@@ -168,11 +168,15 @@ Public Class frmWaitingData
             MyDataAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
             MyDataAdapter.MissingMappingAction = MissingMappingAction.Passthrough
 
-            m_ProductionModeConfig.dtMarkingDataTable.BeginLoadData()
+            Try
+                m_ProductionModeConfig.dtMarkingDataTable.BeginLoadData()
 
-            MyDataAdapter.Fill(m_ProductionModeConfig.dtMarkingDataTable)
+                MyDataAdapter.Fill(m_ProductionModeConfig.dtMarkingDataTable)
 
-            m_ProductionModeConfig.dtMarkingDataTable.EndLoadData()
+                m_ProductionModeConfig.dtMarkingDataTable.EndLoadData()
+            Catch Ex As Data.OleDb.OleDbException
+                Continue While
+            End Try
 
             ' Waits until the table holds at least iAccessCurrentRow rows. With row 5 wanted, a
             ' 4-row table keeps polling.
