@@ -257,6 +257,23 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A 4G unit in inches that leaves the speeds unanswered: the empty reply is given back and nothing throws.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_SpeedsUnansweredInInches_GiveTheEmptyReply()
+        Using unit As New LoopbackUnit(Function(command As String) Nothing)
+            Dim uc As New UC4G(New Machine)
+            uc.m_Machine.Units = "inch"
+            uc.m_Machine.iVersion = 6
+            uc.m_CommunicationPort = Connect(unit)
+            Dim values() As String = Nothing
+            uc.GetSpeedsvalues(values)
+            Assert.Equal({""}, values)
+            uc.m_CommunicationPort.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A 4G file with a DataMatrix block, loaded, saved and loaded again, keeps the block's type and place.
     ''' </summary>
     <Fact>

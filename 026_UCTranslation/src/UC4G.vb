@@ -1200,7 +1200,7 @@ MapLineToBlock:
             m_CommunicationPort.WriteWithESCAPE_CR(instrGetSpeeds(), "", False)
             strCaracteristics = m_CommunicationPort.ThreadReadUntilCR(500).Split(" ")
             ' In inches the two speeds arrive ten times too large and are divided by 10.
-            If m_Machine.Units = "inch" Then
+            If m_Machine.Units = "inch" AndAlso strCaracteristics.GetUpperBound(0) = 3 Then
                 strCaracteristics(1) = CSng(strCaracteristics(1)) / 10
                 strCaracteristics(0) = CSng(strCaracteristics(0)) / 10
             End If
