@@ -299,17 +299,20 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
-    ''' A 4G block text with plain text after its last code keeps that text as the last free text item.
+    ''' A 4G block text gives each code once as its item: plain text after the last code is the last
+    ''' free text item, and a database code takes its field number alone, leaving the codes after it.
     ''' </summary>
-    <Fact>
-    Public Sub UC4G_TextAfterTheLastCode_KeptAsFreeText()
+    <Theory>
+    <InlineData("AB@K1@CD", "FreeText" & vbLf & "AB" & vbFormFeed & "Counter" & vbLf & "1" & vbFormFeed & "FreeText" & vbLf & "CD" & vbFormFeed)>
+    <InlineData("@F12K2@", "Database" & vbLf & "12" & vbFormFeed & "Counter" & vbLf & "2" & vbFormFeed)>
+    Public Sub UC4G_BlockText_ReadAsItsItems(ByVal text As String, ByVal expected As String)
         Dim uc As New UC4G(New Machine)
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".200")
         Try
-            IO.File.WriteAllLines(path, {"BLOC=1", "NOM=A", "TEXTE=AB@K1@CD"})
+            IO.File.WriteAllLines(path, {"BLOC=1", "NOM=A", "TEXTE=" & text})
             Dim blocks As DataTable = uc.tbBlocks.Clone()
             uc.ConvertToDatabaseFormat(path, uc.tbFilesInformations.NewRow(), blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone())
-            Assert.Equal("FreeText" & vbLf & "AB" & vbFormFeed & "Counter" & vbLf & "1" & vbFormFeed & "FreeText" & vbLf & "CD" & vbFormFeed, CStr(blocks.Rows(0)("TEXT")))
+            Assert.Equal(expected, CStr(blocks.Rows(0)("TEXT")))
         Finally
             IO.File.Delete(path)
         End Try

@@ -1822,8 +1822,10 @@ MapLineToBlock:
                                         Case "F"
                                             '#F changed by database
                                             If CInt(strBuffer.Substring(1, 1)) >= 1 AndAlso CInt(strBuffer.Substring(1, 1)) <= 255 Then
-                                                strBuffer2 = strBuffer2 & "Database" & vbLf & strBuffer.Substring(1, strBuffer.Length - 1) & vbFormFeed
-                                                strBuffer = strBuffer.Substring(2)
+                                                ' The field number is the one to three digits after F, as in the Database syntax.
+                                                Dim strField As String = System.Text.RegularExpressions.Regex.Match(strBuffer, "^F(\d{1,3})").Groups(1).Value
+                                                strBuffer2 = strBuffer2 & "Database" & vbLf & strField & vbFormFeed
+                                                strBuffer = strBuffer.Substring(1 + strField.Length)
                                             End If
                                         Case "h"
                                             If strBuffer.Substring(0, 2) = "hh" Then
