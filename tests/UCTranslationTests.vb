@@ -299,6 +299,27 @@ Public Class UCTranslationTests
     End Sub
 
     ''' <summary>
+    ''' A 4G DMC block's text orientation, saved and loaded again, stays as it was read.
+    ''' </summary>
+    <Fact>
+    Public Sub UC4G_DmcFileSavedAndLoadedAgain_KeepsTheTextOrientation()
+        Dim uc As New UC4G(New Machine)
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "uctranslation_" & Guid.NewGuid().ToString("N") & ".200")
+        Try
+            IO.File.WriteAllLines(path, {"BLOC=1", "NOM=A", "TYPE=6", "SENS=M", "TEXTE=AB"})
+            For Each pass As Integer In {1, 2}
+                Dim info As DataRow = uc.tbFilesInformations.NewRow()
+                Dim blocks As DataTable = uc.tbBlocks.Clone()
+                uc.ConvertToDatabaseFormat(path, info, blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone())
+                Assert.Equal(DMCTextOrientation.Right(), CStr(blocks.Rows(0)("DMCTEXTORIENTATION")))
+                uc.ConvertToTextFileFormat(info, blocks, uc.tbCounters.Clone(), uc.tbVariables.Clone(), path, False)
+            Next
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A 4G block text gives each code once as its item: plain text after the last code is the last
     ''' free text item, and a database code takes its field number alone, leaving the codes after it.
     ''' </summary>

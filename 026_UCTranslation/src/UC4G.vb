@@ -2206,11 +2206,14 @@ strBuffer.Substring(0, 3) = "#29" Then
                     FileWriter.WriteLine("X=" & tbBlocks.Rows(i).Item("X"))
                     FileWriter.WriteLine("Y=" & tbBlocks.Rows(i).Item("Y"))
                     FileWriter.WriteLine("CTAILLE=" & tbBlocks.Rows(i).Item("HEIGHT"))
-                    If tbBlocks.Rows(i).Item("TRIGO") = Trigo.CLOCKWISE(RENRENIAWritingMode.Compact) Then
-                        tempString = "00"
-                    Else
-                        tempString = "10"
-                    End If
+                    ' The text orientation goes back as the effect code the reader turns into it; down,
+                    ' or no orientation, is normal.
+                    Select Case Convert.ToString(tbBlocks.Rows(i).Item("DMCTEXTORIENTATION"))
+                        Case DMCTextOrientation.Right(RENRENIAWritingMode.Compact) : tempString = Effect.MIRRORED(RENRENIAWritingMode.Compact)
+                        Case DMCTextOrientation.Up(RENRENIAWritingMode.Compact) : tempString = Effect.INVERTED(RENRENIAWritingMode.Compact)
+                        Case DMCTextOrientation.Left(RENRENIAWritingMode.Compact) : tempString = Effect.REFLECTED(RENRENIAWritingMode.Compact)
+                        Case Else : tempString = Effect.NORMAL(RENRENIAWritingMode.Compact)
+                    End Select
                     FileWriter.WriteLine("SENS=" & tempString)
                     FileWriter.WriteLine("CTRAIT=" & tbBlocks.Rows(i).Item("STRENGTH"))
                     If tbBlocks.Rows(i).Item("JUSTIFICATION") = Justification.CENTER(RENRENIAWritingMode.HumanReadable) Then
