@@ -507,9 +507,9 @@ Imports System.Runtime.Serialization
 
     ''' <summary>
     ''' Removes every selected point, together with the control point at the same index (the last
-    ''' control point for the last point), one at a time from the front of the selection. Afterwards the index held by the last selection entry
-    ''' is selected again, or 0 if it is now past the end. When no point remains, the path is empty
-    ''' and nothing is selected.
+    ''' control point for the last point), one at a time from the front of the selection.
+    ''' Afterwards the index held by the last selection entry is selected again, or 0 if it is now
+    ''' past the end. When no point remains, the path is empty and nothing is selected.
     ''' </summary>
     Sub DeleteSelected()
         Dim i As Integer
